@@ -1,0 +1,51 @@
+Partial Class Pessoal
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents GerarArquivoDeProgramaçãoToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ColetarArquivoDeProgramaçãoToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MapaDeComprasToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents BancosToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents VendasToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PedidoToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CupomFiscalToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TransferenciaDeProdutosToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AcertoDeEstoqueToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TabPage4 As System.Windows.Forms.TabPage
+    Friend WithEvents dgvReceber As System.Windows.Forms.DataGridView
+    Friend WithEvents AtivaçãoDeSoftWareToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CompactaçãoDoBancoToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents GerarCréditosToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents FolhaDePgtoToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents RelatórioDeEntregasToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents LançamentoDeDespesasToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents FolhaCaixaToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents EnviarArquivosFiscaisToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DebloquearPedidoOrçamentoToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents PicFolha As System.Windows.Forms.PictureBox
+    Friend WithEvents PicFuncionario As System.Windows.Forms.PictureBox
+    Friend WithEvents PicCliente As System.Windows.Forms.PictureBox
+    Friend WithEvents PicFechamento As System.Windows.Forms.PictureBox
+    Friend WithEvents PicSuporte As System.Windows.Forms.PictureBox
+    Friend WithEvents lblLegenda As System.Windows.Forms.Label
+    Friend WithEvents TabPage5 As System.Windows.Forms.TabPage
+    Friend WithEvents dgv As System.Windows.Forms.DataGridView
+    Friend WithEvents TransformarPedidoEmOrçamentoToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator4 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator5 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator6 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator8 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator7 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator9 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator10 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator11 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ProdutosComEstoqueEmFaltaToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents HistóricoDeExclusõesAlteraçõesToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+End Class
