@@ -222,7 +222,7 @@ Public Class CompactArq
             Dim dialog As New SaveFileDialog
             ' The date and time parts are not zero-padded. For example, 5/3/2025 9:07:03 gives
             ' "SUCFe532025973.zip".
-            wsArq = Application.StartupPath & "\SUCFe" & Day(Date.Now) & Month(Date.Now) & Year(Date.Now) & Hour(System.DateTime.Now) & Minute(Date.Now) & Second(Date.Now) & ".zip"
+            wsArq = Application.StartupPath & "\SUCFe" & Microsoft.VisualBasic.Day(Date.Now) & Month(Date.Now) & Year(Date.Now) & Hour(System.DateTime.Now) & Minute(Date.Now) & Second(Date.Now) & ".zip"
             dialog.FileName = wsArq
             zip.Save(dialog.FileName)
         Finally
@@ -243,7 +243,7 @@ Public Class CompactArq
             Try
                 zip2.AddDirectory(wPastaNFe)
                 Dim dialog2 As New SaveFileDialog
-                wzArqNFe = Application.StartupPath & "\SUNFe" & Day(Date.Now) & Month(Date.Now) & Year(Date.Now) & Hour(System.DateTime.Now) & Minute(Date.Now) & Second(Date.Now) & ".zip"
+                wzArqNFe = Application.StartupPath & "\SUNFe" & Microsoft.VisualBasic.Day(Date.Now) & Month(Date.Now) & Year(Date.Now) & Hour(System.DateTime.Now) & Minute(Date.Now) & Second(Date.Now) & ".zip"
                 dialog2.FileName = wzArqNFe
                 ' The assignment to wzArqNFe above runs only after AddDirectory succeeds.
                 ' File.Exists below therefore skips the attachment if the folder could not be

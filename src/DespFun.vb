@@ -193,7 +193,7 @@ Public Class DespFun
             .Credito = Credito
             .Debito = Debito
             ' The prefix has no zero padding. On day 5, month 3, at 9:07 it reads "Cx5397".
-            .Descricao = "Cx" & Day(Date.Now) & Month(Date.Now) & Hour(Date.Now) & Minute(Date.Now) & " - " & txtDescricao.Text
+            .Descricao = "Cx" & Microsoft.VisualBasic.Day(Date.Now) & Month(Date.Now) & Hour(Date.Now) & Minute(Date.Now) & " - " & txtDescricao.Text
             .Nome = "Lanç. Cta Receber"
             .Fator = "x>"
             .Usuario = Login.UsernameTextBox.Text
@@ -234,7 +234,7 @@ Public Class DespFun
                 .DataPg = Trim(Format(dtpData.Value, "dd/MM/yyyy"))
                 ' This is the same "Cx" + day + month + hour + minute scheme used in the bank
                 ' movement description, built again from Date.Now.
-                .Documento = "Cx" & Day(Date.Now) & Month(Date.Now) & Hour(Date.Now) & Minute(Date.Now)
+                .Documento = "Cx" & Microsoft.VisualBasic.Day(Date.Now) & Month(Date.Now) & Hour(Date.Now) & Minute(Date.Now)
                 .Tipo = Tp
                 .banco = cmbFormaPgto.Text.Substring(0, 3)
                 .Comissao = 0
@@ -258,7 +258,7 @@ Public Class DespFun
                     .valor = txtValor.Text
                 End If
                 .Controle = "P"
-                .Documento = "Cx" & Day(Date.Now) & Month(Date.Now) & Hour(Date.Now) & Minute(Date.Now)
+                .Documento = "Cx" & Microsoft.VisualBasic.Day(Date.Now) & Month(Date.Now) & Hour(Date.Now) & Minute(Date.Now)
                 .Usuario = Login.UsernameTextBox.Text
                 .Descricao = txtDescricao.Text
                 .TpLan = "R"

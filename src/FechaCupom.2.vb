@@ -17,8 +17,20 @@ Partial Public Class FechaCupom
     Dim ret As String
     Dim wwDescPed As String
     Dim WModeloFiscal As String
+    Dim ww_Total As Double
+    Dim wwdesco As Double
+    Dim wTotTrib As String = 0
 
     Declare Function IniciaPorta Lib "MP2032.DLL" (ByVal Porta As String) As Integer
+    Declare Function FechaPorta Lib "MP2032.DLL" () As Integer
+    Declare Function FormataTX Lib "MP2032.DLL" (ByVal BufTrans As String, ByVal TpoLtra As Integer, ByVal Italic As Integer, ByVal Sublin As Integer, ByVal Expand As Integer, ByVal Enfat As Integer) As Integer
+    Declare Function BematechTX Lib "MP2032.DLL" (ByVal BufTrans As String) As Integer
+    Declare Function ComandoTX Lib "MP2032.DLL" (ByVal BufTrans As String, ByVal TamBufTrans As Integer) As Integer
+    Declare Function ConfiguraModeloImpressora Lib "MP2032.DLL" (ByVal ModeloImpressora As Integer) As Integer
+    Declare Function ConfiguraCodigoBarras Lib "MP2032.DLL" (ByVal Altura As Integer, ByVal Largura As Integer, ByVal PosicaoCaracteres As Integer, ByVal Fonte As Integer, ByVal Margem As Integer) As Integer
+    Declare Function ImprimeCodigoBarrasCODE128 Lib "MP2032.DLL" (ByVal Codigo As String) As Integer
+    Declare Function ImprimeCodigoQRCODE Lib "MP2032.DLL" (ByVal Correcao As Integer, ByVal Modulo As Integer, ByVal Tipo As Integer, ByVal Versao As Integer, ByVal Modo As Integer, ByVal Codigo As String) As Integer
+    Declare Function AcionaGuilhotina Lib "MP2032.DLL" (ByVal Modo As Integer) As Integer
 
     Private Sub txtPedido_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtPedido.KeyPress
 

@@ -4,7 +4,6 @@ Imports System.Data.SqlClient
 Imports System.Net.Mail
 Imports System.Windows.Forms
 Imports SYREVEL.UtilBase
-Imports System.String
 
 Imports Ionic.Zip
 

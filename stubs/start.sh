@@ -1,0 +1,14 @@
+#!/bin/bash
+# Starts what SYREVEL needs around it on this machine: checks its Debian packages, then runs the start.sh
+# of each stand-in under stubs/ (database, devices, outside programs). Idempotent.
+set -e
+cd "$(dirname "$0")"
+need=""
+for p in mono-complete xvfb imagemagick; do dpkg -s $p >/dev/null 2>&1 || need="$need $p"; done
+if [ -n "$need" ]; then
+  apt-get update -qq
+  DEBIAN_FRONTEND=noninteractive apt-get install -y -qq $need >/dev/null
+fi
+for s in */start.sh; do
+  [ -f "$s" ] && bash "$s"
+done

@@ -1,0 +1,24 @@
+' Runs every <Fact> of this assembly on the main thread, where the program's forms live, and ends with
+' "N passed, N failed". An argument runs only the tests whose Class.Method holds it.
+Module Program
+    <STAThread>
+    Function Main(ByVal args As String()) As Integer
+        Dim passed = 0, failed = 0
+        For Each t In GetType(Program).Assembly.GetTypes().OrderBy(Function(x) x.Name)
+            For Each m In t.GetMethods().Where(Function(x) x.GetCustomAttributes(GetType(FactAttribute), True).Length > 0)
+                Dim nome = t.Name & "." & m.Name
+                If args.Length > 0 AndAlso Not nome.Contains(args(0)) Then Continue For
+                Try
+                    m.Invoke(Activator.CreateInstance(t), Nothing)
+                    passed += 1
+                    Console.WriteLine("ok   " & nome)
+                Catch ex As Reflection.TargetInvocationException
+                    failed += 1
+                    Console.WriteLine("FAIL " & nome & ": " & ex.InnerException.ToString())
+                End Try
+            Next
+        Next
+        Console.WriteLine(passed & " passed, " & failed & " failed")
+        Return If(failed = 0, 0, 1)
+    End Function
+End Module
