@@ -4,10 +4,13 @@
 set -e
 cd "$(dirname "$0")"
 need=""
-for p in mono-complete xvfb imagemagick; do dpkg -s $p >/dev/null 2>&1 || need="$need $p"; done
+for p in mono-complete xvfb imagemagick locales; do dpkg -s $p >/dev/null 2>&1 || need="$need $p"; done
 if [ -n "$need" ]; then
   apt-get update -qq
   DEBIAN_FRONTEND=noninteractive apt-get install -y -qq $need >/dev/null
+fi
+if ! locale -a 2>/dev/null | grep -qi "^pt_BR.utf8"; then
+  sed -i "s/^# *pt_BR.UTF-8/pt_BR.UTF-8/" /etc/locale.gen && locale-gen >/dev/null
 fi
 for s in */start.sh; do
   [ -f "$s" ] && bash "$s"
