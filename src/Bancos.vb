@@ -374,7 +374,7 @@ Public Class Bancos
     ''' <summary>
     ''' Both grids depend on both dates, so a change to either picker reloads both.
     ''' </summary>
-    Private Sub dtpData_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dtpData.TextChanged
+    Private Sub dtpData_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dtpData.ValueChanged
 
         CarregaGrid2()
 
@@ -489,7 +489,7 @@ Public Class Bancos
 
     End Sub
 
-    Private Sub dtpData2_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dtpData2.TextChanged
+    Private Sub dtpData2_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dtpData2.ValueChanged
 
         CarregaGrid2()
 

@@ -140,7 +140,7 @@ Partial Public Class Cupom
     ''' <summary>
     ''' The grid reloads on every change of the date text.
     ''' </summary>
-    Private Sub dtpDataImp_TextChanged(sender As Object, e As EventArgs) Handles dtpDataImpI.TextChanged
+    Private Sub dtpDataImp_TextChanged(sender As Object, e As EventArgs) Handles dtpDataImpI.ValueChanged
 
         CarregaGrid3()
 

@@ -969,7 +969,7 @@ Public Class Entregas
     End Sub
 
 
-    Private Sub dtpData_TextChanged(sender As Object, e As System.EventArgs) Handles dtpData.TextChanged
+    Private Sub dtpData_TextChanged(sender As Object, e As System.EventArgs) Handles dtpData.ValueChanged
         ' The order list reloads first so that CarregaGrid2 reads the current row of the new
         ' date's list.
         CarregaGrid()

@@ -280,7 +280,7 @@ Public Class Estatisticas
     ''' This repeats the Load sequence exactly, as does dtpData2_TextChanged. Keep the three in
     ''' step.
     ''' </summary>
-    Private Sub dtpData_TextChanged(sender As Object, e As System.EventArgs) Handles dtpData.TextChanged
+    Private Sub dtpData_TextChanged(sender As Object, e As System.EventArgs) Handles dtpData.ValueChanged
         CarregaGrid()
         CarregaGrid2()
         CarregaGrid3()
@@ -309,7 +309,7 @@ Public Class Estatisticas
         Loop
     End Sub
 
-    Private Sub dtpData2_TextChanged(sender As Object, e As System.EventArgs) Handles dtpData2.TextChanged
+    Private Sub dtpData2_TextChanged(sender As Object, e As System.EventArgs) Handles dtpData2.ValueChanged
         CarregaGrid()
         CarregaGrid2()
         CarregaGrid3()

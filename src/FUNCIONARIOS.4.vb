@@ -373,11 +373,11 @@ Partial Public Class Funcionarios
     ''' <summary>
     ''' Any change to either end of the date range reloads the grid.
     ''' </summary>
-    Private Sub dtpFinal_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dtpFinal.TextChanged
+    Private Sub dtpFinal_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dtpFinal.ValueChanged
         CarregaGrid3()
     End Sub
 
-    Private Sub dtpInicio_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dtpInicio.TextChanged
+    Private Sub dtpInicio_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dtpInicio.ValueChanged
         CarregaGrid3()
     End Sub
 

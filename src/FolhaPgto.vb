@@ -234,13 +234,13 @@ Public Class FolhaPgto
         CarregaGrid4()
     End Sub
 
-    Private Sub dtpInicio_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dtpInicio.TextChanged
+    Private Sub dtpInicio_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dtpInicio.ValueChanged
         CarregaGrid2()
         CarregaGrid3()
         CarregaGrid4()
     End Sub
 
-    Private Sub dtpFinal_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dtpFinal.TextChanged
+    Private Sub dtpFinal_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dtpFinal.ValueChanged
         CarregaGrid2()
         CarregaGrid3()
         CarregaGrid4()

@@ -300,7 +300,7 @@ Partial Public Class Princi
     ''' <summary>
     ''' A date change reloads the same three grids as the 40-tick refresh.
     ''' </summary>
-    Private Sub dtpData_TextChanged(sender As Object, e As EventArgs) Handles dtpData.TextChanged
+    Private Sub dtpData_TextChanged(sender As Object, e As EventArgs) Handles dtpData.ValueChanged
         CarregaGrid()
         CarregaGrid2()
         CarregaGrid4()

@@ -276,7 +276,7 @@ Partial Public Class Produto
         End If
     End Sub
 
-Private Sub dtpFinal_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dtpFinal.TextChanged
+Private Sub dtpFinal_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dtpFinal.ValueChanged
         'X Entra
         'X Sai
         'Diferença de Datas
@@ -308,7 +308,7 @@ Private Sub dtpFinal_TextChanged(ByVal sender As System.Object, ByVal e As Syste
 
     End Sub
 
-    Private Sub dtpInicio_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dtpInicio.TextChanged
+    Private Sub dtpInicio_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dtpInicio.ValueChanged
         'X Entra
         'X Sai
         'Diferença de Datas

@@ -76,12 +76,12 @@ Public Class RelatorioTrib
     ''' Changing either date disables printing and e-mail until the next search. This keeps output
     ''' matched to the range shown in the grid.
     ''' </summary>
-    Private Sub dtpInicio_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dtpInicio.TextChanged
+    Private Sub dtpInicio_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dtpInicio.ValueChanged
         btnEnviar.Enabled = False
         btnImprimir.Enabled = False
     End Sub
 
-    Private Sub dtpFinal_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dtpFinal.TextChanged
+    Private Sub dtpFinal_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dtpFinal.ValueChanged
         btnEnviar.Enabled = False
         btnImprimir.Enabled = False
     End Sub
