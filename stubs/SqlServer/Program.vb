@@ -14,10 +14,11 @@ Module Program
         For k = 2 To args.Length - 1
             Session.EnsureDatabase(args(k))
         Next
-        Dim l As New TcpListener(IPAddress.Loopback, 1433)
+        Dim porta = CInt(If(Environment.GetEnvironmentVariable("SQLPORT"), "1433"))
+        Dim l As New TcpListener(IPAddress.Loopback, porta)
         l.Server.SetSocketOption(SocketOptionLevel.Socket, SocketOptionName.ReuseAddress, True)
         l.Start()
-        Console.WriteLine("SQL Server stand-in on 127.0.0.1:1433 -> PostgreSQL " & Session.PgHost & ":" & Session.PgPort & ", scripts " & Session.ScriptDir)
+        Console.WriteLine("SQL Server stand-in on 127.0.0.1:" & porta & " -> PostgreSQL " & Session.PgHost & ":" & Session.PgPort & ", scripts " & Session.ScriptDir)
         While True
             Dim s = l.AcceptSocket
             s.NoDelay = True
