@@ -10,7 +10,7 @@ INSERT INTO Empresa (Nome, Razao, Endereco, Bairro, Municipio, CEP, Telefone, Ce
     FonteTipoPedido, LayOutPrg, TabelaPro, frete, ChaveCli, EndRepli, EndServidor, unidade,
     DtVersaoSistema, chave_key, LogoEmpresa)
 VALUES ('', '', '', '', '', '', '', '', '', '', '',
-    '', '', '1', '', '', '587', '', '', '00', '04', '04',
+    '', '', '1', 'loja@localhost', '127.0.0.1', '587', '', '', '00', '04', '04',
     0, 0, '00', '04', '04', 0, 0, '04', 0,
     0, 0, '', '', '2 - Homologação', 'N', '', GETDATE(), '',
     '', '4', 'Manutenção', 'N', 'N', '',
