@@ -213,7 +213,7 @@ Partial Public Class Clientes
         End If
     End Sub
     Private Sub Clientes_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        dtpDatIPesq.Text = Date.Now
+        dtpDatIPesq.Value = Date.Now
         txtValOcor.Text = 0.0
         cmbPesquisa.SelectedIndex = 0
         cmbOcorre.SelectedIndex = 0

@@ -257,7 +257,7 @@ Partial Public Class Compra
                     txtRepresenta.Text = Vendat("representante")
                     txtObs.Text = Vendat("observacao")
                     txtCod_for.Text = Vendat("cod_for")
-                    dtpDatEntrega.Text = Vendat("dataentrega")
+                    dtpDatEntrega.Value = Vendat("dataentrega")
                     dtpDatEntrega.Enabled = True
                     txtNota.Text = Vendat("nota")
 

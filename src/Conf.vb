@@ -79,7 +79,7 @@ Public Class Conf
                 txtCofinsAliqNFe.Text = Reg("cofinsAliqnfe")
                 txtAlicota.Text = Reg("alicota")
 
-                dtpCertificado.Text = Reg("VencCertificado")
+                dtpCertificado.Value = Reg("VencCertificado")
                 txtNumNFCe.Text = Reg("NumNFCe")
                 txtNumNFe.Text = Reg("NumNFe")
 

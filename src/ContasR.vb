@@ -697,12 +697,12 @@ Public Class ContasR
             ObjCr2 = New ClnContas()
             Dr = ObjCr2.PesqContasR(dgvCr.CurrentRow.Cells(7).Value)
             If Dr.Read Then
-                dtpData.Text = Dr("data")
+                dtpData.Value = Dr("data")
                 txtValor.Text = Dr("valor")
                 txtSequencia.Text = Dr("sequencia")
                 txtCodigo.Text = Dr("codigo")
                 txtDescricao.Text = Dr("descricao")
-                dtpRecebe.Text = Dr("datapgto")
+                dtpRecebe.Value = Dr("datapgto")
                 txtValRec.Text = Dr("valorpgto")
                 txtObs.Text = Dr("obspgto")
                 ' If tipodoc cannot be assigned, for example a database null, the type falls back

@@ -186,7 +186,7 @@ Partial Public Class Cupom
                     Catch ex As Exception
                         txtCupom.Text = ""
                     End Try
-                    dtpData.Text = Rs.Item("data")
+                    dtpData.Value = Rs.Item("data")
                     wwDescPed = Rs.Item("descontoval")
                     txtDescPed.Text = wwDescPed
                     If Rs.Item("impresso") = "I" Then

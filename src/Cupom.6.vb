@@ -61,7 +61,7 @@ Partial Public Class Cupom
                     txtCupom.Text = ""
                 End Try
 
-                dtpData.Text = mDados("data")
+                dtpData.Value = mDados("data")
                 wwDescPed = mDados("descontoval")
                 txtDescPed.Text = wwDescPed
                 If CStr(mDados("impresso")) = "I" Then

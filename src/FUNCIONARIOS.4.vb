@@ -41,7 +41,7 @@ Partial Public Class Funcionarios
             mskCelular.Text = PesquisaFoto("celular")
             mskCEP.Text = PesquisaFoto("cep")
             mskCPF.Text = PesquisaFoto("cpf")
-            dtpNascimento.Text = PesquisaFoto("nascimento")
+            dtpNascimento.Value = PesquisaFoto("nascimento")
             mskTelefone.Text = PesquisaFoto("telefone")
             txtCargo.Text = PesquisaFoto("cargo")
             txtOrgEmiRG.Text = PesquisaFoto("cnh")
@@ -62,11 +62,11 @@ Partial Public Class Funcionarios
             txtNomDep3.Text = PesquisaFoto("nomedep3")
             txtNomDep4.Text = PesquisaFoto("nomedep4")
             txtNomDep5.Text = PesquisaFoto("nomedep5")
-            dtpDep1.Text = PesquisaFoto("datadep1")
-            dtpDep2.Text = PesquisaFoto("datadep2")
-            dtpDep3.Text = PesquisaFoto("datadep3")
-            dtpDep4.Text = PesquisaFoto("datadep4")
-            dtpDep5.Text = PesquisaFoto("datadep5")
+            dtpDep1.Value = PesquisaFoto("datadep1")
+            dtpDep2.Value = PesquisaFoto("datadep2")
+            dtpDep3.Value = PesquisaFoto("datadep3")
+            dtpDep4.Value = PesquisaFoto("datadep4")
+            dtpDep5.Value = PesquisaFoto("datadep5")
             txtParDep1.Text = PesquisaFoto("pardep1")
             txtParDep2.Text = PesquisaFoto("pardep2")
             txtParDep3.Text = PesquisaFoto("pardep3")
@@ -87,8 +87,8 @@ Partial Public Class Funcionarios
             txtZona.Text = PesquisaFoto("zona")
             txtSecao.Text = PesquisaFoto("secao")
             txtCategoria.Text = PesquisaFoto("categorese")
-            dtpPis.Text = PesquisaFoto("datapis")
-            dtpEmiRG.Text = PesquisaFoto("datarg")
+            dtpPis.Value = PesquisaFoto("datapis")
+            dtpEmiRG.Value = PesquisaFoto("datarg")
             mskHorTrabSe.Text = PesquisaFoto("horario3")
             mskAlmSE.Text = PesquisaFoto("almoco3")
             txtReferencia.Text = PesquisaFoto("referencia")
@@ -96,7 +96,7 @@ Partial Public Class Funcionarios
             ' If the dismissal date cannot be assigned, it is ignored and dtpDemissao keeps its
             ' previous value.
             Try
-                dtpDemissao.Text = PesquisaFoto("demissao")
+                dtpDemissao.Value = PesquisaFoto("demissao")
             Catch ex As Exception
 
             End Try
@@ -246,7 +246,7 @@ Partial Public Class Funcionarios
             mskCelular.Text = PesquisaFoto("celular")
             mskCEP.Text = PesquisaFoto("cep")
             mskCPF.Text = PesquisaFoto("cpf")
-            dtpNascimento.Text = PesquisaFoto("nascimento")
+            dtpNascimento.Value = PesquisaFoto("nascimento")
             mskTelefone.Text = PesquisaFoto("telefone")
             txtCargo.Text = PesquisaFoto("cargo")
             txtOrgEmiRG.Text = PesquisaFoto("cnh")
@@ -264,11 +264,11 @@ Partial Public Class Funcionarios
             txtNomDep3.Text = PesquisaFoto("nomedep3")
             txtNomDep4.Text = PesquisaFoto("nomedep4")
             txtNomDep5.Text = PesquisaFoto("nomedep5")
-            dtpDep1.Text = PesquisaFoto("datadep1")
-            dtpDep2.Text = PesquisaFoto("datadep2")
-            dtpDep3.Text = PesquisaFoto("datadep3")
-            dtpDep4.Text = PesquisaFoto("datadep4")
-            dtpDep5.Text = PesquisaFoto("datadep5")
+            dtpDep1.Value = PesquisaFoto("datadep1")
+            dtpDep2.Value = PesquisaFoto("datadep2")
+            dtpDep3.Value = PesquisaFoto("datadep3")
+            dtpDep4.Value = PesquisaFoto("datadep4")
+            dtpDep5.Value = PesquisaFoto("datadep5")
             txtParDep1.Text = PesquisaFoto("pardep1")
             txtParDep2.Text = PesquisaFoto("pardep2")
             txtParDep3.Text = PesquisaFoto("pardep3")
@@ -289,14 +289,14 @@ Partial Public Class Funcionarios
             txtZona.Text = PesquisaFoto("zona")
             txtSecao.Text = PesquisaFoto("secao")
             txtCategoria.Text = PesquisaFoto("categorese")
-            dtpPis.Text = PesquisaFoto("datapis")
-            dtpEmiRG.Text = PesquisaFoto("datarg")
+            dtpPis.Value = PesquisaFoto("datapis")
+            dtpEmiRG.Value = PesquisaFoto("datarg")
             mskHorTrabSe.Text = PesquisaFoto("horario3")
             mskAlmSE.Text = PesquisaFoto("almoco3")
             txtReferencia.Text = PesquisaFoto("referencia")
 
             Try
-                dtpDemissao.Text = PesquisaFoto("demissao")
+                dtpDemissao.Value = PesquisaFoto("demissao")
             Catch ex As Exception
 
             End Try

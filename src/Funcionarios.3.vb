@@ -29,7 +29,7 @@ Partial Public Class Funcionarios
                     mskCelular.Text = Ruse("celular")
                     mskCEP.Text = Ruse("cep")
                     mskCPF.Text = Ruse("cpf")
-                    dtpNascimento.Text = Ruse("nascimento")
+                    dtpNascimento.Value = Ruse("nascimento")
                     mskTelefone.Text = Ruse("telefone")
                     txtCargo.Text = Ruse("cargo")
                     txtOrgEmiRG.Text = Ruse("cnh")
@@ -53,11 +53,11 @@ Partial Public Class Funcionarios
                     txtNomDep3.Text = Ruse("nomedep3")
                     txtNomDep4.Text = Ruse("nomedep4")
                     txtNomDep5.Text = Ruse("nomedep5")
-                    dtpDep1.Text = Ruse("datadep1")
-                    dtpDep2.Text = Ruse("datadep2")
-                    dtpDep3.Text = Ruse("datadep3")
-                    dtpDep4.Text = Ruse("datadep4")
-                    dtpDep5.Text = Ruse("datadep5")
+                    dtpDep1.Value = Ruse("datadep1")
+                    dtpDep2.Value = Ruse("datadep2")
+                    dtpDep3.Value = Ruse("datadep3")
+                    dtpDep4.Value = Ruse("datadep4")
+                    dtpDep5.Value = Ruse("datadep5")
                     txtParDep1.Text = Ruse("pardep1")
                     txtParDep2.Text = Ruse("pardep2")
                     txtParDep3.Text = Ruse("pardep3")
@@ -78,15 +78,15 @@ Partial Public Class Funcionarios
                     txtZona.Text = Ruse("zona")
                     txtSecao.Text = Ruse("secao")
                     txtCategoria.Text = Ruse("categorese")
-                    dtpPis.Text = Ruse("datapis")
-                    dtpEmiRG.Text = Ruse("datarg")
+                    dtpPis.Value = Ruse("datapis")
+                    dtpEmiRG.Value = Ruse("datarg")
                     mskHorTrabSe.Text = Ruse("horario3")
                     mskAlmSE.Text = Ruse("almoco3")
                     txtReferencia.Text = Ruse("referencia")
                     Try
                         ' Has its own Try so that an empty dismissal date does not stop the fill.
                         ' In that case dtpDemissao keeps whatever it showed before.
-                        dtpDemissao.Text = Ruse("demissao")
+                        dtpDemissao.Value = Ruse("demissao")
                     Catch ex As Exception
 
                     End Try

@@ -29,7 +29,7 @@ Partial Public Class Produto
 
             dtpValidade.Enabled = True
             ' A new product's expiry defaults to one year from today.
-            dtpValidade.Text = DateTime.Now.AddDays(365)
+            dtpValidade.Value = DateTime.Now.AddDays(365)
             txtCod_Aux.Text = ""
             txtReferencia.Clear()
             txtDescricao.Clear()
@@ -255,9 +255,9 @@ Partial Public Class Produto
                 End Try
 
                 Try
-                    dtpValidade.Text = drPesq("validade")
+                    dtpValidade.Value = drPesq("validade")
                 Catch ex As Exception
-                    dtpValidade.Text = Date.Now
+                    dtpValidade.Value = Date.Now
                 End Try
 
                 ' Any value other than "N" shows as Importado. Saving stores the first letter, so

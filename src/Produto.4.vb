@@ -96,12 +96,12 @@ Partial Public Class Produto
                 End Try
 
                 Try
-                    dtpValidade.Text = dr("validade")
+                    dtpValidade.Value = dr("validade")
                 Catch ex As Exception
 
                     ' Date.Now is turned into text with the current culture and parsed back by the
                     ' picker.
-                    dtpValidade.Text = Date.Now
+                    dtpValidade.Value = Date.Now
                 End Try
 
                 ' Any value other than "N" shows Importado.
@@ -343,10 +343,10 @@ Partial Public Class Produto
                 End Try
 
                 Try
-                    dtpValidade.Text = dr("validade")
+                    dtpValidade.Value = dr("validade")
                 Catch ex As Exception
 
-                    dtpValidade.Text = Date.Now
+                    dtpValidade.Value = Date.Now
                 End Try
 
                 If dr("tproduto") = "N" Then
