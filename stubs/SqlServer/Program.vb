@@ -15,10 +15,10 @@ Module Program
             Session.EnsureDatabase(args(k))
         Next
         Dim porta = CInt(If(Environment.GetEnvironmentVariable("SQLPORT"), "1433"))
-        Dim l As New TcpListener(IPAddress.Loopback, porta)
+        Dim l As New TcpListener(IPAddress.Parse(If(Environment.GetEnvironmentVariable("SQLHOST"), "127.0.0.1")), porta)
         l.Server.SetSocketOption(SocketOptionLevel.Socket, SocketOptionName.ReuseAddress, True)
         l.Start()
-        Console.WriteLine("SQL Server stand-in on 127.0.0.1:" & porta & " -> PostgreSQL " & Session.PgHost & ":" & Session.PgPort & ", scripts " & Session.ScriptDir)
+        Console.WriteLine("SQL Server stand-in on " & l.LocalEndpoint.ToString & " -> PostgreSQL " & Session.PgHost & ":" & Session.PgPort & " " & Session.Prefixo & "*, scripts " & Session.ScriptDir)
         While True
             Dim s = l.AcceptSocket
             s.NoDelay = True

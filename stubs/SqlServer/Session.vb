@@ -47,6 +47,8 @@ Public Class Session
     Public Shared PgUser As String = "postgres"
     Public Shared ScriptDir As String = ""
     Public Shared BackupRoot As String = "/var/tmp/syrevel-backup"
+    ' Another store's server on this machine (SQLDBPREFIX) keeps its catalogs under this prefix.
+    Public Shared Prefixo As String = If(Environment.GetEnvironmentVariable("SQLDBPREFIX"), "")
     Public Shared Trace As Boolean = Environment.GetEnvironmentVariable("SQLTRACE") = "1"
     Shared ReadOnly Known As New Dictionary(Of String, DbInfo)
     Shared ReadOnly CreateLock As New Object
@@ -63,7 +65,7 @@ Public Class Session
     Private Sub New(catalog As String, ensure As Boolean)
         If catalog = "" Then catalog = "master"
         Me.Catalog = catalog
-        DbName = catalog.ToLowerInvariant
+        DbName = Prefixo & catalog.ToLowerInvariant
         If ensure Then EnsureDatabase(catalog)
         SyncLock Known
             If Not Known.TryGetValue(DbName, Info) Then Info = New DbInfo : Known(DbName) = Info
@@ -82,7 +84,7 @@ Public Class Session
 
     ' A new catalog becomes a new PostgreSQL database, filled by running every *.sql of the script folder.
     Shared Sub EnsureDatabase(catalog As String)
-        Dim db = catalog.ToLowerInvariant
+        Dim db = Prefixo & catalog.ToLowerInvariant
         SyncLock CreateLock
             SyncLock Known
                 If Known.ContainsKey(db) Then Return
@@ -176,6 +178,16 @@ Public Class Session
         Next
     End Sub
 
+    ' A numeric whose scale PostgreSQL carries past what Decimal holds (e.g. qtd * valor * (icm / 100))
+    ' is read through Double, as SQL Server would have cut its scale to fit 38 digits.
+    Function Valor(rd As NpgsqlDataReader, k As Integer) As Object
+        Try
+            Return rd.GetValue(k)
+        Catch ex As OverflowException
+            Return CDec(rd.GetDouble(k))
+        End Try
+    End Function
+
     Sub RunSql(st As Stmt, emit As Action(Of List(Of OutCol), List(Of Object()), Long))
         Using cmd As New NpgsqlCommand(st.Sql, Conn)
             Using rd = cmd.ExecuteReader
@@ -186,7 +198,7 @@ Public Class Session
                         While rd.Read
                             Dim r(rd.FieldCount - 1) As Object
                             For k = 0 To rd.FieldCount - 1
-                                r(k) = If(rd.IsDBNull(k), Nothing, rd.GetValue(k))
+                                r(k) = If(rd.IsDBNull(k), Nothing, Valor(rd, k))
                             Next
                             rows.Add(r)
                         End While
@@ -325,7 +337,7 @@ Public Class Session
         Else
             target = Path.Combine(BackupRoot, p.Replace("\"c, "/"c))
         End If
-        Dim db = If(st.BackupDb = "", DbName, st.BackupDb.ToLowerInvariant)
+        Dim db = If(st.BackupDb = "", DbName, Prefixo & st.BackupDb.ToLowerInvariant)
         Directory.CreateDirectory(Path.GetDirectoryName(target))
         Dim psi As New ProcessStartInfo(If(Environment.GetEnvironmentVariable("PG_DUMP"), "pg_dump"))
         For Each a In {"-h", PgHost, "-p", PgPort, "-U", PgUser, "-F", "c", "-f", target, db}

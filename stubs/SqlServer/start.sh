@@ -13,7 +13,7 @@ PGPORT=${SYREVEL_PGPORT:-5433}
 LOG=${SYREVEL_SQLLOG:-/var/tmp/syrevel-sqlserver.log}
 OUT=/var/tmp/syrevel-sqlserver-bin
 
-up() { (exec 3<>/dev/tcp/127.0.0.1/"$1") 2>/dev/null; }
+up() { (exec 3<>/dev/tcp/${2:-127.0.0.1}/"$1") 2>/dev/null; }
 
 PGBIN=$(ls -d /usr/lib/postgresql/*/bin 2>/dev/null | sort -V | tail -1)
 if [ -z "$PGBIN" ] || ! ls /usr/share/postgresql/*/extension/citext.control >/dev/null 2>&1; then
@@ -37,11 +37,16 @@ if ! up "$PGPORT"; then
   runuser -u postgres -- "$PGBIN/pg_ctl" -D "$PGDATA" -l "$PGDATA/server.log" -w -t 60 start >/dev/null
 fi
 
-if ! up 1433; then
-  dotnet build "$HERE/SqlServer.vbproj" -nologo -v q -c Release -o "$OUT" >"$OUT.build.log" 2>&1 || { cat "$OUT.build.log" >&2; exit 1; }
-  PG_DUMP="$PGBIN/pg_dump" setsid nohup dotnet "$OUT/SqlServerStandIn.dll" "$SCRIPTS" "$PGPORT" $CATALOGS >>"$LOG" 2>&1 < /dev/null &
-  echo $! > /var/tmp/syrevel-sqlserver.pid
-  for i in $(seq 1 240); do up 1433 && break; sleep 0.5; done
-  up 1433 || { echo "SQL Server stand-in did not start; see $LOG" >&2; tail -20 "$LOG" >&2; exit 1; }
-fi
-echo "SQL Server stand-in on 127.0.0.1:1433 (PostgreSQL $PGPORT, data $PGDATA, log $LOG)"
+# The store's server on 127.0.0.1; the other store's (branch replication, CAProd) on 127.0.0.2, same scripts,
+# its catalogs kept as filial_<catalog>.
+for host in 127.0.0.1 127.0.0.2; do
+  if ! up 1433 $host; then
+    [ -f "$OUT/SqlServerStandIn.dll" ] && [ -n "$BUILT" ] || { dotnet build "$HERE/SqlServer.vbproj" -nologo -v q -c Release -o "$OUT" >"$OUT.build.log" 2>&1 || { cat "$OUT.build.log" >&2; exit 1; }; BUILT=1; }
+    pre=$([ $host = 127.0.0.1 ] || echo filial_)
+    SQLHOST=$host SQLDBPREFIX=$pre PG_DUMP="$PGBIN/pg_dump" setsid nohup dotnet "$OUT/SqlServerStandIn.dll" "$SCRIPTS" "$PGPORT" $CATALOGS >>"$LOG" 2>&1 < /dev/null &
+    echo $! > /var/tmp/syrevel-sqlserver${pre:+-filial}.pid
+    for i in $(seq 1 240); do up 1433 $host && break; sleep 0.5; done
+    up 1433 $host || { echo "SQL Server stand-in did not start on $host; see $LOG" >&2; tail -20 "$LOG" >&2; exit 1; }
+  fi
+done
+echo "SQL Server stand-ins on 127.0.0.1:1433 and 127.0.0.2:1433 (PostgreSQL $PGPORT, data $PGDATA, log $LOG)"
