@@ -9,7 +9,7 @@ Public Class CadNCM
 
         dgv.DataSource = Cln.ListaNCM(txtDescricao.Text).Tables(0)
         dgv.AlternatingRowsDefaultCellStyle.BackColor = Color.LightCyan
-        dgv.Columns("Codigo").Width = 70
+        dgv.Columns("codigo").Width = 70
         dgv.Columns("Descricao").Width = 290
         dgv.Columns("Impost1").DefaultCellStyle.Format = "C2"
         dgv.Columns("Impost1").Width = 80

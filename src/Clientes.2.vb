@@ -17,9 +17,9 @@ Partial Public Class Clientes
         dgv.DataSource = dados.Lista2(txtNomes.Text).Tables(0)
         dgv.AlternatingRowsDefaultCellStyle.BackColor = Color.LightCyan
         ' These column names must exist in Lista2's result, or setting their width throws.
-        dgv.Columns("nome").Width = 220
+        dgv.Columns("Nome").Width = 220
         dgv.Columns("Telefone").Width = 100
-        dgv.Columns("documento").Width = 120
+        dgv.Columns("Documento").Width = 120
         dgv.Columns("email").Width = 180
         dgv.Columns("cod_cli").Width = 40
 
@@ -40,8 +40,8 @@ Partial Public Class Clientes
                 dgvPedido.DataSource = dados.ListaPedido(CStr(dgvContasR.CurrentRow.Cells(1).Value)).Tables(0)
 
                 dgvPedido.AlternatingRowsDefaultCellStyle.BackColor = Color.LightCyan
-                dgvPedido.Columns("Qtd").Width = 80
-                dgvPedido.Columns("Descricao").Width = 310
+                dgvPedido.Columns("qtd").Width = 80
+                dgvPedido.Columns("descricao").Width = 310
 
                 With dgvPedido.Columns(0)
                     .DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomCenter
@@ -72,13 +72,13 @@ Partial Public Class Clientes
             ' column 4.
             dgvContasR.DataSource = dadosR.ListaR(CStr(dgv.CurrentRow.Cells(4).Value)).Tables(0)
             dgvContasR.AlternatingRowsDefaultCellStyle.BackColor = Color.LightBlue
-            dgvContasR.Columns("chkcoluna").Width = 50
+            dgvContasR.Columns("chkColuna").Width = 50
             dgvContasR.Columns("Pedido").Width = 50
-            dgvContasR.Columns("Descricao").Width = 130
+            dgvContasR.Columns("descricao").Width = 130
             dgvContasR.Columns("Data").Width = 70
             dgvContasR.Columns("valor").DefaultCellStyle.Format = "C2"
             dgvContasR.Columns("valor").Width = 75
-            dgvContasR.Columns("Sequencia").Width = 45
+            dgvContasR.Columns("sequencia").Width = 45
 
             With dgvContasR.Columns(0)
                 .DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomCenter

@@ -16,8 +16,8 @@ Partial Public Class Clientes
             dgvCtaPagas.Columns("Descricao").Width = 100
             dgvCtaPagas.Columns("Data").Width = 70
 
-            dgvCtaPagas.Columns("valor").DefaultCellStyle.Format = "C2"
-            dgvCtaPagas.Columns("valor").Width = 75
+            dgvCtaPagas.Columns("Valor").DefaultCellStyle.Format = "C2"
+            dgvCtaPagas.Columns("Valor").Width = 75
 
             dgvCtaPagas.Columns("Pgto").Width = 70
 
@@ -93,9 +93,9 @@ Partial Public Class Clientes
                 dgvPedidoTod.AlternatingRowsDefaultCellStyle.BackColor = Color.LightCyan
 
                 dgvPedidoTod.Columns("Pedido").Width = 70
-                dgvPedidoTod.Columns("Qtd").Width = 80
+                dgvPedidoTod.Columns("qtd").Width = 80
 
-                dgvPedido.Columns("Descricao").Width = 210
+                dgvPedido.Columns("descricao").Width = 210
 
 
                 With dgvPedidoTod.Columns(0)
@@ -124,9 +124,9 @@ Partial Public Class Clientes
             dgvIE.AlternatingRowsDefaultCellStyle.BackColor = Color.LightSkyBlue
 
             dgvIE.Columns("Pedido").Width = 50
-            dgvIE.Columns("Qtd").Width = 50
+            dgvIE.Columns("qtd").Width = 50
             dgvIE.Columns("Estoque").Width = 70
-            dgvIE.Columns("Descricao").Width = 230
+            dgvIE.Columns("descricao").Width = 230
 
 
             With dgvIE.Columns(0)
@@ -153,8 +153,8 @@ Partial Public Class Clientes
             dgvOcor.AlternatingRowsDefaultCellStyle.BackColor = Color.LightBlue
             dgvOcor.Columns("Data").Width = 100
             dgvOcor.Columns("Descricao").Width = 150
-            dgvOcor.Columns("valor").DefaultCellStyle.Format = "C2"
-            dgvOcor.Columns("valor").Width = 80
+            dgvOcor.Columns("Valor").DefaultCellStyle.Format = "C2"
+            dgvOcor.Columns("Valor").Width = 80
             dgvOcor.Columns("Usuario").Width = 80
             dgvOcor.Columns("Seq").Width = 50
 

@@ -34,18 +34,18 @@ Public Class Estoque
 
             dgv.Columns("codigo").Width = 45
             dgv.Columns("cGrup").Width = 40
-            dgv.Columns("Grupo").Width = 100
+            dgv.Columns("grupo").Width = 100
             dgv.Columns("descricao").Width = 250
             dgv.Columns("unidade").Width = 30
             dgv.Columns("qtd").Width = 60
-            dgv.Columns("atacado").DefaultCellStyle.Format = "C2"
-            dgv.Columns("atacado").Width = 70
+            dgv.Columns("Atacado").DefaultCellStyle.Format = "C2"
+            dgv.Columns("Atacado").Width = 70
             dgv.Columns("venda").DefaultCellStyle.Format = "C2"
             dgv.Columns("venda").Width = 70
             dgv.Columns("Barras").Width = 90
             dgv.Columns("CFOP").Width = 50
             dgv.Columns("CEST").Width = 60
-            dgv.Columns("ncm").Width = 60
+            dgv.Columns("NCM").Width = 60
             dgv.Columns("Validade").Width = 70
             dgv.Columns("estatus").Width = 20
 

@@ -16,7 +16,7 @@ Public Class Fornecedor
         End If
         dgv.AlternatingRowsDefaultCellStyle.BackColor = Color.Silver
         dgv.Columns("razao").Width = 240
-        dgv.Columns("telefone").Width = 100
+        dgv.Columns("Telefone").Width = 100
         dgv.Columns("cnpj").Width = 120
         dgv.Columns("email").Width = 170
         dgv.Columns("codigo").Width = 60
@@ -43,8 +43,8 @@ Public Class Fornecedor
             dgvCompras.Columns("Pedido").Width = 50
             dgvCompras.Columns("Data").Width = 80
             dgvCompras.Columns("Representante").Width = 150
-            dgvCompras.Columns("Valor").DefaultCellStyle.Format = "C2"
-            dgvCompras.Columns("Valor").Width = 80
+            dgvCompras.Columns("valor").DefaultCellStyle.Format = "C2"
+            dgvCompras.Columns("valor").Width = 80
             With dgvCompras.Columns(0)
                 .DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomCenter
 
@@ -71,7 +71,7 @@ Public Class Fornecedor
             dgvContasP.AlternatingRowsDefaultCellStyle.BackColor = Color.Wheat
             dgvContasP.Columns("Pedido").Width = 50
             dgvContasP.Columns("Data").Width = 70
-            dgvContasP.Columns("Descricao").Width = 150
+            dgvContasP.Columns("descricao").Width = 150
             dgvContasP.Columns("valor").DefaultCellStyle.Format = "C2"
             dgvContasP.Columns("valor").Width = 90
             With dgvContasP.Columns(0)

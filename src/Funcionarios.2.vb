@@ -26,7 +26,7 @@ Partial Public Class Funcionarios
             dgv.AlternatingRowsDefaultCellStyle.BackColor = Color.LightGray
         End If
         '
-        dgv.Columns("nome").Width = 220
+        dgv.Columns("Nome").Width = 220
         dgv.Columns("cod_fun").Width = 30
         ' "C2" formats with the current culture's currency symbol and two decimals.
         dgv.Columns("salario").DefaultCellStyle.Format = "C2"
@@ -65,12 +65,12 @@ Partial Public Class Funcionarios
             dgvContasFunc.DataSource = con_fin.ListaFun(CStr(dgv.CurrentRow.Cells(5).Value)).Tables(0)
             '
             dgvContasFunc.AlternatingRowsDefaultCellStyle.BackColor = Color.LightCyan
-            dgvContasFunc.Columns("Descricao").Width = 130
+            dgvContasFunc.Columns("descricao").Width = 130
             dgvContasFunc.Columns("Tipo").Width = 30
             dgvContasFunc.Columns("Documento").Width = 70
             dgvContasFunc.Columns("Seq").Width = 70
-            dgvContasFunc.Columns("valor").DefaultCellStyle.Format = "C2"
-            dgvContasFunc.Columns("valor").Width = 90
+            dgvContasFunc.Columns("Valor").DefaultCellStyle.Format = "C2"
+            dgvContasFunc.Columns("Valor").Width = 90
             '
             With dgvContasFunc.Columns(0)
                 .DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomCenter

@@ -75,10 +75,10 @@ Public Class Grupos
 
 
             dgv2.Columns("codigo").Width = 40
-            dgv2.Columns("referencia").Width = 70
+            dgv2.Columns("Referencia").Width = 70
             dgv2.Columns("Descricao").Width = 270
-            dgv2.Columns("unidade").Width = 30
-            dgv2.Columns("qtd").Width = 60
+            dgv2.Columns("Unidade").Width = 30
+            dgv2.Columns("Qtd").Width = 60
             dgv2.Columns("Custo").DefaultCellStyle.Format = "C3"
             dgv2.Columns("Custo").Width = 90
             dgv2.Columns("Varejo").DefaultCellStyle.Format = "C3"

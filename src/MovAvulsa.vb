@@ -29,7 +29,7 @@ Public Class MovAvulsa
                     .AlternatingRowsDefaultCellStyle.BackColor = System.Drawing.Color.LightGreen
                     .Columns("codigo").Width = 40
                     .Columns("qtd").Width = 45
-                    .Columns("Referencia").Width = 60
+                    .Columns("referencia").Width = 60
                     .Columns("descricao").Width = 320
                     .Columns("unidade").Width = 30
                     .Columns("venda").DefaultCellStyle.Format = "C2"

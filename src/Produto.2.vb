@@ -31,8 +31,8 @@ Partial Public Class Produto
             dgv.Columns("qtd").Width = 65
             dgv.Columns("Custo").DefaultCellStyle.Format = "C2"
             dgv.Columns("Custo").Width = 70
-            dgv.Columns("venda").DefaultCellStyle.Format = "C2"
-            dgv.Columns("venda").Width = 70
+            dgv.Columns("Venda").DefaultCellStyle.Format = "C2"
+            dgv.Columns("Venda").Width = 70
             dgv.Columns("Margem").DefaultCellStyle.Format = "F2"
             dgv.Columns("Margem").Width = 50
             dgv.Columns("estatus").Width = 20
@@ -72,7 +72,7 @@ Partial Public Class Produto
             dgv2.DataSource = objCl.ListaComProd("").Tables(0)
             dgv2.AlternatingRowsDefaultCellStyle.BackColor = Color.LightGray
             dgv2.Columns("Pedido").Width = 50
-            dgv2.Columns("Data").Width = 70
+            dgv2.Columns("data").Width = 70
             dgv2.Columns("qtd").Width = 60
             dgv2.Columns("observacao").Width = 180
             With dgv2.Columns(1)
@@ -103,7 +103,7 @@ Partial Public Class Produto
             End If
             dgv3.AlternatingRowsDefaultCellStyle.BackColor = Color.LightSteelBlue
             dgv3.Columns("Pedido").Width = 50
-            dgv3.Columns("Data").Width = 70
+            dgv3.Columns("data").Width = 70
             dgv3.Columns("qtd").Width = 60
             dgv3.Columns("observacao").Width = 180
             With dgv3.Columns(1)
@@ -128,7 +128,7 @@ Partial Public Class Produto
         End With
         dgvTabNCM.DataSource = objCl.ListaNCM(Trim(txtDescricao.Text)).Tables(0)
         dgvTabNCM.AlternatingRowsDefaultCellStyle.BackColor = Color.LightCyan
-        dgvTabNCM.Columns("Codigo").Width = 70
+        dgvTabNCM.Columns("codigo").Width = 70
         dgvTabNCM.Columns("Descricao").Width = 290
         dgvTabNCM.Columns("Impost1").DefaultCellStyle.Format = "C2"
         dgvTabNCM.Columns("Impost1").Width = 80

@@ -39,7 +39,7 @@ Public Class TelaEstMinimo
             Me.dgv.Columns("referencia").Width = 70
             Me.dgv.Columns("descricao").Width = 265
             Me.dgv.Columns("unidade").Width = 30
-            Me.dgv.Columns("qtd").Width = 55
+            Me.dgv.Columns("Qtd").Width = 55
             Me.dgv.Columns("Minimo").Width = 70
             ' Column 0 is the designer's check column, so the data columns start at 1. These
             ' indices, and the Cells() reads used when printing, assume the order codigo,

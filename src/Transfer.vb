@@ -64,8 +64,8 @@ Public Class Transfer
             dgvTransfer.Columns("numpedido").Width = 60
             dgvTransfer.Columns("data").Width = 70
             dgvTransfer.Columns("nome").Width = 150
-            dgvTransfer.Columns("Observacao").Width = 150
-            dgvTransfer.Columns("controle").Width = 40
+            dgvTransfer.Columns("observacao").Width = 150
+            dgvTransfer.Columns("Controle").Width = 40
             With dgvTransfer.Columns(0)
                 .DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomCenter
 
@@ -91,21 +91,21 @@ Public Class Transfer
         dgvItens.DataSource = Cnvenda.ListaItens(txtPedido.Text).Tables(0)
 
         dgvItens.AlternatingRowsDefaultCellStyle.BackColor = Color.Gainsboro
-        dgvItens.Columns("seq").Width = 50
-        dgvItens.Columns("descricao").Width = 150
-        dgvItens.Columns("unid").Width = 40
-        dgvItens.Columns("qtd").Width = 70
-        dgvItens.Columns("valor").DefaultCellStyle.Format = "C2"
-        dgvItens.Columns("valor").Width = 70
-        dgvItens.Columns("desconto").DefaultCellStyle.Format = "C2"
-        dgvItens.Columns("desconto").Width = 50
-        dgvItens.Columns("total").DefaultCellStyle.Format = "C2"
-        dgvItens.Columns("total").Width = 80
-        dgvItens.Columns("entregue").Width = 60
-        dgvItens.Columns("observacao").Width = 150
-        dgvItens.Columns("codigo").Width = 50
+        dgvItens.Columns("Seq").Width = 50
+        dgvItens.Columns("Descricao").Width = 150
+        dgvItens.Columns("Unid").Width = 40
+        dgvItens.Columns("Qtd").Width = 70
+        dgvItens.Columns("Valor").DefaultCellStyle.Format = "C2"
+        dgvItens.Columns("Valor").Width = 70
+        dgvItens.Columns("Desconto").DefaultCellStyle.Format = "C2"
+        dgvItens.Columns("Desconto").Width = 50
+        dgvItens.Columns("Total").DefaultCellStyle.Format = "C2"
+        dgvItens.Columns("Total").Width = 80
+        dgvItens.Columns("Entregue").Width = 60
+        dgvItens.Columns("Observacao").Width = 150
+        dgvItens.Columns("Codigo").Width = 50
         dgvItens.Columns("cod_aux").Width = 50
-        dgvItens.Columns("sit").Width = 30
+        dgvItens.Columns("Sit").Width = 30
 
         With dgvItens.Columns(2)
             .DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomCenter
@@ -141,20 +141,20 @@ Public Class Transfer
         dgvPesTransf.DataSource = Cnvenda.ListaItens(lblPed.Text).Tables(0)
 
         dgvPesTransf.AlternatingRowsDefaultCellStyle.BackColor = Color.Gainsboro
-        dgvPesTransf.Columns("seq").Width = 40
-        dgvPesTransf.Columns("descricao").Width = 200
-        dgvPesTransf.Columns("unid").Width = 40
-        dgvPesTransf.Columns("qtd").Width = 70
-        dgvPesTransf.Columns("valor").DefaultCellStyle.Format = "C2"
-        dgvPesTransf.Columns("valor").Width = 70
-        dgvPesTransf.Columns("desconto").DefaultCellStyle.Format = "C2"
-        dgvPesTransf.Columns("desconto").Width = 60
-        dgvPesTransf.Columns("total").DefaultCellStyle.Format = "C2"
-        dgvPesTransf.Columns("total").Width = 70
-        dgvPesTransf.Columns("entregue").Width = 70
-        dgvPesTransf.Columns("observacao").Width = 210
-        dgvPesTransf.Columns("codigo").Width = 70
-        dgvPesTransf.Columns("sit").Width = 30
+        dgvPesTransf.Columns("Seq").Width = 40
+        dgvPesTransf.Columns("Descricao").Width = 200
+        dgvPesTransf.Columns("Unid").Width = 40
+        dgvPesTransf.Columns("Qtd").Width = 70
+        dgvPesTransf.Columns("Valor").DefaultCellStyle.Format = "C2"
+        dgvPesTransf.Columns("Valor").Width = 70
+        dgvPesTransf.Columns("Desconto").DefaultCellStyle.Format = "C2"
+        dgvPesTransf.Columns("Desconto").Width = 60
+        dgvPesTransf.Columns("Total").DefaultCellStyle.Format = "C2"
+        dgvPesTransf.Columns("Total").Width = 70
+        dgvPesTransf.Columns("Entregue").Width = 70
+        dgvPesTransf.Columns("Observacao").Width = 210
+        dgvPesTransf.Columns("Codigo").Width = 70
+        dgvPesTransf.Columns("Sit").Width = 30
 
         With dgvPesTransf.Columns(2)
             .DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomCenter
