@@ -77,8 +77,8 @@ Public Class Bancos
 
             dgvCreditos.AlternatingRowsDefaultCellStyle.BackColor = Color.LightCyan
 
-            dgvCreditos.Columns("Sequencia").Width = 60
-            dgvCreditos.Columns("Forma").Width = 100
+            dgvCreditos.Columns("sequencia").Width = 60
+            dgvCreditos.Columns("forma").Width = 100
             dgvCreditos.Columns("Data").Width = 75
 
             dgvCreditos.Columns("Valor").DefaultCellStyle.Format = "C2"
@@ -128,7 +128,7 @@ Public Class Bancos
 
             dgvFCaixa.AlternatingRowsDefaultCellStyle.BackColor = Color.LightCyan
 
-            dgvFCaixa.Columns("Forma").Width = 70
+            dgvFCaixa.Columns("forma").Width = 70
             dgvFCaixa.Columns("Data").Width = 60
 
             dgvFCaixa.Columns("Credito").DefaultCellStyle.Format = "C2"

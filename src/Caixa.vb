@@ -20,13 +20,13 @@ Public Class Caixa
             ' A missing column name throws here. The Catch discards it, leaving the remaining
             ' widths and alignments unset.
             dgvCaixa.Columns("Seq").Width = 50
-            dgvCaixa.Columns("data").Width = 70
+            dgvCaixa.Columns("Data").Width = 70
             dgvCaixa.Columns("descricao").Width = 180
             dgvCaixa.Columns("Doc").Width = 50
-            dgvCaixa.Columns("Forma").Width = 100
+            dgvCaixa.Columns("forma").Width = 100
             dgvCaixa.Columns("Credito").Width = 60
             dgvCaixa.Columns("Debito").Width = 60
-            dgvCaixa.Columns("tipo").Width = 30
+            dgvCaixa.Columns("Tipo").Width = 30
             dgvCaixa.Columns("Lancamento").Width = 60
             ' Alignments are set by position, so they depend on the column order of the
             ' ListaLancCaixa result.
@@ -62,9 +62,9 @@ Public Class Caixa
         Dim clnF As New clnFuncionarios
 
         dgvFuncionario.DataSource = clnF.Lista3("").Tables(0)
-        dgvFuncionario.Columns("nome").Width = 210
+        dgvFuncionario.Columns("Nome").Width = 210
         dgvFuncionario.Columns("cargo").Width = 150
-        dgvFuncionario.Columns("codigo").Width = 60
+        dgvFuncionario.Columns("Codigo").Width = 60
 
     End Sub
     Private Sub CarregaGrid3()
@@ -73,7 +73,7 @@ Public Class Caixa
         dgvFornecedor.DataSource = clnF.Lista("").Tables(0)
         dgvFornecedor.AlternatingRowsDefaultCellStyle.BackColor = Color.Silver
         dgvFornecedor.Columns("razao").Width = 240
-        dgvFornecedor.Columns("telefone").Width = 100
+        dgvFornecedor.Columns("Telefone").Width = 100
         dgvFornecedor.Columns("cnpj").Width = 120
         dgvFornecedor.Columns("email").Width = 170
         dgvFornecedor.Columns("codigo").Width = 60

@@ -34,15 +34,15 @@ Public Class ContasR
             End With
             dgvCr.DataSource = Objsistema.ListaCr(Trim(txtNome.Text)).Tables(0)
             dgvCr.AlternatingRowsDefaultCellStyle.BackColor = Color.Silver
-            dgvCr.Columns("seq").Width = 50
+            dgvCr.Columns("Seq").Width = 50
             dgvCr.Columns("Tipo").Width = 80
             dgvCr.Columns("Documento").Width = 80
             dgvCr.Columns("Data").Width = 80
             dgvCr.Columns("Descricao").Width = 220
-            dgvCr.Columns("valor").DefaultCellStyle.Format = "C2"
-            dgvCr.Columns("valor").Width = 90
-            dgvCr.Columns("recebido").DefaultCellStyle.Format = "C2"
-            dgvCr.Columns("recebido").Width = 90
+            dgvCr.Columns("Valor").DefaultCellStyle.Format = "C2"
+            dgvCr.Columns("Valor").Width = 90
+            dgvCr.Columns("Recebido").DefaultCellStyle.Format = "C2"
+            dgvCr.Columns("Recebido").Width = 90
             dgvCr.Columns("nome").Width = 240
             ' These alignments go by column position, not name, so they depend on the column order
             ' ListaCr returns.
@@ -76,11 +76,11 @@ Public Class ContasR
             ObjCliente = New clnClientes()
             dgvClientes.DataSource = ObjCliente.ListaCli(txtNome.Text).Tables(0)
             dgvClientes.AlternatingRowsDefaultCellStyle.BackColor = Color.Silver
-            dgvClientes.Columns("nome").Width = 250
+            dgvClientes.Columns("Nome").Width = 250
             dgvClientes.Columns("Bairro").Width = 160
             dgvClientes.Columns("Telefone").Width = 100
             dgvClientes.Columns("Contato").Width = 120
-            dgvClientes.Columns("codigo").Width = 50
+            dgvClientes.Columns("Codigo").Width = 50
             With dgvClientes.Columns(4)
                 .DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomCenter
             End With

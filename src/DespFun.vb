@@ -16,7 +16,7 @@ Public Class DespFun
             dgv.AlternatingRowsDefaultCellStyle.BackColor = Color.Silver
             dgv.Columns("Codigo").Width = 40
             dgv.Columns("Nome").Width = 170
-            dgv.Columns("Cargo").Width = 120
+            dgv.Columns("cargo").Width = 120
             dgv.Columns("Apelido").Width = 110
 
             With dgv.Columns(3).DefaultCellStyle
@@ -32,12 +32,12 @@ Public Class DespFun
             ' The picked date is passed as dd/MM/yyyy text, so the list always follows dtpData.
             dgv2.DataSource = cln2.ListaCx(Trim(Format(dtpData.Value, "dd/MM/yyyy"))).Tables(0)
             dgv2.AlternatingRowsDefaultCellStyle.BackColor = Color.Silver
-            dgv2.Columns("Tipo").Width = 30
-            dgv2.Columns("Seq").Width = 30
-            dgv2.Columns("Descricao").Width = 170
-            dgv2.Columns("Nome").Width = 150
-            dgv2.Columns("Valor").DefaultCellStyle.Format = "C2"
-            dgv2.Columns("Valor").Width = 75
+            dgv2.Columns("tipo").Width = 30
+            dgv2.Columns("seq").Width = 30
+            dgv2.Columns("descricao").Width = 170
+            dgv2.Columns("nome").Width = 150
+            dgv2.Columns("valor").DefaultCellStyle.Format = "C2"
+            dgv2.Columns("valor").Width = 75
 
             With dgv2.Columns(0).DefaultCellStyle
                 .Alignment = DataGridViewContentAlignment.BottomCenter
@@ -62,7 +62,7 @@ Public Class DespFun
             End With
             dgv3.DataSource = cln3.ListaDespLoja(Trim(Format(dtpData.Value, "dd/MM/yyyy"))).Tables(0)
             dgv3.AlternatingRowsDefaultCellStyle.BackColor = Color.Silver
-            dgv3.Columns("seq").Width = 40
+            dgv3.Columns("Seq").Width = 40
             dgv3.Columns("descricao").Width = 150
             dgv3.Columns("Saida").DefaultCellStyle.Format = "C2"
             dgv3.Columns("Saida").Width = 70

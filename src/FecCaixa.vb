@@ -51,12 +51,12 @@ Public Class FecCaixa
             End With
             dgv8.DataSource = cln.LstResCustoXVenda(Me.dtpIni.Text).Tables(0)
             Me.dgv8.AlternatingRowsDefaultCellStyle.BackColor = Color.Silver
-            Me.dgv8.Columns.Item("Descricao").Width = 130
-            Me.dgv8.Columns.Item("Qtd").Width = 50
-            Me.dgv8.Columns.Item("Custo").DefaultCellStyle.Format = "C2"
-            Me.dgv8.Columns.Item("Custo").Width = 80
-            Me.dgv8.Columns.Item("Venda").DefaultCellStyle.Format = "C2"
-            Me.dgv8.Columns.Item("Venda").Width = 80
+            Me.dgv8.Columns.Item("descricao").Width = 130
+            Me.dgv8.Columns.Item("qtd").Width = 50
+            Me.dgv8.Columns.Item("custo").DefaultCellStyle.Format = "C2"
+            Me.dgv8.Columns.Item("custo").Width = 80
+            Me.dgv8.Columns.Item("venda").DefaultCellStyle.Format = "C2"
+            Me.dgv8.Columns.Item("venda").Width = 80
             Me.dgv8.Columns.Item("Valor").DefaultCellStyle.Format = "C2"
             Me.dgv8.Columns.Item("Valor").Width = 80
 
@@ -97,7 +97,7 @@ Public Class FecCaixa
             End With
             dgv4.DataSource = cln.ListaVendaFun(Me.dtpIni.Text).Tables(0)
             Me.dgv4.AlternatingRowsDefaultCellStyle.BackColor = Color.SeaShell
-            Me.dgv4.Columns.Item("Codigo").Width = 50
+            Me.dgv4.Columns.Item("codigo").Width = 50
             Me.dgv4.Columns.Item("Nome").Width = 180
             Me.dgv4.Columns.Item("Valor").DefaultCellStyle.Format = "C2"
             Me.dgv4.Columns.Item("Valor").Width = 90
@@ -117,10 +117,10 @@ Public Class FecCaixa
             End With
             dgv6.DataSource = cln.ListaFCaixa(Me.dtpIni.Text).Tables(0)
             Me.dgv6.AlternatingRowsDefaultCellStyle.BackColor = Color.Silver
-            Me.dgv6.Columns.Item("Seq").Width = 50
+            Me.dgv6.Columns.Item("seq").Width = 50
             Me.dgv6.Columns.Item("Cod").Width = 40
-            Me.dgv6.Columns.Item("Forma").Width = 90
-            Me.dgv6.Columns.Item("Usuario").Width = 70
+            Me.dgv6.Columns.Item("forma").Width = 90
+            Me.dgv6.Columns.Item("usuario").Width = 70
             Me.dgv6.Columns.Item("Valor").DefaultCellStyle.Format = "C2"
             Me.dgv6.Columns.Item("Valor").Width = 80
             Me.dgv6.Columns.Item("Doc").Width = 60
@@ -169,7 +169,7 @@ Public Class FecCaixa
             dgv7.DataSource = cln.ListaFCaixa2(Me.dtpIni.Text).Tables(0)
             Me.dgv7.AlternatingRowsDefaultCellStyle.BackColor = Color.Silver
             Me.dgv7.Columns.Item("Cod").Width = 60
-            Me.dgv7.Columns.Item("Forma").Width = 120
+            Me.dgv7.Columns.Item("forma").Width = 120
             Me.dgv7.Columns.Item("Valor").DefaultCellStyle.Format = "C2"
             Me.dgv7.Columns.Item("Valor").Width = 100
 
@@ -221,13 +221,13 @@ Public Class FecCaixa
             ' This grid uses only the end date, formatted dd/MM/yyyy, not the start date.
             dgv2.DataSource = cln.ListaCx(Trim(Format(dtpData2.Value, "dd/MM/yyyy"))).Tables(0)
             Me.dgv2.AlternatingRowsDefaultCellStyle.BackColor = Color.Silver
-            Me.dgv2.Columns.Item("Tipo").Width = 30
-            Me.dgv2.Columns.Item("Seq").Width = 40
-            Me.dgv2.Columns.Item("Descricao").Width = 150
-            Me.dgv2.Columns.Item("Nome").Width = 150
-            Me.dgv2.Columns.Item("Valor").DefaultCellStyle.Format = "C2"
+            Me.dgv2.Columns.Item("tipo").Width = 30
+            Me.dgv2.Columns.Item("seq").Width = 40
+            Me.dgv2.Columns.Item("descricao").Width = 150
+            Me.dgv2.Columns.Item("nome").Width = 150
+            Me.dgv2.Columns.Item("valor").DefaultCellStyle.Format = "C2"
 
-            Me.dgv2.Columns.Item("Valor").Width = 75
+            Me.dgv2.Columns.Item("valor").Width = 75
             Dim col1 As DataGridViewColumn
             col1 = dgv2.Columns(0)
             With col1.DefaultCellStyle
@@ -256,7 +256,7 @@ Public Class FecCaixa
             End With
             dgv5.DataSource = cln.ListaDespLoja(Trim(Me.dtpIni.Text)).Tables(0)
             Me.dgv5.AlternatingRowsDefaultCellStyle.BackColor = Color.Silver
-            Me.dgv5.Columns.Item("seq").Width = 50
+            Me.dgv5.Columns.Item("Seq").Width = 50
             Me.dgv5.Columns.Item("descricao").Width = 250
             Me.dgv5.Columns.Item("Saida").DefaultCellStyle.Format = "C2"
             Me.dgv5.Columns.Item("Saida").Width = 90
@@ -294,7 +294,7 @@ Public Class FecCaixa
             dgv10.DataSource = cln.LtValeFun(Me.dtpIni.Text).Tables(0)
             Me.dgv10.AlternatingRowsDefaultCellStyle.BackColor = Color.SeaShell
             Me.dgv10.Columns.Item("Descricao").Width = 90
-            Me.dgv10.Columns.Item("Nome").Width = 150
+            Me.dgv10.Columns.Item("nome").Width = 150
             Me.dgv10.Columns.Item("Total").DefaultCellStyle.Format = "C2"
             Me.dgv10.Columns.Item("Total").Width = 90
 

@@ -41,7 +41,7 @@ Public Class FolhaPgto
         ' keep the code padded to that width.
         dgv.DataSource = ClnFun.ListaFolha(cmbEmpresa.Text.Substring(0, 3)).Tables(0)
         dgv.AlternatingRowsDefaultCellStyle.BackColor = Color.LightGray
-        dgv.Columns.Item("nome").Width = "205"
+        dgv.Columns.Item("Nome").Width = "205"
         dgv.Columns.Item("cargo").Width = "150"
         dgv.Columns.Item("cod_fun").Width = "30"
         dgv.Columns.Item("salario").DefaultCellStyle.Format = "C2"

@@ -22,7 +22,7 @@ Public Class LancCreditos
 
             dgv.Columns("Data").Width = 90
             dgv.Columns("Cod").Width = 50
-            dgv.Columns("Forma").Width = 120
+            dgv.Columns("forma").Width = 120
             dgv.Columns("Valor").DefaultCellStyle.Format = "C2"
             dgv.Columns("Valor").Width = 100
             dgv.Columns("Doc").Width = 80
@@ -55,9 +55,9 @@ Public Class LancCreditos
             Me.dgv2.DataSource = minhaClasse.ListaCredFut(dtpInicio.Text).Tables(0)
             dgv2.AlternatingRowsDefaultCellStyle.BackColor = Color.LightCyan
 
-            dgv2.Columns("Sequencia").Width = 60
+            dgv2.Columns("sequencia").Width = 60
             dgv2.Columns("forma").Width = 220
-            dgv2.Columns("Credito").Width = 80
+            dgv2.Columns("credito").Width = 80
             dgv2.Columns("valor").DefaultCellStyle.Format = "C2"
             dgv2.Columns("valor").Width = 90
             dgv2.Columns("Documento").Width = 85

@@ -98,7 +98,7 @@ Public Class PrevFinanceira
             dgv1.Columns("Data").Width = 80
             dgv1.Columns("Descricao").Width = 110
             'padroniza coluna
-            dgv1.Columns("valor").DefaultCellStyle.Format = "C2"
+            dgv1.Columns("Valor").DefaultCellStyle.Format = "C2"
             dgv1.Columns("Valor").Width = 100
             With dgv1.Columns(0)
                 .DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomCenter
