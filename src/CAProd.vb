@@ -28,7 +28,7 @@ Public Class CAProd
                 ' swallowed and the grid stays bound but unformatted.
                 dgvUn01.Columns("Pedido").Width = 50
                 dgvUn01.Columns("Data").Width = 70
-                dgvUn01.Columns("qtd").Width = 60
+                dgvUn01.Columns("Qtd").Width = 60
                 dgvUn01.Columns("Observacao").Width = 240
                 dgvUn01.Columns("Descricao").Width = 260
                 With dgvUn01.Columns(0)

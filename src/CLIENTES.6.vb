@@ -251,7 +251,7 @@ Partial Public Class Clientes
                 ' Loops over every row of dgvPedidoTod, building one text line per row.
                 Do While wdados2 <= dgvPedidoTod.RowCount - 1
 
-                    wlinha = dgvPedidoTod.Rows(wdados2).Cells(0).Value & " --> " & dgvPedido.Rows(wdados2).Cells(1).Value & " --> " & dgvPedido.Rows(wdados2).Cells(2).Value
+                    wlinha = dgvPedidoTod.Rows(wdados2).Cells(0).Value & " --> " & dgvPedidoTod.Rows(wdados2).Cells(1).Value & " --> " & dgvPedidoTod.Rows(wdados2).Cells(2).Value
                     ' Each item line is cut to 40 characters to fit the narrow receipt width.
                     If wlinha.Length > 40 Then
                         wlinha = wlinha.Substring(0, 40)
@@ -302,8 +302,8 @@ Partial Public Class Clientes
             Else
 
 
-                ' Printing straight to the printer uses m_PrintDocument3, the receivables layout,
-                ' starting at row 0. The m_PrintDocument4 settings below only prepare the dialogs.
+                ' Printing straight to the printer uses m_PrintDocument4, the open-orders layout,
+                ' starting at row 0.
                 wdados = 0
                 wtP = 1
                 m_PrintDocument4 = New PrintDocument
@@ -312,7 +312,7 @@ Partial Public Class Clientes
                 PrintPreviewDialog1.Document = m_PrintDocument4
                 PageSetupDialog1.Document = m_PrintDocument4
                 PageSetupDialog1.PageSettings.Landscape = False
-                m_PrintDocument3.Print()
+                m_PrintDocument4.Print()
 
 
             End If

@@ -42,9 +42,9 @@ Public Class ConsultaPed
             dgv.Columns("Pedido").Width = 50
             dgv.Columns("Data").Width = 70
             dgv.Columns("Produto").Width = 250
-            dgv.Columns("und").Width = 30
+            dgv.Columns("Und").Width = 30
             dgv.Columns("Qtd").Width = 50
-            dgv.Columns("observacao").Width = 180
+            dgv.Columns("Observacao").Width = 180
             dgv.Columns("endereco").Width = 200
             dgv.Columns("ordem").Width = 20
 

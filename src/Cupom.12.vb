@@ -174,7 +174,7 @@ Partial Public Class Cupom
                 ' application's CFEs folder. Any other value builds the paths from the access key
                 ' instead.
                 If WModeloFiscal = "2" Then
-                    w5.WriteLine("SAT.GerarPDFExtratoVenda(" & Application.StartupPath & "\CFEs\" & txtCupom.Text & ".xml," & Application.StartupPath & "\CFEs\" & txtCupom.Text & ".pdf)")
+                    w5.WriteLine("SAT.GerarPDFExtratoVenda(" & Application.StartupPath & "\CFes\" & txtCupom.Text & ".xml," & Application.StartupPath & "\CFes\" & txtCupom.Text & ".pdf)")
                     w5.Close()
                     ' Each write replaces ENT.Txt (append is False), so the file only ever holds
                     ' one command. The 7000 ms pause gives the PDF time to be produced, because
@@ -203,17 +203,17 @@ Partial Public Class Cupom
                     w5.Close()
 
                     System.Threading.Thread.Sleep(1000)
-                    If System.IO.File.Exists(Application.StartupPath & "\CFEs\" & txtCupom.Text & ".xml") = True Then
+                    If System.IO.File.Exists(Application.StartupPath & "\CFes\" & txtCupom.Text & ".xml") = True Then
                         System.Threading.Thread.Sleep(1000)
                         w5 = New StreamWriter(Login.wLocalACBr & "\ENT.Txt", False)
-                        w5.WriteLine("EMAIL.AdicionaAnexo(" & Application.StartupPath & "\CFEs\" & txtCupom.Text & ".xml)")
+                        w5.WriteLine("EMAIL.AdicionaAnexo(" & Application.StartupPath & "\CFes\" & txtCupom.Text & ".xml)")
                         w5.Close()
                     End If
                     System.Threading.Thread.Sleep(1000)
-                    If System.IO.File.Exists(Application.StartupPath & "\CFEs\" & txtCupom.Text & ".pdf") = True Then
+                    If System.IO.File.Exists(Application.StartupPath & "\CFes\" & txtCupom.Text & ".pdf") = True Then
                         System.Threading.Thread.Sleep(1000)
                         w5 = New StreamWriter(Login.wLocalACBr & "\ENT.Txt", False)
-                        w5.WriteLine("EMAIL.AdicionaAnexo(" & Application.StartupPath & "\CFEs\" & txtCupom.Text & ".pdf)")
+                        w5.WriteLine("EMAIL.AdicionaAnexo(" & Application.StartupPath & "\CFes\" & txtCupom.Text & ".pdf)")
                         w5.Close()
                     End If
                     System.Threading.Thread.Sleep(1000)

@@ -19,24 +19,24 @@ Partial Public Class Cupom
 
         dgvItens.AlternatingRowsDefaultCellStyle.BackColor = Color.Gainsboro
 
-        dgvItens.Columns.Item("seq").Width = 50
-        dgvItens.Columns.Item("descricao").Width = 240
-        dgvItens.Columns.Item("unid").Width = 40
-        dgvItens.Columns.Item("qtd").Width = 70
-        dgvItens.Columns.Item("valor").DefaultCellStyle.Format = "C2"
-        dgvItens.Columns.Item("valor").Width = 70
-        dgvItens.Columns.Item("desconto").DefaultCellStyle.Format = "C2"
-        dgvItens.Columns.Item("desconto").Width = 60
-        dgvItens.Columns.Item("total").DefaultCellStyle.Format = "C2"
-        dgvItens.Columns.Item("total").Width = 70
-        dgvItens.Columns.Item("entregue").Width = 70
-        dgvItens.Columns.Item("observacao").Width = 210
-        dgvItens.Columns.Item("codigo").Width = 70
-        dgvItens.Columns.Item("sit").Width = 30
+        dgvItens.Columns.Item("Seq").Width = 50
+        dgvItens.Columns.Item("Descricao").Width = 240
+        dgvItens.Columns.Item("Unid").Width = 40
+        dgvItens.Columns.Item("Qtd").Width = 70
+        dgvItens.Columns.Item("Valor").DefaultCellStyle.Format = "C2"
+        dgvItens.Columns.Item("Valor").Width = 70
+        dgvItens.Columns.Item("Desconto").DefaultCellStyle.Format = "C2"
+        dgvItens.Columns.Item("Desconto").Width = 60
+        dgvItens.Columns.Item("Total").DefaultCellStyle.Format = "C2"
+        dgvItens.Columns.Item("Total").Width = 70
+        dgvItens.Columns.Item("Entregue").Width = 70
+        dgvItens.Columns.Item("Observacao").Width = 210
+        dgvItens.Columns.Item("Codigo").Width = 70
+        dgvItens.Columns.Item("Sit").Width = 30
         dgvItens.Columns.Item("RatDesc").DefaultCellStyle.Format = "C2"
         dgvItens.Columns.Item("RatDesc").Width = 70
         dgvItens.Columns.Item("Dev").Width = 40
-        dgvItens.Columns.Item("ICM").Width = 50
+        dgvItens.Columns.Item("icm").Width = 50
         dgvItens.Columns.Item("PerICM").DefaultCellStyle.Format = "C2"
         dgvItens.Columns.Item("PerICM").Width = 70
         dgvItens.Columns.Item("IPI").Width = 50
@@ -54,7 +54,7 @@ Partial Public Class Cupom
         dgvItens.Columns.Item(16).DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomRight
         dgvItens.Columns.Item(17).DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomRight
         dgvItens.Columns.Item(19).DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomRight
-        dgvItens.Columns.Item(21).DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomRight
+        dgvItens.Columns.Item("IPI").DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomRight
 
         wdados = 0
         txtVlICMS.Text = 0
@@ -121,8 +121,8 @@ Partial Public Class Cupom
 
         dgvPgto.Columns.Item("sequencia").Width = 60
         dgvPgto.Columns.Item("forma").Width = 140
-        dgvPgto.Columns.Item("valor").DefaultCellStyle.Format = "C2"
-        dgvPgto.Columns.Item("valor").Width = 90
+        dgvPgto.Columns.Item("Valor").DefaultCellStyle.Format = "C2"
+        dgvPgto.Columns.Item("Valor").Width = 90
 
         dgvPgto.Columns.Item(0).DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomCenter
         dgvPgto.Columns.Item(2).DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomRight
@@ -143,10 +143,10 @@ Partial Public Class Cupom
         dgvPedidos.AlternatingRowsDefaultCellStyle.BackColor = Color.LightCyan
 
         dgvPedidos.Columns.Item("Pedido").Width = 70
-        dgvPedidos.Columns.Item("TP").Width = 30
-        dgvPedidos.Columns.Item("Impresso").Width = 30
-        dgvPedidos.Columns.Item("valor").DefaultCellStyle.Format = "C2"
-        dgvPedidos.Columns.Item("valor").Width = 80
+        dgvPedidos.Columns.Item("Tp").Width = 30
+        dgvPedidos.Columns.Item("impresso").Width = 30
+        dgvPedidos.Columns.Item("Valor").DefaultCellStyle.Format = "C2"
+        dgvPedidos.Columns.Item("Valor").Width = 80
         dgvPedidos.Columns.Item("Nome").Width = 70
         dgvPedidos.Columns.Item("Data").Width = 70
         dgvPedidos.Columns.Item("NFe").Width = 100

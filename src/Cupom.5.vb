@@ -187,7 +187,7 @@ Partial Public Class Cupom
                             Else
 
                                 Dim ret1 As Integer
-                                ret1 = Declaracao_Func_SAT.SI300_iImprimirXML(Application.StartupPath & "\CFesCancelados\CFe" & retQR & ".xml", Nothing, Nothing, 0, "000001", "5348521520150001", 1, True)
+                                ret1 = Declaracao_Func_SAT.SI300_iImprimirXML(Application.StartupPath & "\CFesCancelados\" & retQR & ".xml", Nothing, Nothing, 0, "000001", "5348521520150001", 1, True)
                             End If
 
 

@@ -487,14 +487,14 @@ Partial Public Class Cupom
                         strLine += "            </ICMS>" & vbCrLf
                         strLine += "            <IPI>" & vbCrLf
                         strLine += "               <cEnq>999</cEnq>" & vbCrLf
-                        If dgvItens.Rows(wdados).Cells(21).Value > 0 Then
+                        If dgvItens.Rows(wdados).Cells("IPI").Value > 0 Then
                             strLine += "               <IPITrib>"
                             strLine += "                  <CST>50</CST>" & vbCrLf
                             strLine += "                  <vBC>" & Format(CDbl(VTotalProd) + CDbl(txtFrete.Text), "####0.00").Replace(",", ".") & "</vBC>" & vbCrLf
-                            strLine += "                  <pIPI>" & Format(dgvItens.Rows(wdados).Cells(21).Value, "####0.00").Replace(",", ".") & "</pIPI>" & vbCrLf
-                            strLine += "                  <vIPI>" & Format((CDbl(VTotalProd) + CDbl(txtFrete.Text)) * (dgvItens.Rows(wdados).Cells(21).Value / 100), "####0.00").Replace(",", ".") & "</vIPI>" & vbCrLf
+                            strLine += "                  <pIPI>" & Format(dgvItens.Rows(wdados).Cells("IPI").Value, "####0.00").Replace(",", ".") & "</pIPI>" & vbCrLf
+                            strLine += "                  <vIPI>" & Format((CDbl(VTotalProd) + CDbl(txtFrete.Text)) * (dgvItens.Rows(wdados).Cells("IPI").Value / 100), "####0.00").Replace(",", ".") & "</vIPI>" & vbCrLf
                             strLine += "               </IPITrib>" & vbCrLf
-                            VTotalIPI = VTotalIPI + ((CDbl(VTotalProd) + CDbl(txtFrete.Text)) * (dgvItens.Rows(wdados).Cells(21).Value / 100))
+                            VTotalIPI = VTotalIPI + ((CDbl(VTotalProd) + CDbl(txtFrete.Text)) * (dgvItens.Rows(wdados).Cells("IPI").Value / 100))
                         Else
                             strLine += "               <IPINT>" & vbCrLf
                             strLine += "                  <CST>" & Trim(Login.wEmpIPINFe) & "</CST>" & vbCrLf

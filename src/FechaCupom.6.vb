@@ -66,7 +66,7 @@ Partial Public Class FechaCupom
                     Try
                         ' Any failure here, including order text that cannot be read as a number,
                         ' leaves ret empty. That routes the flow to the e-mail offer below.
-                        ret = Marshal.PtrToStringAnsi(Declaracao_Func_SAT.CancelarUltimaVenda(txtPedido.Text - 5000, ConverterToUTF8("12345678"), "CFe" + txtCupom.Text, chave))
+                        ret = Marshal.PtrToStringAnsi(Declaracao_Func_SAT.CancelarUltimaVenda(txtPedido.Text - 5000, ConverterToUTF8("12345678"), txtCupom.Text, chave))
                     Catch ex
                         ret = ""
                     End Try
@@ -112,7 +112,7 @@ Partial Public Class FechaCupom
                         End With
                         ' Clears the printed flag on the order.
                         Dv.AltCupomPed()
-                        ImpCanc = New StreamWriter(Application.StartupPath & "\CFesCancelados\" & "CFe" & retCS & ".xml")
+                        ImpCanc = New StreamWriter(Application.StartupPath & "\CFesCancelados\" & retCS & ".xml")
                         ' Field 6 of the device reply is Base64. Once decoded, it is the
                         ' cancellation XML kept under CFesCancelados, and that folder must already
                         ' exist.
@@ -124,13 +124,13 @@ Partial Public Class FechaCupom
                         If Login.wLocalACBr.Length > 5 Then
                             ImpUlt = New StreamWriter(Login.wLocalACBr & "\ENT.Txt", False)
                             With ImpUlt
-                                .WriteLine("SAT.ImprimirExtratoCancelamento(" & Application.StartupPath & "\CFesCancelados\CFe" & retCS & ".xml)")
+                                .WriteLine("SAT.ImprimirExtratoCancelamento(" & Application.StartupPath & "\CFesCancelados\" & retCS & ".xml)")
                             End With
                             ImpUlt.Close()
                         Else
                             If Val(Login.wModeloImpressora) = 2 Or Val(Login.wModeloImpressora) = 5 Then
                                 xmlUlt = New XmlDocument()
-                                xmlUlt.Load(Application.StartupPath & "\CFesCancelados\" & "CFe" & retCS & ".xml")
+                                xmlUlt.Load(Application.StartupPath & "\CFesCancelados\" & retCS & ".xml")
                                 ' The print call receives the key without its CFeCanc prefix, then
                                 ' "|", then the assinaturaQRCODE text taken from the saved XML.
                                 PUlt = retCS.Replace("CFeCanc", "")
@@ -150,7 +150,7 @@ Partial Public Class FechaCupom
                                     MessageBox.Show("Erro ao imprimir o Extrato do Sat.", "ERRO", MessageBoxButtons.OK, MessageBoxIcon.Information)
                                 End If
                             Else
-                                i = Declaracao_Func_SAT.SI300_iImprimirXML(Application.StartupPath & "\CFesCancelados\" & "CFe" & retCS & ".xml", Nothing, Nothing, 0, "000001", "5348521520150001", 1, True)
+                                i = Declaracao_Func_SAT.SI300_iImprimirXML(Application.StartupPath & "\CFesCancelados\" & retCS & ".xml", Nothing, Nothing, 0, "000001", "5348521520150001", 1, True)
                             End If
                         End If
                     End If

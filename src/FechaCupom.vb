@@ -54,20 +54,20 @@ Partial Public Class FechaCupom
         dgvItens.DataSource = oVenda3.ListaItens(txtPedido.Text).Tables(0)
         dgvItens.AlternatingRowsDefaultCellStyle.BackColor = Color.Gainsboro
 
-        dgvItens.Columns("seq").Width = 50
-        dgvItens.Columns("descricao").Width = 240
-        dgvItens.Columns("unid").Width = 40
-        dgvItens.Columns("qtd").Width = 70
-        dgvItens.Columns("valor").DefaultCellStyle.Format = "C2"
-        dgvItens.Columns("valor").Width = 70
-        dgvItens.Columns("desconto").DefaultCellStyle.Format = "C2"
-        dgvItens.Columns("desconto").Width = 60
-        dgvItens.Columns("total").DefaultCellStyle.Format = "C2"
-        dgvItens.Columns("total").Width = 70
-        dgvItens.Columns("entregue").Width = 70
-        dgvItens.Columns("observacao").Width = 210
-        dgvItens.Columns("codigo").Width = 70
-        dgvItens.Columns("sit").Width = 30
+        dgvItens.Columns("Seq").Width = 50
+        dgvItens.Columns("Descricao").Width = 240
+        dgvItens.Columns("Unid").Width = 40
+        dgvItens.Columns("Qtd").Width = 70
+        dgvItens.Columns("Valor").DefaultCellStyle.Format = "C2"
+        dgvItens.Columns("Valor").Width = 70
+        dgvItens.Columns("Desconto").DefaultCellStyle.Format = "C2"
+        dgvItens.Columns("Desconto").Width = 60
+        dgvItens.Columns("Total").DefaultCellStyle.Format = "C2"
+        dgvItens.Columns("Total").Width = 70
+        dgvItens.Columns("Entregue").Width = 70
+        dgvItens.Columns("Observacao").Width = 210
+        dgvItens.Columns("Codigo").Width = 70
+        dgvItens.Columns("Sit").Width = 30
 
         ' Columns are addressed by position here, so these alignments depend on the column order
         ' ListaItens returns, not on the names used above.
@@ -175,8 +175,8 @@ Partial Public Class FechaCupom
 
             dgvPgto.Columns("sequencia").Width = 40
             dgvPgto.Columns("forma").Width = 120
-            dgvPgto.Columns("valor").DefaultCellStyle.Format = "C2"
-            dgvPgto.Columns("valor").Width = 80
+            dgvPgto.Columns("Valor").DefaultCellStyle.Format = "C2"
+            dgvPgto.Columns("Valor").Width = 80
             dgvPgto.Columns("usuario").Width = 80
 
             With dgvPgto.Columns(2)

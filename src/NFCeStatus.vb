@@ -85,9 +85,9 @@ Public Class NFCeStatus
 
             wTexto = Me.dgvNFCe.Rows(wdados).Cells(0).Value
 
-            ' Without a local -nfe.xml the row is marked "Não Presente" and the authorized folder
-            ' is not checked.
-            If System.IO.File.Exists(Application.StartupPath & "\" & wTexto & "-nfe.xml") = True Then
+            ' Without the local copy (an NFC-e's -nfe.xml, an NF-e's .xml, as Cupom writes them) the
+            ' row is marked "Não Presente" and the authorized folder is not checked.
+            If System.IO.File.Exists(Application.StartupPath & "\" & wTexto & If(chkNFeNFCe.Checked, "-nfe.xml", ".xml")) = True Then
 
                 ' The authorized copy is looked up in a folder named by characters 9 to 22 of the
                 ' key, then in "20" plus characters 5 to 8. For example, characters 5 to 8 "abcd"
@@ -126,8 +126,8 @@ Public Class NFCeStatus
             ' Only rows whose status reads exactly "Não Autorizada" are resent. A fresh grid load
             ' shows the data source's status, so Verificar has to run first.
             If dgvNFCe.Rows(wdados).Cells(1).Value = "Não Autorizada" Then
-                If System.IO.File.Exists(Application.StartupPath & "\" & wTexto & ".xml") = True Then
-                    wArquivo.Load(Application.StartupPath & "\" & wTexto & ".xml")
+                If System.IO.File.Exists(Application.StartupPath & "\" & wTexto & If(chkNFeNFCe.Checked, "-nfe.xml", ".xml")) = True Then
+                    wArquivo.Load(Application.StartupPath & "\" & wTexto & If(chkNFeNFCe.Checked, "-nfe.xml", ".xml"))
                 Else
                     wArquivo.Load(Application.StartupPath & "\" & wTexto & "-env-dpec.xml")
                 End If

@@ -22,14 +22,14 @@ Public Class RelatorioTrib
             dgv.Columns("Data").Width = 70
             dgv.Columns("CFOP").Width = 50
             dgv.Columns("Produto").Width = 180
-            dgv.Columns("Qtd").Width = 100
-            dgv.Columns("valor").DefaultCellStyle.Format = "C2"
+            dgv.Columns("qtd").Width = 100
+            dgv.Columns("Valor").DefaultCellStyle.Format = "C2"
             dgv.Columns("Valor").Width = 80
             dgv.Columns("Total").DefaultCellStyle.Format = "C2"
             dgv.Columns("Total").Width = 80
             dgv.Columns("NumPedido").Width = 60
             dgv.Columns("NCM").Width = 60
-            dgv.Columns("ICM").Width = 60
+            dgv.Columns("icm").Width = 60
             ' Alignments are set by position, so they assume the column order returned by
             ' ListaSitTrib. Widths above are set by name.
             With dgv.Columns(0)

@@ -280,9 +280,16 @@ Public Class Session
                         Dim scale = If(sc.NumericScale, -1)
                         If scale < 0 Then
                             scale = 0
+                            Dim inteiros = 0
                             For Each r In rows
-                                If r(ix) IsNot Nothing Then scale = Math.Max(scale, (Decimal.GetBits(CDec(r(ix)))(3) >> 16) And 255)
+                                If r(ix) IsNot Nothing Then
+                                    scale = Math.Max(scale, (Decimal.GetBits(CDec(r(ix)))(3) >> 16) And 255)
+                                    inteiros = Math.Max(inteiros, Decimal.Truncate(Math.Abs(CDec(r(ix)))).ToString(CultureInfo.InvariantCulture).Length)
+                                End If
                             Next
+                            ' A computed value keeps no more decimals than the client's Decimal holds beside
+                            ' its integer digits (SQL Server cuts such a scale to fit 38 digits).
+                            scale = Math.Min(scale, 28 - inteiros)
                         End If
                         c.Scale = CByte(Math.Min(scale, 28))
                     End If
@@ -409,6 +416,13 @@ CREATE OR REPLACE FUNCTION ms_adddays(timestamp, numeric) RETURNS timestamp LANG
 CREATE OR REPLACE FUNCTION ms_subdays(timestamp, numeric) RETURNS timestamp LANGUAGE sql IMMUTABLE AS $$SELECT $1 - $2 * interval '1 day'$$;
 CREATE OR REPLACE FUNCTION ms_adddays(timestamp, int) RETURNS timestamp LANGUAGE sql IMMUTABLE AS $$SELECT $1 + $2 * interval '1 day'$$;
 CREATE OR REPLACE FUNCTION ms_subdays(timestamp, int) RETURNS timestamp LANGUAGE sql IMMUTABLE AS $$SELECT $1 - $2 * interval '1 day'$$;
+-- int = varchar compares as numbers (SQL Server converts the varchar side); text that is no number matches nothing.
+CREATE OR REPLACE FUNCTION ms_inteqtext(int, citext) RETURNS boolean LANGUAGE sql IMMUTABLE AS $$SELECT $1 = CASE WHEN btrim($2::text) ~ '^[+-]?[0-9]{1,9}$' THEN btrim($2::text)::int END$$;
+CREATE OR REPLACE FUNCTION ms_texteqint(citext, int) RETURNS boolean LANGUAGE sql IMMUTABLE AS $$SELECT ms_inteqtext($2, $1)$$;
+DO $$ BEGIN
+  CREATE OPERATOR = (LEFTARG = int, RIGHTARG = citext, FUNCTION = ms_inteqtext);
+  CREATE OPERATOR = (LEFTARG = citext, RIGHTARG = int, FUNCTION = ms_texteqint);
+EXCEPTION WHEN duplicate_function OR duplicate_object THEN NULL; END $$;
 DO $$ BEGIN
   CREATE OPERATOR + (LEFTARG = timestamp, RIGHTARG = int, FUNCTION = ms_adddays);
   CREATE OPERATOR - (LEFTARG = timestamp, RIGHTARG = int, FUNCTION = ms_subdays);

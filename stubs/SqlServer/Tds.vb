@@ -484,7 +484,7 @@ Public Class TdsConnection
                 Dim dv = CDec(v)
                 Dim bits = Decimal.GetBits(dv)
                 Dim vs = (bits(3) >> 16) And 255
-                Dim mag = New BigInteger(CUInt(bits(0))) + (New BigInteger(CUInt(bits(1))) << 32) + (New BigInteger(CUInt(bits(2))) << 64)
+                Dim mag = New BigInteger(CUInt(bits(0) And &HFFFFFFFFL)) + (New BigInteger(CUInt(bits(1) And &HFFFFFFFFL)) << 32) + (New BigInteger(CUInt(bits(2) And &HFFFFFFFFL)) << 64)
                 If vs < c.Scale Then mag *= BigInteger.Pow(10, c.Scale - vs)
                 If vs > c.Scale Then mag = BigInteger.Divide(mag + BigInteger.Pow(10, vs - c.Scale) / 2, BigInteger.Pow(10, vs - c.Scale))
                 Dim bytes = mag.ToByteArray

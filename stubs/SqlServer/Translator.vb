@@ -406,6 +406,9 @@ Public Module Translator
             End If
         ElseIf pgType.StartsWith("timestamp") OrElse pgType = "date" Then
             If v = "" Then t(i) = CopyPre(StrTok("1900-01-01"), t(i))
+        ElseIf pgType = "citext" AndAlso t(i).Value.TrimEnd(" "c) <> t(i).Value Then
+            ' Stored without trailing blanks, which SQL Server's comparisons ignore (char columns are padded on reading)
+            t(i) = CopyPre(StrTok(t(i).Value.TrimEnd(" "c)), t(i))
         End If
     End Sub
 
