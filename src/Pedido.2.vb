@@ -11,13 +11,13 @@ Partial Public Class Pedido
             ' to that point.
             dgvEntrega.DataSource = eg.ListaEntrega(Trim(txtPedido.Text)).Tables(0)
             dgvEntrega.AlternatingRowsDefaultCellStyle.BackColor = Color.Silver
-            dgvEntrega.Columns("Data").Width = 70
-            dgvEntrega.Columns("pedido").Width = 50
-            dgvEntrega.Columns("descricao").Width = 180
+            dgvEntrega.Columns("data").Width = 70
+            dgvEntrega.Columns("Pedido").Width = 50
+            dgvEntrega.Columns("Descricao").Width = 180
             dgvEntrega.Columns("obs").Width = 180
             dgvEntrega.Columns("qtd").Width = 60
             dgvEntrega.Columns("motorista").Width = 100
-            dgvEntrega.Columns("st").Width = 30
+            dgvEntrega.Columns("ST").Width = 30
 
             ' Columns are aligned by position, so these indexes must follow the column order
             ' returned by ListaEntrega.
@@ -39,20 +39,20 @@ Partial Public Class Pedido
             dgvItens.DataSource = v.ListaItens(txtPedido.Text).Tables(0)
             dgvItens.AlternatingRowsDefaultCellStyle.BackColor = Color.Gainsboro
 
-            dgvItens.Columns("seq").Width = 50
-            dgvItens.Columns("descricao").Width = 240
-            dgvItens.Columns("unid").Width = 40
-            dgvItens.Columns("qtd").Width = 70
-            dgvItens.Columns("valor").DefaultCellStyle.Format = "C2"
-            dgvItens.Columns("valor").Width = 80
-            dgvItens.Columns("desconto").DefaultCellStyle.Format = "C2"
-            dgvItens.Columns("desconto").Width = 60
-            dgvItens.Columns("total").DefaultCellStyle.Format = "C2"
-            dgvItens.Columns("total").Width = 90
-            dgvItens.Columns("entregue").Width = 70
-            dgvItens.Columns("observacao").Width = 210
-            dgvItens.Columns("codigo").Width = 70
-            dgvItens.Columns("sit").Width = 30
+            dgvItens.Columns("Seq").Width = 50
+            dgvItens.Columns("Descricao").Width = 240
+            dgvItens.Columns("Unid").Width = 40
+            dgvItens.Columns("Qtd").Width = 70
+            dgvItens.Columns("Valor").DefaultCellStyle.Format = "C2"
+            dgvItens.Columns("Valor").Width = 80
+            dgvItens.Columns("Desconto").DefaultCellStyle.Format = "C2"
+            dgvItens.Columns("Desconto").Width = 60
+            dgvItens.Columns("Total").DefaultCellStyle.Format = "C2"
+            dgvItens.Columns("Total").Width = 90
+            dgvItens.Columns("Entregue").Width = 70
+            dgvItens.Columns("Observacao").Width = 210
+            dgvItens.Columns("Codigo").Width = 70
+            dgvItens.Columns("Sit").Width = 30
 
             ' Aligned by position, so these indexes must follow the column order returned by
             ' ListaItens.
@@ -171,8 +171,8 @@ Partial Public Class Pedido
 
         dgvPgto.Columns("sequencia").Width = 40
         dgvPgto.Columns("forma").Width = 120
-        dgvPgto.Columns("valor").DefaultCellStyle.Format = "C2"
-        dgvPgto.Columns("valor").Width = 80
+        dgvPgto.Columns("Valor").DefaultCellStyle.Format = "C2"
+        dgvPgto.Columns("Valor").Width = 80
         dgvPgto.Columns("usuario").Width = 80
 
         dgvPgto.Columns(2).DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomRight
@@ -246,7 +246,7 @@ Partial Public Class Pedido
 
                     dgv.Columns("codigo").Width = 40
                     dgv.Columns("qtd").Width = 45
-                    dgv.Columns("Referencia").Width = 60
+                    dgv.Columns("referencia").Width = 60
                     dgv.Columns("descricao").Width = 260
                     dgv.Columns("unidade").Width = 30
                     dgv.Columns("venda").DefaultCellStyle.Format = "C2"
@@ -262,9 +262,9 @@ Partial Public Class Pedido
                 dgv.DataSource = v.Lista(txtNome.Text).Tables(0)
                 dgv.AlternatingRowsDefaultCellStyle.BackColor = Color.LightSalmon
 
-                dgv.Columns("nome").Width = 190
+                dgv.Columns("Nome").Width = 190
                 dgv.Columns("Telefone").Width = 80
-                dgv.Columns("documento").Width = 100
+                dgv.Columns("Documento").Width = 100
                 dgv.Columns("email").Width = 85
                 dgv.Columns("cod_cli").Width = 40
                 dgv.Columns(2).DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomCenter

@@ -72,7 +72,7 @@ Partial Public Class Pedido
 
                         If Trim(lrp("cpf_cnpj")) <> "1" Then
                             Dim dad3 As New clnClientes
-                            Dim lcc As SqlDataReader = dad3.TotalCredito(mskCPF.Text)
+                            Dim lcc As SqlDataReader = dad3.TotalCredito(lrp("cpf_cnpj"))
                             If lcc.Read = True Then
                                 Try
                                     txtNome.Text = lcc("nome")
@@ -95,7 +95,7 @@ Partial Public Class Pedido
                         mskCEP.Text = lrp("cep")
                         mskCEPEntre.Text = lrp("cepent")
                         mskCPF.Text = Trim(CStr(lrp("cpf_cnpj")).Replace(".", "").Replace("/", "").Replace("-", "").Replace("(", "").Replace(")", ""))
-                        dtpDatEntrega.Text = lrp("dataentrega")
+                        dtpDatEntrega.Value = lrp("dataentrega")
                         Try
                             lblDtRegPed.Text = lrp("RegistroPed")
                         Catch ex As Exception
@@ -123,7 +123,7 @@ Partial Public Class Pedido
                         End If
 
                         If CStr(lrp("estatus")) = "P" Then
-                            DtpData.Text = lrp("data")
+                            DtpData.Value = lrp("data")
                             lblEstatus.Text = "Pedido Fechado"
                             btnFechar.Enabled = False
                             txtProduto.Visible = False

@@ -178,16 +178,6 @@ Public Class Session
         Next
     End Sub
 
-    ' A numeric whose scale PostgreSQL carries past what Decimal holds (e.g. qtd * valor * (icm / 100))
-    ' is read through Double, as SQL Server would have cut its scale to fit 38 digits.
-    Function Valor(rd As NpgsqlDataReader, k As Integer) As Object
-        Try
-            Return rd.GetValue(k)
-        Catch ex As OverflowException
-            Return CDec(rd.GetDouble(k))
-        End Try
-    End Function
-
     Sub RunSql(st As Stmt, emit As Action(Of List(Of OutCol), List(Of Object()), Long))
         Using cmd As New NpgsqlCommand(st.Sql, Conn)
             Using rd = cmd.ExecuteReader
@@ -198,7 +188,7 @@ Public Class Session
                         While rd.Read
                             Dim r(rd.FieldCount - 1) As Object
                             For k = 0 To rd.FieldCount - 1
-                                r(k) = If(rd.IsDBNull(k), Nothing, Valor(rd, k))
+                                r(k) = If(rd.IsDBNull(k), Nothing, rd.GetValue(k))
                             Next
                             rows.Add(r)
                         End While

@@ -16,9 +16,23 @@ Module Program
                     failed += 1
                     Console.WriteLine("FAIL " & nome & ": " & ex.InnerException.ToString())
                 End Try
+                FechaTelas()
             Next
         Next
         Console.WriteLine(passed & " passed, " & failed & " failed")
         Return If(failed = 0, 0, 1)
     End Function
+
+    ' The screens a test left open, default instances included, are disposed before the next test, so that
+    ' no timer of theirs (Princi's and Pessoal's activation check among them) runs on into other tests.
+    Private Sub FechaTelas()
+        Dim telas = SYREVEL.My.MyProject.Forms
+        For Each campo In telas.GetType().GetFields().Where(Function(c) GetType(Form).IsAssignableFrom(c.FieldType))
+            Dim f = CType(campo.GetValue(telas), Form)
+            If f IsNot Nothing AndAlso f IsNot Ambiente.Login Then
+                f.Dispose()
+                campo.SetValue(telas, Nothing)
+            End If
+        Next
+    End Sub
 End Module
