@@ -102,7 +102,7 @@ Public Class ClConBanco
 
     ''' <summary>
     ''' The connection is left open on return because the reader can only be read while it stays
-    ''' open.
+    ''' open; closing the reader closes it.
     ''' </summary>
     Public Function RetornaDataReader(ByVal strQuery As String) As SqlDataReader
         Dim Conn As New SqlConnection
@@ -118,7 +118,7 @@ Public Class ClConBanco
                 .Connection = Conn
             End With
 
-            Return Cmd.ExecuteReader
+            Return Cmd.ExecuteReader(CommandBehavior.CloseConnection)
 
         Catch ex As Exception
             Throw ex
