@@ -516,12 +516,12 @@ Public Class ClnCompra
         Dim stSQL As String
         ' The last column is the value net of descontoval taken as a percentage. For example,
         ' valor 200 with descontoval 10 gives 200 - 20 = 180. The column has no alias.
-        sb.Append(" SELECT  compra.numpedido, compra.data, fornecedor.nome, fornecedor.telefone, fornecedor.endereco, compra.valor, compra.descontoval, (compra.valor - (compra.valor * (compra.descontoval / 100)))")
+        sb.Append(" SELECT  compra.numpedido, compra.data, fornecedor.razao, fornecedor.telefone, fornecedor.endereco, compra.valor, compra.descontoval, (compra.valor - (compra.valor * (compra.descontoval / 100)))")
         sb.Append(" FROM compra, fornecedor ")
         ' Data must be set first, because it is the lower bound on the order date. Only
         ' unconfirmed orders with estatus 'P' are listed. DESC applies only to numpedido, so dates
         ' still ascend.
-        sb.Append(" WHERE compra.controle = ' ' and compra.estatus = 'P' and compra.cod_for = fornecedor.cod_for and compra.data >= '" & SqlTexto(_Data) & "' and fornecedor.nome like '" & SqlTexto(strDescricao) & "%' order by compra.data, compra.numpedido desc")
+        sb.Append(" WHERE compra.controle = ' ' and compra.estatus = 'P' and compra.cod_for = fornecedor.cod_for and compra.data >= '" & SqlTexto(_Data) & "' and fornecedor.razao like '" & SqlTexto(strDescricao) & "%' order by compra.data, compra.numpedido desc")
         stSQL = sb.ToString()
         Dim cls As New ClConBanco
         Return cls.RetornaDataSet(stSQL)

@@ -9,7 +9,7 @@ Partial Public Class Compra
 
         dgvFornecedor.AlternatingRowsDefaultCellStyle.BackColor = Color.Silver
         dgvFornecedor.Columns("razao").Width = 240
-        dgvFornecedor.Columns("telefone").Width = 100
+        dgvFornecedor.Columns("Telefone").Width = 100
         dgvFornecedor.Columns("cnpj").Width = 120
         dgvFornecedor.Columns("email").Width = 170
         dgvFornecedor.Columns("codigo").Width = 60
@@ -24,24 +24,24 @@ Partial Public Class Compra
         dgvItens.DataSource = dal.ListaItens(txtPedido.Text).Tables(0)
 
         dgvItens.AlternatingRowsDefaultCellStyle.BackColor = Color.Gainsboro
-        dgvItens.Columns("seq").Width = 40
-        dgvItens.Columns("descricao").Width = 240
-        dgvItens.Columns("unid").Width = 40
-        dgvItens.Columns("qtd").Width = 70
-        dgvItens.Columns("valor").DefaultCellStyle.Format = "C2"
-        dgvItens.Columns("valor").Width = 70
-        dgvItens.Columns("frete").DefaultCellStyle.Format = "C2"
-        dgvItens.Columns("frete").Width = 70
-        dgvItens.Columns("descarga").DefaultCellStyle.Format = "C2"
-        dgvItens.Columns("descarga").Width = 70
-        dgvItens.Columns("desconto").DefaultCellStyle.Format = "C2"
-        dgvItens.Columns("desconto").Width = 60
-        dgvItens.Columns("total").DefaultCellStyle.Format = "C2"
-        dgvItens.Columns("total").Width = 70
-        dgvItens.Columns("entregue").Width = 70
-        dgvItens.Columns("observacao").Width = 210
-        dgvItens.Columns("codigo").Width = 70
-        dgvItens.Columns("sit").Width = 30
+        dgvItens.Columns("Seq").Width = 40
+        dgvItens.Columns("Descricao").Width = 240
+        dgvItens.Columns("Unid").Width = 40
+        dgvItens.Columns("Qtd").Width = 70
+        dgvItens.Columns("Valor").DefaultCellStyle.Format = "C2"
+        dgvItens.Columns("Valor").Width = 70
+        dgvItens.Columns("Frete").DefaultCellStyle.Format = "C2"
+        dgvItens.Columns("Frete").Width = 70
+        dgvItens.Columns("Descarga").DefaultCellStyle.Format = "C2"
+        dgvItens.Columns("Descarga").Width = 70
+        dgvItens.Columns("Desconto").DefaultCellStyle.Format = "C2"
+        dgvItens.Columns("Desconto").Width = 60
+        dgvItens.Columns("Total").DefaultCellStyle.Format = "C2"
+        dgvItens.Columns("Total").Width = 70
+        dgvItens.Columns("Entregue").Width = 70
+        dgvItens.Columns("Observacao").Width = 210
+        dgvItens.Columns("Codigo").Width = 70
+        dgvItens.Columns("Sit").Width = 30
 
         dgvItens.Columns(2).DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomCenter
         dgvItens.Columns(3).DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomRight

@@ -45,7 +45,7 @@ Public Class Entregas
             Vendas.DataEnt = Trim(Format(dtpData.Value, "dd/MM/yyyy"))
             DgvItemPed.DataSource = Vendas.ListaItemEntrega(txtPedido.Text).Tables(0)
             DgvItemPed.AlternatingRowsDefaultCellStyle.BackColor = Color.Silver
-            DgvItemPed.Columns("seq").Width = 50
+            DgvItemPed.Columns("Seq").Width = 50
             DgvItemPed.Columns("descricao").Width = 180
             DgvItemPed.Columns("qtd").Width = 60
             DgvItemPed.Columns("unid").Width = 30
@@ -84,8 +84,8 @@ Public Class Entregas
             ' failure leaves the grid as it was.
             dgvEntrega.DataSource = Vendas.Lista(Trim(Format(dtpData.Value, "dd/MM/yyyy"))).Tables(0)
             dgvEntrega.AlternatingRowsDefaultCellStyle.BackColor = Color.Silver
-            dgvEntrega.Columns("pedido").Width = 50
-            dgvEntrega.Columns("descricao").Width = 160
+            dgvEntrega.Columns("Pedido").Width = 50
+            dgvEntrega.Columns("Descricao").Width = 160
             dgvEntrega.Columns("qtd").Width = 60
             dgvEntrega.Columns("unid").Width = 40
             dgvEntrega.Columns("enderecoent").Width = 180
@@ -94,7 +94,7 @@ Public Class Entregas
             dgvEntrega.Columns("sequencia").Width = 50
             dgvEntrega.Columns("seqped").Width = 50
             dgvEntrega.Columns("ordem").Width = 20
-            dgvEntrega.Columns("Referencia").Width = 90
+            dgvEntrega.Columns("referencia").Width = 90
             ' Other code reads this grid by position: columns 0, 1, 2, 3, 4, 6, 7, 9 and 11.
             ' Reordering the columns that Lista returns changes what printing, cancelling, the
             ' voucher and the driver swap read.
@@ -173,8 +173,8 @@ Public Class Entregas
 
         CarregaGrid2()
 
-        ' Changing the text from empty to the blank entry raises TextChanged, which reloads the
-        ' delivery grid with that filter.
+        ' Selecting the blank entry raises SelectedIndexChanged, which reloads the delivery grid
+        ' with that filter.
         cmbMotorista.SelectedIndex = 0
 
 
@@ -982,7 +982,7 @@ Public Class Entregas
 
     End Sub
 
-    Private Sub cmbMotorista_TextChanged(sender As Object, e As System.EventArgs) Handles cmbMotorista.TextChanged
+    Private Sub cmbMotorista_TextChanged(sender As Object, e As System.EventArgs) Handles cmbMotorista.SelectedIndexChanged
         CarregaGrid3()
     End Sub
 

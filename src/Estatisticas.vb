@@ -37,17 +37,16 @@ Public Class Estatisticas
             dgvProdutos.DataSource = dsVenda.LEstProd(dtpData.Text).Tables(0)
 
             dgvProdutos.AlternatingRowsDefaultCellStyle.BackColor = Color.Silver
-            dgvProdutos.Columns("Codigo").Width = 50
+            dgvProdutos.Columns("codigo").Width = 50
             dgvProdutos.Columns("Descricao").Width = 300
             dgvProdutos.Columns("Unid").Width = 40
-            dgvProdutos.Columns("qtd").Width = 60
+            dgvProdutos.Columns("Qtd").Width = 60
             dgvProdutos.Columns("Total_Ven").DefaultCellStyle.Format = "C2"
             dgvProdutos.Columns("Total_Ven").Width = 90
             dgvProdutos.Columns("Total_Cus").DefaultCellStyle.Format = "C2"
             dgvProdutos.Columns("Total_Cus").Width = 90
             dgvProdutos.Columns("Margem").DefaultCellStyle.Format = "P2"
-            ' Column lookup by name ignores case, so "margem" finds the same column as "Margem".
-            dgvProdutos.Columns("margem").Width = 60
+            dgvProdutos.Columns("Margem").Width = 60
             dgvProdutos.Columns(2).DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomCenter
             dgvProdutos.Columns(3).DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomRight
             dgvProdutos.Columns(4).DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomRight
@@ -69,14 +68,14 @@ Public Class Estatisticas
             dgvEntradas.DataSource = dsVenda.LEstProd2(Me.dtpData.Text).Tables(0)
 
             dgvEntradas.AlternatingRowsDefaultCellStyle.BackColor = Color.Beige
-            dgvEntradas.Columns("Codigo").Width = 50
+            dgvEntradas.Columns("codigo").Width = 50
             dgvEntradas.Columns("Descricao").Width = 320
             dgvEntradas.Columns("Unid").Width = 40
-            dgvEntradas.Columns("qtd").Width = 60
-            dgvEntradas.Columns("loc").Width = 60
-            dgvEntradas.Columns("soma").Width = 60
-            dgvEntradas.Columns("Total").DefaultCellStyle.Format = "C2"
-            dgvEntradas.Columns("Total").Width = 90
+            dgvEntradas.Columns("Qtd").Width = 60
+            dgvEntradas.Columns("Loc").Width = 60
+            dgvEntradas.Columns("Soma").Width = 60
+            dgvEntradas.Columns("total").DefaultCellStyle.Format = "C2"
+            dgvEntradas.Columns("total").Width = 90
             dgvEntradas.Columns(2).DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomCenter
             dgvEntradas.Columns(3).DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomRight
             dgvEntradas.Columns(4).DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomRight
@@ -100,7 +99,7 @@ Public Class Estatisticas
 
             dgvCreditos.AlternatingRowsDefaultCellStyle.BackColor = Color.Beige
             dgvCreditos.Columns("Data").Width = 70
-            dgvCreditos.Columns("Forma").Width = 160
+            dgvCreditos.Columns("forma").Width = 160
             dgvCreditos.Columns("Credito").DefaultCellStyle.Format = "C2"
             dgvCreditos.Columns("Credito").Width = 80
             dgvCreditos.Columns("Tipo").Width = 40
@@ -122,7 +121,7 @@ Public Class Estatisticas
 
             dgvDebitos.AlternatingRowsDefaultCellStyle.BackColor = Color.Beige
             dgvDebitos.Columns("Data").Width = 70
-            dgvDebitos.Columns("Forma").Width = 160
+            dgvDebitos.Columns("forma").Width = 160
             dgvDebitos.Columns("Debitos").DefaultCellStyle.Format = "C2"
             dgvDebitos.Columns("Debitos").Width = 80
             dgvDebitos.Columns("Tipo").Width = 40
@@ -143,7 +142,7 @@ Public Class Estatisticas
             dgvDebitosSoma.DataSource = dsVenda.ListaSCCaixa(Me.dtpData.Text).Tables(0)
 
             dgvDebitosSoma.AlternatingRowsDefaultCellStyle.BackColor = Color.Beige
-            dgvDebitosSoma.Columns("Forma").Width = 160
+            dgvDebitosSoma.Columns("forma").Width = 160
             dgvDebitosSoma.Columns("Debitos").DefaultCellStyle.Format = "C2"
             dgvDebitosSoma.Columns("Debitos").Width = 80
             dgvDebitosSoma.Columns(1).DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomRight
@@ -162,7 +161,7 @@ Public Class Estatisticas
             dgvCreditosSoma.DataSource = dsVenda.ListaSVCaixa(Me.dtpData.Text).Tables(0)
 
             dgvCreditosSoma.AlternatingRowsDefaultCellStyle.BackColor = Color.Beige
-            dgvCreditosSoma.Columns("Forma").Width = 160
+            dgvCreditosSoma.Columns("forma").Width = 160
             dgvCreditosSoma.Columns("Credito").DefaultCellStyle.Format = "C2"
             dgvCreditosSoma.Columns("Credito").Width = 80
             dgvCreditosSoma.Columns(1).DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomRight
@@ -182,12 +181,12 @@ Public Class Estatisticas
 
             dgvGrupo.AlternatingRowsDefaultCellStyle.BackColor = Color.Silver
             dgvGrupo.Columns("Grupo").Width = 300
-            dgvGrupo.Columns("qtd").DefaultCellStyle.Format = "N2"
-            dgvGrupo.Columns("qtd").Width = 80
+            dgvGrupo.Columns("Qtd").DefaultCellStyle.Format = "N2"
+            dgvGrupo.Columns("Qtd").Width = 80
             dgvGrupo.Columns("Percente").DefaultCellStyle.Format = "N2"
             dgvGrupo.Columns("Percente").Width = 70
-            dgvGrupo.Columns("Total").DefaultCellStyle.Format = "C2"
-            dgvGrupo.Columns("Total").Width = 110
+            dgvGrupo.Columns("total").DefaultCellStyle.Format = "C2"
+            dgvGrupo.Columns("total").Width = 110
             dgvGrupo.Columns(1).DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomCenter
             dgvGrupo.Columns(2).DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomCenter
             dgvGrupo.Columns(3).DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomRight
@@ -399,8 +398,8 @@ Public Class Estatisticas
                 ' Cells are read by position, not by name. If ListaDebCli changes its column
                 ' order, what lands in each printed field changes with it.
                 Do While wdados <= dgvCliAbe.RowCount - 1
-                    ClienteNome = dgvCliAbe.Rows(wdados).Cells(0).Value
-                    ClienteTel = dgvCliAbe.Rows(wdados).Cells(1).Value
+                    ClienteNome = dgvCliAbe.Rows(wdados).Cells(1).Value
+                    ClienteTel = dgvCliAbe.Rows(wdados).Cells(2).Value
                     wSaldo = dgvCliAbe.Rows(wdados).Cells(4).Value
                     Titulo = ClienteNome
                     ' Long names are cut to 35 characters so each one stays on a single receipt

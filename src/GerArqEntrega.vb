@@ -12,8 +12,8 @@ Public Class GerArqEntrega
             End With
             dgvEntrega.DataSource = oEntrega.ListaArq(Trim(Format(dtpInicio.Text, ""))).Tables(0)
             dgvEntrega.AlternatingRowsDefaultCellStyle.BackColor = Color.Silver
-            dgvEntrega.Columns("pedido").Width = 40
-            dgvEntrega.Columns("descricao").Width = 160
+            dgvEntrega.Columns("Pedido").Width = 40
+            dgvEntrega.Columns("Descricao").Width = 160
             dgvEntrega.Columns("qtd").Width = 60
             dgvEntrega.Columns("unid").Width = 40
             dgvEntrega.Columns("endereco").Width = 180
@@ -21,7 +21,7 @@ Public Class GerArqEntrega
             dgvEntrega.Columns("cod_pro").Width = 40
             dgvEntrega.Columns("sequencia").Width = 40
             dgvEntrega.Columns("ordem").Width = 20
-            dgvEntrega.Columns("St").Width = 20
+            dgvEntrega.Columns("st").Width = 20
             With dgvEntrega.Columns(2)
                 .DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomRight
             End With

@@ -24,7 +24,7 @@ Public Class LerArqEntrega
             ' Builds the path from the one-letter drive in txtLocal, e.g. "D" gives
             ' "D:\SuEntFig.txt". If the file does not exist, nothing is listed and btnProcessar
             ' stays disabled.
-            If System.IO.File.Exists(txtLocal.Text + ":" + "\" + "SuEntFig.txt") = True Then
+            If System.IO.File.Exists(txtLocal.Text + ":" + "/" + "SuEntFig.txt") = True Then
 
                 ' Encoding.Default reads the file in the system's ANSI code page, not UTF-8.
                 Try
@@ -78,7 +78,7 @@ Public Class LerArqEntrega
             Exit Sub
         End If
 
-        If System.IO.File.Exists(txtLocal.Text + ":" + "\" + "SuEntCia.txt") = True Then
+        If System.IO.File.Exists(txtLocal.Text + ":" + "/" + "SuEntCia.txt") = True Then
 
             Try
                 ' Create an instance of StreamReader to read from a file.

@@ -42,7 +42,7 @@ Public Class MapaCompra
             ' after it are skipped.
             Me.dgv.DataSource = Mov.LstCompra("").Tables(0)
             dgv.AlternatingRowsDefaultCellStyle.BackColor = Color.LightGray
-            dgv.Columns("cod").Width = 50
+            dgv.Columns("Cod").Width = 50
             dgv.Columns("Descricao").Width = 300
             dgv.Columns("Est_Atual").Width = 100
             dgv.Columns("Vendas").Width = 100
@@ -81,11 +81,11 @@ Public Class MapaCompra
 
             dgv2.Columns("Pedido").Width = 50
             dgv2.Columns("Codigo").Width = 50
-            dgv2.Columns("Referencia").Width = 80
-            dgv2.Columns("Descricao").Width = 150
-            dgv2.Columns("Qtd").Width = 60
-            dgv2.Columns("Valor").DefaultCellStyle.Format = "C2"
-            dgv2.Columns("Valor").Width = 70
+            dgv2.Columns("referencia").Width = 80
+            dgv2.Columns("descricao").Width = 150
+            dgv2.Columns("qtd").Width = 60
+            dgv2.Columns("valor").DefaultCellStyle.Format = "C2"
+            dgv2.Columns("valor").Width = 70
             dgv2.Columns("Fornecedor").Width = 150
             dgv2.Columns("Programada").Width = 90
             With dgv2.Columns(0)
@@ -129,10 +129,10 @@ Public Class MapaCompra
 
             dgvPesRef.Columns("Pedido").Width = 50
             dgvPesRef.Columns("Data").Width = 70
-            dgvPesRef.Columns("Estatus").Width = 50
+            dgvPesRef.Columns("estatus").Width = 50
             dgvPesRef.Columns("Referencia").Width = 70
-            dgvPesRef.Columns("Cor").Width = 90
-            dgvPesRef.Columns("Qtd").Width = 60
+            dgvPesRef.Columns("cor").Width = 90
+            dgvPesRef.Columns("qtd").Width = 60
             dgvPesRef.Columns("Custo").DefaultCellStyle.Format = "C2"
             dgvPesRef.Columns("Custo").Width = 60
             dgvPesRef.Columns("Fornecedor").Width = 110
@@ -346,11 +346,14 @@ Public Class MapaCompra
             e.Graphics.DrawString(Format(dgv.Rows(wDados).Cells(2).Value, "###,##0"), fonte2, Brushes.Black, xLeft + 170, ycoord, New StringFormat)
             e.Graphics.DrawString(Format(dgv.Rows(wDados).Cells(3).Value, "###,##0"), fonte2, Brushes.Black, xLeft + 240, ycoord, New StringFormat)
             e.Graphics.DrawString(Format(dgv.Rows(wDados).Cells(4).Value, "###,##0"), fonte2, Brushes.Black, xLeft + 310, ycoord, New StringFormat)
-            e.Graphics.DrawString(Format(dgv.Rows(wDados).Cells(5).Value, "###,##0"), fonte2, Brushes.Black, xLeft + 380, ycoord, New StringFormat)
-            e.Graphics.DrawString(Format(dgv.Rows(wDados).Cells(6).Value, "###,##0"), fonte2, Brushes.Black, xLeft + 450, ycoord, New StringFormat)
-            e.Graphics.DrawString(Format(dgv.Rows(wDados).Cells(7).Value, "###,##0"), fonte2, Brushes.Brown, xLeft + 520, ycoord, New StringFormat)
-            e.Graphics.DrawString(Format(dgv.Rows(wDados).Cells(8).Value, "###,##0"), fonte2, Brushes.Black, xLeft + 585, ycoord, New StringFormat)
-            e.Graphics.DrawString(Format(dgv.Rows(wDados).Cells(9).Value, "###,##0"), fonte2, Brushes.Black, xLeft + 655, ycoord, New StringFormat)
+            ' LstCompra returns five columns (Cod to Vendas): the last five print columns stay empty without them
+            If dgv.ColumnCount > 9 Then
+                e.Graphics.DrawString(Format(dgv.Rows(wDados).Cells(5).Value, "###,##0"), fonte2, Brushes.Black, xLeft + 380, ycoord, New StringFormat)
+                e.Graphics.DrawString(Format(dgv.Rows(wDados).Cells(6).Value, "###,##0"), fonte2, Brushes.Black, xLeft + 450, ycoord, New StringFormat)
+                e.Graphics.DrawString(Format(dgv.Rows(wDados).Cells(7).Value, "###,##0"), fonte2, Brushes.Brown, xLeft + 520, ycoord, New StringFormat)
+                e.Graphics.DrawString(Format(dgv.Rows(wDados).Cells(8).Value, "###,##0"), fonte2, Brushes.Black, xLeft + 585, ycoord, New StringFormat)
+                e.Graphics.DrawString(Format(dgv.Rows(wDados).Cells(9).Value, "###,##0"), fonte2, Brushes.Black, xLeft + 655, ycoord, New StringFormat)
+            End If
             ycoord = ycoord + 20
             e.Graphics.DrawLine(canetaAzul, xLeft, ycoord, xRight, ycoord)
             ycoord = ycoord + 10
