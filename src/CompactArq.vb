@@ -22,13 +22,13 @@ Public Class CompactArq
             Me.dgvNFes.DataSource = wCln.ListaNFes(Me.cmbMes.Text.Substring(0, 2)).Tables(0)
             With Me.dgvNFes
                 .AlternatingRowsDefaultCellStyle.BackColor = Color.LightBlue
-                .Columns("TNFe").Width = 20
-                .Columns("SeqNFe").Width = 50
+                .Columns("TNfe").Width = 20
+                .Columns("SeqNfe").Width = 50
                 .Columns("NFe").Width = 180
-                .Columns("DtNFe").Width = 100
-                .Columns("valor").DefaultCellStyle.Format = "C2"
+                .Columns("DtNfe").Width = 100
+                .Columns("Valor").DefaultCellStyle.Format = "C2"
                 .Columns("Valor").Width = 80
-                .Columns("Data").Width = 70
+                .Columns("data").Width = 70
                 .Columns("nome").Width = 100
                 .Columns("estatus").Width = 20
                 With Me.dgvNFes.Columns(0).DefaultCellStyle
@@ -71,9 +71,9 @@ Public Class CompactArq
 
                 .Columns("CFe").Width = 180
                 .Columns("DtCFe").Width = 100
-                .Columns("valor").DefaultCellStyle.Format = "C2"
+                .Columns("Valor").DefaultCellStyle.Format = "C2"
                 .Columns("Valor").Width = 80
-                .Columns("Data").Width = 70
+                .Columns("data").Width = 70
                 .Columns("CFeCancelada").Width = 100
                 .Columns("estatus").Width = 20
                 With Me.dgvCFes.Columns(0).DefaultCellStyle
@@ -121,7 +121,7 @@ Public Class CompactArq
             wNomeEmpresa = "Loja Modelo Ltda"
         End Try
 
-        ' Setting the indexes raises the TextChanged handlers. The month is set while the year is
+        ' Setting the indexes raises the handlers below. The month is set while the year is
         ' still empty, so the year assignment is what loads both grids for a valid period.
         Me.cmbMes.SelectedIndex = 0
         Me.cmbAno.SelectedIndex = 0
@@ -195,10 +195,9 @@ Public Class CompactArq
         For Each foundFile As String In My.Computer.FileSystem.GetFiles(Application.StartupPath & "\CFes", FileIO.SearchOption.SearchTopLevelOnly, "CFE35" & Trim(cmbAno.Text) & Trim(cmbMes.Text.Substring(0, 2)) & "*.xml")
 
             Try
-                ' Cutting 45 characters leaves only the file name when StartupPath & "\CFes\" is
-                ' exactly 45 characters long. A file that fails to copy, for example because it
-                ' already exists, is skipped and the loop continues.
-                My.Computer.FileSystem.CopyFile(foundFile, wCam.Substring(0, 3) & cmbMes.Text & Trim(cmbAno.Text) & "\" & foundFile.Substring(45, foundFile.Length - 45))
+                ' A file that fails to copy, for example because it already exists, is skipped and the
+                ' loop continues.
+                My.Computer.FileSystem.CopyFile(foundFile, wCam.Substring(0, 3) & cmbMes.Text & Trim(cmbAno.Text) & "\" & Path.GetFileName(foundFile))
             Catch ex As Exception
 
                 Exit Try
@@ -393,7 +392,7 @@ Public Class CompactArq
 
     End Sub
 
-    Private Sub cmbMes_TextChanged(sender As Object, e As System.EventArgs) Handles cmbMes.TextChanged
+    Private Sub cmbMes_TextChanged(sender As Object, e As System.EventArgs) Handles cmbMes.SelectedIndexChanged
         CarregaGrid()
 
         ' The label text is used as the accumulator. Each row's value is added to it, then the
@@ -408,7 +407,7 @@ Public Class CompactArq
         Me.lblTotNfe.Text = FormatCurrency(lblTotNfe.Text, 2)
     End Sub
 
-    Private Sub cmbAno_TextChanged(sender As Object, e As System.EventArgs) Handles cmbAno.TextChanged
+    Private Sub cmbAno_TextChanged(sender As Object, e As System.EventArgs) Handles cmbAno.SelectedIndexChanged
         CarregaGrid()
         CarregaGrid2()
         Me.lblTotNfe.Text = 0.0

@@ -22,8 +22,8 @@ Partial Public Class Pessoal
             dgv3.AlternatingRowsDefaultCellStyle.BackColor = Color.Linen
             ' A column name missing from the result throws, which ends the layout early and leaves
             ' the remaining columns at their defaults.
-            dgv3.Columns("nome").Width = 240
-            dgv3.Columns("codigo").Width = 30
+            dgv3.Columns("Nome").Width = 240
+            dgv3.Columns("Codigo").Width = 30
             dgv3.Columns("Ult_Ferias").Width = 80
             dgv3.Columns("Ferias").Width = 80
             dgv3.Columns("cargo").Width = 180
@@ -52,8 +52,8 @@ Partial Public Class Pessoal
             End With
             dgv.DataSource = argclnFerias.ListaVExp("").Tables(0)
             dgv.AlternatingRowsDefaultCellStyle.BackColor = Color.LightGray
-            dgv.Columns("nome").Width = 210
-            dgv.Columns("codigo").Width = 50
+            dgv.Columns("Nome").Width = 210
+            dgv.Columns("Codigo").Width = 50
             dgv.Columns("registro").Width = 80
             dgv.Columns("_1_Exp").Width = 80
             dgv.Columns("_2_Exp").Width = 80
@@ -92,14 +92,14 @@ Partial Public Class Pessoal
             dgvPagar.AlternatingRowsDefaultCellStyle.BackColor = Color.Silver
             dgvPagar.Columns("Tipo").Width = 60
             dgvPagar.Columns("Documento").Width = 60
-            dgvPagar.Columns("seq").Width = 50
-            dgvPagar.Columns("data").Width = 80
+            dgvPagar.Columns("Seq").Width = 50
+            dgvPagar.Columns("Data").Width = 80
 
-            dgvPagar.Columns("descricao").Width = 120
+            dgvPagar.Columns("Descricao").Width = 120
             ' "C2" shows the amount as currency with two decimals, in the current culture's
             ' currency format.
-            dgvPagar.Columns("valor").DefaultCellStyle.Format = "C2"
-            dgvPagar.Columns("valor").Width = 90
+            dgvPagar.Columns("Valor").DefaultCellStyle.Format = "C2"
+            dgvPagar.Columns("Valor").Width = 90
             dgvPagar.Columns("razao").Width = 150
             With dgvPagar.Columns(0)
                 .DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomCenter
@@ -133,13 +133,13 @@ Partial Public Class Pessoal
             dgvReceber.AlternatingRowsDefaultCellStyle.BackColor = Color.Silver
             dgvReceber.Columns("Tipo").Width = 60
             dgvReceber.Columns("Documento").Width = 60
-            dgvReceber.Columns("seq").Width = 50
-            dgvReceber.Columns("data").Width = 80
+            dgvReceber.Columns("Seq").Width = 50
+            dgvReceber.Columns("Data").Width = 80
 
-            dgvReceber.Columns("descricao").Width = 120
-            dgvReceber.Columns("valor").DefaultCellStyle.Format = "C2"
-            dgvReceber.Columns("valor").Width = 90
-            dgvReceber.Columns("nome").Width = 150
+            dgvReceber.Columns("Descricao").Width = 120
+            dgvReceber.Columns("Valor").DefaultCellStyle.Format = "C2"
+            dgvReceber.Columns("Valor").Width = 90
+            dgvReceber.Columns("Nome").Width = 150
             With dgvReceber.Columns(0)
                 .DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomCenter
             End With

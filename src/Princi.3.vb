@@ -68,8 +68,8 @@ Partial Public Class Princi
             dgv2.Columns("valor").Width = 80
             dgv2.Columns("descontoval").DefaultCellStyle.Format = "C2"
             dgv2.Columns("descontoval").Width = 60
-            dgv2.Columns("total").DefaultCellStyle.Format = "C2"
-            dgv2.Columns("total").Width = 80
+            dgv2.Columns("Total").DefaultCellStyle.Format = "C2"
+            dgv2.Columns("Total").Width = 80
 
             'formantoa texto das colunas
             With dgv2.Columns(0)
@@ -186,8 +186,8 @@ Partial Public Class Princi
 
             'ajustando a largura das colunas 
             dgvRank.Columns("Usuario").Width = 70
-            dgvRank.Columns("total").DefaultCellStyle.Format = "C2"
-            dgvRank.Columns("total").Width = 80
+            dgvRank.Columns("Total").DefaultCellStyle.Format = "C2"
+            dgvRank.Columns("Total").Width = 80
 
             'formantoa texto das colunas
             With dgvRank.Columns(1)

@@ -198,9 +198,9 @@ Partial Public Class Princi
     Private Sub txtNome_TextChanged(sender As Object, e As EventArgs) Handles txtNome.TextChanged
 
         CarregaGrid3()
-        ' Columns used are 2 for the name, 4 for the price and 6 for the photo bytes. When the
-        ' search returns no rows, CurrentRow is Nothing and the outer catch leaves the labels
-        ' unchanged.
+        ' Columns used are 2 for the name and 4 for the price; the photo bytes are field 6 of the
+        ' bound row (Mono's grid makes no column for bytes). When the search returns no rows,
+        ' CurrentRow is Nothing and the outer catch leaves the labels unchanged.
         Try
 
             dgvItem.Visible = True
@@ -213,7 +213,7 @@ Partial Public Class Princi
             Label7.Text = dgvItem.CurrentRow.Cells(2).Value
             Label8.Text = FormatCurrency(CStr(dgvItem.CurrentRow.Cells(4).Value), 2)
             Try
-                Dim imgData As Byte() = CType(dgvItem.CurrentRow.Cells(6).Value, Byte())
+                Dim imgData As Byte() = CType(CType(dgvItem.CurrentRow.DataBoundItem, DataRowView)(6), Byte())
                 Dim ms As New MemoryStream(imgData)
                 ' Image.FromStream needs the stream to stay open as long as the image is in use,
                 ' so ms is not disposed here.
@@ -238,7 +238,7 @@ Partial Public Class Princi
             Label8.Text = FormatCurrency(CStr(dgvItem.CurrentRow.Cells(4).Value), 2)
 
             Try
-                Dim imgData As Byte() = CType(dgvItem.CurrentRow.Cells(6).Value, Byte())
+                Dim imgData As Byte() = CType(CType(dgvItem.CurrentRow.DataBoundItem, DataRowView)(6), Byte())
                 Dim ms As New MemoryStream(imgData)
                 picFoto.Image = Image.FromStream(ms)
             Catch ex As Exception
@@ -257,7 +257,7 @@ Partial Public Class Princi
             Label8.Text = FormatCurrency(CStr(dgvItem.CurrentRow.Cells(4).Value), 2)
 
             Try
-                Dim imgData As Byte() = CType(dgvItem.CurrentRow.Cells(6).Value, Byte())
+                Dim imgData As Byte() = CType(CType(dgvItem.CurrentRow.DataBoundItem, DataRowView)(6), Byte())
                 Dim ms As New MemoryStream(imgData)
                 picFoto.Image = Image.FromStream(ms)
             Catch ex As Exception
@@ -507,7 +507,7 @@ Partial Public Class Princi
             Label8.Text = FormatCurrency(CStr(dgvItem.CurrentRow.Cells(4).Value), 2)
 
             Try
-                Dim imgData As Byte() = CType(dgvItem.CurrentRow.Cells(6).Value, Byte())
+                Dim imgData As Byte() = CType(CType(dgvItem.CurrentRow.DataBoundItem, DataRowView)(6), Byte())
                 Dim ms As New MemoryStream(imgData)
                 picFoto.Image = Image.FromStream(ms)
             Catch ex As Exception

@@ -92,11 +92,11 @@ Partial Public Class Princi
     Public wQualCliente As String = ""
     ''' <summary>
     ''' Evaluated when the form is constructed, before InitializeComponent runs. It reads the
-    ''' timestamp of SyreVel.exe in the startup folder, so renaming the executable changes the
+    ''' timestamp of SYREVEL.exe in the startup folder, so renaming the executable changes the
     ''' value. A missing file does not throw here; GetLastWriteTime returns a fixed very early date
     ''' instead.
     ''' </summary>
-    Private DataAtualizacaoPrograma As Date = File.GetLastWriteTime(Application.StartupPath & "\SyreVel.exe")
+    Private DataAtualizacaoPrograma As Date = File.GetLastWriteTime(Application.StartupPath & "\SYREVEL.exe")
     ''' <summary>
     ''' Declared As Object, so any value can be stored here and string use relies on late binding.
     ''' </summary>
