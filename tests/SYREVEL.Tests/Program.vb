@@ -1,5 +1,5 @@
 ' Runs every <Fact> of this assembly on the main thread, where the program's forms live, and ends with
-' "N passed, N failed". An argument runs only the tests whose Class.Method holds it.
+' "N passed, N failed". Arguments run only the tests whose Class.Method holds one of them.
 Module Program
     <STAThread>
     Function Main(ByVal args As String()) As Integer
@@ -7,16 +7,18 @@ Module Program
         For Each t In GetType(Program).Assembly.GetTypes().OrderBy(Function(x) x.Name)
             For Each m In t.GetMethods().Where(Function(x) x.GetCustomAttributes(GetType(FactAttribute), True).Length > 0)
                 Dim nome = t.Name & "." & m.Name
-                If args.Length > 0 AndAlso Not nome.Contains(args(0)) Then Continue For
+                If args.Length > 0 AndAlso Not args.Any(Function(a) nome.Contains(a)) Then Continue For
+                Dim relogio = Stopwatch.StartNew()
                 Try
                     m.Invoke(Activator.CreateInstance(t), Nothing)
                     passed += 1
-                    Console.WriteLine("ok   " & nome)
+                    Console.WriteLine("ok   " & nome & " (" & relogio.Elapsed.TotalSeconds.ToString("0.0") & " s)")
                 Catch ex As Reflection.TargetInvocationException
                     failed += 1
                     Console.WriteLine("FAIL " & nome & ": " & ex.InnerException.ToString())
                 End Try
                 FechaTelas()
+                Ambiente.Restaura()
             Next
         Next
         Console.WriteLine(passed & " passed, " & failed & " failed")

@@ -1,0 +1,137 @@
+' Cupom's fiscal jobs beside the SAT ones of DispositivosTests: an NFC-e issued for a paid order, the NF-e
+' correction letter and the receipt sent by e-mail, all through the outside programs' stand-in
+' (stubs/Monitor: UniNFe's folder NFe, the ACBr monitor's ACBr\ENT.Txt, mail kept in /var/tmp/syrevel/mail).
+Public Class CupomTests
+    <Fact>
+    Public Sub NfceDoPedidoPagoVaiParaAutorizacaoEImprimeADanfe()
+        Dim num = PedidoFiscal.Novo(70, 5)
+        Dim antes = CInt(ApoioTelas.Escalar("select NumNFCe from Empresa"))
+        Using f = PedidoFiscal.AbreCupom("3")
+            PedidoFiscal.Carrega(f, num)
+            Dim msgs = ApoioTelas.Responde(DialogResult.OK, Sub() f.btnEmitir.PerformClick())
+            Assert.Contains("NFCe enviada para Autorização. Tecle Ok p/Imprimir", msgs)
+        End Using
+        Dim chave = CStr(ApoioTelas.Escalar("select CFe from Pedido where numpedido = @p0", CInt(num))).Trim()
+        Assert.Equal("I", CStr(ApoioTelas.Escalar("select impresso from Pedido where numpedido = @p0", CInt(num))).Trim())
+        Assert.Equal("NFe" & SYREVEL.FechaCupom.digito("35" & Now.ToString("yyMM") & "11222333000181" & "65578" & CStr(antes + 1).PadLeft(9, "0"c) & "1" & num.PadLeft(8, "0"c)), chave)
+        Assert.Equal(antes + 1, CInt(ApoioTelas.Escalar("select NumNFCe from Empresa")))
+        Assert.True(PedidoFiscal.Espera(Function() PedidoFiscal.Papel().Contains("Chave de acesso: " & PedidoFiscal.Grupos(chave.Substring(3)))))
+    End Sub
+
+    <Fact>
+    Public Sub CartaDeCorrecaoVaiParaOUniNFeEFicaNoPedido()
+        Dim num = PedidoFiscal.Novo(0)
+        Dim chave = SYREVEL.FechaCupom.digito("35" & Now.ToString("yyMM") & "11222333000181" & "55001" & num.PadLeft(9, "0"c) & "1" & num.PadLeft(8, "0"c))
+        Dim msgs As List(Of String) = Nothing
+        Using f = PedidoFiscal.AbreCupom("2")
+            f.txtPedido.Text = num
+            f.txtChavNFe.Text = "NFe" & chave
+            Dim titulos = ApoioTelas.Informa("Endereco de entrega corrigido", Sub() msgs = ApoioTelas.Responde(DialogResult.Yes, Sub() f.btnCC.PerformClick()))
+            Assert.Equal({"Carta de Correção (15 letras no mínimo)"}, titulos)
+        End Using
+        Assert.Equal({"Deseja realmente Emitir a Carta de Correção? ", "NFe" & chave}, msgs)
+        Assert.Equal(chave & "_01", CStr(ApoioTelas.Escalar("select UENFe from Pedido where numpedido = @p0", CInt(num))).Trim())
+        Dim evento = Path.Combine(Ambiente.Login.wLocalNFeXML.Replace("\", "/"), "20" & chave.Substring(2, 4), chave & "_01-procEventoNFe.xml")
+        Assert.True(PedidoFiscal.Espera(Function() File.Exists(evento)))
+        Assert.Contains("Endereco de entrega corrigido", File.ReadAllText(evento))
+    End Sub
+
+    <Fact>
+    Public Sub CupomSatVaiPorEmailComXmlEPdf()
+        Dim num = PedidoFiscal.Novo(70, 5)
+        Dim cliente = "cliente" & num & "@localhost"
+        Using f = PedidoFiscal.AbreCupom("2")
+            PedidoFiscal.Carrega(f, num)
+            ApoioTelas.Responde(DialogResult.OK, Sub() f.btnEmitir.PerformClick())
+            PedidoFiscal.Carrega(f, num)
+            Dim msgs As List(Of String) = Nothing
+            ApoioTelas.Informa(cliente, Sub() msgs = ApoioTelas.Responde(DialogResult.OK, Sub() f.btnEnviaSat.PerformClick()))
+            Assert.Equal({"Arquivo Enviado com sucesso"}, msgs)
+        End Using
+        Dim chave = CStr(ApoioTelas.Escalar("select CFe from Pedido where numpedido = @p0", CInt(num))).Trim()
+        Dim m = PedidoFiscal.Mensagem("Cupom Fiscal Emitido Referente ao Pedido: " & num)
+        Assert.Contains(cliente, m)
+        Assert.Contains("name=" & chave & ".xml", m)
+        Assert.Contains("name=" & chave & ".pdf", m)
+    End Sub
+End Class
+
+' What the fiscal tests share: a paid order as Pedido leaves it, Cupom opened with the company's fiscal
+' settings as sign-in reads them, and the paper and mailbox the stand-ins fill.
+Friend Module PedidoFiscal
+    Private ReadOnly inicio As Date = Now
+
+    ' Header, one item (2 x 32,50 of a product with NCM, CFOP and barcode) and, when pago is above 0, a cash
+    ' payment under a form the cashier can pick (type V).
+    Function Novo(ByVal pago As Decimal, Optional ByVal troco As Decimal = 0) As String
+        Configura()
+        Dim prod = ApoioTelas.Escalar("select max(codigo) from Produtos where codbarras = '7891234567895'")
+        If IsDBNull(prod) Then prod = ApoioTelas.Escalar("insert into Produtos (descricao, referencia, codbarras, venda, custo, unidade, cod_ncm, cfop, icm, ipi, qtd, estatus, margem, atacado) values ('CIMENTO CP II 50KG', 'CIM50', '7891234567895', 32.5, 20, 'SC', '25232910', '5102', 18, 0, 100, 'A', 0, 0); select max(codigo) from Produtos")
+        Dim num = CStr(ApoioTelas.Escalar("insert into Pedido (data, dataentrega, cod_cli, cod_usu, valor, estatus, controle, nome, cpf_cnpj, cond_ped, tipopedido, descontoval, descontoper, disponivel, impresso, RegistroPed, PedidoAbre, frete, observacao) " &
+            "values (@p0, @p0, 1, 1, 65, 'F', ' ', 'CONSUMIDOR FISCAL', '52998224725', 'R', 'V', 0, 0, 'D', '', @p0, '', 0, ''); select max(numpedido) from Pedido", Date.Today))
+        ApoioTelas.Executa("insert into Det_Pedido (numpedido, cod_pro, qtd, qtdent, qtdfator1, qtdfator2, estatus, valor, icm, ipi, iss, descontop, descontov, entrega, observacao, DescPro) values (@p0, @p1, 2, 0, 0, 0, ' ', 32.5, 18, 0, 0, 0, 0, @p2, '', 'CIMENTO CP II 50KG')", CInt(num), prod, Date.Today)
+        If pago > 0 Then ApoioTelas.Executa("insert into Caixa (dataoper, codigo, descricao, controle, valor, valorsaida, formapgt, documento, usuario, horaslanc, troco, tiplan, lanc) values (@p0, 0, 'Movimentacao de Vendas', 'P', @p1, 0, @p2, @p3, 'teste', '10:00', @p4, 'R', 'P')", Date.Today, pago, Forma(), CInt(num), troco)
+        Return num
+    End Function
+
+    Function Forma() As Integer
+        Dim cod = ApoioTelas.Escalar("select max(codigo) from FormaPgto where forma = 'DINHEIRO CAIXA'")
+        If IsDBNull(cod) Then cod = ApoioTelas.Escalar("insert into FormaPgto (forma, opccupom, estatus, tipoforma, gercred, taxa, aluguel, desconto, banco, datadisp, somafec, disporc, credito, prazo, descricao) values ('DINHEIRO CAIXA', '01', 'A', 'V', 'N', 0, 0, 0, 0, 'N', 'S', 'S', '', '', ''); select max(codigo) from FormaPgto")
+        Return cod
+    End Function
+
+    ' The company as sign-in copies it from Empresa: SAT (modimpressora 2) on the Epson route (SGDepositoCup.txt
+    ' "I00002"), mail on this machine.
+    Sub Configura()
+        Ambiente.Prepara()
+        With Ambiente.Login
+            .wCupomFisc = "I" : .wModeloImpressora = "2" : .wGerenImp = "N" : .wwwSTFin = "S" : .wContinNFe = "N" : .wLayoutNFe = "4.00"
+            .wEmpreCnpj = "11.222.333/0001-81" : .wEmpreIE = "111.111.111.111" : .wEmpICMS = "102" : .wEmpPIS = "04" : .wEmpCOFINS = "04"
+            .wLocalACBr = ".\ACBr" : .wLayoutSAT = "0.07" : .wEmpreCVSAT = "ASSINATURA DO AC" : .wEmpreCASAT = "12345678" : .wVencCertificado = Now.AddYears(1)
+            .wwwSerSMTP = "127.0.0.1" : .wwwtxtPorta = "587" : .wwwtxtEmail = "loja@localhost" : .wEmpreRazao = "Loja Teste"
+        End With
+    End Sub
+
+    Function AbreCupom(ByVal modelo As String) As SYREVEL.Cupom
+        Configura()
+        Dim f As New SYREVEL.Cupom
+        ApoioTelas.Responde(DialogResult.OK, Sub() f.Show())
+        GetType(SYREVEL.Cupom).GetField("WModeloFiscal", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(f, modelo)
+        Return f
+    End Function
+
+    ' The order number typed and confirmed with Enter.
+    Sub Carrega(ByVal f As Form, ByVal num As String)
+        Dim campo = CType(f.Controls.Find("txtPedido", True)(0), TextBox)
+        campo.Enabled = True
+        campo.Text = num
+        GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(campo, {New KeyPressEventArgs(ChrW(13))})
+    End Sub
+
+    Function Papel() As String
+        Return If(File.Exists("Papel.txt"), File.ReadAllText("Papel.txt"), "")
+    End Function
+
+    Function Grupos(ByVal chave As String) As String
+        Return String.Join(" ", Enumerable.Range(0, 11).Select(Function(i) chave.Substring(4 * i, 4)))
+    End Function
+
+    Function Espera(ByVal condicao As Func(Of Boolean)) As Boolean
+        For i = 1 To 150
+            If condicao() Then Return True
+            Threading.Thread.Sleep(100)
+        Next
+        Return False
+    End Function
+
+    ' The message the mail server kept since these tests began whose text holds marca.
+    Function Mensagem(ByVal marca As String) As String
+        Dim achada As String = Nothing
+        Espera(Function()
+                   achada = Directory.GetFiles("/var/tmp/syrevel/mail", "*.eml").Where(Function(x) File.GetLastWriteTime(x) >= inicio).Select(Function(x) File.ReadAllText(x)).FirstOrDefault(Function(x) x.Contains(marca))
+                   Return achada IsNot Nothing
+               End Function)
+        Assert.NotNull(achada)
+        Return achada
+    End Function
+End Module

@@ -1,0 +1,60 @@
+' FechaCupom, the cashier's screen (level 6): an order taken, paid and its payments cancelled; a paid order
+' issued on the SAT and cancelled there.
+Public Class FechaCupomTests
+    Private Function Abre() As SYREVEL.FechaCupom
+        PedidoFiscal.Configura()
+        PedidoFiscal.Forma()
+        ' FormaPgto's screen always writes TipoForma; rows other tests insert without it would stop the form list.
+        ApoioTelas.Executa("update FormaPgto set tipoforma = '' where tipoforma is null")
+        Ambiente.Login.wAcesso = "6"
+        ' The fiscal module FechaCupom issues with is Empresa's (Conf): 2 is the SAT.
+        ApoioTelas.Executa("update Empresa set modimpressora = '2'")
+        Dim f As New SYREVEL.FechaCupom
+        ApoioTelas.Responde(DialogResult.OK, Sub() f.Show())
+        Return f
+    End Function
+
+    <Fact>
+    Public Sub CaixaRecebeOPagamentoELiberaAEmissaoECancelaOsPagamentos()
+        Dim num = PedidoFiscal.Novo(0)
+        Using f = Abre()
+            PedidoFiscal.Carrega(f, num)
+            Assert.Equal("65,00", f.lblDesconto.Text)
+            f.cmbForma.SelectedIndex = f.cmbForma.Items.Cast(Of String).ToList().FindIndex(Function(x) x.EndsWith("  DINHEIRO CAIXA"))
+            GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f.cmbForma, {New KeyPressEventArgs(ChrW(13))})
+            f.txtValPago.Text = "70"
+            f.GetType().GetMethod("txtValPago_Validating", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {f.txtValPago, New ComponentModel.CancelEventArgs})
+            Assert.Equal(70D, CDec(ApoioTelas.Escalar("select sum(valor) from Caixa where documento = @p0 and controle = 'P'", CInt(num))))
+            Assert.Equal("P", CStr(ApoioTelas.Escalar("select estatus from Pedido where numpedido = @p0", CInt(num))).Trim())
+            Assert.True(f.btnEmitir.Enabled)
+
+            Dim msgs = ApoioTelas.Responde(DialogResult.Yes, Sub() f.btnPgto.PerformClick())
+            Assert.Equal({"Deseja Cancelar os Pagamentos ? " & num, "Pagamentos Cancelados com Sucesso"}, msgs)
+            Assert.Equal(0, CInt(ApoioTelas.Escalar("select count(*) from Caixa where documento = @p0 and controle = 'P' and valor <> 0", CInt(num))))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CaixaEmiteOCupomSatECancela()
+        Dim num = PedidoFiscal.Novo(70, 5)
+        Using f = Abre()
+            Ambiente.Login.wLocalACBr = ""
+            PedidoFiscal.Carrega(f, num)
+            Assert.True(f.btnEmitir.Enabled)
+            Dim antes = PedidoFiscal.Papel().Length
+            ApoioTelas.Responde(DialogResult.OK, Sub() f.btnEmitir.PerformClick())
+            Dim chave = CStr(ApoioTelas.Escalar("select CFe from Pedido where numpedido = @p0", CInt(num))).Trim()
+            Assert.Matches("^CFe35\d{4}1122233300018159\d{22}$", chave)
+            Assert.Contains("[CODE128 " & chave.Substring(3) & "]", PedidoFiscal.Papel().Substring(antes))
+
+            PedidoFiscal.Carrega(f, num)
+            Assert.Equal(chave, f.txtCupom.Text)
+            ' The designer leaves btnCanCupom disabled and nothing enables it: its handler is run directly.
+            Dim msgs = ApoioTelas.Responde(DialogResult.Yes, Sub() f.GetType().GetMethod("btnCanCupom_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {Nothing, EventArgs.Empty}))
+            Assert.Equal("Cupom cancelado com sucesso + conteúdo CF-eSAT cancelado.", msgs(1))
+            Assert.Equal("", CStr(ApoioTelas.Escalar("select impresso from Pedido where numpedido = @p0", CInt(num))).Trim())
+            Assert.Contains(Directory.GetFiles(Path.Combine(Application.StartupPath, "CFesCancelados"), "CFe*.xml"), Function(a) File.ReadAllText(a).Contains(chave))
+            Assert.Contains("CANCELAMENTO", PedidoFiscal.Papel().Substring(antes))
+        End Using
+    End Sub
+End Class

@@ -1,0 +1,662 @@
+' Start, sign-in, the two main menus (Princi, Pessoal) and the shared utilities (Senha, Suporte, Conf,
+' ComandoSql, CompactArq). Each test leaves the menus it opened closed again.
+Public Class MenusTests
+    Private marca As String = "mnt" & (Now.Ticks Mod 100000000)
+
+    ' Answers message boxes (reply), input boxes (types `entrada`) and file dialogs (picks `entrada`)
+    ' while acao runs; returns the message boxes' texts.
+    Private Shared Function Atende(ByVal entrada As String, ByVal resposta As DialogResult, ByVal acao As Action) As List(Of String)
+        Dim textos As New List(Of String), vistos As New HashSet(Of Form)
+        Dim campo = GetType(MessageBox).GetNestedType("MessageBoxForm", Reflection.BindingFlags.NonPublic).GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        Using relogio As New Timer With {.Interval = 150}
+            AddHandler relogio.Tick, Sub()
+                                         For Each f In Application.OpenForms.Cast(Of Form).ToList()
+                                             If vistos.Add(f) Then Continue For ' answered once it has settled (next tick)
+                                             If f.GetType.Name = "MessageBoxForm" Then
+                                                 textos.Add(campo.GetValue(f))
+                                                 f.DialogResult = resposta
+                                             ElseIf f.GetType.Name = "DialogForm" OrElse f.GetType Is GetType(Form) Then
+                                                 Dim caixa = Controles(f).OfType(Of ComboBox).FirstOrDefault(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown AndAlso c.GetType Is GetType(ComboBox))
+                                                 Dim texto As Control = If(CType(caixa, Control), Controles(f).OfType(Of TextBox).FirstOrDefault())
+                                                 If texto Is Nothing Then Continue For
+                                                 texto.Text = entrada
+                                                 Controles(f).OfType(Of Button).First(Function(b) b.DialogResult = DialogResult.OK OrElse b.Text.Replace("&", "") = "Open").PerformClick()
+                                             End If
+                                         Next
+                                     End Sub
+            relogio.Start()
+            acao()
+        End Using
+        Return textos
+    End Function
+
+    Private Shared Function Controles(ByVal c As Control) As IEnumerable(Of Control)
+        Return c.Controls.Cast(Of Control).SelectMany(Function(x) {x}.Concat(Controles(x)))
+    End Function
+
+    Private Shared Sub Clica(ByVal c As Control, Optional ByVal evento As String = "OnClick")
+        GetType(Control).GetMethod(evento, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, {EventArgs.Empty})
+    End Sub
+
+    Private Function NovoPedido(ByVal estatus As String, Optional ByVal dias As Integer = 0) As Integer
+        ApoioTelas.Executa("insert into pedido (data, nome, endereco, enderecoent, bairro, telefone, valor, descontoval, estatus, controle, cond_ped, disponivel, impresso, PedidoAbre) values (getdate() - @p2, @p0, 'RUA DAS FLORES 10', 'RUA DAS FLORES 10', 'CENTRO', '11 5555-0000', 200, 10, @p1, ' ', 'E', 'D', 'N', 'S')", marca, estatus, dias)
+        Return ApoioTelas.Escalar("select max(numpedido) from pedido where nome = @p0", marca)
+    End Function
+
+    ' Login as the user sees it (its buttons answer only while it is shown): a Login that Ambiente loaded
+    ' without showing is replaced by one shown once, as at the program's start, whose Load reads the files.
+    Private Shared Sub MostraLogin()
+        If Not Ambiente.Login.IsHandleCreated Then Ambiente.Login.Dispose()
+        Ambiente.Login.Show()
+        Ambiente.Prepara()
+    End Sub
+
+    Private Sub NovoUsuario(ByVal senha As String, ByVal acesso As Integer)
+        ApoioTelas.Executa("insert into Usuarios (login, senha, acesso, data, estatus) values (@p0, @p1, @p2, getdate() - 1, 'A')", marca, Ambiente.Login.Crypt(senha), acesso)
+    End Sub
+
+    Private Sub Limpa()
+        ApoioTelas.Executa("delete from Entregas where numpedido in (select numpedido from pedido where nome = @p0)", marca)
+        ApoioTelas.Executa("delete from Det_Pedido where numpedido in (select numpedido from pedido where nome = @p0)", marca)
+        ApoioTelas.Executa("delete from pedido where nome = @p0", marca)
+        ApoioTelas.Executa("delete from Usuarios where login = @p0", marca)
+    End Sub
+
+    ' Polls ENT.Txt in a folder of its own while acao runs: the commands the program hands the ACBr monitor.
+    Private Shared Function ComandosACBr(ByVal acao As Action) As List(Of String)
+        Dim pasta = Path.Combine(Path.GetTempPath(), "acbr" & Now.Ticks), antes = Ambiente.Login.wLocalACBr
+        Directory.CreateDirectory(pasta)
+        Dim lidos As New List(Of String), fim = False
+        Dim leitor As New Threading.Thread(Sub()
+                                               Do Until fim
+                                                   Try
+                                                       Dim t = File.ReadAllText(Path.Combine(pasta, "ENT.Txt")).Trim()
+                                                       SyncLock lidos
+                                                           If t <> "" AndAlso (lidos.Count = 0 OrElse lidos.Last <> t) Then lidos.Add(t)
+                                                       End SyncLock
+                                                   Catch ex As IOException
+                                                   End Try
+                                                   Threading.Thread.Sleep(50)
+                                               Loop
+                                           End Sub)
+        Ambiente.Login.wLocalACBr = pasta
+        Try
+            leitor.Start()
+            acao()
+            Threading.Thread.Sleep(300)
+        Finally
+            fim = True
+            leitor.Join()
+            Ambiente.Login.wLocalACBr = antes
+            Directory.Delete(pasta, True)
+        End Try
+        Return lidos
+    End Function
+
+    ' S1: Login_Load takes the database and folders from the run folder's settings files.
+    <Fact>
+    Public Sub LoginLeOsArquivosDaPastaDoPrograma()
+        Ambiente.Prepara()
+        Dim pasta = Application.StartupPath & "/"
+        Assert.Contains(File.ReadAllText(pasta & "Banco.txt").Trim() & "user id=sa;pwd=SENHA_SA", Ambiente.Login.wcxbanco)
+        Assert.Equal(File.ReadAllText(pasta & "LocalACBr.Prn").Trim(), Ambiente.Login.wLocalACBr)
+        Assert.Equal(File.ReadAllLines(pasta & "ArqFiscal.Txt")(1), Ambiente.Login.wEmailFiscal)
+        Assert.Equal(File.ReadAllText(pasta & "SGDepositoCFG.txt").Trim(), Ambiente.Login.wLinha4)
+    End Sub
+
+    ' S2: a level-7 user with the Vendas choice reaches Princi; the user's row is read into Login.
+    <Fact>
+    Public Sub EntrarComNivel7AbreOPrincipal()
+        MostraLogin()
+        NovoUsuario("abc12", 7)
+        Try
+            Ambiente.Login.UsernameTextBox.Text = marca
+            Ambiente.Login.PasswordTextBox.Text = "abc12"
+            Ambiente.Login.ComboBox1.SelectedIndex = 0
+            Ambiente.Login.btnOk.PerformClick()
+            Assert.True(SYREVEL.My.MyProject.Forms.Princi.Visible)
+            Assert.Equal(marca, Ambiente.Login.wUsuario)
+            Assert.Equal("7", Ambiente.Login.wAcesso)
+        Finally
+            SYREVEL.My.MyProject.Forms.Princi.Close()
+            Limpa()
+        End Try
+    End Sub
+
+    ' S2 checks: an unknown user and a wrong password are refused and open nothing.
+    <Fact>
+    Public Sub EntrarRecusaUsuarioDesconhecidoESenhaErrada()
+        MostraLogin()
+        NovoUsuario("abc12", 7)
+        Try
+            Ambiente.Login.UsernameTextBox.Text = marca & "x"
+            Ambiente.Login.PasswordTextBox.Text = "abc12"
+            Assert.Equal({"Usuário não Cadastrado..!!!"}, ApoioTelas.Responde(DialogResult.OK, Sub() Ambiente.Login.btnOk.PerformClick()))
+            Ambiente.Login.UsernameTextBox.Text = marca
+            Ambiente.Login.PasswordTextBox.Text = "abc13"
+            Assert.Equal({"Senha Inválidos ou Usuário sem permissão de acesso ao Sistema..!"}, ApoioTelas.Responde(DialogResult.OK, Sub() Ambiente.Login.btnOk.PerformClick()))
+            Assert.False(Application.OpenForms.Cast(Of Form).Any(Function(f) TypeOf f Is SYREVEL.Princi OrElse TypeOf f Is SYREVEL.Pessoal))
+        Finally
+            Limpa()
+        End Try
+    End Sub
+
+    ' S3: "suporte" with this month's password reaches Pessoal at level 10 without a Usuarios row.
+    <Fact>
+    Public Sub SuporteEntraNoAdministrativoComNivel10()
+        MostraLogin()
+        Ambiente.Login.UsernameTextBox.Text = "suporte"
+        Ambiente.Login.PasswordTextBox.Text = "mestre" & Now.Month & "01"
+        Try
+            Ambiente.Login.btnOk.PerformClick()
+            Assert.True(SYREVEL.My.MyProject.Forms.Pessoal.Visible)
+            Assert.Equal("10", Ambiente.Login.wAcesso)
+            Assert.True(SYREVEL.My.MyProject.Forms.Pessoal.ComandosExternosToolStripMenuItem.Enabled)
+        Finally
+            SYREVEL.My.MyProject.Forms.Pessoal.Close()
+        End Try
+    End Sub
+
+    ' S4: "fim" with this month's password empties the movements after a Yes. It runs in a catalog of its
+    ' own (the stand-in creates it on first use), so no other data is lost.
+    <Fact>
+    Public Sub FimApagaOsMovimentosDepoisDoSim()
+        MostraLogin()
+        Dim antes = Ambiente.Login.wcxbanco
+        Dim b As New SqlClient.SqlConnectionStringBuilder(antes)
+        b.InitialCatalog &= "_Zerar"
+        Ambiente.Login.wcxbanco = b.ConnectionString
+        Try
+            ApoioTelas.Executa("insert into caixa (dataoper, descricao, valor, usuario) values (getdate(), 'VENDA', 50, 'x')")
+            ApoioTelas.Executa("insert into ContasR (data, valor, descricao, controle) values (getdate(), 30, 'BOLETO', 'A')")
+            NovoPedido("P")
+            Ambiente.Login.UsernameTextBox.Text = "fim"
+            Ambiente.Login.PasswordTextBox.Text = "fim" & Now.Month & "del"
+            Dim msgs = ApoioTelas.Responde(DialogResult.Yes, Sub() Ambiente.Login.btnOk.PerformClick())
+            Assert.Equal({"Confirma Eliminar Registros do BD? ", "Registro excluído com sucesso"}, msgs)
+            Assert.Equal(0, ApoioTelas.Escalar("select count(*) from caixa"))
+            Assert.Equal(0, ApoioTelas.Escalar("select count(*) from ContasR"))
+            Assert.Equal("O", Trim(ApoioTelas.Escalar("select estatus from pedido where nome = @p0", marca)))
+        Finally
+            Ambiente.Login.wcxbanco = antes
+        End Try
+    End Sub
+
+    ' S6: change user closes the menu and brings Login back.
+    <Fact>
+    Public Sub TrocaDeUsuarioFechaOMenuEVoltaAoLogin()
+        MostraLogin()
+        Ambiente.Login.Hide()
+        Dim p = SYREVEL.My.MyProject.Forms.Princi
+        p.Show()
+        p.TrocaDeUsuárioToolStripMenuItem.PerformClick()
+        Assert.True(p.IsDisposed)
+        Assert.True(Ambiente.Login.Visible)
+        Ambiente.Login.Hide()
+    End Sub
+
+    ' S6 check: Sair is refused while an order is open, and the menu stays.
+    <Fact>
+    Public Sub SairRecusadoComPedidoAberto()
+        Ambiente.Prepara()
+        Dim p = SYREVEL.My.MyProject.Forms.Pessoal
+        Ambiente.Login.wPedOrcAbe = 1
+        Try
+            p.Show()
+            Assert.Equal({"Existem Pedido Abertos"}, ApoioTelas.Responde(DialogResult.OK, Sub() p.SairToolStripMenuItem.PerformClick()))
+            Assert.True(p.Visible)
+        Finally
+            Ambiente.Login.wPedOrcAbe = 0
+            p.Close()
+        End Try
+    End Sub
+
+    ' P1: the quote and order grids follow the field, the text and the date.
+    <Fact>
+    Public Sub GradesDePedidosFiltramPorCampoTextoEData()
+        Ambiente.Prepara()
+        Dim orc = NovoPedido("O"), ped = NovoPedido("P")
+        Dim p = SYREVEL.My.MyProject.Forms.Princi
+        Try
+            p.Show()
+            p.cmbCampo.Text = "Nome"
+            p.TextBox1.Text = marca
+            Assert.Equal({orc}, p.dgv.Rows.Cast(Of DataGridViewRow).Select(Function(r) CInt(r.Cells("numpedido").Value)))
+            Assert.Equal({ped}, p.dgv2.Rows.Cast(Of DataGridViewRow).Select(Function(r) CInt(r.Cells("numpedido").Value)))
+            Assert.Equal(180D, CDec(p.dgv2.Rows(0).Cells("Total").Value))
+            Assert.Equal("C2", p.dgv2.Columns("Total").DefaultCellStyle.Format)
+            p.dtpData.Value = Today.AddDays(1)
+            Assert.Equal(0, p.dgv.RowCount + p.dgv2.RowCount)
+        Finally
+            p.Close()
+            Limpa()
+        End Try
+    End Sub
+
+    ' P2: typing a product name shows its price and photo.
+    <Fact>
+    Public Sub PesquisaDeProdutoMostraPrecoEFoto()
+        Ambiente.Prepara()
+        Dim foto As Byte()
+        Using bmp As New Drawing.Bitmap(8, 6), ms As New MemoryStream()
+            bmp.Save(ms, Drawing.Imaging.ImageFormat.Png)
+            foto = ms.ToArray()
+        End Using
+        ApoioTelas.Executa("insert into GrupoPro (Grupo, Descricao) values (@p0, @p0)", marca)
+        ApoioTelas.Executa("insert into produtos (descricao, qtd, locacao, venda, atacado, unidade, estatus, cod_gru, FotoProduto) values (@p0, 5, 0, 12.5, 11, 'UN', 'A', (select max(cod_gru) from GrupoPro where Grupo = @p2), @p1)", marca & " PARAFUSO", foto, marca)
+        Dim p = SYREVEL.My.MyProject.Forms.Princi
+        Try
+            p.Show()
+            p.txtNome.Text = marca
+            Assert.Equal(marca & " PARAFUSO", p.Label7.Text)
+            Assert.Equal(FormatCurrency(12.5, 2), p.Label8.Text)
+            Assert.Equal(New Drawing.Size(8, 6), p.picFoto.Image.Size)
+        Finally
+            p.Close()
+            ApoioTelas.Executa("delete from produtos where descricao = @p0", marca & " PARAFUSO")
+            ApoioTelas.Executa("delete from GrupoPro where Grupo = @p0", marca)
+        End Try
+    End Sub
+
+    ' P3: the dashboards show today's programmed deliveries, pending deliveries and the month's ranking.
+    <Fact>
+    Public Sub PaineisMostramEntregasERanking()
+        Ambiente.Prepara()
+        Dim ped = NovoPedido("P")
+        ApoioTelas.Executa("insert into Cliente (Nome) values (@p0)", marca)
+        ApoioTelas.Executa("insert into Entregas (data, numpedido, cod_pro, qtd, estatus, DescPro, seqped) values (@p1, @p0, 1, 2, '', 'TIJOLO', 1)", ped, Today)
+        ApoioTelas.Executa("insert into caixa (dataoper, descricao, valor, usuario) values (getdate(), 'VENDA', 123.45, @p0)", marca)
+        Dim p = SYREVEL.My.MyProject.Forms.Princi
+        Try
+            p.Show()
+            Assert.Contains(ped, p.dgvPedido.Rows.Cast(Of DataGridViewRow).Select(Function(r) CInt(r.Cells("Pedido").Value)))
+            Assert.Contains(ped, p.dgvEntrePen.Rows.Cast(Of DataGridViewRow).Select(Function(r) CInt(r.Cells("Pedido").Value)))
+            Dim rank = p.dgvRank.Rows.Cast(Of DataGridViewRow).Single(Function(r) Trim(r.Cells("Usuario").Value) = marca)
+            Assert.Equal(123.45D, CDec(rank.Cells("Total").Value))
+            Assert.Equal("C2", p.dgvRank.Columns("Total").DefaultCellStyle.Format)
+        Finally
+            p.Close()
+            ApoioTelas.Executa("delete from caixa where usuario = @p0", marca)
+            ApoioTelas.Executa("delete from Cliente where Nome = @p0", marca)
+            Limpa()
+        End Try
+    End Sub
+
+    ' The activation check stays in force: at the 40th tick without a stored key Princi says so and closes.
+    <Fact>
+    Public Sub SemAtivacaoOPrincipalFechaNoTick40()
+        Ambiente.Prepara()
+        Dim p = SYREVEL.My.MyProject.Forms.Princi
+        p.Show()
+        p.wApre = 39
+        Dim tick = GetType(SYREVEL.Princi).GetMethod("Timer1_Tick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        Assert.Equal({"Esta versão não foi ativada.."}, ApoioTelas.Responde(DialogResult.OK, Sub() tick.Invoke(p, {Nothing, EventArgs.Empty})))
+        Assert.True(p.IsDisposed)
+    End Sub
+
+    ' P4: backup of the database to the drive the user types.
+    <Fact>
+    Public Sub BackupDoPrincipalNaUnidadeEscolhida()
+        Ambiente.Prepara()
+        Dim p = SYREVEL.My.MyProject.Forms.Princi
+        Try
+            p.Show()
+            Assert.Equal({"BackUp realizado."}, Atende("T", DialogResult.OK, Sub() p.BackupToolStripMenuItem.PerformClick()))
+        Finally
+            p.Close()
+        End Try
+    End Sub
+
+    ' P5: the chosen cancelled CF-e goes to the ACBr monitor for its cancellation extract.
+    <Fact>
+    Public Sub ReimprimeCupomSATCancelado()
+        Ambiente.Prepara()
+        Dim arq = Path.Combine(Application.StartupPath, "CFesCancelados", "ADC" & marca & ".xml")
+        File.WriteAllText(arq, "<CFeCanc><infCFe Id=""CFe35000""/></CFeCanc>")
+        Dim p = SYREVEL.My.MyProject.Forms.Princi, fisc = Ambiente.Login.wCupomFisc
+        Ambiente.Login.wCupomFisc = "I"
+        Try
+            p.Show()
+            Dim cmds = ComandosACBr(Sub() Atende(arq, DialogResult.OK, Sub() p.BuscarCupomSATCanceladoToolStripMenuItem.PerformClick()))
+            Assert.Equal({"SAT.ImprimirExtratoCancelamento(" & arq & "," & arq}, cmds)
+        Finally
+            Ambiente.Login.wCupomFisc = fisc
+            p.Close()
+            File.Delete(arq)
+        End Try
+    End Sub
+
+    ' P6: without the manual the help item says so; at load Princi asks UniNFe for the service status.
+    <Fact>
+    Public Sub AjudaSemManualAvisaEStatusDaNFeNaCarga()
+        Ambiente.Prepara()
+        Dim pasta = Path.Combine(Path.GetTempPath(), "nfe" & marca), antes = Ambiente.Login.wLocalNFe
+        Directory.CreateDirectory(pasta)
+        Ambiente.Login.wLocalNFe = pasta
+        Dim p = SYREVEL.My.MyProject.Forms.Princi
+        Try
+            p.Show()
+            Assert.Contains("<xServ>STATUS</xServ>", File.ReadAllText(Directory.GetFiles(pasta, "*-ped-sta.xml").Single()))
+            Assert.Equal({"Não esta disponivel o Manual do Sistema. Entrar em Contato com Suporte."}, ApoioTelas.Responde(DialogResult.OK, Sub() p.AjudaToolStripMenuItem.PerformClick()))
+        Finally
+            Ambiente.Login.wLocalNFe = antes
+            p.Close()
+            Directory.Delete(pasta, True)
+        End Try
+    End Sub
+
+    ' Opens each item of a menu (and each picture) and closes the screens it opened; returns what failed.
+    Private Shared Function AbreTodos(ByVal menu As Form, ByVal fora As String(), ByVal figuras As Control()) As List(Of String)
+        Dim falhas As New List(Of String)
+        Dim itens = menu.Controls.OfType(Of MenuStrip).Single().Items.OfType(Of ToolStripMenuItem) _
+            .SelectMany(Function(t) If(t.DropDownItems.Count = 0, {t}, t.DropDownItems.OfType(Of ToolStripMenuItem).ToArray())) _
+            .Where(Function(i) i.Enabled AndAlso Not fora.Contains(i.Name)).Select(Function(i) New KeyValuePair(Of String, Action)(i.Name, AddressOf i.PerformClick)) _
+            .Concat(figuras.Select(Function(f) New KeyValuePair(Of String, Action)(f.Name, Sub() Clica(f, If(f.Name = "PicNFe", "OnDoubleClick", "OnClick"))))).ToList()
+        For Each item In itens
+            Dim antes = Application.OpenForms.Cast(Of Form).ToList()
+            Dim vistas As New List(Of String)
+            Try
+                Atende("", DialogResult.OK, Sub()
+                                                 Dim fecha As New Timer With {.Interval = 400}
+                                                 AddHandler fecha.Tick, Sub()
+                                                                            For Each f In Application.OpenForms.Cast(Of Form).Where(Function(x) Not antes.Contains(x) AndAlso x.Modal AndAlso x.GetType.Name <> "MessageBoxForm").ToList()
+                                                                                vistas.Add(f.GetType.Name) : f.Close()
+                                                                            Next
+                                                                        End Sub
+                                                 fecha.Start()
+                                                 item.Value.Invoke()
+                                                 fecha.Dispose()
+                                             End Sub)
+                For Each f In Application.OpenForms.Cast(Of Form).Where(Function(x) Not antes.Contains(x)).ToList()
+                    vistas.Add(f.GetType.Name) : f.Close()
+                Next
+                If vistas.Count = 0 OrElse vistas.Contains("ThreadExceptionDialog") Then falhas.Add(item.Key & ": " & String.Join(",", vistas))
+            Catch ex As Exception
+                falhas.Add(item.Key & ": " & If(ex.InnerException, ex).GetType.Name & " " & If(ex.InnerException, ex).Message)
+                For Each f In Application.OpenForms.Cast(Of Form).Where(Function(x) Not antes.Contains(x)).ToList()
+                    f.Close()
+                Next
+            End Try
+        Next
+        Return falhas
+    End Function
+
+    ' P7: every enabled item and picture of Princi opens its screen (left out: items that open no screen of
+    ' their own, or only a message or an input box, which their own tests cover).
+    <Fact>
+    Public Sub PrincipalAbreTodasAsTelas()
+        Ambiente.Prepara()
+        Dim p = SYREVEL.My.MyProject.Forms.Princi
+        Try
+            p.Show()
+            Assert.Empty(AbreTodos(p, {"SairToolStripMenuItem", "TrocaDeUsuárioToolStripMenuItem", "AjudaToolStripMenuItem", "EnvioDeArquivosToolStripMenuItem", "BuscarCupomSATCanceladoToolStripMenuItem", "BackupToolStripMenuItem"},
+                                   {p.PicPedido, p.PicFecha, p.PicCupom, p.PicEntre, p.PicCompra, p.PicCEP, p.PicLeitor, p.PicMaps, p.PicDespesa, p.PicNFe}))
+        Finally
+            p.Close()
+        End Try
+    End Sub
+
+    ' B8: every item and picture of Pessoal opens its screen.
+    <Fact>
+    Public Sub AdministrativoAbreTodasAsTelas()
+        Ambiente.Prepara(acesso:="10")
+        Dim p = SYREVEL.My.MyProject.Forms.Pessoal
+        Try
+            p.Show()
+            Assert.Empty(AbreTodos(p, {"SairToolStripMenuItem", "TrocaDeUsuarioToolStripMenuItem", "AjudaToolStripMenuItem", "AcertoDeEstoqueToolStripMenuItem", "CompactaçãoDoBancoToolStripMenuItem", "BackUpLocalToolStripMenuItem",
+                                   "BackUpToolStripMenuItem", "DebloquearPedidoOrçamentoToolStripMenuItem", "TransformarPedidoEmOrçamentoToolStripMenuItem"},
+                                   {p.PicFolha, p.PicFuncionario, p.PicCliente, p.PicFechamento, p.PicSuporte}))
+        Finally
+            p.Close()
+        End Try
+    End Sub
+
+    ' B1: payables and receivables due show in Pessoal's dashboards.
+    <Fact>
+    Public Sub PaineisDoAdministrativoMostramContasAVencer()
+        Ambiente.Prepara()
+        ApoioTelas.Executa("insert into Fornecedor (razao) values (@p0)", marca)
+        ApoioTelas.Executa("insert into Cliente (Nome) values (@p0)", marca)
+        ApoioTelas.Executa("insert into ContasP (data, codigo, valor, descricao, controle, documento, tipodoc) values (getdate() - 1, (select max(cod_for) from Fornecedor where razao = @p0), 75, @p0, 'A', '123', 'BOLETO')", marca)
+        ApoioTelas.Executa("insert into ContasR (data, codigo, valor, descricao, controle, documento, tipodoc) values (getdate() - 1, (select max(cod_cli) from Cliente where Nome = @p0), 45, @p0, 'A', '456', 'CARNE')", marca)
+        Dim p = SYREVEL.My.MyProject.Forms.Pessoal
+        Try
+            p.Show()
+            CType(p.dgvPagar.Parent.Parent, TabControl).SelectedTab = p.dgvPagar.Parent
+            Assert.True(p.dgvPagar.Visible)
+            Assert.Contains(marca, p.dgvPagar.Rows.Cast(Of DataGridViewRow).Select(Function(r) Trim(r.Cells("Descricao").Value)))
+            CType(p.dgvReceber.Parent.Parent, TabControl).SelectedTab = p.dgvReceber.Parent
+            Assert.True(p.dgvReceber.Visible)
+            Assert.Contains(marca, p.dgvReceber.Rows.Cast(Of DataGridViewRow).Select(Function(r) Trim(r.Cells("Nome").Value)))
+        Finally
+            p.Close()
+            ApoioTelas.Executa("delete from ContasP where descricao = @p0", marca)
+            ApoioTelas.Executa("delete from ContasR where descricao = @p0", marca)
+            ApoioTelas.Executa("delete from Fornecedor where razao = @p0", marca)
+            ApoioTelas.Executa("delete from Cliente where Nome = @p0", marca)
+        End Try
+    End Sub
+
+    ' B2: Pessoal's backup to the drive the user types.
+    <Fact>
+    Public Sub BackupDoAdministrativoNaUnidadeEscolhida()
+        Ambiente.Prepara()
+        Assert.Equal({"BackUp realizado."}, Atende("T", DialogResult.OK, Sub() SYREVEL.My.MyProject.Forms.Pessoal.BackUpToolStripMenuItem.PerformClick()))
+    End Sub
+
+    ' B3: quotes older than 150 days go with their items and deliveries; newer ones stay.
+    <Fact>
+    Public Sub CompactacaoApagaOrcamentosAntigos()
+        Ambiente.Prepara()
+        Dim velho = NovoPedido("O", 200), novo = NovoPedido("O")
+        ApoioTelas.Executa("insert into Det_Pedido (numpedido, cod_pro, qtd, valor) values (@p0, 1, 1, 10)", velho)
+        ApoioTelas.Executa("insert into Entregas (data, numpedido, cod_pro, qtd, estatus) values (getdate(), @p0, 1, 1, '')", velho)
+        Try
+            Dim msgs = ApoioTelas.Responde(DialogResult.Yes, Sub() SYREVEL.My.MyProject.Forms.Pessoal.CompactaçãoDoBancoToolStripMenuItem.PerformClick())
+            Assert.Equal({"Confirma Compactação de Dados? ", "..Ok.."}, msgs)
+            Assert.Equal(0, ApoioTelas.Escalar("select count(*) from pedido where numpedido = @p0", velho))
+            Assert.Equal(0, ApoioTelas.Escalar("select count(*) from Det_Pedido where numpedido = @p0", velho) + ApoioTelas.Escalar("select count(*) from Entregas where numpedido = @p0", velho))
+            Assert.Equal(1, ApoioTelas.Escalar("select count(*) from pedido where numpedido = @p0", novo))
+        Finally
+            Limpa()
+        End Try
+    End Sub
+
+    ' B4: a negative reservation goes back into the stock.
+    <Fact>
+    Public Sub AcertoDeEstoqueDesfazReservaNegativa()
+        Ambiente.Prepara()
+        ApoioTelas.Executa("insert into produtos (descricao, qtd, locacao, estatus, custo, venda, margem, atacado) values (@p0, 10, -3, 'A', 0, 0, 0, 0)", marca)
+        Try
+            Assert.Equal({"Acerto concluido.."}, ApoioTelas.Responde(DialogResult.OK, Sub() SYREVEL.My.MyProject.Forms.Pessoal.AcertoDeEstoqueToolStripMenuItem.PerformClick()))
+            Assert.Equal(7D, CDec(ApoioTelas.Escalar("select qtd from produtos where descricao = @p0", marca)))
+            Assert.Equal(0D, CDec(ApoioTelas.Escalar("select locacao from produtos where descricao = @p0", marca)))
+        Finally
+            ApoioTelas.Executa("delete from produtos where descricao = @p0", marca)
+        End Try
+    End Sub
+
+    ' B5: unlocking an order clears its open mark.
+    <Fact>
+    Public Sub DesbloqueioLiberaOPedido()
+        Ambiente.Prepara()
+        Dim ped = NovoPedido("P")
+        Try
+            Assert.Equal({"Pedido/Orçamento numero: " & ped}, Atende(CStr(ped), DialogResult.OK, Sub() SYREVEL.My.MyProject.Forms.Pessoal.DebloquearPedidoOrçamentoToolStripMenuItem.PerformClick()))
+            Assert.Equal("", Trim(ApoioTelas.Escalar("select PedidoAbre from pedido where numpedido = @p0", ped)))
+        Finally
+            Limpa()
+        End Try
+    End Sub
+
+    ' B6: the typed order becomes a quote, and the change is logged under the signed-in user.
+    <Fact>
+    Public Sub PedidoViraOrcamento()
+        Ambiente.Prepara()
+        Dim ped = NovoPedido("P")
+        Ambiente.Login.UsernameTextBox.Text = marca
+        Try
+            Atende(CStr(ped), DialogResult.OK, Sub() SYREVEL.My.MyProject.Forms.Pessoal.TransformarPedidoEmOrçamentoToolStripMenuItem.PerformClick())
+            Assert.Equal("O", Trim(ApoioTelas.Escalar("select estatus from pedido where numpedido = @p0", ped)))
+            Assert.Equal(1, ApoioTelas.Escalar("select count(*) from RegOcorrencia where Usuario = @p0 and Ocorrencia = @p1", marca, "Pedido " & ped & " foi transformado em Orçamento"))
+        Finally
+            ApoioTelas.Executa("delete from RegOcorrencia where Usuario = @p0", marca)
+            Ambiente.Login.UsernameTextBox.Text = ""
+            Limpa()
+        End Try
+    End Sub
+
+    ' U1: the signed-in user changes the password; Login reads it back through Crypt.
+    <Fact>
+    Public Sub SenhaTrocaAPropriaSenha()
+        Ambiente.Prepara()
+        NovoUsuario("abc12", 7)
+        Ambiente.Login.UsernameTextBox.Text = marca
+        Try
+            Using f As New SYREVEL.Senha
+                f.Show()
+                f.txtSenha1.Text = "nova9"
+                f.txtSenha2.Text = "nova9"
+                Assert.Equal({"SENHA ALTERADA"}, ApoioTelas.Responde(DialogResult.OK, Sub() f.btnConfirma.PerformClick()))
+            End Using
+            Assert.Equal("nova9", Ambiente.Login.Crypt(ApoioTelas.Escalar("select senha from Usuarios where login = @p0", marca)))
+        Finally
+            Ambiente.Login.UsernameTextBox.Text = ""
+            Limpa()
+        End Try
+    End Sub
+
+    ' U1 check: two equal entries shorter than 3 characters are refused.
+    <Fact>
+    Public Sub SenhaCurtaERecusada()
+        Ambiente.Prepara()
+        NovoUsuario("abc12", 7)
+        Ambiente.Login.UsernameTextBox.Text = marca
+        Try
+            Using f As New SYREVEL.Senha
+                f.Show()
+                f.txtSenha1.Text = "ab"
+                f.txtSenha2.Text = "ab"
+                Assert.Equal({"Senhas não Conferem.."}, ApoioTelas.Responde(DialogResult.OK, Sub() f.btnConfirma.PerformClick()))
+            End Using
+            Assert.Equal("abc12", Ambiente.Login.Crypt(ApoioTelas.Escalar("select senha from Usuarios where login = @p0", marca)))
+        Finally
+            Ambiente.Login.UsernameTextBox.Text = ""
+            Limpa()
+        End Try
+    End Sub
+
+    ' U2: the support message goes to the ACBr monitor as one e-mail, command by command.
+    <Fact>
+    Public Sub SuporteEnviaEmailPeloMonitor()
+        Ambiente.Prepara()
+        Using f As New SYREVEL.Suporte
+            f.Show()
+            f.TextBox1.Text = "Impressora parou " & marca
+            Dim cmds = ComandosACBr(Sub() Assert.Equal({"Mensagem Enviada"}, ApoioTelas.Responde(DialogResult.OK, Sub() f.Button1.PerformClick())))
+            Assert.Equal({"EMAIL.Novo()", "EMAIL.AdicionaPara(suporte@fornecedor.example,Fornecedor Suporte)", "EMAIL.Assunto(Suporte)",
+                          "EMAIL.TextoAlternativo(Impressora parou " & marca & ")", "EMAIL.Enviar()"}, cmds)
+            Assert.Equal("", f.TextBox1.Text)
+        End Using
+    End Sub
+
+    ' U3: level 7 edits the mail and fiscal settings only; the saved values are read back by Conf.
+    <Fact>
+    Public Sub ConfGravaOQueONivelPermite()
+        Ambiente.Prepara()
+        Dim email = ApoioTelas.Escalar("select Email from Empresa")
+        Try
+            Using f As New SYREVEL.Conf
+                f.Show()
+                f.btnAlterar.PerformClick()
+                Assert.False(f.txtNome.Enabled)
+                Assert.True(f.txtEmail.Enabled)
+                f.txtEmail.Text = marca & "@loja.example"
+                ApoioTelas.Responde(DialogResult.OK, Sub() f.btnGravar.PerformClick())
+            End Using
+            Using f As New SYREVEL.Conf
+                f.Show()
+                Assert.Equal(marca & "@loja.example", f.txtEmail.Text)
+            End Using
+        Finally
+            ApoioTelas.Executa("update Empresa set Email = @p0", email)
+        End Try
+    End Sub
+
+    ' U3: from level 9 the company logo is uploaded from a picked JPEG.
+    <Fact>
+    Public Sub ConfGravaOLogotipo()
+        Ambiente.Prepara(acesso:="10")
+        Dim arq = Path.Combine(Path.GetTempPath(), marca & ".jpg")
+        Using bmp As New Drawing.Bitmap(20, 10)
+            bmp.Save(arq, Drawing.Imaging.ImageFormat.Jpeg)
+        End Using
+        Dim antes = ApoioTelas.Escalar("select LogoEmpresa from Empresa")
+        Try
+            Using f As New SYREVEL.Conf
+                f.Show()
+                Atende(arq, DialogResult.OK, Sub() f.btnLogo.PerformClick())
+            End Using
+            Assert.Equal(File.ReadAllBytes(arq), ApoioTelas.Escalar("select LogoEmpresa from Empresa"))
+        Finally
+            ApoioTelas.Executa("update Empresa set LogoEmpresa = @p0", antes)
+            File.Delete(arq)
+        End Try
+    End Sub
+
+    ' U4: a command longer than 10 characters runs; a shorter one does nothing.
+    <Fact>
+    Public Sub ComandoSqlExecutaSoComandoLongo()
+        Ambiente.Prepara()
+        NovoUsuario("abc12", 7)
+        Try
+            Using f As New SYREVEL.ComandoSql
+                f.Show()
+                f.TextBox1.Text = "update Usuarios set estatus = 'I' where login = '" & marca & "'"
+                Assert.Equal({"Comando Executado com Sucesso"}, ApoioTelas.Responde(DialogResult.OK, Sub() f.btnExecuta.PerformClick()))
+                Assert.Equal("I", Trim(ApoioTelas.Escalar("select estatus from Usuarios where login = @p0", marca)))
+                f.TextBox1.Text = "select 1"
+                Assert.Empty(ApoioTelas.Responde(DialogResult.OK, Sub() f.btnExecuta.PerformClick()))
+            End Using
+        Finally
+            Limpa()
+        End Try
+    End Sub
+
+    ' U5: the month's NF-e list, then the month's CF-e files zipped and sent by e-mail with the report.
+    <Fact>
+    Public Sub CompactArqListaEEnviaOsArquivosDoMes()
+        Ambiente.Prepara()
+        Dim ped = NovoPedido("P")
+        ApoioTelas.Executa("update pedido set NFe = @p1, DtNFe = getdate(), TNFe = 'V', SeqNFe = '77', valor = 321 where numpedido = @p0", ped, "NFe35" & marca)
+        Dim cfe = Path.Combine(Application.StartupPath, "CFes", "CFE35" & Now.ToString("yyMM") & marca & ".xml")
+        File.WriteAllText(cfe, "<CFe/>")
+        Dim inicio = Now.AddSeconds(-1), copia As String = Nothing
+        Try
+            Using f As New SYREVEL.CompactArq
+                f.Show()
+                f.cmbAno.Text = Now.ToString("yy")
+                f.cmbMes.SelectedIndex = Now.Month - 1
+                copia = Application.StartupPath.Substring(0, 3) & f.cmbMes.Text & f.cmbAno.Text & "/" & Path.GetFileName(cfe) ' where the program copies it
+                Assert.Contains("NFe35" & marca, f.dgvNFes.Rows.Cast(Of DataGridViewRow).Select(Function(r) Trim(r.Cells("NFe").Value)))
+                Dim msgs As List(Of String) = Nothing
+                Dim cmds = ComandosACBr(Sub() msgs = ApoioTelas.Responde(DialogResult.OK, Sub() f.Button1.PerformClick()))
+                Assert.Equal(3, msgs.Count)
+                Dim zip = New DirectoryInfo(Application.StartupPath).GetFiles("SUCFe*.zip").Single(Function(x) x.LastWriteTime >= inicio)
+                Using z = Ionic.Zip.ZipFile.Read(zip.FullName)
+                    Assert.Contains(Path.GetFileName(cfe), z.EntryFileNames.Select(Function(x) Path.GetFileName(x)))
+                End Using
+                Assert.Equal("EMAIL.Novo()", cmds.First)
+                Assert.Contains("EMAIL.AdicionaAnexo(" & zip.FullName.Replace("/SUCFe", "\SUCFe") & ")", cmds)
+                Assert.Equal("EMAIL.Enviar()", cmds.Last)
+            End Using
+        Finally
+            File.Delete(cfe)
+            If copia IsNot Nothing Then File.Delete(copia)
+            For Each z In New DirectoryInfo(Application.StartupPath).GetFiles("SUCFe*.zip").Where(Function(x) x.LastWriteTime >= inicio)
+                z.Delete()
+            Next
+            Limpa()
+        End Try
+    End Sub
+End Class
