@@ -14,6 +14,12 @@ Public Module Ambiente
     Public Sub Prepara(Optional ByVal usuario As String = "teste", Optional ByVal acesso As String = "7")
         If estado Is Nothing Then
             GetType(SYREVEL.Login).GetMethod("Login_Load", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Login, {Nothing, EventArgs.Empty})
+            ' A class run on its own (Program.PorClasse) gets a new database of its own, made from the schema.
+            Dim catalogo = Environment.GetEnvironmentVariable("SYREVEL_CATALOGO")
+            If Not String.IsNullOrEmpty(catalogo) Then
+                Login.wLinha1 = Login.wLinha1.Replace("Initial Catalog=DB_Deposito;", "Initial Catalog=" & catalogo & ";")
+                Login.wcxbanco = Login.wcxbanco.Replace("Initial Catalog=DB_Deposito;", "Initial Catalog=" & catalogo & ";")
+            End If
             estado = GetType(SYREVEL.Login).GetFields().Where(Function(c) c.DeclaringType Is GetType(SYREVEL.Login)).ToDictionary(Function(c) c, Function(c) c.GetValue(Login))
         End If
         Login.wUsuario = usuario

@@ -4,6 +4,7 @@ Module Program
     <STAThread>
     Function Main(ByVal args As String()) As Integer
         Dim passed = 0, failed = 0
+        If args.Length = 0 Then Return PorClasse()
         For Each t In GetType(Program).Assembly.GetTypes().OrderBy(Function(x) x.Name)
             For Each m In t.GetMethods().Where(Function(x) x.GetCustomAttributes(GetType(FactAttribute), True).Length > 0)
                 Dim nome = t.Name & "." & m.Name
@@ -20,6 +21,29 @@ Module Program
                 FechaTelas()
                 Ambiente.Restaura()
             Next
+        Next
+        Console.WriteLine(passed & " passed, " & failed & " failed")
+        Return If(failed = 0, 0, 1)
+    End Function
+
+    ' With no argument each test class runs in a process of its own, as the program starts afresh for each
+    ' user, so that what one class leaves in the forms and in Login stays out of the next.
+    Private Function PorClasse() As Integer
+        Dim passed = 0, failed = 0
+        Dim classes = GetType(Program).Assembly.GetTypes().Where(Function(t) t.GetMethods().Any(Function(m) m.GetCustomAttributes(GetType(FactAttribute), True).Length > 0)).Select(Function(t) t.Name).OrderBy(Function(n) n)
+        For Each nome In classes
+            Dim psi As New ProcessStartInfo(Process.GetCurrentProcess().MainModule.FileName, """" & GetType(Program).Assembly.Location & """ " & nome & ".") With {.UseShellExecute = False, .RedirectStandardOutput = True}
+            psi.EnvironmentVariables("SYREVEL_CATALOGO") = "DB_Teste_" & nome
+            Using filho = Process.Start(psi)
+                Dim linha = filho.StandardOutput.ReadLine()
+                While linha IsNot Nothing
+                    If linha.StartsWith("ok   ") Then passed += 1
+                    If linha.StartsWith("FAIL ") Then failed += 1
+                    If Not linha.EndsWith(" failed") Then Console.WriteLine(linha)
+                    linha = filho.StandardOutput.ReadLine()
+                End While
+                filho.WaitForExit()
+            End Using
         Next
         Console.WriteLine(passed & " passed, " & failed & " failed")
         Return If(failed = 0, 0, 1)
