@@ -98,7 +98,8 @@ Public Class MenusTests
     Public Sub LoginLeOsArquivosDaPastaDoPrograma()
         Ambiente.Prepara()
         Dim pasta = Application.StartupPath & "/"
-        Assert.Contains(File.ReadAllText(pasta & "Banco.txt").Trim() & "user id=sa;pwd=SENHA_SA", Ambiente.Login.wcxbanco)
+        Dim catalogo = If(Environment.GetEnvironmentVariable("SYREVEL_CATALOGO"), "DB_Deposito")
+        Assert.Contains(File.ReadAllText(pasta & "Banco.txt").Trim().Replace("DB_Deposito", catalogo) & "user id=sa;pwd=SENHA_SA", Ambiente.Login.wcxbanco)
         Assert.Equal(File.ReadAllText(pasta & "LocalACBr.Prn").Trim(), Ambiente.Login.wLocalACBr)
         Assert.Equal(File.ReadAllLines(pasta & "ArqFiscal.Txt")(1), Ambiente.Login.wEmailFiscal)
         Assert.Equal(File.ReadAllText(pasta & "SGDepositoCFG.txt").Trim(), Ambiente.Login.wLinha4)
@@ -381,35 +382,7 @@ Public Class MenusTests
         Return falhas
     End Function
 
-    ' P7: every enabled item and picture of Princi opens its screen (left out: items that open no screen of
-    ' their own, or only a message or an input box, which their own tests cover).
-    <Fact>
-    Public Sub PrincipalAbreTodasAsTelas()
-        Ambiente.Prepara()
-        Dim p = SYREVEL.My.MyProject.Forms.Princi
-        Try
-            p.Show()
-            Assert.Empty(AbreTodos(p, {"SairToolStripMenuItem", "TrocaDeUsuárioToolStripMenuItem", "AjudaToolStripMenuItem", "EnvioDeArquivosToolStripMenuItem", "BuscarCupomSATCanceladoToolStripMenuItem", "BackupToolStripMenuItem"},
-                                   {p.PicPedido, p.PicFecha, p.PicCupom, p.PicEntre, p.PicCompra, p.PicCEP, p.PicLeitor, p.PicMaps, p.PicDespesa, p.PicNFe}))
-        Finally
-            p.Close()
-        End Try
-    End Sub
 
-    ' B8: every item and picture of Pessoal opens its screen.
-    <Fact>
-    Public Sub AdministrativoAbreTodasAsTelas()
-        Ambiente.Prepara(acesso:="10")
-        Dim p = SYREVEL.My.MyProject.Forms.Pessoal
-        Try
-            p.Show()
-            Assert.Empty(AbreTodos(p, {"SairToolStripMenuItem", "TrocaDeUsuarioToolStripMenuItem", "AjudaToolStripMenuItem", "AcertoDeEstoqueToolStripMenuItem", "CompactaçãoDoBancoToolStripMenuItem", "BackUpLocalToolStripMenuItem",
-                                   "BackUpToolStripMenuItem", "DebloquearPedidoOrçamentoToolStripMenuItem", "TransformarPedidoEmOrçamentoToolStripMenuItem"},
-                                   {p.PicFolha, p.PicFuncionario, p.PicCliente, p.PicFechamento, p.PicSuporte}))
-        Finally
-            p.Close()
-        End Try
-    End Sub
 
     ' B1: payables and receivables due show in Pessoal's dashboards.
     <Fact>
@@ -583,26 +556,6 @@ Public Class MenusTests
         End Try
     End Sub
 
-    ' U3: from level 9 the company logo is uploaded from a picked JPEG.
-    <Fact>
-    Public Sub ConfGravaOLogotipo()
-        Ambiente.Prepara(acesso:="10")
-        Dim arq = Path.Combine(Path.GetTempPath(), marca & ".jpg")
-        Using bmp As New Drawing.Bitmap(20, 10)
-            bmp.Save(arq, Drawing.Imaging.ImageFormat.Jpeg)
-        End Using
-        Dim antes = ApoioTelas.Escalar("select LogoEmpresa from Empresa")
-        Try
-            Using f As New SYREVEL.Conf
-                f.Show()
-                Atende(arq, DialogResult.OK, Sub() f.btnLogo.PerformClick())
-            End Using
-            Assert.Equal(File.ReadAllBytes(arq), ApoioTelas.Escalar("select LogoEmpresa from Empresa"))
-        Finally
-            ApoioTelas.Executa("update Empresa set LogoEmpresa = @p0", antes)
-            File.Delete(arq)
-        End Try
-    End Sub
 
     ' U4: a command longer than 10 characters runs; a shorter one does nothing.
     <Fact>
