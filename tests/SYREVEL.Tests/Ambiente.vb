@@ -19,10 +19,6 @@ Public Module Ambiente
             If Not String.IsNullOrEmpty(catalogo) Then
                 Login.wLinha1 = Login.wLinha1.Replace("Initial Catalog=DB_Deposito;", "Initial Catalog=" & catalogo & ";")
                 Login.wcxbanco = Login.wcxbanco.Replace("Initial Catalog=DB_Deposito;", "Initial Catalog=" & catalogo & ";")
-                ' What a store registers first: code 1 of groups, clients (the consumer) and staff, which
-                ' the screens keep from deletion.
-                If ApoioTelas.Escalar("select count(*) from GrupoPro") = 0 Then ApoioTelas.Executa("insert into GrupoPro (Grupo, Descricao) values ('GERAL', 'GERAL'); " &
-                    "insert into Cliente (Data, Nome, cpf_cnpj, credito, desconto, tipo_pessoa, estado) values (getdate(), 'CONSUMIDOR', '1', 0, 0, 'F', 'SP'); insert into Funcionario (Nome) values ('LOJA')")
             End If
             estado = GetType(SYREVEL.Login).GetFields().Where(Function(c) c.DeclaringType Is GetType(SYREVEL.Login)).ToDictionary(Function(c) c, Function(c) c.GetValue(Login))
         End If

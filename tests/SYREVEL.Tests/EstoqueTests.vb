@@ -34,6 +34,7 @@ Public Class MovAvulsaTests
     <Fact>
     Public Sub RegistraSaidaEListaNoPeriodo()
         Ambiente.Prepara()
+        If ApoioTelas.Escalar("select count(*) from GrupoPro") = 0 Then ApoioTelas.Executa("insert into GrupoPro (grupo, descricao) values ('GERAL', 'GERAL')")
         Dim nome = "AVUL " & (Now.Ticks Mod 100000000)
         ApoioTelas.Executa("insert into Fornecedor (razao, nomefantasia) values (@p0, @p0)", "FORN " & nome)
         Dim cod As Integer = ApoioTelas.Escalar("insert into Produtos (descricao, referencia, codbarras, unidade, qtd, locacao, venda, densidade, cod_gru, estatus, custo, margem, atacado) values (@p0, 'RA', '', 'UN', 10, 0, 3, 1, 1, 'A', 0, 0, 0); select max(codigo) from Produtos where descricao = @p0", nome)

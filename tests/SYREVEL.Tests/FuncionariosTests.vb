@@ -3,6 +3,8 @@ Public Class FuncionariosTests
     <Fact>
     Public Sub CadastraMostraContaEExclui()
         Ambiente.Prepara("teste", "9")
+        ' Code 1 is never deleted: a new database gets the store's first employee.
+        If ApoioTelas.Escalar("select count(*) from Funcionario") = 0 Then ApoioTelas.Executa("insert into Funcionario (Nome) values ('LOJA')")
         Dim nome = "FUNC " & (Now.Ticks Mod 100000000)
         If ApoioTelas.Escalar("select count(*) from ValeTransp") = 0 Then ApoioTelas.Executa("insert into ValeTransp (Nome, valor) values ('PADRAO', 4)")
         Using f As New SYREVEL.Funcionarios

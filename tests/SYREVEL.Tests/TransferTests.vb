@@ -3,6 +3,7 @@ Public Class TransferTests
     <Fact>
     Public Sub NovaTransferenciaComItemEConfirma()
         Ambiente.Prepara()
+        If ApoioTelas.Escalar("select count(*) from GrupoPro") = 0 Then ApoioTelas.Executa("insert into GrupoPro (grupo, descricao) values ('GERAL', 'GERAL')")
         Dim nome = "TRF " & (Now.Ticks Mod 100000000)
         Dim cod As Integer = ApoioTelas.Escalar("insert into Produtos (descricao, referencia, codbarras, unidade, qtd, locacao, venda, cod_gru, estatus, custo, margem, atacado) values (@p0, 'RT', '', 'UN', 10, 0, 3, 1, 'A', 0, 0, 0); select max(codigo) from Produtos where descricao = @p0", nome)
         Dim ped As String = ""
@@ -30,6 +31,7 @@ Public Class TransferTests
     <Fact>
     Public Sub AbreTransferenciaConfirmadaESincronizaComAOutraLoja()
         Ambiente.Prepara()
+        If ApoioTelas.Escalar("select count(*) from GrupoPro") = 0 Then ApoioTelas.Executa("insert into GrupoPro (grupo, descricao) values ('GERAL', 'GERAL')")
         Dim nome = "SINC " & (Now.Ticks Mod 100000000)
         Dim aux = "S" & (Now.Ticks Mod 100000000)
         Dim outra = "Data Source=" & Ambiente.Login.wLinha2 & "user id=sa;pwd=x"
