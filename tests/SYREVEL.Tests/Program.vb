@@ -26,14 +26,15 @@ Module Program
         Return If(failed = 0, 0, 1)
     End Function
 
-    ' With no argument each test class runs in a process of its own, as the program starts afresh for each
-    ' user, so that what one class leaves in the forms and in Login stays out of the next.
+    ' With no argument each test class runs in a process of its own, on a new catalog of this run, so that
+    ' what one class leaves in the forms, in Login and in the database stays out of the next.
     Private Function PorClasse() As Integer
         Dim passed = 0, failed = 0
+        Dim execucao = Now.ToString("_MMddHHmmss")
         Dim classes = GetType(Program).Assembly.GetTypes().Where(Function(t) t.GetMethods().Any(Function(m) m.GetCustomAttributes(GetType(FactAttribute), True).Length > 0)).Select(Function(t) t.Name).OrderBy(Function(n) n)
         For Each nome In classes
             Dim psi As New ProcessStartInfo(Process.GetCurrentProcess().MainModule.FileName, """" & GetType(Program).Assembly.Location & """ " & nome & ".") With {.UseShellExecute = False, .RedirectStandardOutput = True}
-            psi.EnvironmentVariables("SYREVEL_CATALOGO") = "DB_Teste_" & nome
+            psi.EnvironmentVariables("SYREVEL_CATALOGO") = "DB_Teste_" & nome & execucao
             Using filho = Process.Start(psi)
                 Dim linha = filho.StandardOutput.ReadLine()
                 While linha IsNot Nothing
