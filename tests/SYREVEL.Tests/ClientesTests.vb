@@ -165,32 +165,3 @@ Public Class ClientesTests
         End Using
     End Sub
 End Class
-
-' Clicks for the area's tests: a grid's Click/DoubleClick handlers, which the program hangs its loads on.
-Public Module Apoio
-    Public Sub Clique(ByVal c As Control, Optional ByVal linha As Integer = 0)
-        Dim g = TryCast(c, DataGridView)
-        If g IsNot Nothing AndAlso g.Rows.Count > linha Then g.CurrentCell = g.Rows(linha).Cells.Cast(Of DataGridViewCell).First(Function(x) x.Visible)
-        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, {EventArgs.Empty})
-    End Sub
-
-    ' Answers the InputBox the action opens: types the text into its box and presses its OK button.
-    Public Sub RespondeInputBox(ByVal texto As String, ByVal acao As Action)
-        Using relogio As New Timer With {.Interval = 100}
-            AddHandler relogio.Tick, Sub()
-                                         For Each caixa In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Modal).ToList()
-                                             caixa.Controls.OfType(Of TextBox).First().Text = texto
-                                             caixa.AcceptButton.PerformClick()
-                                         Next
-                                     End Sub
-            relogio.Start()
-            acao()
-        End Using
-    End Sub
-
-    Public Sub Duplo(ByVal c As Control, Optional ByVal linha As Integer = 0)
-        Dim g = TryCast(c, DataGridView)
-        If g IsNot Nothing AndAlso g.Rows.Count > linha Then g.CurrentCell = g.Rows(linha).Cells.Cast(Of DataGridViewCell).First(Function(x) x.Visible)
-        GetType(Control).GetMethod("OnDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, {EventArgs.Empty})
-    End Sub
-End Module

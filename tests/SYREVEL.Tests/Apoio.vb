@@ -1,0 +1,88 @@
+' What the tests share to drive the screens: SQL with parameters for their own rows, and answers to the
+' message boxes, input boxes and grid clicks a handler waits for.
+' Mono's MessageBox is a modal form, so a WinForms timer ticking inside its loop can read its text and close it.
+Public Module ApoioTelas
+    Private Function Comando(ByVal cn As SqlClient.SqlConnection, ByVal sql As String, ByVal valores() As Object) As SqlClient.SqlCommand
+        Dim cmd As New SqlClient.SqlCommand(sql, cn)
+        For i = 0 To valores.Length - 1
+            cmd.Parameters.AddWithValue("@p" & i, valores(i))
+        Next
+        cn.Open()
+        Return cmd
+    End Function
+
+    Public Sub Executa(ByVal sql As String, ByVal ParamArray valores() As Object)
+        Using cn As New SqlClient.SqlConnection(Ambiente.Login.wcxbanco)
+            Comando(cn, sql, valores).ExecuteNonQuery()
+        End Using
+    End Sub
+
+    Public Function Escalar(ByVal sql As String, ByVal ParamArray valores() As Object) As Object
+        Using cn As New SqlClient.SqlConnection(Ambiente.Login.wcxbanco)
+            Return Comando(cn, sql, valores).ExecuteScalar()
+        End Using
+    End Function
+
+    Public Function Responde(ByVal resposta As DialogResult, ByVal acao As Action) As List(Of String)
+        Dim textos As New List(Of String)
+        Dim campo = GetType(MessageBox).GetNestedType("MessageBoxForm", Reflection.BindingFlags.NonPublic).GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        Using relogio As New Timer With {.Interval = 100}
+            AddHandler relogio.Tick, Sub()
+                                         For Each caixa In Application.OpenForms.Cast(Of Form).Where(Function(x) x.GetType.Name = "MessageBoxForm").ToList()
+                                             textos.Add(campo.GetValue(caixa))
+                                             caixa.DialogResult = resposta
+                                         Next
+                                     End Sub
+            relogio.Start()
+            acao()
+        End Using
+        Return textos
+    End Function
+
+    ' Answers the InputBox a handler opens (Mono's is a plain Form with one TextBox) with texto, as if typed
+    ' and confirmed with Enter; gives back the box's titles.
+    Public Function Informa(ByVal texto As String, ByVal acao As Action) As List(Of String)
+        Dim titulos As New List(Of String)
+        Using relogio As New Timer With {.Interval = 100}
+            AddHandler relogio.Tick, Sub()
+                                         For Each caixa In Application.OpenForms.Cast(Of Form).Where(Function(x) x.GetType Is GetType(Form) AndAlso x.Modal).ToList()
+                                             titulos.Add(caixa.Text)
+                                             caixa.Controls.OfType(Of TextBox).First().Text = texto
+                                             caixa.DialogResult = DialogResult.OK
+                                         Next
+                                     End Sub
+            relogio.Start()
+            acao()
+        End Using
+        Return titulos
+    End Function
+End Module
+
+' Clicks for the area's tests: a grid's Click/DoubleClick handlers, which the program hangs its loads on.
+Public Module Apoio
+    Public Sub Clique(ByVal c As Control, Optional ByVal linha As Integer = 0)
+        Dim g = TryCast(c, DataGridView)
+        If g IsNot Nothing AndAlso g.Rows.Count > linha Then g.CurrentCell = g.Rows(linha).Cells.Cast(Of DataGridViewCell).First(Function(x) x.Visible)
+        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, {EventArgs.Empty})
+    End Sub
+
+    ' Answers the InputBox the action opens: types the text into its box and presses its OK button.
+    Public Sub RespondeInputBox(ByVal texto As String, ByVal acao As Action)
+        Using relogio As New Timer With {.Interval = 100}
+            AddHandler relogio.Tick, Sub()
+                                         For Each caixa In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Modal).ToList()
+                                             caixa.Controls.OfType(Of TextBox).First().Text = texto
+                                             caixa.AcceptButton.PerformClick()
+                                         Next
+                                     End Sub
+            relogio.Start()
+            acao()
+        End Using
+    End Sub
+
+    Public Sub Duplo(ByVal c As Control, Optional ByVal linha As Integer = 0)
+        Dim g = TryCast(c, DataGridView)
+        If g IsNot Nothing AndAlso g.Rows.Count > linha Then g.CurrentCell = g.Rows(linha).Cells.Cast(Of DataGridViewCell).First(Function(x) x.Visible)
+        GetType(Control).GetMethod("OnDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, {EventArgs.Empty})
+    End Sub
+End Module
