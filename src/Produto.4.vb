@@ -99,8 +99,6 @@ Partial Public Class Produto
                     dtpValidade.Value = dr("validade")
                 Catch ex As Exception
 
-                    ' Date.Now is turned into text with the current culture and parsed back by the
-                    ' picker.
                     dtpValidade.Value = Date.Now
                 End Try
 

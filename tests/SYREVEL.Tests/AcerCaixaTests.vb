@@ -7,18 +7,8 @@ Public Class AcerCaixaTests
     Private Function Prepara() As Integer
         Ambiente.Prepara()
         ApoioTelas.Executa("insert into FormaPgto (forma, descricao, estatus, somafec, disporc, tipoforma, datadisp, gercred, opccupom, taxa, desconto, aluguel, banco, credito, prazo) values (@p0, @p0, 'A', 'S', 'S', 'V', 'N', 'N', '01', 0, 0, 0, 0, '', '')", marca)
-        AbreFecCaixa()
+        Apoio.AbreFecCaixa(dia)
         Return ApoioTelas.Escalar("select codigo from FormaPgto where forma = @p0", marca)
-    End Function
-
-    ' FecCaixa loads its lists for dtpIni..dtpData2 when it opens.
-    Private Function AbreFecCaixa() As SYREVEL.FecCaixa
-        If SYREVEL.My.MyProject.Forms.FecCaixa.Visible Then SYREVEL.My.MyProject.Forms.FecCaixa.Close()
-        Dim fc = SYREVEL.My.MyProject.Forms.FecCaixa
-        fc.Show()
-        fc.dtpIni.Value = dia
-        fc.dtpData2.Value = dia
-        Return fc
     End Function
 
     Private Sub Limpa(ByVal forma As Integer)
@@ -40,7 +30,7 @@ Public Class AcerCaixaTests
             End Using
             Assert.Equal(1, CInt(ApoioTelas.Escalar("select count(*) from Caixa where formapgt = @p0 and codigo = 0 and valor = 12.5 and dataoper = @p1", forma, dia)))
             ' The closing's summary by payment form lists it.
-            Dim resumo = AbreFecCaixa().dgv.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells("Descricao").Value) = marca)
+            Dim resumo = Apoio.AbreFecCaixa(dia).dgv.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells("Descricao").Value) = marca)
             Assert.Equal(12.5D, CDec(resumo.Cells("Valor").Value))
         Finally
             Limpa(forma)

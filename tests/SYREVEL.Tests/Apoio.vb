@@ -60,6 +60,17 @@ End Module
 
 ' Clicks for the area's tests: a grid's Click/DoubleClick handlers, which the program hangs its loads on.
 Public Module Apoio
+    ' FecCaixa loads its lists for dtpIni..dtpData2 when it opens; the dates are set once it is shown, since
+    ' Mono's picker, before it has a handle, turns a Text write-back into today's date and ValueChanged again.
+    Public Function AbreFecCaixa(ByVal dia As Date) As SYREVEL.FecCaixa
+        If SYREVEL.My.MyProject.Forms.FecCaixa.Visible Then SYREVEL.My.MyProject.Forms.FecCaixa.Close()
+        Dim fc = SYREVEL.My.MyProject.Forms.FecCaixa
+        fc.Show()
+        fc.dtpIni.Value = dia
+        fc.dtpData2.Value = dia
+        Return fc
+    End Function
+
     Public Sub Clique(ByVal c As Control, Optional ByVal linha As Integer = 0)
         Dim g = TryCast(c, DataGridView)
         If g IsNot Nothing AndAlso g.Rows.Count > linha Then g.CurrentCell = g.Rows(linha).Cells.Cast(Of DataGridViewCell).First(Function(x) x.Visible)

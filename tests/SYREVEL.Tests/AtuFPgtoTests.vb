@@ -12,19 +12,9 @@ Public Class AtuFPgtoTests
         f2 = ApoioTelas.Escalar("select codigo from FormaPgto where forma = @p0", marca & "2")
         ApoioTelas.Executa("insert into Caixa (dataoper, codigo, descricao, controle, valor, valorsaida, formapgt, documento, usuario, troco) values (@p0, 0, @p1, 'P', 50, 0, @p2, 0, 'teste', 0)", dia, marca, f1)
         Dim seq As Integer = ApoioTelas.Escalar("select max(sequencia) from Caixa where descricao = @p0", marca)
-        Dim fc = AbreFecCaixa()
+        Dim fc = Apoio.AbreFecCaixa(dia)
         fc.dgv6.CurrentCell = Linha(fc, seq).Cells(0)
         Return seq
-    End Function
-
-    ' FecCaixa loads its lists for dtpIni..dtpData2 when it opens.
-    Private Function AbreFecCaixa() As SYREVEL.FecCaixa
-        If SYREVEL.My.MyProject.Forms.FecCaixa.Visible Then SYREVEL.My.MyProject.Forms.FecCaixa.Close()
-        Dim fc = SYREVEL.My.MyProject.Forms.FecCaixa
-        fc.Show()
-        fc.dtpIni.Value = dia
-        fc.dtpData2.Value = dia
-        Return fc
     End Function
 
     Private Function Linha(ByVal fc As SYREVEL.FecCaixa, ByVal seq As Integer) As DataGridViewRow
@@ -54,7 +44,7 @@ Public Class AtuFPgtoTests
             Assert.Equal(f2, CInt(ApoioTelas.Escalar("select formapgt from Caixa where sequencia = @p0", seq)))
             Assert.Equal(45.5D, CDec(ApoioTelas.Escalar("select valor from Caixa where sequencia = @p0", seq)))
             ' The closing lists the entry under its new form and value.
-            Dim l = Linha(AbreFecCaixa(), seq)
+            Dim l = Linha(Apoio.AbreFecCaixa(dia), seq)
             Assert.Equal(f2, CInt(l.Cells("Cod").Value))
             Assert.Equal(45.5D, CDec(l.Cells("Valor").Value))
         Finally
