@@ -413,6 +413,11 @@ DO $$ BEGIN
   CREATE OPERATOR = (LEFTARG = int, RIGHTARG = citext, FUNCTION = ms_inteqtext);
   CREATE OPERATOR = (LEFTARG = citext, RIGHTARG = int, FUNCTION = ms_texteqint);
 EXCEPTION WHEN duplicate_function OR duplicate_object THEN NULL; END $$;
+-- number LIKE text matches the number's text form, as SQL Server converts it (90.00 for a decimal(12,2) of 90).
+CREATE OR REPLACE FUNCTION ms_numlike(numeric, text) RETURNS boolean LANGUAGE sql IMMUTABLE AS $$SELECT $1::text LIKE $2$$;
+DO $$ BEGIN
+  CREATE OPERATOR ~~ (LEFTARG = numeric, RIGHTARG = text, FUNCTION = ms_numlike);
+EXCEPTION WHEN duplicate_function OR duplicate_object THEN NULL; END $$;
 DO $$ BEGIN
   CREATE OPERATOR + (LEFTARG = timestamp, RIGHTARG = int, FUNCTION = ms_adddays);
   CREATE OPERATOR - (LEFTARG = timestamp, RIGHTARG = int, FUNCTION = ms_subdays);

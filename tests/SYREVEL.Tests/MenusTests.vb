@@ -234,6 +234,31 @@ Public Class MenusTests
         End Try
     End Sub
 
+    ' P1: by number or by value, each grid keeps the orders whose number or value begins with the text typed.
+    <Fact>
+    Public Sub GradesDePedidosFiltramPorNumeroEValor()
+        Ambiente.Prepara()
+        Dim orc = {NovoPedido("O"), NovoPedido("O")}, ped = {NovoPedido("P"), NovoPedido("P")}
+        ApoioTelas.Executa("update pedido set valor = 90 where numpedido in (@p0, @p1)", orc(0), ped(0))
+        Dim p = SYREVEL.My.MyProject.Forms.Princi
+        Dim numeros = Function(g As DataGridView) g.Rows.Cast(Of DataGridViewRow).Where(Function(r) Trim(r.Cells("nome").Value) = marca).Select(Function(r) CInt(r.Cells("numpedido").Value))
+        Try
+            p.Show()
+            p.cmbCampo.Text = "Valor"
+            p.TextBox1.Text = "90"
+            Assert.Equal({orc(0)}, numeros(p.dgv))
+            Assert.Equal({ped(0)}, numeros(p.dgv2))
+            p.cmbCampo.Text = "NumPedido"
+            p.TextBox1.Text = CStr(orc(1))
+            Assert.Equal({orc(1)}, numeros(p.dgv))
+            p.TextBox1.Text = CStr(ped(1))
+            Assert.Equal({ped(1)}, numeros(p.dgv2))
+        Finally
+            p.Close()
+            Limpa()
+        End Try
+    End Sub
+
     ' P2: typing a product name shows its price and photo.
     <Fact>
     Public Sub PesquisaDeProdutoMostraPrecoEFoto()
