@@ -85,6 +85,11 @@ Partial Public Class FechaCupom
                             mskCPF.ReadOnly = True
                         End If
                         wwDescPed = wvendas.Item("descontoval")
+                        If wvendas.Item("impresso") = "I" Then
+                            lblImpresso.Text = "Cupom Impresso"
+                        Else
+                            lblImpresso.Text = "------------"
+                        End If
                         ' Both grids must be reloaded before the totals below are read from them.
                         CarregaGrid2()
                         CarregaGrid3()

@@ -86,7 +86,7 @@ Partial Public Class Funcionarios
         wdados = 0
         pssoma = 0
         Do While wdados <= Me.dgvContasFunc.RowCount - 1
-            If CStr(Me.dgvContasFunc.Rows(wdados).Cells(2).Value) = "C" Then
+            If CStr(Me.dgvContasFunc.Rows(wdados).Cells(0).Value) = "C" Then
                 pssoma = CDbl(pssoma) + CStr(Me.dgvContasFunc.Rows(wdados).Cells(2).Value)
             Else
                 pssoma = pssoma - CStr(Me.dgvContasFunc.Rows(wdados).Cells(2).Value)

@@ -432,7 +432,7 @@ Public Class MovAvulsa
 
     Private Sub btnEnvEmail_Click(sender As Object, e As EventArgs) Handles btnEnvEmail.Click
         wdados = 0
-        If dgv.RowCount > 0 Then
+        If dgvMovimentacao.RowCount > 0 Then
             Dim wTotal As String
             Dim wDestino As Object
             Dim wTitulo As String
@@ -469,8 +469,8 @@ Public Class MovAvulsa
             wCNPJCli = wCNPJCli & "<table border=1>"
             wCNPJCli = wCNPJCli & "<tr><td bgcolor=LightSkyBlue> Data <td bgcolor=LightGreen> Documento <td bgcolor=LightGreen> Produto <td bgcolor=LightGreen> Entrada  <td bgcolor=LightGreen> Saida <td bgcolor=LightGreen> Descricao   <td bgcolor=LightSkyBlue> Fornecedor  </tr>"
             wTotal = 0
-            While wdados <= dgv.RowCount - 1
-                wCNPJCli = wCNPJCli + "<tr>" & "<td style='text-align: center;'>" & dgv.Rows(wdados).Cells(0).Value & "<td style='text-align: left;'>" & dgv.Rows(wdados).Cells(1).Value & "<td style='text-align: left;'>" & dgv.Rows(wdados).Cells(2).Value & "<td style='text-align: center;'>" & dgv.Rows(wdados).Cells(3).Value & "<td style='text-align: right;'>" & dgv.Rows(wdados).Cells(4).Value & "<td style='text-align: right;'>" & dgv.Rows(wdados).Cells(5).Value & "<td style='text-align: center;'>" & dgv.Rows(wdados).Cells(6).Value & "</tr>"
+            While wdados <= dgvMovimentacao.RowCount - 1
+                wCNPJCli = wCNPJCli + "<tr>" & "<td style='text-align: center;'>" & dgvMovimentacao.Rows(wdados).Cells(0).Value & "<td style='text-align: left;'>" & dgvMovimentacao.Rows(wdados).Cells(1).Value & "<td style='text-align: left;'>" & dgvMovimentacao.Rows(wdados).Cells(2).Value & "<td style='text-align: center;'>" & dgvMovimentacao.Rows(wdados).Cells(3).Value & "<td style='text-align: right;'>" & dgvMovimentacao.Rows(wdados).Cells(4).Value & "<td style='text-align: right;'>" & dgvMovimentacao.Rows(wdados).Cells(5).Value & "<td style='text-align: center;'>" & dgvMovimentacao.Rows(wdados).Cells(6).Value & "</tr>"
                 wdados = wdados + 1
             End While
             wCNPJCli = wCNPJCli & "<tr>" & "<td style='text-align: center;'>" & "---" & "<td style='text-align: center;'>" & "---" & "<td bgcolor=RosyBrown>" & "Total Apurado..." & FormatCurrency(CDbl(wTotal), 2) & "<td style='text-align: center;'>" & "---" & "<td style='text-align: center;'>" & "---" & "<td style='text-align: center;'>" & "---" & "<td style='text-align: center;'>" & "---" & "<td style='text-align: right;'>" & "---" & "</tr>"

@@ -164,7 +164,7 @@ Public Class NFCeStatus
                 ToolStripStatusLabel1.Text = "Validando NF-e"
                 Do While wContTempo < 5
 
-                    wContTempo = 1
+                    wContTempo = wContTempo + 1
                 Loop
                 ToolStripStatusLabel1.Text = "...."
 

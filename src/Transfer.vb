@@ -562,6 +562,7 @@ Public Class Transfer
                             .ICM = 0
                             .Ipi = 0
                             .Iss = 0
+                            .Descricao = lblDescricao.Text
                         End With
                         CnVenda.GravarItem()
 

@@ -51,6 +51,16 @@ Public Class MovAvulsaTests
                 Assert.Equal(6D, CDec(ApoioTelas.Escalar("select qtd from Produtos where codigo = @p0", cod)))
                 Dim linha = f.dgvMovimentacao.Rows.Cast(Of DataGridViewRow).Single(Function(r) Trim(r.Cells("Produto").Value) = nome)
                 Assert.Equal(4D, CDec(linha.Cells("Saida").Value))
+
+                ' The period's report goes by mail, listing the movements of the grid.
+                Dim antes = Directory.GetFiles("/var/tmp/syrevel/mail").Length
+                Assert.Equal({"Mensagem Enviada"}, ComprasTests.Dialogos(Sub() f.btnEnvEmail.PerformClick(), "contabil@localhost", DialogResult.OK))
+                Assert.Contains(nome, File.ReadAllText(Path.Combine(Application.StartupPath, f.dtpInicio.Value.Month & "_" & f.dtpFinal.Value.Month & "_" & f.dtpFinal.Value.Year & "-RTr.html")))
+                For i = 1 To 50
+                    If Directory.GetFiles("/var/tmp/syrevel/mail").Length > antes Then Exit For
+                    Threading.Thread.Sleep(200)
+                Next
+                Assert.Contains("-RTr.html", File.ReadAllText(Directory.GetFiles("/var/tmp/syrevel/mail").OrderBy(Function(x) File.GetLastWriteTime(x)).Last()))
             End Using
         Finally
             ApoioTelas.Executa("delete from MovimentaAvulsa where Codigo = @p0; delete from Produtos where codigo = @p0; delete from Fornecedor where razao = @p1", cod, "FORN " & nome)

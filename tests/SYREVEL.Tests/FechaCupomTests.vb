@@ -49,6 +49,9 @@ Public Class FechaCupomTests
 
             PedidoFiscal.Carrega(f, num)
             Assert.Equal(chave, f.txtCupom.Text)
+            ' Issued: its payments can't be cancelled nor a second receipt issued.
+            Assert.Equal({"Não é possível Cancelar os Pgtos"}, ApoioTelas.Responde(DialogResult.OK, Sub() f.btnPgto.PerformClick()))
+            Assert.Equal({"Este cupom já foi Impresso"}, ApoioTelas.Responde(DialogResult.OK, Sub() f.GetType().GetMethod("btnEmitir_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {Nothing, EventArgs.Empty})))
             ' The designer leaves btnCanCupom disabled and nothing enables it: its handler is run directly.
             Dim msgs = ApoioTelas.Responde(DialogResult.Yes, Sub() f.GetType().GetMethod("btnCanCupom_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {Nothing, EventArgs.Empty}))
             Assert.Equal("Cupom cancelado com sucesso + conteúdo CF-eSAT cancelado.", msgs(1))

@@ -164,6 +164,28 @@ Public Class FiscalTests
         Assert.Contains("Subject: =?utf-8?Q?Fechamento=20NFe:", Mensagem("X-Envelope-To: " & Ambiente.Login.wEmailFiscal))
     End Sub
 
+    ' Validar resends every NFC-e not authorised and gives the screen back; UniNFe then authorises it.
+    <Fact>
+    Public Sub NFCeStatusValidarReenviaEDevolveATela()
+        Configura()
+        Dim chave = Me.Chave("65578", pedido)
+        File.WriteAllText("NFe" & chave & "-nfe.xml", Documento(chave))
+        ApoioTelas.Executa("insert into Pedido (data, estatus, PedidoAbre, impresso, CFe, nome) values (@p0, 'P', '', '', @p1, 'NFCe teste')", Date.Today, "NFe" & chave)
+        Using f As New SYREVEL.NFCeStatus
+            f.Show()
+            f.chkNFeNFCe.Checked = True
+            Clica(f, "chkNFeNFCe_Click")
+            Dim linha = Function() f.dgvNFCe.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells(0).Value) = "NFe" & chave)
+            Clica(f, "btnVerificar_Click")
+            Clica(f, "btnValidar_Click")
+            Assert.Equal("....", f.ToolStripStatusLabel1.Text)
+            Assert.True(Espera(Function()
+                                   Clica(f, "btnVerificar_Click")
+                                   Return linha().Cells(1).Value = "Autorizada"
+                               End Function))
+        End Using
+    End Sub
+
     <Fact>
     Public Sub SuporteMandaAMensagemPeloMonitor()
         Configura()

@@ -17,11 +17,13 @@ Public Class FuncionariosTests
             Dim cod As Integer = ApoioTelas.Escalar("select max(cod_fun) from Funcionario where Nome = @p0", nome)
             Try
                 Assert.Equal(1500D, CDec(ApoioTelas.Escalar("select salario from Funcionario where cod_fun = @p0", cod)))
-                ApoioTelas.Executa("insert into ContasFun (data, codigo, valor, descricao, controle, documento, tipodoc) values (@p1, @p0, 35, 'VALE', 'A', '9', 'D')", cod, Today)
+                ApoioTelas.Executa("insert into ContasFun (data, codigo, valor, descricao, controle, documento, tipodoc, tipo) values (@p1, @p0, 35, 'VALE', 'A', '9', 'D', 'D'), (@p1, @p0, 100, 'COMISSAO', 'A', '10', 'C', 'C')", cod, Today)
                 f.txtNomes.Text = nome
                 Assert.Equal(1, f.dgv.Rows.Count)
                 Apoio.Clique(f.dgv)
-                Assert.Equal(35D, CDec(f.dgvContasFunc.Rows(0).Cells("Valor").Value))
+                Assert.Contains(35D, f.dgvContasFunc.Rows.Cast(Of DataGridViewRow).Select(Function(r) CDec(r.Cells("Valor").Value)))
+                ' Open accounts: credits added, debits subtracted.
+                Assert.Equal("Contas em Aberto --> 65", f.GroupBox2.Text)
                 Apoio.Duplo(f.dgv)
                 Assert.Equal(cod.ToString, f.TextBox3.Text)
                 Assert.Equal("VENDEDOR", Trim(f.txtCargo.Text))

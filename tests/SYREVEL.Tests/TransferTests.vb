@@ -18,6 +18,7 @@ Public Class TransferTests
                 f.txtQtd.Text = "4"
                 GetType(SYREVEL.Transfer).GetMethod("txtQtd_KeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {f.txtQtd, New KeyPressEventArgs(ChrW(13))})
                 Assert.Equal(4D, CDec(ApoioTelas.Escalar("select qtd from Det_Pedido where numpedido = @p0 and cod_pro = @p1", ped, cod)))
+                Assert.Equal(nome, Trim(f.dgvItens.Rows(0).Cells("Descricao").Value))
                 Assert.Equal({"Procedimento Realizado Com Sucesso"}, ApoioTelas.Responde(DialogResult.OK, Sub() f.btnGravar.PerformClick()))
                 Assert.Equal("Confirmada", f.lblSit.Text)
             End Using
