@@ -248,7 +248,7 @@ Public Class Ferias
         dtRead = ctFunc.SomaSalario(Funcionarios.TextBox3.Text)
         Try
             If dtRead.Read Then
-                txtSalario.Text = FormatCurrency(CStr(dtRead("valor")), 2)
+                txtSalario.Text = FormatCurrency(CStr(dtRead("valor")), 2, GroupDigits:=TriState.False)
             End If
         Catch ex As Exception
             txtSalario.Text = 0
@@ -500,7 +500,7 @@ Public Class Ferias
         dtRead = ctFunc.SomaSalario(Funcionarios.TextBox3.Text)
         Try
             If dtRead.Read Then
-                txtSalario.Text = FormatCurrency(CStr(dtRead("valor")), 2)
+                txtSalario.Text = FormatCurrency(CStr(dtRead("valor")), 2, GroupDigits:=TriState.False)
             End If
         Catch ex As Exception
             txtSalario.Text = 0

@@ -86,10 +86,10 @@ Public Class FolhaPgto
 
             dgvCalculos.AlternatingRowsDefaultCellStyle.BackColor = Color.LightGray
             dgvCalculos.Columns.Item("Descricao").Width = "160"
-            dgvCalculos.Columns.Item("t").Width = "20"
-            dgvCalculos.Columns.Item("perc").Width = "40"
-            dgvCalculos.Columns.Item("total").DefaultCellStyle.Format = "C2"
-            dgvCalculos.Columns.Item("total").Width = "90"
+            dgvCalculos.Columns.Item("T").Width = "20"
+            dgvCalculos.Columns.Item("Perc").Width = "40"
+            dgvCalculos.Columns.Item("Total").DefaultCellStyle.Format = "C2"
+            dgvCalculos.Columns.Item("Total").Width = "90"
 
             With dgvCalculos.Columns(2)
                 .DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomRight
@@ -117,14 +117,14 @@ Public Class FolhaPgto
 
             dgvLanc.DataSource = clnLanc.ListaF2(CStr(dgv.CurrentRow.Cells(3).Value)).Tables(0)
             dgvLanc.AlternatingRowsDefaultCellStyle.BackColor = Color.Silver
-            dgvLanc.Columns.Item("Tipo").Width = "30"
-            dgvLanc.Columns.Item("data").Width = "80"
-            dgvLanc.Columns.Item("documento").Width = "70"
+            dgvLanc.Columns.Item("tipo").Width = "30"
+            dgvLanc.Columns.Item("Data").Width = "80"
+            dgvLanc.Columns.Item("Documento").Width = "70"
             dgvLanc.Columns.Item("descricao").Width = "150"
             dgvLanc.Columns.Item("valor").DefaultCellStyle.Format = "C2"
             dgvLanc.Columns.Item("valor").Width = "90"
-            dgvLanc.Columns.Item("valorpgto").DefaultCellStyle.Format = "C2"
-            dgvLanc.Columns.Item("valorpgto").Width = "90"
+            dgvLanc.Columns.Item("ValorPgto").DefaultCellStyle.Format = "C2"
+            dgvLanc.Columns.Item("ValorPgto").Width = "90"
             dgvLanc.Columns.Item("Perc").Width = "60"
 
             With dgvLanc.Columns(0)
@@ -183,11 +183,11 @@ Public Class FolhaPgto
             dgv2.AlternatingRowsDefaultCellStyle.BackColor = Color.LightBlue
             dgv2.Columns.Item("Descricao").Width = "150"
             dgv2.Columns.Item("Nome").Width = "170"
-            dgv2.Columns.Item("t").Width = "20"
-            dgv2.Columns.Item("perc").Width = "40"
+            dgv2.Columns.Item("T").Width = "20"
+            dgv2.Columns.Item("Perc").Width = "40"
             dgv2.Columns.Item("Codigo").Width = "40"
-            dgv2.Columns.Item("total").DefaultCellStyle.Format = "C2"
-            dgv2.Columns.Item("total").Width = "90"
+            dgv2.Columns.Item("Total").DefaultCellStyle.Format = "C2"
+            dgv2.Columns.Item("Total").Width = "90"
             dgv2.Columns.Item("Empresa").Width = "30"
 
             With dgv2.Columns(3)

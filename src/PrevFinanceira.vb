@@ -35,11 +35,9 @@ Public Class PrevFinanceira
             dgv.DataSource = cod.ListaCredF("").Tables(0)
             dgv.AlternatingRowsDefaultCellStyle.BackColor = Color.Silver
             dgv.Columns("Data").Width = 80
-            dgv.Columns("forma").Width = 130
+            dgv.Columns("Forma").Width = 130
             'padroniza coluna
-            dgv.Columns("valor").DefaultCellStyle.Format = "C2"
-            ' Column names are matched without regard to case, so "valor" and "Valor" address the
-            ' same column.
+            dgv.Columns("Valor").DefaultCellStyle.Format = "C2"
             dgv.Columns("Valor").Width = 100
             With dgv.Columns(0)
                 .DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomCenter
@@ -188,7 +186,7 @@ Public Class PrevFinanceira
     ''' This also fires when Load sets SelectedIndex to 0. That is when all three grids first load
     ''' with a real payment code.
     ''' </summary>
-    Private Sub cmbForma_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbForma.TextChanged
+    Private Sub cmbForma_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbForma.SelectedIndexChanged
         'pesquisar forma
         Dim cod As New ClnFormaPgt
         Dim leitor As SqlClient.SqlDataReader

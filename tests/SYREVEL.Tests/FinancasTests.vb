@@ -162,6 +162,28 @@ Public Class FinancasTests
         End Try
     End Sub
 
+    ' M12: picking a payment form shows its brand's credits of the month and their total.
+    <Fact>
+    Public Sub PrevFinanceiraMostraOsCreditosDaFormaEscolhida()
+        Dim forma As Integer, banco = NovoBancoEForma(forma)
+        Dim outra As Integer = ApoioTelas.Escalar("insert into FormaPgto (forma, descricao, estatus, tipoforma, banco) values (@p0, @p0, 'A', 'V', @p1); select max(codigo) from FormaPgto where forma = @p0", marca & "B", banco)
+        ApoioTelas.Executa("insert into Creditos (formapgt, datacred, valor) values (@p0, @p2, 145.5), (@p0, @p2, 100), (@p1, @p2, 7)", forma, outra, Today)
+        Try
+            Using f As New SYREVEL.PrevFinanceira
+                f.Show()
+                For Each escolha In {(marca & "B", "7,00"), (marca, "245,50")}
+                    f.cmbForma.SelectedIndex = f.cmbForma.Items.Cast(Of String).ToList().FindIndex(Function(x) x.EndsWith("  " & escolha.Item1))
+                    Assert.Equal(escolha.Item1, Trim(f.Label7.Text))
+                    Assert.Equal(escolha.Item2, f.lblTotBan.Text)
+                Next
+                Assert.Equal(245.5D, CDec(f.dgv1.Rows(0).Cells("Valor").Value))
+            End Using
+        Finally
+            ApoioTelas.Executa("delete from Creditos where formapgt = @p0; delete from FormaPgto where codigo = @p0", outra)
+            Limpa(banco, forma)
+        End Try
+    End Sub
+
     <Fact>
     Public Sub RegAtivExcMostraOcorrenciasDoPeriodo()
         Ambiente.Prepara()

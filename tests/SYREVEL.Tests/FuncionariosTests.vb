@@ -36,3 +36,65 @@ Public Class FuncionariosTests
     End Sub
 End Class
 
+' FolhaPgto (M10): the month's entries of an employee give the payslip's net.
+Public Class FolhaPgtoTests
+    <Fact>
+    Public Sub LancamentosDaoOLiquidoDoHolerite()
+        Ambiente.Prepara()
+        Dim nome = "FOLHA " & (Now.Ticks Mod 100000000)
+        Dim cod As Integer = ApoioTelas.Escalar("insert into Funcionario (Nome, cargo, salario, estatus, empresa, registro) values (@p0, 'VENDEDOR', 1800, 'A', 1, '2020-01-10'); select max(cod_fun) from Funcionario where Nome = @p0", nome)
+        Try
+            Using f As New SYREVEL.FolhaPgto
+                f.Show()
+                f.dtpInicio.Value = Today.AddDays(-1)
+                f.dtpFinal.Value = Today.AddDays(1)
+                Apoio.Clique(f.dgv, f.dgv.Rows.Cast(Of DataGridViewRow).First(Function(r) Trim(r.Cells("Nome").Value) = nome).Index)
+                ' Salary, 10% commission on 3.600 of sales, a cash voucher.
+                For Each l In {({"Crédito", "Salário", "1800", "0"}), ({"Crédito", "Comissão", "3600", "10"}), ({"Débito", "Vale Dinheiro", "350", "0"})}
+                    f.btnIncluir.PerformClick()
+                    f.cmbTipoLan.Text = l(0)
+                    f.cmbDescricao.Text = l(1)
+                    f.txtValor.Text = l(2)
+                    f.txtComissao.Text = l(3)
+                    f.btnGravar.PerformClick()
+                Next
+                Assert.Equal(FormatCurrency(1810, 2), f.lblReceber.Text)
+                ApoioTelas.Responde(DialogResult.Yes, Sub() f.btnRela.PerformClick())
+                Assert.Contains("TOTAL..R$ 1.810,00", File.ReadAllText(Path.Combine(Ambiente.Login.wLocalImp.Replace("\", "/"), "Texto.txt")))
+            End Using
+        Finally
+            ApoioTelas.Executa("delete from ContasFun where codigo = @p0; delete from Funcionario where cod_fun = @p0", cod)
+        End Try
+    End Sub
+End Class
+
+' Ferias (M11): the vacation of the employee viewed in Funcionarios, from the last months' salary entries.
+Public Class FeriasTests
+    <Fact>
+    Public Sub CalculaAsFeriasDeUmSalarioAcimaDeMil()
+        Ambiente.Prepara()
+        Dim nome = "FERIAS " & (Now.Ticks Mod 100000000)
+        If ApoioTelas.Escalar("select count(*) from ValeTransp") = 0 Then ApoioTelas.Executa("insert into ValeTransp (Nome, valor) values ('PADRAO', 4)")
+        Dim fu = SYREVEL.My.MyProject.Forms.Funcionarios
+        fu.Show()
+        fu.btnNovo.PerformClick()
+        fu.txtNome.Text = nome
+        fu.txtSalario.Text = "2.500,00"
+        fu.btnGravar.PerformClick()
+        Dim cod As Integer = ApoioTelas.Escalar("select max(cod_fun) from Funcionario where Nome = @p0", nome)
+        ApoioTelas.Executa("insert into ContasFun (data, codigo, valor, descricao, controle, tipo) values (@p1, @p0, 2500, 'SALÁRIO', 'P', 'C')", cod, New Date(Today.Year, Today.Month, 1).AddDays(-5))
+        Try
+            fu.txtNomes.Text = nome
+            Apoio.Duplo(fu.dgv)
+            fu.btnFerias.PerformClick()
+            Dim fe = SYREVEL.My.MyProject.Forms.Ferias
+            Assert.Empty(ApoioTelas.Responde(DialogResult.OK, Sub() fe.btnCalcular.PerformClick()))
+            ' 2.500/12 plus a third of it, with no sales nor discounts.
+            Assert.Equal(FormatCurrency(277.77, 2), fe.lblValor.Text)
+            fe.Close()
+        Finally
+            fu.Close()
+            ApoioTelas.Executa("delete from ContasFun where codigo = @p0; delete from Funcionario where cod_fun = @p0", cod)
+        End Try
+    End Sub
+End Class
