@@ -206,8 +206,8 @@ Partial Public Class Funcionarios
             Me.Close()
         End If
         wLocalArquivoEnvio = wArquivoLido & "\Documento\"
-        ' For TextBox3 " 12 ", this is <base>\Documento\ficha12.doc.
-        wAnexo = wLocalArquivoEnvio & "ficha" & Trim(TextBox3.Text) & ".doc"
+        ' For TextBox3 " 12 ", this is <base>\Documento\Ficha12.doc.
+        wAnexo = wLocalArquivoEnvio & "Ficha" & Trim(TextBox3.Text) & ".doc"
         ' Cancel in InputBox returns "", so it ends up here with "Email não cadastrado". Any
         ' address of 10 characters or fewer is rejected the same way.
         If Trim(oEmail).Length > 10 Then

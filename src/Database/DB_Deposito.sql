@@ -350,7 +350,7 @@ CREATE TABLE Funcionario (
     almoco2        varchar(20)  NULL,
     horario3       varchar(20)  NULL,
     almoco3        varchar(20)  NULL,
-    valetransp     decimal(9,2) NULL,
+    valetransp     char(1)      NULL,
     localnasc      varchar(60)  NULL,
     tiporem        char(1)      NULL,
     cnh            varchar(20)  NULL,

@@ -27,6 +27,11 @@ Public Class FuncionariosTests
                 Apoio.Duplo(f.dgv)
                 Assert.Equal(cod.ToString, f.TextBox3.Text)
                 Assert.Equal("VENDEDOR", Trim(f.txtCargo.Text))
+                ' Viewed, changed and saved again.
+                f.btnAlterar.PerformClick()
+                f.txtCargo.Text = "GERENTE"
+                ApoioTelas.Responde(DialogResult.OK, Sub() f.btnGravar.PerformClick())
+                Assert.Equal("GERENTE", Trim(ApoioTelas.Escalar("select cargo from Funcionario where cod_fun = @p0", cod)))
                 ApoioTelas.Responde(DialogResult.Yes, Sub() f.btnExcluir.PerformClick())
                 Assert.Equal(0, ApoioTelas.Escalar("select count(*) from Funcionario where cod_fun = @p0", cod))
             Finally

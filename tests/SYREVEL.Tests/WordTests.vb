@@ -91,6 +91,25 @@ Public Class WordTests
         Assert.DoesNotContain("#", contrato)
     End Sub
 
+    ' R6: the contract and the record sheet, once filled in, go by mail as attachments.
+    <Fact>
+    Public Sub ContratoEFichaVaoPorEmail()
+        Dim inicio = Now.AddSeconds(-1), contrato = ""
+        Dim msgs = ComContrato(Sub(f, copia)
+                                   contrato = Path.GetFileName(copia)
+                                   f.btnContra.PerformClick()
+                                   f.btnFicha.PerformClick()
+                                   ' The designer hides both send buttons and nothing shows them: their handlers are run directly.
+                                   For Each envio In {"btnEnvCont_Click", "btnEnvFicha_Click"}
+                                       ApoioTelas.Informa("contador@escritorio.example", Sub() f.GetType().GetMethod(envio, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {Nothing, EventArgs.Empty}))
+                                   Next
+                               End Sub)
+        Assert.Equal(2, msgs.Where(Function(m) m.StartsWith("Ok...")).Count)
+        Dim correio = Directory.GetFiles("/var/tmp/syrevel/mail").Where(Function(x) File.GetLastWriteTime(x) >= inicio).Select(Function(x) File.ReadAllText(x)).ToList()
+        Assert.Contains(correio, Function(m) m.Contains(contrato))
+        Assert.Contains(correio, Function(m) m.Contains(contrato.Replace("Contrato", "Ficha")))
+    End Sub
+
     <Fact>
     Public Sub ContratoSemSalarioAvisaEDescartaOPreenchimento()
         Dim contrato = ""
