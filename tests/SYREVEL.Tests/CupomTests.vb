@@ -54,6 +54,30 @@ Public Class CupomTests
         Assert.Contains("name=" & chave & ".xml", m)
         Assert.Contains("name=" & chave & ".pdf", m)
     End Sub
+
+    ' The cash-withdrawal slip (two copies) goes to the PDF queue with its amount beside "Valor": the amount is
+    ' drawn into a RectangleF, which libgdiplus lost while it printed text 100/72 too large (issue #14).
+    <Fact>
+    Public Sub SangriaImprimeOValorNoPdf()
+        Dim inicio = Now.AddSeconds(-1)
+        Using f = PedidoFiscal.AbreCupom("2")
+            ApoioTelas.Informa("123,45", Sub() f.btnSangria.PerformClick())
+        End Using
+        Dim texto As String = Nothing
+        Assert.True(PedidoFiscal.Espera(Function()
+                                            texto = Directory.GetFiles("/var/tmp/syrevel/PDF", "*.pdf").Where(Function(x) File.GetLastWriteTime(x) >= inicio).Select(AddressOf PdfTexto).FirstOrDefault(Function(x) x.Contains("Registro de SANGRIA (Caixa)"))
+                                            Return texto IsNot Nothing
+                                        End Function))
+        Assert.Equal(2, Text.RegularExpressions.Regex.Matches(texto, "Valor\.+ +R\$ 123,45").Count)
+    End Sub
+
+    Private Shared Function PdfTexto(ByVal pdf As String) As String
+        Using p = Diagnostics.Process.Start(New Diagnostics.ProcessStartInfo("pdftotext", "-layout """ & pdf & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True})
+            Dim s = p.StandardOutput.ReadToEnd()
+            p.WaitForExit()
+            Return s
+        End Using
+    End Function
 End Class
 
 ' What the fiscal tests share: a paid order as Pedido leaves it, Cupom opened with the company's fiscal
