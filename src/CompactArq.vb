@@ -192,7 +192,7 @@ Public Class CompactArq
         End Try
 
         'Copia arquivos para a pasta do Periodo processado
-        For Each foundFile As String In My.Computer.FileSystem.GetFiles(Application.StartupPath & "\CFes", FileIO.SearchOption.SearchTopLevelOnly, "CFE35" & Trim(cmbAno.Text) & Trim(cmbMes.Text.Substring(0, 2)) & "*.xml")
+        For Each foundFile As String In My.Computer.FileSystem.GetFiles(Application.StartupPath & "\CFes", FileIO.SearchOption.SearchTopLevelOnly, "CFe35" & Trim(cmbAno.Text) & Trim(cmbMes.Text.Substring(0, 2)) & "*.xml")
 
             Try
                 ' A file that fails to copy, for example because it already exists, is skipped and the

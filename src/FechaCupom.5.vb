@@ -67,10 +67,10 @@ Partial Public Class FechaCupom
                         ' The key is cut from fixed positions of the root's outer XML: characters
                         ' 24 to 67 are the 44 characters after `<CFeCanc><infCFe Id="CFe`, a
                         ' prefix 24 characters long. Any namespace, whitespace or attribute before
-                        ' Id moves the cut. Loading the file from CFEsCancelados replaces doc, so
+                        ' Id moves the cut. Loading the file from CFesCancelados replaces doc, so
                         ' from here every read is on that file. The path is relative to the
                         ' current working directory.
-                        doc.Load("CFEsCancelados\CFe" & arquivo & ".xml")
+                        doc.Load("CFesCancelados\CFe" & arquivo & ".xml")
 
                         Dim dadosEmpresa As XmlNode
                         ' emit and the fields read below without Try are required. A missing one
@@ -259,7 +259,7 @@ Partial Public Class FechaCupom
                         ' The sale root `<CFe>` is 4 characters shorter than `<CFeCanc>`, so here
                         ' the key is characters 20 to 63. The same layout rule applies:
                         ' `<CFe><infCFe Id="CFe` must be exactly 20 characters.
-                        doc.Load("CFEs\CFe" & arquivo & ".xml")
+                        doc.Load("CFes\CFe" & arquivo & ".xml")
 
 
                         Dim dadosEmpresa As XmlNode

@@ -14,6 +14,23 @@ Public Class FechaCupomTests
         Return f
     End Function
 
+    ' Answers the file dialog the action opens with the file, typed in its name box and opened. Mono's dialog
+    ' starts in the Desktop folder and refuses a name while that folder is missing.
+    Private Shared Sub AbreArquivo(ByVal arquivo As String, ByVal acao As Action)
+        Directory.CreateDirectory(Environment.GetFolderPath(Environment.SpecialFolder.DesktopDirectory))
+        Using relogio As New Timer With {.Interval = 200}
+            AddHandler relogio.Tick, Sub()
+                                         For Each caixa In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Modal AndAlso x.GetType.Name = "DialogForm").ToList()
+                                             relogio.Stop()
+                                             caixa.Controls.OfType(Of ComboBox).First(Function(c) c.GetType Is GetType(ComboBox) AndAlso c.DropDownStyle = ComboBoxStyle.DropDown).Text = arquivo
+                                             CType(caixa.AcceptButton, Button).PerformClick()
+                                         Next
+                                     End Sub
+            relogio.Start()
+            acao()
+        End Using
+    End Sub
+
     <Fact>
     Public Sub CaixaRecebeOPagamentoELiberaAEmissaoECancelaOsPagamentos()
         Dim num = PedidoFiscal.Novo(0)
@@ -46,6 +63,11 @@ Public Class FechaCupomTests
             Dim chave = CStr(ApoioTelas.Escalar("select CFe from Pedido where numpedido = @p0", CInt(num))).Trim()
             Assert.Matches("^CFe35\d{4}1122233300018159\d{22}$", chave)
             Assert.Contains("[CODE128 " & chave.Substring(3) & "]", PedidoFiscal.Papel().Substring(antes))
+            ' Reprint on the Bematech printer (model 3) of the CF-e file picked; the SAT module hides its button.
+            Ambiente.Login.wModeloImpressora = "3"
+            Dim reimpressao = PedidoFiscal.Papel().Length
+            AbreArquivo(Path.Combine(Application.StartupPath, "CFes", chave & ".xml"), Sub() f.GetType().GetMethod("btnBuscaSAT_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {Nothing, EventArgs.Empty}))
+            Assert.Contains("[CODE128 " & chave.Substring(3) & "]", PedidoFiscal.Papel().Substring(reimpressao))
 
             PedidoFiscal.Carrega(f, num)
             Assert.Equal(chave, f.txtCupom.Text)
