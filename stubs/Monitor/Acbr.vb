@@ -63,11 +63,11 @@ Module Acbr
             Case "NFE.IMPRIMIRDANFEPDF"
                 Dim doc = Documento(pasta, partes(0))
                 Dim chave = Impressos.Chave(doc), mes = "20" & chave.Substring(2, 4)
-                Dim destino = If(chave.Substring(20, 2) = "65", "/ACBrMonitorPLUS/PDF/" & chave.Substring(6, 14) & "/NFCe/" & mes & "/NFCe",
-                                 Programa.Local(pasta, Ajuste(pasta, "ArqNFePDF.Prn")) & "/" & mes & "/NFe")
+                Dim acbr = "C:\ACBrMonitorPLUS\PDF\" & chave.Substring(6, 14) & "\NFCe\" & mes & "\NFCe"
+                Dim destino = Programa.Local(pasta, If(chave.Substring(20, 2) = "65", acbr, Ajuste(pasta, "ArqNFePDF.Prn") & "\" & mes & "\NFe"))
                 Pdf.Grava(destino & "/" & chave & "-nfe.pdf", Impressos.Texto(doc))
                 ' Mono 6.8's File.Exists takes "C:\ACBrMonitorPLUS\..." as one file name in the run folder.
-                If destino.StartsWith("/ACBrMonitorPLUS/") Then File.Copy(destino & "/" & chave & "-nfe.pdf", pasta & "/C:" & destino.Replace("/", "\") & "\" & chave & "-nfe.pdf", True)
+                If chave.Substring(20, 2) = "65" Then File.Copy(destino & "/" & chave & "-nfe.pdf", pasta & "/" & acbr & "\" & chave & "-nfe.pdf", True)
             Case Else
                 Throw New NotSupportedException("Comando não reconhecido: " & nome)
         End Select

@@ -30,11 +30,11 @@ Module Programa
         Console.WriteLine(Now.ToString("dd/MM HH:mm:ss.fff") & " " & pasta & ": " & texto)
     End Sub
 
-    ' A path as the program writes it, read the way Mono reads it with MONO_IOMAP=all: "\" is "/", a drive
-    ' letter is dropped, a relative path starts at the run folder and each part matches case-insensitively.
+    ' A path as the program writes it, opened the way Mono opens it with MONO_IOMAP=all: "\" is "/", a relative
+    ' path, and a drive path too ("C:\X" is the folder "C:" of the run folder), starts at the run folder and each
+    ' part matches case-insensitively.
     Function Local(ByVal pasta As String, ByVal caminho As String) As String
         Dim p = caminho.Trim().Replace("\", "/")
-        If p.Length >= 2 AndAlso p(1) = ":"c Then p = p.Substring(2)
         If Not p.StartsWith("/") Then p = pasta & "/" & p
         Dim atual = "/"
         For Each parte In p.Split("/"c, StringSplitOptions.RemoveEmptyEntries).Where(Function(x) x <> ".")

@@ -4,7 +4,7 @@
 ' -env-cce.txt -> <key>_<seq>-procEventoNFe.xml (all in the key's yyyyMM folder); -ped-inu.xml ->
 ' <base>-procInutNFe.xml (this month's folder); -ped-sta.xml -> <ArqNFeRet.Prn>\<base>-sta.xml. Authorised
 ' files go to <ArqNFeXML.Prn>\yyyyMM and to C:\Unimake\UniNFe\<CNPJ>\Enviado\Autorizados\yyyyMM, where
-' the program also looks. A -nfe.xml in <ArqNFeVali.Prn> is only validated, then moved to its Validado
+' the program also looks (the .Prn files ship UniNFe's folders C:\Unimake\UniNFe\<CNPJ>\...). A -nfe.xml in <ArqNFeVali.Prn> is only validated, then moved to its Validado
 ' folder. A rejected file leaves <ArqNFeRet.Prn>\<name>.err with the reason.
 Module UniNFe
     Private ReadOnly Ns As XNamespace = "http://www.portalfiscal.inf.br/nfe"
@@ -118,13 +118,17 @@ Module UniNFe
         Autorizado(pasta, New XElement(Ns + "ProcInutNFe", New XAttribute("versao", versao), ped, ret), ped.Elements().First().@Id.Substring(6, 14), Now.ToString("yyyyMM"), base & "-procInutNFe.xml")
     End Sub
 
-    ' Written to the run folder's <ArqNFeXML.Prn>\<mes> and to UniNFe's own C:\Unimake\UniNFe\<CNPJ>\Enviado\Autorizados\<mes>,
-    ' which Mono 6.8's File.Exists takes as one file name in the current (run) folder: a copy goes there too.
+    ' Written to <ArqNFeXML.Prn>\<mes> and to UniNFe's own C:\Unimake\UniNFe\<CNPJ>\Enviado\Autorizados\<mes> (the same
+    ' folder as shipped), which Mono opens as the folders C:/Unimake/... of the run folder. Mono 6.8's File.Exists and
+    ' folder listings take such a drive path as one name in the run folder: the file is kept under that name too,
+    ' and the month's folder is linked under its name with the closing "\" (CompactArq zips it).
     Private Sub Autorizado(ByVal pasta As String, ByVal doc As XElement, ByVal cnpj As String, ByVal mes As String, ByVal nome As String)
-        For Each d In {Local(pasta, Ajuste(pasta, "ArqNFeXML.Prn")), "/Unimake/UniNFe/" & cnpj & "/Enviado/Autorizados"}
-            Salva(doc, d & "/" & mes & "/" & nome)
+        Dim unimake = "C:\Unimake\UniNFe\" & cnpj & "\Enviado\Autorizados\" & mes & "\"
+        For Each d In {Local(pasta, Ajuste(pasta, "ArqNFeXML.Prn") & "\" & mes), Local(pasta, unimake)}
+            Salva(doc, d & "/" & nome)
         Next
-        Salva(doc, pasta & "/C:\Unimake\UniNFe\" & cnpj & "\Enviado\Autorizados\" & mes & "\" & nome)
+        Salva(doc, pasta & "/" & unimake & nome)
+        If Not Path.Exists(pasta & "/" & unimake) Then File.CreateSymbolicLink(pasta & "/" & unimake, Local(pasta, unimake))
     End Sub
 
     Private Sub Salva(ByVal doc As XElement, ByVal destino As String)

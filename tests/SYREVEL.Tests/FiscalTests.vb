@@ -26,7 +26,7 @@ Public Class FiscalTests
     End Function
 
     ' The NF-e/NFC-e document Cupom writes beside the exe (NFe<key>.xml, or -nfe.xml for an NFC-e).
-    Private Function Documento(ByVal chave As String) As String
+    Friend Shared Function Documento(ByVal chave As String) As String
         Return "<?xml version='1.0' encoding='UTF-8' ?><NFe xmlns='http://www.portalfiscal.inf.br/nfe'><infNFe Id='NFe" & chave & "' versao='4.00'>" &
                "<ide><cUF>35</cUF><natOp>Venda de Mercadorias</natOp><mod>" & chave.Substring(20, 2) & "</mod><nNF>" & CInt(chave.Substring(25, 9)) & "</nNF>" &
                "<dhEmi>" & Now.ToString("yyyy-MM-ddTHH:mm:sszzz") & "</dhEmi><tpAmb>2</tpAmb></ide><emit><CNPJ>11222333000181</CNPJ><xNome>Loja Teste</xNome></emit>" &

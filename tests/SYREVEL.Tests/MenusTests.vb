@@ -601,14 +601,22 @@ Public Class MenusTests
         End Try
     End Sub
 
-    ' U5: the month's NF-e list, then the month's CF-e files zipped and sent by e-mail with the report.
+    ' U5: the month's NF-e list, then the month's CF-e files and the NF-e UniNFe authorised that month, zipped
+    ' and sent by e-mail with the report.
     <Fact>
     Public Sub CompactArqListaEEnviaOsArquivosDoMes()
         Ambiente.Prepara()
         Dim ped = NovoPedido("P")
         ApoioTelas.Executa("update pedido set NFe = @p1, DtNFe = getdate(), TNFe = 'V', SeqNFe = '77', valor = 321 where numpedido = @p0", ped, "NFe35" & marca)
-        Dim cfe = Path.Combine(Application.StartupPath, "CFes", "CFE35" & Now.ToString("yyMM") & marca & ".xml")
+        Dim cfe = Path.Combine(Application.StartupPath, "CFes", "CFe35" & Now.ToString("yyMM") & marca & ".xml")
         File.WriteAllText(cfe, "<CFe/>")
+        Dim chave = SYREVEL.FechaCupom.digito("35" & Now.ToString("yyMM") & "11222333000181" & "55001" & CStr(ped).PadLeft(9, "0"c) & "1" & CStr(ped).PadLeft(8, "0"c))
+        File.WriteAllText(Path.Combine(Ambiente.Login.wLocalNFe.Replace("\", "/"), "NFe" & chave & "-nfe.xml"), FiscalTests.Documento(chave))
+        Dim autorizada = Ambiente.Login.wLocalNFe.Substring(0, 33) & "Enviado\Autorizados\" & Now.ToString("yyyyMM") & "\NFe" & chave & "-procNFe.xml"
+        For i = 1 To 50
+            If File.Exists(autorizada) Then Exit For
+            Threading.Thread.Sleep(200)
+        Next
         Dim inicio = Now.AddSeconds(-1), copia As String = Nothing
         Try
             Using f As New SYREVEL.CompactArq
@@ -624,14 +632,19 @@ Public Class MenusTests
                 Using z = Ionic.Zip.ZipFile.Read(zip.FullName)
                     Assert.Contains(Path.GetFileName(cfe), z.EntryFileNames.Select(Function(x) Path.GetFileName(x)))
                 End Using
+                Dim zipNFe = New DirectoryInfo(Application.StartupPath).GetFiles("SUNFe*.zip").Single(Function(x) x.LastWriteTime >= inicio)
+                Using z = Ionic.Zip.ZipFile.Read(zipNFe.FullName)
+                    Assert.Contains("NFe" & chave & "-procNFe.xml", z.EntryFileNames.Select(Function(x) Path.GetFileName(x)))
+                End Using
                 Assert.Equal("EMAIL.Novo()", cmds.First)
                 Assert.Contains("EMAIL.AdicionaAnexo(" & zip.FullName.Replace("/SUCFe", "\SUCFe") & ")", cmds)
+                Assert.Contains("EMAIL.AdicionaAnexo(" & zipNFe.FullName.Replace("/SUNFe", "\SUNFe") & ")", cmds)
                 Assert.Equal("EMAIL.Enviar()", cmds.Last)
             End Using
         Finally
             File.Delete(cfe)
             If copia IsNot Nothing Then File.Delete(copia)
-            For Each z In New DirectoryInfo(Application.StartupPath).GetFiles("SUCFe*.zip").Where(Function(x) x.LastWriteTime >= inicio)
+            For Each z In New DirectoryInfo(Application.StartupPath).GetFiles("SU*.zip").Where(Function(x) x.LastWriteTime >= inicio)
                 z.Delete()
             Next
             Limpa()
