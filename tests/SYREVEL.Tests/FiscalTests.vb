@@ -142,8 +142,9 @@ Public Class FiscalTests
         Assert.Contains("Inutilização de número homologado", Papel().Substring(Papel().LastIndexOf("INUTILIZAÇÃO")))
     End Sub
 
-    <Fact>
-    Public Sub NFCeStatusReenviaVerificaEEnviaASituacao()
+    ' NFCeStatus in NFC-e mode on today's NFC-e, written beside the exe as Cupom does and not yet authorised;
+    ' acao gets the screen and the NFC-e's row once Verificar has marked it.
+    Private Sub ComNFCeNaoAutorizada(ByVal acao As Action(Of SYREVEL.NFCeStatus, Func(Of DataGridViewRow)))
         Configura()
         Dim chave = Me.Chave("65578", pedido)
         File.WriteAllText("NFe" & chave & "-nfe.xml", Documento(chave))
@@ -155,35 +156,33 @@ Public Class FiscalTests
             Dim linha = Function() f.dgvNFCe.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells(0).Value) = "NFe" & chave)
             Clica(f, "btnVerificar_Click")
             Assert.Equal("Não Autorizada", linha().Cells(1).Value)
-            f.dgvNFCe.CurrentCell = linha().Cells(0)
-            ApoioTelas.Responde(DialogResult.OK, Sub() Clica(f, "dgvNFCe_DoubleClick"))
-            Clica(f, "btnVerificar_Click")
-            Assert.Equal("Autorizada", linha().Cells(1).Value)
-            Assert.Equal({"Arquivo Enviado com sucesso"}, ApoioTelas.Responde(DialogResult.OK, Sub() Clica(f, "btnEmail_Click")))
+            acao(f, linha)
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub NFCeStatusReenviaVerificaEEnviaASituacao()
+        ComNFCeNaoAutorizada(Sub(f, linha)
+                                 f.dgvNFCe.CurrentCell = linha().Cells(0)
+                                 ApoioTelas.Responde(DialogResult.OK, Sub() Clica(f, "dgvNFCe_DoubleClick"))
+                                 Clica(f, "btnVerificar_Click")
+                                 Assert.Equal("Autorizada", linha().Cells(1).Value)
+                                 Assert.Equal({"Arquivo Enviado com sucesso"}, ApoioTelas.Responde(DialogResult.OK, Sub() Clica(f, "btnEmail_Click")))
+                             End Sub)
         Assert.Contains("Subject: =?utf-8?Q?Fechamento=20NFe:", Mensagem("X-Envelope-To: " & Ambiente.Login.wEmailFiscal))
     End Sub
 
     ' Validar resends every NFC-e not authorised and gives the screen back; UniNFe then authorises it.
     <Fact>
     Public Sub NFCeStatusValidarReenviaEDevolveATela()
-        Configura()
-        Dim chave = Me.Chave("65578", pedido)
-        File.WriteAllText("NFe" & chave & "-nfe.xml", Documento(chave))
-        ApoioTelas.Executa("insert into Pedido (data, estatus, PedidoAbre, impresso, CFe, nome) values (@p0, 'P', '', '', @p1, 'NFCe teste')", Date.Today, "NFe" & chave)
-        Using f As New SYREVEL.NFCeStatus
-            f.Show()
-            f.chkNFeNFCe.Checked = True
-            Clica(f, "chkNFeNFCe_Click")
-            Dim linha = Function() f.dgvNFCe.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells(0).Value) = "NFe" & chave)
-            Clica(f, "btnVerificar_Click")
-            Clica(f, "btnValidar_Click")
-            Assert.Equal("....", f.ToolStripStatusLabel1.Text)
-            Assert.True(Espera(Function()
-                                   Clica(f, "btnVerificar_Click")
-                                   Return linha().Cells(1).Value = "Autorizada"
-                               End Function))
-        End Using
+        ComNFCeNaoAutorizada(Sub(f, linha)
+                                 Clica(f, "btnValidar_Click")
+                                 Assert.Equal("....", f.ToolStripStatusLabel1.Text)
+                                 Assert.True(Espera(Function()
+                                                        Clica(f, "btnVerificar_Click")
+                                                        Return linha().Cells(1).Value = "Autorizada"
+                                                    End Function))
+                             End Sub)
     End Sub
 
     <Fact>
