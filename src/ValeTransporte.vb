@@ -74,33 +74,29 @@ Public Class ValeTransporte
         MostraVale()
     End Sub
 
-    Private Sub btnNovo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnNovo.Click
-        V_TipoGravacao = 1
+    ' Libera os campos para o Gravar (1 = inclusão, 2 = alteração)
+    Private Sub Edita(ByVal tipo As Integer)
+        V_TipoGravacao = tipo
         dgv.Enabled = False
         txtPesquisa.Enabled = False
         btnNovo.Enabled = False
         btnAlterar.Enabled = False
         btnExcluir.Enabled = False
         btnGravar.Enabled = True
-        txtCodigo.Clear()
-        txtNome.Clear()
-        txtValor.Text = 0
         txtNome.Enabled = True
         txtValor.Enabled = True
         txtNome.Focus()
     End Sub
 
+    Private Sub btnNovo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnNovo.Click
+        txtCodigo.Clear()
+        txtNome.Clear()
+        txtValor.Text = 0
+        Edita(1)
+    End Sub
+
     Private Sub btnAlterar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAlterar.Click
-        V_TipoGravacao = 2
-        dgv.Enabled = False
-        txtPesquisa.Enabled = False
-        btnNovo.Enabled = False
-        btnAlterar.Enabled = False
-        btnExcluir.Enabled = False
-        btnGravar.Enabled = True
-        txtNome.Enabled = True
-        txtValor.Enabled = True
-        txtNome.Focus()
+        Edita(2)
     End Sub
 
     Private Sub btnGravar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnGravar.Click

@@ -56,6 +56,37 @@ Public Module ApoioTelas
         End Using
         Return titulos
     End Function
+
+    ' Answers message boxes (reply), input boxes (types `entrada`) and file dialogs (picks `entrada`)
+    ' while acao runs; returns the message boxes' texts.
+    Public Function Atende(ByVal entrada As String, ByVal resposta As DialogResult, ByVal acao As Action) As List(Of String)
+        Dim textos As New List(Of String), vistos As New HashSet(Of Form)
+        Dim campo = GetType(MessageBox).GetNestedType("MessageBoxForm", Reflection.BindingFlags.NonPublic).GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        Using relogio As New Timer With {.Interval = 150}
+            AddHandler relogio.Tick, Sub()
+                                         For Each f In Application.OpenForms.Cast(Of Form).ToList()
+                                             If vistos.Add(f) Then Continue For ' answered once it has settled (next tick)
+                                             If f.GetType.Name = "MessageBoxForm" Then
+                                                 textos.Add(campo.GetValue(f))
+                                                 f.DialogResult = resposta
+                                             ElseIf f.GetType.Name = "DialogForm" OrElse f.GetType Is GetType(Form) Then
+                                                 Dim caixa = Controles(f).OfType(Of ComboBox).FirstOrDefault(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown AndAlso c.GetType Is GetType(ComboBox))
+                                                 Dim texto As Control = If(CType(caixa, Control), Controles(f).OfType(Of TextBox).FirstOrDefault())
+                                                 If texto Is Nothing Then Continue For
+                                                 texto.Text = entrada
+                                                 Controles(f).OfType(Of Button).First(Function(b) b.DialogResult = DialogResult.OK OrElse b.Text.Replace("&", "") = "Open").PerformClick()
+                                             End If
+                                         Next
+                                     End Sub
+            relogio.Start()
+            acao()
+        End Using
+        Return textos
+    End Function
+
+    Private Function Controles(ByVal c As Control) As IEnumerable(Of Control)
+        Return c.Controls.Cast(Of Control).SelectMany(Function(x) {x}.Concat(Controles(x)))
+    End Function
 End Module
 
 ' Clicks for the area's tests: a grid's Click/DoubleClick handlers, which the program hangs its loads on.
@@ -75,20 +106,6 @@ Public Module Apoio
         Dim g = TryCast(c, DataGridView)
         If g IsNot Nothing AndAlso g.Rows.Count > linha Then g.CurrentCell = g.Rows(linha).Cells.Cast(Of DataGridViewCell).First(Function(x) x.Visible)
         GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, {EventArgs.Empty})
-    End Sub
-
-    ' Answers the InputBox the action opens: types the text into its box and presses its OK button.
-    Public Sub RespondeInputBox(ByVal texto As String, ByVal acao As Action)
-        Using relogio As New Timer With {.Interval = 100}
-            AddHandler relogio.Tick, Sub()
-                                         For Each caixa In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Modal).ToList()
-                                             caixa.Controls.OfType(Of TextBox).First().Text = texto
-                                             caixa.AcceptButton.PerformClick()
-                                         Next
-                                     End Sub
-            relogio.Start()
-            acao()
-        End Using
     End Sub
 
     Public Sub Duplo(ByVal c As Control, Optional ByVal linha As Integer = 0)

@@ -84,7 +84,7 @@ Public Class ComprasTests
                 Evento(f, "txtObservacao_KeyPress", New KeyPressEventArgs(ChrW(13)))
                 Assert.Equal(55D, CDec(ApoioTelas.Escalar("select valor from Compra where numpedido = @p0", num)))
 
-                Apoio.RespondeInputBox("10", Sub() f.btnDesconto.PerformClick())
+                ApoioTelas.Informa("10", Sub() f.btnDesconto.PerformClick())
                 Assert.Equal("49,50", f.lblTotalNota.Text)
 
                 ApoioTelas.Responde(DialogResult.Yes, Sub() f.btnFechar.PerformClick())

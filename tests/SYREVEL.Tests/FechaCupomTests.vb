@@ -14,23 +14,6 @@ Public Class FechaCupomTests
         Return f
     End Function
 
-    ' Answers the file dialog the action opens with the file, typed in its name box and opened. Mono's dialog
-    ' starts in the Desktop folder and refuses a name while that folder is missing.
-    Private Shared Sub AbreArquivo(ByVal arquivo As String, ByVal acao As Action)
-        Directory.CreateDirectory(Environment.GetFolderPath(Environment.SpecialFolder.DesktopDirectory))
-        Using relogio As New Timer With {.Interval = 200}
-            AddHandler relogio.Tick, Sub()
-                                         For Each caixa In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Modal AndAlso x.GetType.Name = "DialogForm").ToList()
-                                             relogio.Stop()
-                                             caixa.Controls.OfType(Of ComboBox).First(Function(c) c.GetType Is GetType(ComboBox) AndAlso c.DropDownStyle = ComboBoxStyle.DropDown).Text = arquivo
-                                             CType(caixa.AcceptButton, Button).PerformClick()
-                                         Next
-                                     End Sub
-            relogio.Start()
-            acao()
-        End Using
-    End Sub
-
     <Fact>
     Public Sub CaixaRecebeOPagamentoELiberaAEmissaoECancelaOsPagamentos()
         Dim num = PedidoFiscal.Novo(0)
@@ -66,7 +49,9 @@ Public Class FechaCupomTests
             ' Reprint on the Bematech printer (model 3) of the CF-e file picked; the SAT module hides its button.
             Ambiente.Login.wModeloImpressora = "3"
             Dim reimpressao = PedidoFiscal.Papel().Length
-            AbreArquivo(Path.Combine(Application.StartupPath, "CFes", chave & ".xml"), Sub() f.GetType().GetMethod("btnBuscaSAT_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {Nothing, EventArgs.Empty}))
+            ' Mono's file dialog starts in the Desktop folder and refuses a name while that folder is missing.
+            Directory.CreateDirectory(Environment.GetFolderPath(Environment.SpecialFolder.DesktopDirectory))
+            ApoioTelas.Atende(Path.Combine(Application.StartupPath, "CFes", chave & ".xml"), DialogResult.OK, Sub() f.GetType().GetMethod("btnBuscaSAT_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {Nothing, EventArgs.Empty}))
             Assert.Contains("[CODE128 " & chave.Substring(3) & "]", PedidoFiscal.Papel().Substring(reimpressao))
 
             PedidoFiscal.Carrega(f, num)

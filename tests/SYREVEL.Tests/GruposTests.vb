@@ -48,7 +48,7 @@ Public Class CadNCMTests
                 f.txtDescricao.Text = "99999999"
                 Assert.Equal(1, f.dgv.Rows.Count)
                 Apoio.Clique(f.dgv)
-                Apoio.RespondeInputBox("12,75", Sub() Apoio.Duplo(f.dgv))
+                ApoioTelas.Informa("12,75", Sub() Apoio.Duplo(f.dgv))
                 Assert.Equal(12.75D, CDec(ApoioTelas.Escalar("select impost1 from TabNCM where sequencia = @p0", seq)))
                 Assert.Equal(12.75D, CDec(f.dgv.Rows(0).Cells("Impost1").Value))
             End Using

@@ -3,37 +3,6 @@
 Public Class MenusTests
     Private marca As String = "mnt" & (Now.Ticks Mod 100000000)
 
-    ' Answers message boxes (reply), input boxes (types `entrada`) and file dialogs (picks `entrada`)
-    ' while acao runs; returns the message boxes' texts.
-    Private Shared Function Atende(ByVal entrada As String, ByVal resposta As DialogResult, ByVal acao As Action) As List(Of String)
-        Dim textos As New List(Of String), vistos As New HashSet(Of Form)
-        Dim campo = GetType(MessageBox).GetNestedType("MessageBoxForm", Reflection.BindingFlags.NonPublic).GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-        Using relogio As New Timer With {.Interval = 150}
-            AddHandler relogio.Tick, Sub()
-                                         For Each f In Application.OpenForms.Cast(Of Form).ToList()
-                                             If vistos.Add(f) Then Continue For ' answered once it has settled (next tick)
-                                             If f.GetType.Name = "MessageBoxForm" Then
-                                                 textos.Add(campo.GetValue(f))
-                                                 f.DialogResult = resposta
-                                             ElseIf f.GetType.Name = "DialogForm" OrElse f.GetType Is GetType(Form) Then
-                                                 Dim caixa = Controles(f).OfType(Of ComboBox).FirstOrDefault(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown AndAlso c.GetType Is GetType(ComboBox))
-                                                 Dim texto As Control = If(CType(caixa, Control), Controles(f).OfType(Of TextBox).FirstOrDefault())
-                                                 If texto Is Nothing Then Continue For
-                                                 texto.Text = entrada
-                                                 Controles(f).OfType(Of Button).First(Function(b) b.DialogResult = DialogResult.OK OrElse b.Text.Replace("&", "") = "Open").PerformClick()
-                                             End If
-                                         Next
-                                     End Sub
-            relogio.Start()
-            acao()
-        End Using
-        Return textos
-    End Function
-
-    Private Shared Function Controles(ByVal c As Control) As IEnumerable(Of Control)
-        Return c.Controls.Cast(Of Control).SelectMany(Function(x) {x}.Concat(Controles(x)))
-    End Function
-
     Private Shared Sub Clica(ByVal c As Control, Optional ByVal evento As String = "OnClick")
         GetType(Control).GetMethod(evento, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, {EventArgs.Empty})
     End Sub
@@ -327,7 +296,7 @@ Public Class MenusTests
         Dim p = SYREVEL.My.MyProject.Forms.Princi
         Try
             p.Show()
-            Assert.Equal({"BackUp realizado."}, Atende("T", DialogResult.OK, Sub() p.BackupToolStripMenuItem.PerformClick()))
+            Assert.Equal({"BackUp realizado."}, ApoioTelas.Atende("T", DialogResult.OK, Sub() p.BackupToolStripMenuItem.PerformClick()))
         Finally
             p.Close()
         End Try
@@ -343,7 +312,7 @@ Public Class MenusTests
         Ambiente.Login.wCupomFisc = "I"
         Try
             p.Show()
-            Dim cmds = ComandosACBr(Sub() Atende(arq, DialogResult.OK, Sub() p.BuscarCupomSATCanceladoToolStripMenuItem.PerformClick()))
+            Dim cmds = ComandosACBr(Sub() ApoioTelas.Atende(arq, DialogResult.OK, Sub() p.BuscarCupomSATCanceladoToolStripMenuItem.PerformClick()))
             Assert.Equal({"SAT.ImprimirExtratoCancelamento(" & arq & "," & arq}, cmds)
         Finally
             Ambiente.Login.wCupomFisc = fisc
@@ -382,7 +351,7 @@ Public Class MenusTests
             Dim antes = Application.OpenForms.Cast(Of Form).ToList()
             Dim vistas As New List(Of String)
             Try
-                Atende("", DialogResult.OK, Sub()
+                ApoioTelas.Atende("", DialogResult.OK, Sub()
                                                  Dim fecha As New Timer With {.Interval = 400}
                                                  AddHandler fecha.Tick, Sub()
                                                                             For Each f In Application.OpenForms.Cast(Of Form).Where(Function(x) Not antes.Contains(x) AndAlso x.Modal AndAlso x.GetType.Name <> "MessageBoxForm").ToList()
@@ -439,7 +408,7 @@ Public Class MenusTests
     <Fact>
     Public Sub BackupDoAdministrativoNaUnidadeEscolhida()
         Ambiente.Prepara()
-        Assert.Equal({"BackUp realizado."}, Atende("T", DialogResult.OK, Sub() SYREVEL.My.MyProject.Forms.Pessoal.BackUpToolStripMenuItem.PerformClick()))
+        Assert.Equal({"BackUp realizado."}, ApoioTelas.Atende("T", DialogResult.OK, Sub() SYREVEL.My.MyProject.Forms.Pessoal.BackUpToolStripMenuItem.PerformClick()))
     End Sub
 
     ' B3: quotes older than 150 days go with their items and deliveries; newer ones stay.
@@ -480,7 +449,7 @@ Public Class MenusTests
         Ambiente.Prepara()
         Dim ped = NovoPedido("P")
         Try
-            Assert.Equal({"Pedido/Orçamento numero: " & ped}, Atende(CStr(ped), DialogResult.OK, Sub() SYREVEL.My.MyProject.Forms.Pessoal.DebloquearPedidoOrçamentoToolStripMenuItem.PerformClick()))
+            Assert.Equal({"Pedido/Orçamento numero: " & ped}, ApoioTelas.Atende(CStr(ped), DialogResult.OK, Sub() SYREVEL.My.MyProject.Forms.Pessoal.DebloquearPedidoOrçamentoToolStripMenuItem.PerformClick()))
             Assert.Equal("", Trim(ApoioTelas.Escalar("select PedidoAbre from pedido where numpedido = @p0", ped)))
         Finally
             Limpa()
@@ -494,7 +463,7 @@ Public Class MenusTests
         Dim ped = NovoPedido("P")
         Ambiente.Login.UsernameTextBox.Text = marca
         Try
-            Atende(CStr(ped), DialogResult.OK, Sub() SYREVEL.My.MyProject.Forms.Pessoal.TransformarPedidoEmOrçamentoToolStripMenuItem.PerformClick())
+            ApoioTelas.Atende(CStr(ped), DialogResult.OK, Sub() SYREVEL.My.MyProject.Forms.Pessoal.TransformarPedidoEmOrçamentoToolStripMenuItem.PerformClick())
             Assert.Equal("O", Trim(ApoioTelas.Escalar("select estatus from pedido where numpedido = @p0", ped)))
             Assert.Equal(1, ApoioTelas.Escalar("select count(*) from RegOcorrencia where Usuario = @p0 and Ocorrencia = @p1", marca, "Pedido " & ped & " foi transformado em Orçamento"))
         Finally
@@ -504,44 +473,41 @@ Public Class MenusTests
         End Try
     End Sub
 
-    ' U1: the signed-in user changes the password; Login reads it back through Crypt.
-    <Fact>
-    Public Sub SenhaTrocaAPropriaSenha()
+    ' The signed-in user (password abc12) types senha twice in Senha; gives back the messages and the password
+    ' Login then reads through Crypt.
+    Private Function TrocaSenha(ByVal senha As String) As (List(Of String), String)
         Ambiente.Prepara()
         NovoUsuario("abc12", 7)
         Ambiente.Login.UsernameTextBox.Text = marca
         Try
+            Dim msgs As List(Of String)
             Using f As New SYREVEL.Senha
                 f.Show()
-                f.txtSenha1.Text = "nova9"
-                f.txtSenha2.Text = "nova9"
-                Assert.Equal({"SENHA ALTERADA"}, ApoioTelas.Responde(DialogResult.OK, Sub() f.btnConfirma.PerformClick()))
+                f.txtSenha1.Text = senha
+                f.txtSenha2.Text = senha
+                msgs = ApoioTelas.Responde(DialogResult.OK, Sub() f.btnConfirma.PerformClick())
             End Using
-            Assert.Equal("nova9", Ambiente.Login.Crypt(ApoioTelas.Escalar("select senha from Usuarios where login = @p0", marca)))
+            Return (msgs, Ambiente.Login.Crypt(ApoioTelas.Escalar("select senha from Usuarios where login = @p0", marca)))
         Finally
             Ambiente.Login.UsernameTextBox.Text = ""
             Limpa()
         End Try
+    End Function
+
+    ' U1: the signed-in user changes the password; Login reads it back through Crypt.
+    <Fact>
+    Public Sub SenhaTrocaAPropriaSenha()
+        Dim r = TrocaSenha("nova9")
+        Assert.Equal({"SENHA ALTERADA"}, r.Item1)
+        Assert.Equal("nova9", r.Item2)
     End Sub
 
     ' U1 check: two equal entries shorter than 3 characters are refused.
     <Fact>
     Public Sub SenhaCurtaERecusada()
-        Ambiente.Prepara()
-        NovoUsuario("abc12", 7)
-        Ambiente.Login.UsernameTextBox.Text = marca
-        Try
-            Using f As New SYREVEL.Senha
-                f.Show()
-                f.txtSenha1.Text = "ab"
-                f.txtSenha2.Text = "ab"
-                Assert.Equal({"Senhas não Conferem.."}, ApoioTelas.Responde(DialogResult.OK, Sub() f.btnConfirma.PerformClick()))
-            End Using
-            Assert.Equal("abc12", Ambiente.Login.Crypt(ApoioTelas.Escalar("select senha from Usuarios where login = @p0", marca)))
-        Finally
-            Ambiente.Login.UsernameTextBox.Text = ""
-            Limpa()
-        End Try
+        Dim r = TrocaSenha("ab")
+        Assert.Equal({"Senhas não Conferem.."}, r.Item1)
+        Assert.Equal("abc12", r.Item2)
     End Sub
 
     ' U2: the support message goes to the ACBr monitor as one e-mail, command by command.

@@ -53,7 +53,7 @@ Public Class TransferTests
                 ApoioTelas.Responde(DialogResult.OK, Sub() f.btnGravar.PerformClick())
                 Dim antes As Decimal = ApoioTelas.Escalar("select qtd from Produtos where codigo = @p0", cod)
 
-                Apoio.RespondeInputBox(ped, Sub() f.btnAbrir.PerformClick())
+                ApoioTelas.Informa(ped, Sub() f.btnAbrir.PerformClick())
                 Assert.Equal("Pendente", f.Label13.Text)
                 Assert.Equal({"Sincronismo Realizado"}, ApoioTelas.Responde(DialogResult.OK, Sub() f.btnConfirma.PerformClick()))
                 Assert.Equal(New SqlClient.SqlConnection(proprio).Database, New SqlClient.SqlConnection(Ambiente.Login.wcxbanco).Database)
