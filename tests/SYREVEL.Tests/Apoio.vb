@@ -57,6 +57,52 @@ Public Module ApoioTelas
         Return titulos
     End Function
 
+    ' Calls one of the form's own (private) event handlers, as its control would.
+    Public Sub Evento(ByVal f As Form, ByVal nome As String, Optional ByVal e As EventArgs = Nothing)
+        f.GetType().GetMethod(nome, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {f, If(e, EventArgs.Empty)})
+    End Sub
+
+    Private Aninhados As Integer
+    Private ReadOnly Vistas As New HashSet(Of Form)
+
+    ' Answers, in order, the dialogs an action opens: a DialogResult for a MessageBox, a String typed
+    ' into an InputBox (Nothing cancels it), an Action(Of Form) run on a screen of the program before it
+    ' is closed (a Dialogos inside such an Action answers that screen's own dialogs). Returns the texts
+    ' of the message boxes.
+    Public Function Dialogos(ByVal acao As Action, ByVal ParamArray respostas() As Object) As List(Of String)
+        Aninhados += 1
+        Dim nivel = Aninhados
+        Dim textos As New List(Of String)
+        Dim fila As New Queue(Of Object)(respostas)
+        Dim mensagem = GetType(MessageBox).GetNestedType("MessageBoxForm", Reflection.BindingFlags.NonPublic).GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        Using relogio As New Timer With {.Interval = 100}
+            AddHandler relogio.Tick, Sub()
+                                         If nivel <> Aninhados Then Return
+                                         For Each caixa In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Modal AndAlso x.Visible AndAlso Not Vistas.Contains(x)).ToList()
+                                             Vistas.Add(caixa)
+                                             Dim r = If(fila.Count > 0, fila.Dequeue(), Nothing)
+                                             If caixa.GetType.Name = "MessageBoxForm" Then
+                                                 textos.Add(mensagem.GetValue(caixa))
+                                                 caixa.DialogResult = If(r Is Nothing, DialogResult.OK, CType(r, DialogResult))
+                                             ElseIf caixa.GetType Is GetType(Form) Then
+                                                 If r IsNot Nothing Then caixa.Controls.OfType(Of TextBox).First.Text = r
+                                                 caixa.DialogResult = If(r Is Nothing, DialogResult.Cancel, DialogResult.OK)
+                                             Else
+                                                 If r IsNot Nothing Then CType(r, Action(Of Form))(caixa)
+                                                 caixa.Close()
+                                             End If
+                                         Next
+                                     End Sub
+            relogio.Start()
+            Try
+                acao()
+            Finally
+                Aninhados -= 1
+            End Try
+        End Using
+        Return textos
+    End Function
+
     ' Answers message boxes (reply), input boxes (types `entrada`) and file dialogs (picks `entrada`)
     ' while acao runs; returns the message boxes' texts.
     Public Function Atende(ByVal entrada As String, ByVal resposta As DialogResult, ByVal acao As Action) As List(Of String)

@@ -2,40 +2,6 @@
 Public Class ComprasTests
     Private marca As String = "COMPRA TESTE " & Now.Ticks
 
-    ' Calls one of the form's own (private) event handlers, as its control would.
-    Friend Shared Sub Evento(ByVal f As Form, ByVal nome As String, Optional ByVal e As EventArgs = Nothing)
-        f.GetType().GetMethod(nome, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {f, If(e, EventArgs.Empty)})
-    End Sub
-
-    ' Answers in order the dialogs the action opens: a DialogResult closes a message box, a String is typed
-    ' into an InputBox, Nothing closes any other window (a print preview). Returns the message boxes' texts.
-    Friend Shared Function Dialogos(ByVal acao As Action, ByVal ParamArray respostas() As Object) As List(Of String)
-        Dim textos As New List(Of String)
-        Dim fila As New Queue(Of Object)(respostas)
-        Dim vistas As New HashSet(Of Form)
-        Dim campo = GetType(MessageBox).GetNestedType("MessageBoxForm", Reflection.BindingFlags.NonPublic).GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-        Using relogio As New Timer With {.Interval = 300}
-            AddHandler relogio.Tick, Sub()
-                                         For Each caixa In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Modal AndAlso x.Visible AndAlso Not vistas.Contains(x)).ToList()
-                                             vistas.Add(caixa)
-                                             Dim r = If(fila.Count > 0, fila.Dequeue(), Nothing)
-                                             If caixa.GetType.Name = "MessageBoxForm" Then
-                                                 textos.Add(campo.GetValue(caixa))
-                                                 caixa.DialogResult = If(r Is Nothing, DialogResult.OK, CType(r, DialogResult))
-                                             ElseIf TypeOf r Is String Then
-                                                 caixa.Controls.OfType(Of TextBox).First.Text = r
-                                                 caixa.AcceptButton.PerformClick()
-                                             Else
-                                                 caixa.Close()
-                                             End If
-                                         Next
-                                     End Sub
-            relogio.Start()
-            acao()
-        End Using
-        Return textos
-    End Function
-
     ' Pages the form's document gives when printed again through its own PrintPage handler.
     Friend Shared Function Paginas(ByVal doc As Drawing.Printing.PrintDocument) As Integer
         Dim c As New Drawing.Printing.PreviewPrintController

@@ -22,7 +22,7 @@ Public Class EntregasTests
     Private Function Papel(ByVal acao As Action, ByVal ParamArray respostas() As Object) As String
         Dim arq = Path.Combine(Application.StartupPath, "Papel.txt")
         Dim antes = If(File.Exists(arq), File.ReadAllText(arq).Length, 0)
-        ComprasTests.Dialogos(acao, respostas)
+        ApoioTelas.Dialogos(acao, respostas)
         For i = 1 To 50
             If File.Exists(arq) AndAlso File.ReadAllText(arq).Length > antes Then Exit For
             Threading.Thread.Sleep(100)
@@ -61,7 +61,7 @@ Public Class EntregasTests
                 Assert.Contains("VALE MERCADORIA", Papel(Sub() f.btnVale.PerformClick()))
 
                 f.cmbMudMot.SelectedItem = "TIAO"
-                ComprasTests.Dialogos(Sub() f.btnTroca.PerformClick(), DialogResult.Yes, "2")
+                ApoioTelas.Dialogos(Sub() f.btnTroca.PerformClick(), DialogResult.Yes, "2")
                 Assert.Equal("TIAO", Entrega("motorista"))
                 Assert.Equal("2", Entrega("ordem"))
 
@@ -87,7 +87,7 @@ Public Class EntregasTests
             Dim arq = If(Ambiente.Login.wLinha4 = "01", "D:\SuEntFig.txt", "D:\SuEntCia.txt")
             Using g As New SYREVEL.GerArqEntrega
                 g.Show()
-                Assert.Equal({"Arquivo Gerado com Sucesso."}, ComprasTests.Dialogos(Sub() g.btnGerar.PerformClick()))
+                Assert.Equal({"Arquivo Gerado com Sucesso."}, ApoioTelas.Dialogos(Sub() g.btnGerar.PerformClick()))
             End Using
             Dim texto = File.ReadAllText(arq)
             Assert.Contains("RCSP" & ped & " ", texto)
@@ -99,7 +99,7 @@ Public Class EntregasTests
                 l.btnLer.PerformClick()
                 Assert.Contains("Pedido: " & ped, l.TextBox1.Text)
                 Assert.True(l.btnProcessar.Enabled)
-                ComprasTests.Dialogos(Sub() l.btnProcessar.PerformClick())
+                ApoioTelas.Dialogos(Sub() l.btnProcessar.PerformClick())
             End Using
             Assert.Equal("/", Entrega("estatus"))
             Assert.Equal(5D, CDec(ApoioTelas.Escalar("select qtdent from Det_Pedido where sequencia = @p0", seq)))

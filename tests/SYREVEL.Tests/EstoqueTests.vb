@@ -54,7 +54,7 @@ Public Class MovAvulsaTests
 
                 ' The period's report goes by mail, listing the movements of the grid.
                 Dim antes = Directory.GetFiles("/var/tmp/syrevel/mail").Length
-                Assert.Equal({"Mensagem Enviada"}, ComprasTests.Dialogos(Sub() f.btnEnvEmail.PerformClick(), "contabil@localhost", DialogResult.OK))
+                Assert.Equal({"Mensagem Enviada"}, ApoioTelas.Dialogos(Sub() f.btnEnvEmail.PerformClick(), "contabil@localhost", DialogResult.OK))
                 Assert.Contains(nome, File.ReadAllText(Path.Combine(Application.StartupPath, f.dtpInicio.Value.Month & "_" & f.dtpFinal.Value.Month & "_" & f.dtpFinal.Value.Year & "-RTr.html")))
                 For i = 1 To 50
                     If Directory.GetFiles("/var/tmp/syrevel/mail").Length > antes Then Exit For

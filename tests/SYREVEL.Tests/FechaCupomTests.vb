@@ -23,7 +23,7 @@ Public Class FechaCupomTests
             f.cmbForma.SelectedIndex = f.cmbForma.Items.Cast(Of String).ToList().FindIndex(Function(x) x.EndsWith("  DINHEIRO CAIXA"))
             GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f.cmbForma, {New KeyPressEventArgs(ChrW(13))})
             f.txtValPago.Text = "70"
-            f.GetType().GetMethod("txtValPago_Validating", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {f.txtValPago, New ComponentModel.CancelEventArgs})
+            Evento(f, "txtValPago_Validating", New ComponentModel.CancelEventArgs)
             Assert.Equal(70D, CDec(ApoioTelas.Escalar("select sum(valor) from Caixa where documento = @p0 and controle = 'P'", CInt(num))))
             Assert.Equal("P", CStr(ApoioTelas.Escalar("select estatus from Pedido where numpedido = @p0", CInt(num))).Trim())
             Assert.True(f.btnEmitir.Enabled)
@@ -51,16 +51,16 @@ Public Class FechaCupomTests
             Dim reimpressao = PedidoFiscal.Papel().Length
             ' Mono's file dialog starts in the Desktop folder and refuses a name while that folder is missing.
             Directory.CreateDirectory(Environment.GetFolderPath(Environment.SpecialFolder.DesktopDirectory))
-            ApoioTelas.Atende(Path.Combine(Application.StartupPath, "CFes", chave & ".xml"), DialogResult.OK, Sub() f.GetType().GetMethod("btnBuscaSAT_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {Nothing, EventArgs.Empty}))
+            ApoioTelas.Atende(Path.Combine(Application.StartupPath, "CFes", chave & ".xml"), DialogResult.OK, Sub() Evento(f, "btnBuscaSAT_Click"))
             Assert.Contains("[CODE128 " & chave.Substring(3) & "]", PedidoFiscal.Papel().Substring(reimpressao))
 
             PedidoFiscal.Carrega(f, num)
             Assert.Equal(chave, f.txtCupom.Text)
             ' Issued: its payments can't be cancelled nor a second receipt issued.
             Assert.Equal({"Não é possível Cancelar os Pgtos"}, ApoioTelas.Responde(DialogResult.OK, Sub() f.btnPgto.PerformClick()))
-            Assert.Equal({"Este cupom já foi Impresso"}, ApoioTelas.Responde(DialogResult.OK, Sub() f.GetType().GetMethod("btnEmitir_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {Nothing, EventArgs.Empty})))
+            Assert.Equal({"Este cupom já foi Impresso"}, ApoioTelas.Responde(DialogResult.OK, Sub() Evento(f, "btnEmitir_Click")))
             ' The designer leaves btnCanCupom disabled and nothing enables it: its handler is run directly.
-            Dim msgs = ApoioTelas.Responde(DialogResult.Yes, Sub() f.GetType().GetMethod("btnCanCupom_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {Nothing, EventArgs.Empty}))
+            Dim msgs = ApoioTelas.Responde(DialogResult.Yes, Sub() Evento(f, "btnCanCupom_Click"))
             Assert.Equal("Cupom cancelado com sucesso + conteúdo CF-eSAT cancelado.", msgs(1))
             Assert.Equal("", CStr(ApoioTelas.Escalar("select impresso from Pedido where numpedido = @p0", CInt(num))).Trim())
             Assert.Contains(Directory.GetFiles(Path.Combine(Application.StartupPath, "CFesCancelados"), "CFe*.xml"), Function(a) File.ReadAllText(a).Contains(chave))

@@ -34,10 +34,6 @@ Public Class FiscalTests
                "<total><ICMSTot><vNF>60.00</vNF></ICMSTot></total></infNFe></NFe>"
     End Function
 
-    Private Sub Clica(ByVal tela As Form, ByVal handler As String)
-        tela.GetType().GetMethod(handler, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(tela, {Nothing, EventArgs.Empty})
-    End Sub
-
     Private Function Espera(ByVal condicao As Func(Of Boolean)) As Boolean
         For i = 1 To 100
             If condicao() Then Return True
@@ -76,7 +72,7 @@ Public Class FiscalTests
             ApoioTelas.Responde(DialogResult.OK, Sub() c.Show())
             c.GetType().GetField("WModeloFiscal", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(c, "2")
             c.txtCupom.Text = cfe
-            Clica(c, "btnBuscaSAT_Click")
+            Evento(c, "btnBuscaSAT_Click")
         End Using
         Assert.True(Espera(Function() Papel().Contains("Extrato No. " & pedido.Substring(2) & " do CUPOM FISCAL ELETRÔNICO - SAT")))
         Assert.Contains(Grupos(cfe.Substring(3)), Papel())
@@ -94,12 +90,12 @@ Public Class FiscalTests
             c.txtPedido.Text = pedido
             c.txtNome.Text = "Cliente Teste"
             c.txtEmailCli.Text = "cliente@localhost"
-            Assert.Equal({"NF-e NFe" & chave & " Reenviada"}, ApoioTelas.Responde(DialogResult.OK, Sub() Clica(c, "btnVerNFe_Click")))
+            Assert.Equal({"NF-e NFe" & chave & " Reenviada"}, ApoioTelas.Responde(DialogResult.OK, Sub() Evento(c, "btnVerNFe_Click")))
             Assert.True(Espera(Function() File.Exists(proc)))
             Assert.Contains("<cStat>100</cStat>", File.ReadAllText(proc))
-            Clica(c, "btnVerNFe_Click")
+            Evento(c, "btnVerNFe_Click")
             Assert.True(Espera(Function() Papel().Contains("Chave de acesso: " & Grupos(chave))))
-            ApoioTelas.Responde(DialogResult.OK, Sub() Clica(c, "btnValidar_Click"))
+            ApoioTelas.Responde(DialogResult.OK, Sub() Evento(c, "btnValidar_Click"))
         End Using
         Dim m = Mensagem("Subject: Nota Fiscal Emitida Referente ao Pedido: " & pedido)
         Assert.Contains("cliente@localhost", m)
@@ -117,7 +113,7 @@ Public Class FiscalTests
             c.txtPedido.Text = pedido
             c.txtProtAutorizacao.Text = "135240000000001"
             c.txtMotCancelamento.Text = "Cliente desistiu da compra"
-            ApoioTelas.Responde(DialogResult.Yes, Sub() Clica(c, "btnCancNFe_Click"))
+            ApoioTelas.Responde(DialogResult.Yes, Sub() Evento(c, "btnCancNFe_Click"))
         End Using
         Assert.True(Espera(Function() Papel().Contains("NF-e: " & Grupos(chave))))
         Dim impresso = Papel().Substring(Papel().LastIndexOf("EVENTO: "))
@@ -134,7 +130,7 @@ Public Class FiscalTests
             ApoioTelas.Responde(DialogResult.OK, Sub() f.Show())
             f.txtInicio.Text = ini
             f.txtFim.Text = fim
-            ApoioTelas.Responde(DialogResult.Yes, Sub() Clica(f, "btnCanNFe_Click"))
+            ApoioTelas.Responde(DialogResult.Yes, Sub() Evento(f, "btnCanNFe_Click"))
             Dim proc = Ambiente.Login.wLocalNFeXML.Replace("\", "/") & "/" & Now.ToString("yyyyMM") & "/35" & f.cmbAno.Text & "1122233300018155001" & CStr(ini).PadLeft(9, "0"c) & CStr(fim).PadLeft(9, "0"c) & "-procInutNFe.xml"
             Assert.True(File.Exists(proc))
         End Using
@@ -152,9 +148,9 @@ Public Class FiscalTests
         Using f As New SYREVEL.NFCeStatus
             f.Show()
             f.chkNFeNFCe.Checked = True
-            Clica(f, "chkNFeNFCe_Click")
+            Evento(f, "chkNFeNFCe_Click")
             Dim linha = Function() f.dgvNFCe.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells(0).Value) = "NFe" & chave)
-            Clica(f, "btnVerificar_Click")
+            Evento(f, "btnVerificar_Click")
             Assert.Equal("Não Autorizada", linha().Cells(1).Value)
             acao(f, linha)
         End Using
@@ -164,10 +160,10 @@ Public Class FiscalTests
     Public Sub NFCeStatusReenviaVerificaEEnviaASituacao()
         ComNFCeNaoAutorizada(Sub(f, linha)
                                  f.dgvNFCe.CurrentCell = linha().Cells(0)
-                                 ApoioTelas.Responde(DialogResult.OK, Sub() Clica(f, "dgvNFCe_DoubleClick"))
-                                 Clica(f, "btnVerificar_Click")
+                                 ApoioTelas.Responde(DialogResult.OK, Sub() Evento(f, "dgvNFCe_DoubleClick"))
+                                 Evento(f, "btnVerificar_Click")
                                  Assert.Equal("Autorizada", linha().Cells(1).Value)
-                                 Assert.Equal({"Arquivo Enviado com sucesso"}, ApoioTelas.Responde(DialogResult.OK, Sub() Clica(f, "btnEmail_Click")))
+                                 Assert.Equal({"Arquivo Enviado com sucesso"}, ApoioTelas.Responde(DialogResult.OK, Sub() Evento(f, "btnEmail_Click")))
                              End Sub)
         Assert.Contains("Subject: =?utf-8?Q?Fechamento=20NFe:", Mensagem("X-Envelope-To: " & Ambiente.Login.wEmailFiscal))
     End Sub
@@ -176,10 +172,10 @@ Public Class FiscalTests
     <Fact>
     Public Sub NFCeStatusValidarReenviaEDevolveATela()
         ComNFCeNaoAutorizada(Sub(f, linha)
-                                 Clica(f, "btnValidar_Click")
+                                 Evento(f, "btnValidar_Click")
                                  Assert.Equal("....", f.ToolStripStatusLabel1.Text)
                                  Assert.True(Espera(Function()
-                                                        Clica(f, "btnVerificar_Click")
+                                                        Evento(f, "btnVerificar_Click")
                                                         Return linha().Cells(1).Value = "Autorizada"
                                                     End Function))
                              End Sub)
@@ -192,7 +188,7 @@ Public Class FiscalTests
         Using f As New SYREVEL.Suporte
             f.Show()
             f.TextBox1.Text = texto
-            Assert.Equal({"Mensagem Enviada"}, ApoioTelas.Responde(DialogResult.OK, Sub() Clica(f, "Button1_Click")))
+            Assert.Equal({"Mensagem Enviada"}, ApoioTelas.Responde(DialogResult.OK, Sub() Evento(f, "Button1_Click")))
         End Using
         Dim m = Mensagem(texto)
         Assert.Contains("To: ""Fornecedor Suporte"" <suporte@fornecedor.example>", m)

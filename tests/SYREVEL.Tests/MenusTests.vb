@@ -3,10 +3,6 @@
 Public Class MenusTests
     Private marca As String = "mnt" & (Now.Ticks Mod 100000000)
 
-    Private Shared Sub Clica(ByVal c As Control, Optional ByVal evento As String = "OnClick")
-        GetType(Control).GetMethod(evento, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, {EventArgs.Empty})
-    End Sub
-
     Private Function NovoPedido(ByVal estatus As String, Optional ByVal dias As Integer = 0) As Integer
         ApoioTelas.Executa("insert into pedido (data, nome, endereco, enderecoent, bairro, telefone, valor, descontoval, estatus, controle, cond_ped, disponivel, impresso, PedidoAbre) values (getdate() - @p2, @p0, 'RUA DAS FLORES 10', 'RUA DAS FLORES 10', 'CENTRO', '11 5555-0000', 200, 10, @p1, ' ', 'E', 'D', 'N', 'S')", marca, estatus, dias)
         Return ApoioTelas.Escalar("select max(numpedido) from pedido where nome = @p0", marca)
@@ -346,7 +342,7 @@ Public Class MenusTests
         Dim itens = menu.Controls.OfType(Of MenuStrip).Single().Items.OfType(Of ToolStripMenuItem) _
             .SelectMany(Function(t) If(t.DropDownItems.Count = 0, {t}, t.DropDownItems.OfType(Of ToolStripMenuItem).ToArray())) _
             .Where(Function(i) i.Enabled AndAlso Not fora.Contains(i.Name)).Select(Function(i) New KeyValuePair(Of String, Action)(i.Name, AddressOf i.PerformClick)) _
-            .Concat(figuras.Select(Function(f) New KeyValuePair(Of String, Action)(f.Name, Sub() Clica(f, If(f.Name = "PicNFe", "OnDoubleClick", "OnClick"))))).ToList()
+            .Concat(figuras.Select(Function(f) New KeyValuePair(Of String, Action)(f.Name, Sub() If f.Name = "PicNFe" Then Apoio.Duplo(f) Else Apoio.Clique(f)))).ToList()
         For Each item In itens
             Dim antes = Application.OpenForms.Cast(Of Form).ToList()
             Dim vistas As New List(Of String)

@@ -1,57 +1,9 @@
 ' Pedido: the sales order (V1-V14). Each test works on the default Pedido instance, as the program and
 ' ImpOrcamento/ApresentaOco/Rota use it, and closes it at the end.
 Public Class PedidoTests
-    Private Const Oculto = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
-
-    ' Calls one of the form's own (private) event handlers, as its control would.
-    Private Shared Sub Evento(ByVal f As Form, ByVal nome As String, Optional ByVal e As EventArgs = Nothing)
-        f.GetType().GetMethod(nome, Oculto).Invoke(f, {f, If(e, EventArgs.Empty)})
-    End Sub
-
     Private Shared Sub Tecla(ByVal f As Form, ByVal nome As String, ByVal c As Char)
         Evento(f, nome, New KeyPressEventArgs(c))
     End Sub
-
-    Private Shared Aninhados As Integer
-    Private Shared ReadOnly Vistas As New HashSet(Of Form)
-
-    ' Answers, in order, the dialogs an action opens: a DialogResult for a MessageBox, a String typed
-    ' into an InputBox (Nothing cancels it), an Action(Of Form) run on a screen of the program before it
-    ' is closed (a Dialogos inside such an Action answers that screen's own dialogs). Returns the texts
-    ' of the message boxes.
-    Private Shared Function Dialogos(ByVal acao As Action, ByVal ParamArray respostas() As Object) As List(Of String)
-        Aninhados += 1
-        Dim nivel = Aninhados
-        Dim textos As New List(Of String)
-        Dim fila As New Queue(Of Object)(respostas)
-        Dim mensagem = GetType(MessageBox).GetNestedType("MessageBoxForm", Reflection.BindingFlags.NonPublic).GetField("msgbox_text", Oculto)
-        Using relogio As New Timer With {.Interval = 100}
-            AddHandler relogio.Tick, Sub()
-                                         If nivel <> Aninhados Then Return
-                                         For Each caixa In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Modal AndAlso x.Visible AndAlso Not Vistas.Contains(x)).ToList()
-                                             Vistas.Add(caixa)
-                                             Dim r = If(fila.Count > 0, fila.Dequeue(), Nothing)
-                                             If caixa.GetType.Name = "MessageBoxForm" Then
-                                                 textos.Add(mensagem.GetValue(caixa))
-                                                 caixa.DialogResult = If(r Is Nothing, DialogResult.OK, CType(r, DialogResult))
-                                             ElseIf caixa.GetType Is GetType(Form) Then
-                                                 If r IsNot Nothing Then caixa.Controls.OfType(Of TextBox).First.Text = r
-                                                 caixa.DialogResult = If(r Is Nothing, DialogResult.Cancel, DialogResult.OK)
-                                             Else
-                                                 If r IsNot Nothing Then CType(r, Action(Of Form))(caixa)
-                                                 caixa.Close()
-                                             End If
-                                         Next
-                                     End Sub
-            relogio.Start()
-            Try
-                acao()
-            Finally
-                Aninhados -= 1
-            End Try
-        End Using
-        Return textos
-    End Function
 
     Private Shared Function Campo(ByVal sql As String, ByVal ParamArray valores() As Object) As Object
         Return ApoioTelas.Escalar(sql, valores)

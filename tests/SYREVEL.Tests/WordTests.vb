@@ -5,10 +5,6 @@ Public Class WordTests
         Return Application.StartupPath
     End Function
 
-    Private Shared Sub Clica(ByVal controle As Control, ByVal evento As String)
-        GetType(Control).GetMethod(evento, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(controle, {EventArgs.Empty})
-    End Sub
-
     <Fact>
     Public Sub CartaDeCobrancaSaiPreenchida()
         Ambiente.Prepara()
@@ -21,7 +17,7 @@ Public Class WordTests
             Using f As New SYREVEL.Clientes
                 f.Show()
                 f.txtNomes.Text = nome
-                Clica(f.dgv, "OnClick")
+                Apoio.Clique(f.dgv)
                 Dim msgs = ApoioTelas.Responde(DialogResult.Yes, Sub() f.btnCartaCob.PerformClick())
                 Assert.Equal({"Confirma abertura do documento?"}, msgs)
 
@@ -62,7 +58,7 @@ Public Class WordTests
             Using f As New SYREVEL.Funcionarios
                 f.Show()
                 f.txtNomes.Text = nome
-                Clica(f.dgv, "OnDoubleClick")
+                Apoio.Duplo(f.dgv)
                 Return ApoioTelas.Responde(DialogResult.Yes, Sub() acao(f, Path.Combine(Pasta, "Documento", "Contrato" & cod & ".doc")))
             End Using
         Finally
@@ -101,7 +97,7 @@ Public Class WordTests
                                    f.btnFicha.PerformClick()
                                    ' The designer hides both send buttons and nothing shows them: their handlers are run directly.
                                    For Each envio In {"btnEnvCont_Click", "btnEnvFicha_Click"}
-                                       ApoioTelas.Informa("contador@escritorio.example", Sub() f.GetType().GetMethod(envio, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {Nothing, EventArgs.Empty}))
+                                       ApoioTelas.Informa("contador@escritorio.example", Sub() Evento(f, envio))
                                    Next
                                End Sub)
         Assert.Equal(2, msgs.Where(Function(m) m.StartsWith("Ok...")).Count)
