@@ -124,7 +124,7 @@ Module UniNFe
     ' and the month's folder is linked under its name with the closing "\" (CompactArq zips it).
     Private Sub Autorizado(ByVal pasta As String, ByVal doc As XElement, ByVal cnpj As String, ByVal mes As String, ByVal nome As String)
         Dim unimake = "C:\Unimake\UniNFe\" & cnpj & "\Enviado\Autorizados\" & mes & "\"
-        For Each d In {Local(pasta, Ajuste(pasta, "ArqNFeXML.Prn") & "\" & mes), Local(pasta, unimake)}
+        For Each d In {Local(pasta, Ajuste(pasta, "ArqNFeXML.Prn") & "\" & mes), Local(pasta, unimake)}.Distinct()
             Salva(doc, d & "/" & nome)
         Next
         Salva(doc, pasta & "/" & unimake & nome)
