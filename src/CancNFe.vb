@@ -64,10 +64,9 @@ Public Class CancNFe
                 ' This pads the month folder to two digits, so month 3 gives a folder ending in
                 ' 03.
                 If Month(Date.Now) < 10 Then
-                    ' Model and series are fixed to 55001 here, whatever the model combo holds.
-                    objGrava.WriteLine("NFE.ImprimirInutilizacao(" & Login.wLocalNFeXML & "\" & Year(Date.Now) & "0" & Month(Date.Now) & "\35" & cmbAno.Text & Login.wEmpreCnpj.Replace("-", "").Replace("/", "").Replace(".", "") & "55001" & "00000000".Substring(0, 9 - txtInicio.Text.Length) & txtInicio.Text & "00000000".Substring(0, 9 - txtFim.Text.Length) & txtFim.Text & "-procInutNFe.xml,,,1)")
+                    objGrava.WriteLine("NFE.ImprimirInutilizacao(" & Login.wLocalNFeXML & "\" & Year(Date.Now) & "0" & Month(Date.Now) & "\35" & cmbAno.Text & Login.wEmpreCnpj.Replace("-", "").Replace("/", "").Replace(".", "") & cmbModelo.Text.Substring(0, 2) & NumSerie & "00000000".Substring(0, 9 - txtInicio.Text.Length) & txtInicio.Text & "00000000".Substring(0, 9 - txtFim.Text.Length) & txtFim.Text & "-procInutNFe.xml,,,1)")
                 Else
-                    objGrava.WriteLine("NFE.ImprimirInutilizacao(" & Login.wLocalNFeXML & "\" & Year(Date.Now) & Month(Date.Now) & "\35" & cmbAno.Text & Login.wEmpreCnpj.Replace("-", "").Replace("/", "").Replace(".", "") & "55001" & "00000000".Substring(0, 9 - txtInicio.Text.Length) & txtInicio.Text & "00000000".Substring(0, 9 - txtFim.Text.Length) & txtFim.Text & "-procInutNFe.xml,,,1)")
+                    objGrava.WriteLine("NFE.ImprimirInutilizacao(" & Login.wLocalNFeXML & "\" & Year(Date.Now) & Month(Date.Now) & "\35" & cmbAno.Text & Login.wEmpreCnpj.Replace("-", "").Replace("/", "").Replace(".", "") & cmbModelo.Text.Substring(0, 2) & NumSerie & "00000000".Substring(0, 9 - txtInicio.Text.Length) & txtInicio.Text & "00000000".Substring(0, 9 - txtFim.Text.Length) & txtFim.Text & "-procInutNFe.xml,,,1)")
                 End If
                 objGrava.Close()
             End If
@@ -100,7 +99,7 @@ Public Class CancNFe
     Private Sub btnVerInu_Click(sender As System.Object, e As System.EventArgs) Handles btnVerInu.Click
         Dim objGrava As System.IO.StreamWriter = New System.IO.StreamWriter(Login.wLocalACBr & "\ENT.Txt", False)
         ' This only rewrites the print command for the typed range. No request file is built.
-        objGrava.WriteLine("NFE.ImprimirInutilizacao(" & Login.wLocalNFeXML & "\" & Year(Date.Now) & Format(Month(Date.Now), "00") & "\35" & cmbAno.Text & Login.wEmpreCnpj.Replace("-", "").Replace("/", "").Replace(".", "") & "55001" & "00000000".Substring(0, 9 - txtInicio.Text.Length) & txtInicio.Text & "00000000".Substring(0, 9 - txtFim.Text.Length) & txtFim.Text & "-procInutNFe.xml,,,1)")
+        objGrava.WriteLine("NFE.ImprimirInutilizacao(" & Login.wLocalNFeXML & "\" & Year(Date.Now) & Format(Month(Date.Now), "00") & "\35" & cmbAno.Text & Login.wEmpreCnpj.Replace("-", "").Replace("/", "").Replace(".", "") & cmbModelo.Text.Substring(0, 2) & If(cmbModelo.Text = "55 - NFe", "001", "578") & "00000000".Substring(0, 9 - txtInicio.Text.Length) & txtInicio.Text & "00000000".Substring(0, 9 - txtFim.Text.Length) & txtFim.Text & "-procInutNFe.xml,,,1)")
         objGrava.Close()
 
     End Sub

@@ -122,20 +122,28 @@ Public Class FiscalTests
         Assert.Contains("Evento registrado e vinculado a NF-e", impresso)
     End Sub
 
+    ' An NF-e range, then an NFC-e range (model 65, series 578), voided and printed; the NFC-e one reprinted.
     <Fact>
     Public Sub CancNFeInutilizaAFaixaEImprime()
         Configura()
         Dim ini = CInt(pedido.Substring(3)), fim = ini + 2
         Using f As New SYREVEL.CancNFe
             ApoioTelas.Responde(DialogResult.OK, Sub() f.Show())
-            f.txtInicio.Text = ini
-            f.txtFim.Text = fim
-            ApoioTelas.Responde(DialogResult.Yes, Sub() Evento(f, "btnCanNFe_Click"))
-            Dim proc = Ambiente.Login.wLocalNFeXML.Replace("\", "/") & "/" & Now.ToString("yyyyMM") & "/35" & f.cmbAno.Text & "1122233300018155001" & CStr(ini).PadLeft(9, "0"c) & CStr(fim).PadLeft(9, "0"c) & "-procInutNFe.xml"
-            Assert.True(File.Exists(proc))
+            For Each modelo In {"55001", "65578"}
+                f.cmbModelo.SelectedIndex = If(modelo = "55001", 0, 1)
+                ini += 3 : fim += 3
+                f.txtInicio.Text = ini
+                f.txtFim.Text = fim
+                ApoioTelas.Responde(DialogResult.Yes, Sub() Evento(f, "btnCanNFe_Click"))
+                Dim proc = Ambiente.Login.wLocalNFeXML.Replace("\", "/") & "/" & Now.ToString("yyyyMM") & "/35" & f.cmbAno.Text & "11222333000181" & modelo & CStr(ini).PadLeft(9, "0"c) & CStr(fim).PadLeft(9, "0"c) & "-procInutNFe.xml"
+                Assert.True(File.Exists(proc))
+                Assert.True(Espera(Function() Papel().Contains("Modelo " & modelo.Substring(0, 2) & "  Série " & modelo.Substring(2) & vbLf & "Números " & ini & " a " & fim)))
+                Assert.Contains("Inutilização de número homologado", Papel().Substring(Papel().LastIndexOf("INUTILIZAÇÃO")))
+            Next
+            Dim tamanho = Papel().Length
+            Evento(f, "btnVerInu_Click")
+            Assert.True(Espera(Function() Papel().Length > tamanho AndAlso Papel().Substring(tamanho).Contains("Modelo 65  Série 578" & vbLf & "Números " & ini & " a " & fim)))
         End Using
-        Assert.True(Espera(Function() Papel().Contains("Números " & ini & " a " & fim)))
-        Assert.Contains("Inutilização de número homologado", Papel().Substring(Papel().LastIndexOf("INUTILIZAÇÃO")))
     End Sub
 
     ' NFCeStatus in NFC-e mode on today's NFC-e, written beside the exe as Cupom does and not yet authorised;
