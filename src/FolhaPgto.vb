@@ -1080,8 +1080,7 @@ Public Class FolhaPgto
                                 ' The credit subtotal is drawn and added to the gross at the first
                                 ' "D" row. dgv2 must therefore list an employee's credits before
                                 ' the debits. Credits after that point reach the net but not the
-                                ' gross, and an employee with no "D" row adds nothing to TOTAL
-                                ' BRUTO.
+                                ' gross. An employee with no "D" row adds his credits below.
                                 If vWBase = "D" And wLComplementa = " " Then
                                     YPos = YPos + 10
                                     e.Graphics.DrawLine(LinePen, leftMargin + 230, YPos, 350, YPos)
@@ -1249,11 +1248,13 @@ Public Class FolhaPgto
                 e.Graphics.DrawString(Format(CDbl(wValor1), "c2").PadLeft(16), textfont, Brushes.Black, leftMargin + 220, YPos + 20, New StringFormat)
                 ' Each employee's net is added here and printed as TOTAL LIQUIDO on the last page.
                 wValorLiquidoFolha = CDbl(wValorLiquidoFolha) + CDbl(wValor1)
+                If wLComplementa = " " Then wValorBrutoFolha = CDbl(wValorBrutoFolha) + CDbl(wValor1)
             Else
                 e.Graphics.DrawString("Total de Débitos: " + Format(CDbl(wValor2), "c2"), textfontTit4, Brushes.Black, leftMargin + 370, YPos, New StringFormat)
                 e.Graphics.DrawString("Valor a Receber: ", textfontTit4, Brushes.Black, leftMargin + 370, YPos + 20, New StringFormat)
                 e.Graphics.DrawString(Format(CDbl(wValor1), "c2").PadLeft(16), textfont, Brushes.Black, leftMargin + 600, YPos + 20, New StringFormat)
                 wValorLiquidoFolha = CDbl(wValorLiquidoFolha) + CDbl(wValor1)
+                If wRComplementa = " " Then wValorBrutoFolha = CDbl(wValorBrutoFolha) + CDbl(wValor1)
             End If
 
             YPos = YPos + 20

@@ -63,13 +63,18 @@ Public Class CupomTests
         Using f = PedidoFiscal.AbreCupom("2")
             ApoioTelas.Informa("123,45", Sub() f.btnSangria.PerformClick())
         End Using
+        Assert.Equal(2, Text.RegularExpressions.Regex.Matches(Impresso(inicio, "Registro de SANGRIA (Caixa)"), "Valor\.+ +R\$ 123,45").Count)
+    End Sub
+
+    ' The text of the first PDF the queue printed since inicio that holds marca.
+    Friend Shared Function Impresso(ByVal inicio As Date, ByVal marca As String) As String
         Dim texto As String = Nothing
         Assert.True(PedidoFiscal.Espera(Function()
-                                            texto = Directory.GetFiles("/var/tmp/syrevel/PDF", "*.pdf").Where(Function(x) File.GetLastWriteTime(x) >= inicio).Select(AddressOf PdfTexto).FirstOrDefault(Function(x) x.Contains("Registro de SANGRIA (Caixa)"))
+                                            texto = Directory.GetFiles("/var/tmp/syrevel/PDF", "*.pdf").Where(Function(x) File.GetLastWriteTime(x) >= inicio).Select(AddressOf PdfTexto).FirstOrDefault(Function(x) x.Contains(marca))
                                             Return texto IsNot Nothing
                                         End Function))
-        Assert.Equal(2, Text.RegularExpressions.Regex.Matches(texto, "Valor\.+ +R\$ 123,45").Count)
-    End Sub
+        Return texto
+    End Function
 
     Private Shared Function PdfTexto(ByVal pdf As String) As String
         Using p = Diagnostics.Process.Start(New Diagnostics.ProcessStartInfo("pdftotext", "-layout """ & pdf & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True})

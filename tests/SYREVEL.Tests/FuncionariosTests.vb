@@ -41,34 +41,43 @@ Public Class FuncionariosTests
     End Sub
 End Class
 
-' FolhaPgto (M10): the month's entries of an employee give the payslip's net.
+' FolhaPgto (M10): the month's entries of an employee give the payslip's net; the sheet of all employees sums
+' their credits as TOTAL BRUTO and their nets as TOTAL LIQUIDO.
 Public Class FolhaPgtoTests
     <Fact>
-    Public Sub LancamentosDaoOLiquidoDoHolerite()
+    Public Sub LancamentosDaoOLiquidoDoHoleriteEOsTotaisDaFolha()
         Ambiente.Prepara()
         Dim nome = "FOLHA " & (Now.Ticks Mod 100000000)
-        Dim cod As Integer = ApoioTelas.Escalar("insert into Funcionario (Nome, cargo, salario, estatus, empresa, registro) values (@p0, 'VENDEDOR', 1800, 'A', 1, '2020-01-10'); select max(cod_fun) from Funcionario where Nome = @p0", nome)
+        ApoioTelas.Executa("insert into Funcionario (Nome, cargo, salario, estatus, empresa, registro) values (@p0, 'VENDEDOR', 1800, 'A', 1, '2020-01-10'), (@p1, 'VENDEDOR', 1000, 'A', 1, '2020-01-10')", nome, nome & " B")
         Try
             Using f As New SYREVEL.FolhaPgto
                 f.Show()
                 f.dtpInicio.Value = Today.AddDays(-1)
                 f.dtpFinal.Value = Today.AddDays(1)
-                Apoio.Clique(f.dgv, f.dgv.Rows.Cast(Of DataGridViewRow).First(Function(r) Trim(r.Cells("Nome").Value) = nome).Index)
+                Dim lanca = Sub(quem As String, linhas As String()())
+                                Apoio.Clique(f.dgv, f.dgv.Rows.Cast(Of DataGridViewRow).First(Function(r) Trim(r.Cells("Nome").Value) = quem).Index)
+                                For Each l In linhas
+                                    f.btnIncluir.PerformClick()
+                                    f.cmbTipoLan.Text = l(0)
+                                    f.cmbDescricao.Text = l(1)
+                                    f.txtValor.Text = l(2)
+                                    f.txtComissao.Text = l(3)
+                                    f.btnGravar.PerformClick()
+                                Next
+                            End Sub
                 ' Salary, 10% commission on 3.600 of sales, a cash voucher.
-                For Each l In {({"Crédito", "Salário", "1800", "0"}), ({"Crédito", "Comissão", "3600", "10"}), ({"Débito", "Vale Dinheiro", "350", "0"})}
-                    f.btnIncluir.PerformClick()
-                    f.cmbTipoLan.Text = l(0)
-                    f.cmbDescricao.Text = l(1)
-                    f.txtValor.Text = l(2)
-                    f.txtComissao.Text = l(3)
-                    f.btnGravar.PerformClick()
-                Next
+                lanca(nome, {({"Crédito", "Salário", "1800", "0"}), ({"Crédito", "Comissão", "3600", "10"}), ({"Débito", "Vale Dinheiro", "350", "0"})})
                 Assert.Equal(FormatCurrency(1810, 2), f.lblReceber.Text)
                 ApoioTelas.Responde(DialogResult.Yes, Sub() f.btnRela.PerformClick())
                 Assert.Contains("TOTAL..R$ 1.810,00", File.ReadAllText(Path.Combine(Ambiente.Login.wLocalImp.Replace("\", "/"), "Texto.txt")))
+                ' The second employee has no debit: his salary still counts in the gross.
+                lanca(nome & " B", {({"Crédito", "Salário", "1000", "0"})})
+                Dim inicio = Now.AddSeconds(-1)
+                ApoioTelas.Dialogos(Sub() f.btnFolha.PerformClick(), DialogResult.Yes)
+                Assert.Matches("TOTAL BRUTO -> +R\$ 3\.160,00 +/ +TOTAL LIQUIDO: +R\$ 2\.810,00", CupomTests.Impresso(inicio, "TOTAL BRUTO"))
             End Using
         Finally
-            ApoioTelas.Executa("delete from ContasFun where codigo = @p0; delete from Funcionario where cod_fun = @p0", cod)
+            ApoioTelas.Executa("delete from ContasFun where codigo in (select cod_fun from Funcionario where Nome in (@p0, @p1)); delete from Funcionario where Nome in (@p0, @p1)", nome, nome & " B")
         End Try
     End Sub
 End Class
