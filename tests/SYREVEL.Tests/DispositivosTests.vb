@@ -41,16 +41,6 @@ Public Class DispositivosTests
         Return f
     End Function
 
-    Private Sub Carrega(ByVal f As SYREVEL.Cupom, ByVal num As String)
-        f.txtPedido.Enabled = True
-        f.txtPedido.Text = num
-        GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f.txtPedido, {New KeyPressEventArgs(ChrW(13))})
-    End Sub
-
-    Private Function Papel() As String
-        Return If(File.Exists("Papel.txt"), File.ReadAllText("Papel.txt"), "")
-    End Function
-
     <Fact>
     Public Sub SatEmiteECancelaOCupomDoPedido()
         Using f = AbreCupom()

@@ -34,22 +34,6 @@ Public Class FiscalTests
                "<total><ICMSTot><vNF>60.00</vNF></ICMSTot></total></infNFe></NFe>"
     End Function
 
-    Private Function Espera(ByVal condicao As Func(Of Boolean)) As Boolean
-        For i = 1 To 100
-            If condicao() Then Return True
-            Threading.Thread.Sleep(100)
-        Next
-        Return False
-    End Function
-
-    Private Function Papel() As String
-        Return If(File.Exists("Papel.txt"), File.ReadAllText("Papel.txt"), "")
-    End Function
-
-    Private Function Grupos(ByVal chave As String) As String
-        Return String.Join(" ", Enumerable.Range(0, 11).Select(Function(i) chave.Substring(4 * i, 4)))
-    End Function
-
     ' The message the mail server received since the test began whose text holds marca.
     Private Function Mensagem(ByVal marca As String) As String
         Dim achada As String = Nothing
