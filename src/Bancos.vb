@@ -50,6 +50,7 @@ Public Class Bancos
             End With
 
         Catch erro As Exception
+            MessageBox.Show(erro.Message)
 
         End Try
 
@@ -96,12 +97,10 @@ Public Class Bancos
                 .DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomCenter
             End With
 
-            With dgvCreditos.Columns(4)
-                .DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomCenter
-            End With
 
 
         Catch erro As Exception
+            MessageBox.Show(erro.Message)
 
         End Try
 
@@ -158,6 +157,7 @@ Public Class Bancos
 
 
         Catch erro As Exception
+            MessageBox.Show(erro.Message)
 
         End Try
 
@@ -172,8 +172,6 @@ Public Class Bancos
     Private Sub Bancos_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         CarregaGrid()
-        CarregaGrid2()
-        CarregaGrid3()
 
         Dim cod_c As String
 
@@ -202,6 +200,10 @@ Public Class Bancos
                 txtContato.Clear()
                 txtSaldo.Text = 0
             End If
+            reg.Close()
+
+            CarregaGrid2()
+            CarregaGrid3()
 
             btnExcluir.Enabled = True
             btnAlterar.Enabled = True
@@ -268,6 +270,9 @@ Public Class Bancos
 
         If V_TipoGravacao = 1 Then
             obj.Gravar()
+            Dim dru As SqlClient.SqlDataReader = obj.UltimoRegistro("")
+            If dru.Read Then txtCodigo.Text = dru("codigo")
+            dru.Close()
         Else
             obj.Alterar()
         End If
@@ -319,6 +324,7 @@ Public Class Bancos
                 txtContato.Clear()
                 txtSaldo.Text = 0
             End If
+            reg.Close()
 
             ' Reloaded only after txtCodigo is filled, because both grids filter on that code.
             CarregaGrid2()
@@ -415,10 +421,6 @@ Public Class Bancos
 
         Dim tw As IO.StreamWriter
 
-        ' The same file is overwritten on every statement; the print script is expected to read it
-        ' from this folder.
-        tw = New IO.StreamWriter(Login.wLocalImp & "\" & "Texto.txt")
-
         txt = txt & Login.wEmpreNome & vbCrLf
         txt = txt & Login.wEmpEnder & vbCrLf
         txt = txt & "   " & Login.wEmpTel & vbCrLf
@@ -478,6 +480,10 @@ Public Class Bancos
         txt = txt & " " & vbCrLf
         txt = txt & " " & vbCrLf
         txt = txt & "----------------------------------------------" & vbCrLf
+
+        ' The same file is overwritten on every statement; the print script is expected to read it
+        ' from this folder.
+        tw = New IO.StreamWriter(Login.wLocalImp & "\" & "Texto.txt")
 
         tw.Write(txt)
         ' Closed before the script runs so the file is complete when printed.
