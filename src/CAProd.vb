@@ -25,7 +25,7 @@ Public Class CAProd
                 'linhas cinza
                 Me.dgvUn01.AlternatingRowsDefaultCellStyle.BackColor = Color.LightGray
                 ' Columns are looked up by name. If the result lacks one, the exception is
-                ' swallowed and the grid stays bound but unformatted.
+                ' reported and the grid stays bound but unformatted.
                 dgvUn01.Columns("Pedido").Width = 50
                 dgvUn01.Columns("Data").Width = 70
                 dgvUn01.Columns("Qtd").Width = 60
@@ -43,7 +43,7 @@ Public Class CAProd
                 'Configurando colunas
             End With
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
 
     End Sub
@@ -83,6 +83,7 @@ Public Class CAProd
                 Dim dt As String
                 ' The constructor overwrites any earlier Texto.txt in that folder.
                 objStreamWriter = New StreamWriter(Login.wLocalImp & "\Texto.txt")
+                Try
                 ' Every line ends LF then CR, in that order, for the dot-matrix output.
                 texto &= "----------------------------------------------" & vbLf & vbCr
                 texto &= "--- " & txtIP.Text & " ---*" & vbLf & vbCr
@@ -92,11 +93,11 @@ Public Class CAProd
                 ' Cells are read by position, 0 to 4, not by column name.
                 Do While wdados <= dgvUn01.RowCount - 1
                     L = L + 1
-                    codig = CStr(dgvUn01.Rows(wdados).Cells(0).Value)
-                    des = CStr(dgvUn01.Rows(wdados).Cells(1).Value)
-                    client = CStr(dgvUn01.Rows(wdados).Cells(2).Value)
-                    dt = CStr(dgvUn01.Rows(wdados).Cells(3).Value)
-                    obs = CStr(dgvUn01.Rows(wdados).Cells(4).Value)
+                    codig = dgvUn01.Rows(wdados).Cells(0).Value & ""
+                    des = Convert.ToString(dgvUn01.Rows(wdados).Cells(1).Value)
+                    client = Convert.ToString(dgvUn01.Rows(wdados).Cells(2).Value)
+                    dt = Convert.ToString(dgvUn01.Rows(wdados).Cells(3).Value)
+                    obs = Convert.ToString(dgvUn01.Rows(wdados).Cells(4).Value)
                     'print
                     texto &= codig & " - " & des & " " & vbLf & vbCr
                     texto &= dt & " - " & client & vbLf & vbCr
@@ -120,7 +121,9 @@ Public Class CAProd
                 texto &= "----------------------------------------------" & vbLf & vbCr
                 objStreamWriter.Write(texto)
                 ' The file is closed before impre.bat starts, so the batch sees the complete text.
-                objStreamWriter.Close()
+                Finally
+                    objStreamWriter.Close()
+                End Try
                 Shell("impre.bat")
             Else
                 ' This is assigned to the WithEvents field so that its PrintPage event reaches the
@@ -198,19 +201,20 @@ Public Class CAProd
 
         yPos = 90
         ' For example, a margin height of 900 and a font height of 13 give 900 / 13 - 10, about
-        ' 59. Each record adds 3 to Fnt, starting from 1, so about 20 records fit per page.
+        ' 59. Each record adds 3 to Fnt, starting from 1, so about 20 records by that count; the
+        ' loop also stops when the next record would pass the bottom margin.
         linesPerPage = e.MarginBounds.Height / FntMD.GetHeight(e.Graphics) - 10
         ' Imprime o Cabeçalho e Corpo
         yPos = topMargin + (Fnt * FntMD.GetHeight(e.Graphics))
         Fnt = Fnt + 1
-        Do While Fnt < linesPerPage AndAlso wdados <= dgvUn01.RowCount - 1
+        Do While Fnt < linesPerPage AndAlso yPos + 60 <= bottomMargin AndAlso wdados <= dgvUn01.RowCount - 1
 
             rw = rw + 1
-            cmp1 = CStr(dgvUn01.Rows(wdados).Cells(0).Value)    'Cod
-            cmp2 = CStr(dgvUn01.Rows(wdados).Cells(1).Value)    'des
-            cmp3 = CStr(dgvUn01.Rows(wdados).Cells(2).Value)    'client
-            cmp4 = CStr(dgvUn01.Rows(wdados).Cells(3).Value)    'data
-            cmp5 = CStr(dgvUn01.Rows(wdados).Cells(4).Value)    'Observacao
+            cmp1 = dgvUn01.Rows(wdados).Cells(0).Value & ""    'Cod
+            cmp2 = Convert.ToString(dgvUn01.Rows(wdados).Cells(1).Value)    'des
+            cmp3 = Convert.ToString(dgvUn01.Rows(wdados).Cells(2).Value)    'client
+            cmp4 = Convert.ToString(dgvUn01.Rows(wdados).Cells(3).Value)    'data
+            cmp5 = Convert.ToString(dgvUn01.Rows(wdados).Cells(4).Value)    'Observacao
 
             Fnt = Fnt + 1
 
@@ -241,6 +245,12 @@ Public Class CAProd
         Fnt = Fnt + 1
         e.Graphics.DrawString("Pg : " + CStr(paginaAtual), FntM, Brushes.Black, rightMargin - 50, bottomMargin, New StringFormat)
         paginaAtual += 1
+        myPen.Dispose()
+        FntP.Dispose()
+        FntGG.Dispose()
+        FntDet.Dispose()
+        FntM.Dispose()
+        FntMD.Dispose()
 
         ' Further pages are requested only while rows remain. With an empty grid, a single page
         ' with just the headings is printed.
@@ -251,5 +261,9 @@ Public Class CAProd
         End If
     End Sub
 
+    Private Sub m_PrintDocument_BeginPrint(ByVal sender As Object, ByVal e As PrintEventArgs) Handles m_PrintDocument.BeginPrint
+        paginaAtual = 1
+        wdados = 0
+    End Sub
 
 End Class
