@@ -93,7 +93,8 @@ Public Class CadNCM
                         CarregaGrid()
 
                     Catch ex As Exception
-
+                        MessageBox.Show("Não foi possível gravar o valor: " & ex.Message, "Opa..")
+                        Exit Sub
                     End Try
 
                     With New ClnLogin
