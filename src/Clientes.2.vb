@@ -97,6 +97,7 @@ Partial Public Class Clientes
 
             End With
         Catch ex As Exception
+            dgvContasR.DataSource = Nothing
         End Try
 
         ' wdados is a form-level field, not a local, so it must be reset to 0 before every count.
