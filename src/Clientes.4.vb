@@ -14,7 +14,7 @@ Partial Public Class Clientes
         Try
             Dim Cliente_DAO As New clnClientes
             ' Column 4 of the grid holds the key passed to ListarUsuario.
-            Dim rd As SqlDataReader = Cliente_DAO.ListarUsuario(dgv.CurrentRow.Cells(4).Value)
+            Using rd As SqlDataReader = Cliente_DAO.ListarUsuario(dgv.CurrentRow.Cells(4).Value)
             If rd.Read = True Then
                 TextBox3.Text = rd("cod_cli")
                 txtNome.Text = rd("nome")
@@ -87,6 +87,7 @@ Partial Public Class Clientes
             txtInsc_Mun.Enabled = False
             CheckBox1.Enabled = False
             cmbClienteT.Enabled = False
+            End Using
             btnGravar.Enabled = False
             btnNovo.Enabled = True
             ' Val returns 0 for non-numeric text, so only access level 3 or higher unlocks edit
@@ -96,9 +97,10 @@ Partial Public Class Clientes
                 btnExcluir.Enabled = True
             End If
         Catch ex As Exception
+            If dgv.CurrentRow IsNot Nothing Then MsgBox(ex.Message)
         End Try
         ' These grids reload even when the record read above failed, because the outer Catch
-        ' swallows the error.
+        ' only reports the error.
         CarregaGrid3()
         CarregaGrid2()
         CarregaGrid4()
@@ -110,7 +112,7 @@ Partial Public Class Clientes
     Private Sub dgv_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dgv.DoubleClick
         Try
             Dim Cliente_DAO As New clnClientes
-            Dim rd As SqlDataReader = Cliente_DAO.ListarUsuario(dgv.CurrentRow.Cells(4).Value)
+            Using rd As SqlDataReader = Cliente_DAO.ListarUsuario(dgv.CurrentRow.Cells(4).Value)
             If rd.Read = True Then
                 TextBox3.Text = rd("cod_cli")
                 txtNome.Text = rd("nome")
@@ -180,6 +182,7 @@ Partial Public Class Clientes
             txtInsc_Mun.Enabled = False
             CheckBox1.Enabled = False
             cmbClienteT.Enabled = False
+            End Using
             ' Same as a single click, but this also switches to the second tab and does not reload
             ' the grids.
             TabControl1.SelectedIndex = 1
@@ -229,6 +232,7 @@ Partial Public Class Clientes
                 cmbFormaOcor.Items.Add(rd("codigo") & "  " & rd("forma"))
             End If
         End While
+        rd.Close()
         ' SelectedIndex = 0 throws ArgumentOutOfRangeException when no payment method qualifies.
         cmbForma.SelectedIndex = 0
         cmbFormaOcor.SelectedIndex = 0
@@ -256,7 +260,7 @@ Partial Public Class Clientes
             Dim lista As String = ""
             ' StreamWriter writes UTF-8 by default, so accented text such as "Relação" reaches the
             ' batch file as UTF-8 bytes.
-            Dim writer1 As StreamWriter = New StreamWriter(Login.wLocalImp & "\Texto.txt")
+            Using writer1 As StreamWriter = New StreamWriter(Login.wLocalImp & "\Texto.txt")
             lista &= Login.wEmpreNome & vbCrLf
             lista &= Login.wEmpEnder & vbCrLf
             lista &= "   " & Login.wEmpTel & vbCrLf
@@ -319,6 +323,7 @@ Partial Public Class Clientes
             ' The file must be closed before Shell runs. Shell is called with Wait False and
             ' returns at once, while impre.bat reads Texto.txt.
             writer1.Close()
+            End Using
             Shell("impre.bat", AppWinStyle.MinimizedFocus, False, -1)
         Else
             m_PrintDocument2 = New Printing.PrintDocument
@@ -396,12 +401,15 @@ Partial Public Class Clientes
                     fechaWord()
                     Exit Sub
                 End If
+            Else
+                objWord.Quit()
+                objWord = Nothing
             End If
         Catch Excecao As Exception
             ' Any failure while filling the letter closes the document without saving and quits
             ' Word, so no hidden instance stays behind.
             If objWord IsNot Nothing Then
-                objWord.ActiveDocument.Close(False)
+                If objWord.Documents.Count > 0 Then objWord.ActiveDocument.Close(False)
                 objWord.Quit()
                 objWord = Nothing
             End If

@@ -37,6 +37,13 @@ Public Class Documents
         mWord.ActiveDocument = New Document(mWord, FileName)
         Return mWord.ActiveDocument
     End Function
+
+    ' Word's open documents: here the active one, if any.
+    Public ReadOnly Property Count As Integer
+        Get
+            Return If(mWord.ActiveDocument Is Nothing, 0, 1)
+        End Get
+    End Property
 End Class
 
 Public Class Document
