@@ -128,7 +128,7 @@ Partial Public Class Clientes
                     .Documento = Me.dgvContasR.Rows(wdados).Cells(1).Value
                 End With
                 ' rotina alterada em 17.10.2016
-                If CDbl(wPagarParc) > Val(wSobraParc) Then
+                If Val(wPagarParc) > Val(wSobraParc) Then
                     If num_registros > 1 Then
                         objConta.AlterarCrMult()
                     Else
@@ -139,7 +139,7 @@ Partial Public Class Clientes
                 End If
                 ' This must run after ValorPg is set, so that each row is saved with the amount
                 ' still available before its own value is taken off.
-                wPagarParc = CDbl(wPagarParc) - Val(wSobraParc)
+                wPagarParc = Replace(Val(wPagarParc) - Val(wSobraParc), ",", ".")
 
             End If
             wdados = wdados + 1
@@ -158,6 +158,7 @@ Partial Public Class Clientes
             If linha.Read = True Then
                 wLancP = linha("banco")
             End If
+            linha.Close()
             Dim objBanco As New ClnBancos
             With objBanco
                 .Registro = Me.dtpRecebido.Text ' Data da Modificacao
@@ -402,6 +403,7 @@ Partial Public Class Clientes
                 ' Texto.txt in the configured print folder is overwritten on every print.
                 Dim objwriter As New StreamWriter(Login.wLocalImp + "\Texto.txt")
                 Dim xx As Integer
+                Try
                 wdadosp = wdadosp + Login.wEmpreNome + vbNewLine
                 wdadosp = wdadosp + Login.wEmpEnder + vbNewLine
                 wdadosp = wdadosp + "   " + Login.wEmpTel + vbNewLine
@@ -447,7 +449,9 @@ Partial Public Class Clientes
 
                 ' The file is closed before printing, so its contents are fully written when
                 ' impre.bat runs.
-                objwriter.Close()
+                Finally
+                    objwriter.Close()
+                End Try
                 ' Printer model "5" gets the text through the SI300 function. Every other model
                 ' prints via impre.bat.
                 If Login.wModeloImpressora = "5" Then
