@@ -117,6 +117,13 @@ Partial Public Class Clientes
         Ypos = Ypos + 20
         e.Graphics.DrawString("*", fonte, Brushes.Black, col1 + 10, Ypos, New StringFormat)
 
+        myPen.Dispose()
+        cn1.Dispose()
+        cn2.Dispose()
+        cnL.Dispose()
+        cn4.Dispose()
+        fonte.Dispose()
+
         ' The receipt is always a single page.
         e.HasMorePages = False
     End Sub
@@ -241,6 +248,13 @@ Partial Public Class Clientes
         e.Graphics.DrawString("*", fonte, Brushes.Black, col1 + 10, Ypos, New StringFormat)
         Ypos = Ypos + 20
         e.Graphics.DrawString("*", fonte, Brushes.Black, col1 + 10, Ypos, New StringFormat)
+
+        myPen.Dispose()
+        cn1.Dispose()
+        cn2.Dispose()
+        cnL.Dispose()
+        cn4.Dispose()
+        fonte.Dispose()
 
         e.HasMorePages = False
     End Sub
@@ -376,9 +390,18 @@ Partial Public Class Clientes
             ' Only this report draws the logo. It is drawn last, at (100, 0) sized 100 × 50, above
             ' the header text at y 60. If logo.jpg is missing or unreadable, the empty Catch
             ' leaves the page without it.
-            e.Graphics.DrawImage(Image.FromFile(Application.StartupPath & "\logo.jpg"), 100, 0, 100, 50)
+            Using logo As Image = Image.FromFile(Application.StartupPath & "\logo.jpg")
+                e.Graphics.DrawImage(logo, 100, 0, 100, 50)
+            End Using
         Catch ex As Exception
         End Try
+
+        myPen.Dispose()
+        cn1.Dispose()
+        cn2.Dispose()
+        cnL.Dispose()
+        cn4.Dispose()
+        fonte.Dispose()
 
         e.HasMorePages = False
     End Sub
