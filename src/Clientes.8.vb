@@ -41,12 +41,13 @@ Partial Public Class Clientes
                 Try
                     fcx2.GraLancFolhaCaixa()
                 Catch ex As Exception
-
+                    MessageBox.Show("Não foi possível gravar o lançamento: " & ex.Message, "Atenção", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    Exit Sub
                 End Try
                 'Atualiza caixa dia-----------------
                 Dim cln3 As New ClnVendas
                 With cln3
-                    .formapgto = cmbForma.Text.Substring(0, 2)
+                    .formapgto = cmbFormaOcor.Text.Substring(0, 2)
                     .Data = Trim(Format(Date.Now, "dd/MM/yyyy"))
                     .ValorCred = txtValOcor.Text
                     .valorSaida = 0
@@ -298,6 +299,13 @@ Partial Public Class Clientes
         pointsPerLine += 0 + 20
         e.Graphics.DrawString("*", fFontN, System.Drawing.Brushes.Black, leftMargin + 10, pointsPerLine, New StringFormat)
         e.HasMorePages = False
+
+        pageInk.Dispose()
+        fFontCabec.Dispose()
+        fFontCabec2.Dispose()
+        fFont.Dispose()
+        fFontI.Dispose()
+        fFontN.Dispose()
 
     End Sub
 
