@@ -532,7 +532,7 @@ Public Class ClnCompra
         Dim stSQL As String
         sb.Append(" SELECT  det_compra.numpedido as Pedido, fornecedor.nome as Fornecedor, fornecedor.enderecoent as Endereco, compra.tipopedido")
         sb.Append(" FROM compra, fornecedor, det_compra ")
-        sb.Append(" WHERE compra.controle = ' ' and compra.estatus = 'P'  and det_compra.numpedido = compra.numpedido and det_compra.entrega = '" & SqlTexto(strDescricao) & "' and det_pedido.qtdent < det_pedido.qtd  and pedido.cond_ped = 'E' and pedido.disponivel = 'D' group by det_compra.numpedido, fornecedor.nome, compra.tipopedido order by compra.tipopedido desc")
+        sb.Append(" WHERE compra.controle = ' ' and compra.estatus = 'P'  and det_compra.numpedido = compra.numpedido and compra.cod_for = fornecedor.cod_for and det_compra.entrega = '" & SqlTexto(strDescricao) & "' and det_compra.qtdent < det_compra.qtd  and compra.cond_ped = 'E' and compra.disponivel = 'D' group by det_compra.numpedido, fornecedor.nome, fornecedor.enderecoent, compra.tipopedido order by compra.tipopedido desc")
         stSQL = sb.ToString()
         Dim cls As New ClConBanco
         Return cls.RetornaDataSet(stSQL)
@@ -983,9 +983,7 @@ Public Class ClnCompra
     Public Function PCinCompra(ByRef strDescricao As String) As DataSet
         Dim sb As New StringBuilder
         Dim stSQL As String
-        ' The product subquery must yield at most one distinct description for the reference, or
-        ' the statement fails. GROUP BY only merges identical descriptions.
-        sb.Append(" select Compra.numPedido as Pedido,Compra.Data, Det_Compra.estatus, Det_Compra.cor, Det_Compra.produto as Referencia, (select descricao from Produtos where Produtos .Referencia = '" & SqlTexto(Trim(strDescricao)) & "' group by descricao) as Produto, Det_Compra.qtd, det_compra.valor as Custo, Fornecedor.nomefantasia as Fornecedor")
+        sb.Append(" select Compra.numPedido as Pedido,Compra.Data, Det_Compra.estatus, Det_Compra.cor, Det_Compra.produto as Referencia, (select descricao from Produtos where Produtos.codigo = Det_Compra.cod_pro) as Produto, Det_Compra.qtd, det_compra.valor as Custo, Fornecedor.nomefantasia as Fornecedor")
         sb.Append(" from Compra, Det_Compra, fornecedor ")
         sb.Append(" where Det_Compra.numPedido = Compra.numPedido and Compra.cod_for = Fornecedor.cod_For and Compra.nota = '" & SqlTexto(Trim(strDescricao)) & "'")
         stSQL = sb.ToString()
