@@ -283,11 +283,11 @@ Public Class ClnContas
         If _Tipo = "P" Then
             strSql.Append(" SELECT contasr.tipodoc as Tipo, contasr.documento as Documento, contasr.DataPgto as Data,  contasr.descricao as Descricao, contasr.valor as Valor, contasr.valorpgto as Recebido, cliente.nome, contasr.Sequencia as Seq")
             strSql.Append(" FROM ContasR, Cliente ")
-            strSql.Append(" WHERE  contasr.controle = '" & _Tipo & "' and cliente.nome like '" & Trim(strDescricao) & "%' and cliente.cod_cli = contasr.codigo order by datapgto desc")
+            strSql.Append(" WHERE  contasr.controle = '" & _Tipo & "' and cliente.nome like '" & Aspas(Trim(strDescricao)) & "%' and cliente.cod_cli = contasr.codigo order by datapgto desc")
         Else
             strSql.Append(" SELECT contasr.tipodoc as Tipo, contasr.documento as Documento, contasr.Data,  contasr.descricao as Descricao, contasr.valor as Valor, contasr.valorpgto as Recebido, cliente.nome, contasr.Sequencia as Seq")
             strSql.Append(" FROM ContasR, Cliente ")
-            strSql.Append(" WHERE  contasr.controle = '" & _Tipo & "' and cliente.nome like '" & Trim(strDescricao) & "%' and  cliente.cod_cli = contasr.codigo order by data")
+            strSql.Append(" WHERE  contasr.controle = '" & _Tipo & "' and cliente.nome like '" & Aspas(Trim(strDescricao)) & "%' and  cliente.cod_cli = contasr.codigo order by data")
 
         End If
 
@@ -300,11 +300,11 @@ Public Class ClnContas
         If _Tipo = "P" Then
             strSql.Append(" SELECT isnull(contasp.tipodoc,'') as Tipo, contasp.documento as Documento, contasp.DataPgto as Data,  contasp.descricao as Descricao, contasp.valor as Valor, contasp.valorpgto as Recebido, fornecedor.razao, contasp.Sequencia as Seq")
             strSql.Append(" FROM ContasP, Fornecedor ")
-            strSql.Append(" WHERE  contasp.controle = '" & _Tipo & "' and fornecedor.razao like '" & Trim(strDescricao) & "%' and fornecedor.cod_for = contasp.codigo  and contasp.datapgto >= '" & _dataini & "' and contasp.datapgto <= '" & _datafin & "' order by datapgto desc")
+            strSql.Append(" WHERE  contasp.controle = '" & _Tipo & "' and fornecedor.razao like '" & Aspas(Trim(strDescricao)) & "%' and fornecedor.cod_for = contasp.codigo  and contasp.datapgto >= '" & Aspas(_dataini) & "' and contasp.datapgto <= '" & Aspas(_datafin) & "' order by datapgto desc")
         Else
             strSql.Append(" SELECT isnull(contasp.tipodoc,'') as Tipo, contasp.documento as Documento, contasp.Data,  contasp.descricao as Descricao, contasp.valor as Valor, contasp.valorpgto as Recebido, fornecedor.razao, contasp.Sequencia as Seq")
             strSql.Append(" FROM ContasP, Fornecedor ")
-            strSql.Append(" WHERE  contasp.controle = '" & _Tipo & "' and fornecedor.razao like '" & Trim(strDescricao) & "%' and  fornecedor.cod_for = contasp.codigo and contasp.data >= '" & _dataini & "' and contasp.data <= '" & _datafin & "' order by data")
+            strSql.Append(" WHERE  contasp.controle = '" & _Tipo & "' and fornecedor.razao like '" & Aspas(Trim(strDescricao)) & "%' and  fornecedor.cod_for = contasp.codigo and contasp.data >= '" & Aspas(_dataini) & "' and contasp.data <= '" & Aspas(_datafin) & "' order by data")
         End If
 
         Dim objCon As New ClConBanco
@@ -405,7 +405,7 @@ Public Class ClnContas
         Dim strSql As New StringBuilder
         strSql.Append(" select creditos.datacred as Data, formapgto.Forma, sum(creditos.valor) as Valor")
         strSql.Append(" from creditos, formapgto ")
-        strSql.Append(" where creditos.formapgt = formapgto.codigo and year(datacred) = " & _Ano & " and month(datacred) = " & _Mes & " and creditos.formapgt = " & _Cod_Forma & " group by datacred, forma")
+        strSql.Append(" where creditos.formapgt = formapgto.codigo and year(datacred) = '" & Aspas(_Ano) & "' and month(datacred) = '" & Aspas(_Mes) & "' and creditos.formapgt = '" & Aspas(_Cod_Forma) & "' group by datacred, forma")
         Dim objCon As New ClConBanco
         Return objCon.RetornaDataSet(strSql.ToString)
     End Function
@@ -414,7 +414,7 @@ Public Class ClnContas
         Dim strSql As New StringBuilder
         strSql.Append(" select creditos.datacred as Data, formapgto.Descricao, sum(creditos.valor) as Valor")
         strSql.Append(" from creditos, formapgto ")
-        strSql.Append(" where creditos.formapgt = formapgto.codigo and year(datacred) = " & _Ano & " and creditos.valor > 0" & " and month(datacred) = " & _Mes & " and formapgto.descricao = '" & _descricao & "'" & " group by datacred, descricao")
+        strSql.Append(" where creditos.formapgt = formapgto.codigo and year(datacred) = '" & Aspas(_Ano) & "' and creditos.valor > 0" & " and month(datacred) = '" & Aspas(_Mes) & "' and formapgto.descricao = '" & Aspas(_descricao) & "'" & " group by datacred, descricao")
         Dim objCon As New ClConBanco
         Return objCon.RetornaDataSet(strSql.ToString)
     End Function
@@ -586,7 +586,7 @@ Public Class ClnContas
         strSql.Append(" '" & _data & "' ")
         strSql.Append(", '" & _codigo & "' ")
         strSql.Append(", '" & _valor & "' ")
-        strSql.Append(", '" & _descricao & "' ")
+        strSql.Append(", '" & Aspas(_descricao) & "' ")
         strSql.Append(", '" & _controle & "' ")
         strSql.Append(", '" & _dataPg & "' ")
         strSql.Append(", '" & _valorPg & "' ")
@@ -623,7 +623,7 @@ Public Class ClnContas
         strSql.Append(" '" & _data & "' ")
         strSql.Append(", '" & _codigo & "' ")
         strSql.Append(", '" & _valor & "' ")
-        strSql.Append(", '" & _descricao & "' ")
+        strSql.Append(", '" & Aspas(_descricao) & "' ")
         strSql.Append(", '" & _controle & "' ")
         strSql.Append(", '" & _dataPg & "' ")
         strSql.Append(", '" & _valorPg & "' ")
@@ -695,8 +695,8 @@ Public Class ClnContas
         strSql.Append(", '" & _valor & "' ")
         strSql.Append(", '" & _valorSai & "' ")
         strSql.Append(", '" & _banco & "' ")
-        strSql.Append(", '" & _Documento & "' ")
-        strSql.Append(", '" & _Usuario & "' ")
+        strSql.Append(", '" & Aspas(_Documento) & "' ")
+        strSql.Append(", '" & Aspas(_Usuario) & "' ")
         strSql.Append(", '" & _Hora & "' ")
         strSql.Append(", '0' ")
         strSql.Append(", '' ")
@@ -760,7 +760,7 @@ Public Class ClnContas
         strSql.Append(" SET ")
         strSql.Append(" data = '" & _data & "'")
         strSql.Append(", valor = '" & _valor & "'")
-        strSql.Append(", descricao = '" & _descricao & "'")
+        strSql.Append(", descricao = '" & Aspas(_descricao) & "'")
         strSql.Append(", valorpgto = '" & _valorPg & "'")
         strSql.Append(", obspgto = '" & _obs & "'")
         strSql.Append(", datapgto = '" & _dataPg & "'")
@@ -875,6 +875,11 @@ Public Class ClnContas
         Dim strsql As String = "select * from contasfun where sequencia = '" & Trim(nome) & "'"
         Dim objCon As New ClConBanco
         Return objCon.RetornaDataReader(strsql.ToString)
+    End Function
+
+    Private Function Aspas(ByVal valor As String) As String
+        If valor Is Nothing Then Return valor
+        Return valor.Replace("'", "''")
     End Function
 
 End Class
