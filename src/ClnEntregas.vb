@@ -151,7 +151,7 @@ Public Class ClnEntregas
 
         Dim sql As New System.Text.StringBuilder
         sql.Append("select vwEntregas.Pedido, vwEntregas.Entrega, vwEntregas.Qtd, vwEntregas.Descricao From vwEntregas where vwEntregas.Cliente = '" & _
-                Trim(strDescricao) & "'")
+                Esc(Trim(strDescricao)) & "'")
         Dim obj As New ClConBanco
         Return obj.RetornaDataSet(sql.ToString)
     End Function
@@ -160,7 +160,7 @@ Public Class ClnEntregas
 
         Dim sql As New System.Text.StringBuilder
 
-        If _Data.Length > 1 Then
+        If _Data IsNot Nothing AndAlso _Data.Length > 1 Then
             sql.Append("select Det_Pedido.numPedido as Pedido" & _
                            ",Det_Pedido.qtd" & _
                            ", (Det_Pedido.qtd - Det_Pedido.qtdent) as Estoque" & _
@@ -170,8 +170,10 @@ Public Class ClnEntregas
                            " and Det_Pedido.cod_pro = Produtos.codigo " & _
                            " and Pedido.estatus  = 'P'" & _
                            " and Det_Pedido.qtd > Det_Pedido.qtdent" & _
-                           " and Pedido.cpf_cnpj  = '" & Trim(strDescricao) & "'" & _
-                           " and pedido.data >= '" & _Data & "'")
+                           " and Pedido.cpf_cnpj  = '" & Esc(Trim(strDescricao)) & "'" & _
+                           " and pedido.data >= '" & Esc(_Data) & "'")
+        Else
+            Return New DataSet()
         End If
 
         Dim obj As New ClConBanco
@@ -185,7 +187,7 @@ Public Class ClnEntregas
         sql.Append(" FROM entregas, produtos, pedido ")
 
 
-        sql.Append(" WHERE entregas.data >= '" & strDescricao & "' and entregas.data <= '" & _DataFinal & "' and entregas.cod_pro = produtos.codigo and  entregas.numpedido = pedido.numpedido")
+        sql.Append(" WHERE entregas.data >= '" & Esc(strDescricao) & "' and entregas.data <= '" & Esc(_DataFinal) & "' and entregas.cod_pro = produtos.codigo and  entregas.numpedido = pedido.numpedido")
 
 
         Dim obj As New ClConBanco
@@ -199,7 +201,7 @@ Public Class ClnEntregas
         sql.Append(" FROM entregas, produtos, pedido ")
 
 
-        sql.Append(" WHERE entregas.data = '" & strDescricao & "' and entregas.cod_pro = produtos.codigo and entregas.motorista = '" & _motorista & "' and entregas.ordem = '" & _Ordem & "' and entregas.numpedido = pedido.numpedido order by pedido.enderecoent")
+        sql.Append(" WHERE entregas.data = '" & Esc(strDescricao) & "' and entregas.cod_pro = produtos.codigo and entregas.motorista = '" & Esc(_motorista) & "' and entregas.ordem = '" & Esc(_Ordem) & "' and entregas.numpedido = pedido.numpedido order by pedido.enderecoent")
 
 
         Dim obj As New ClConBanco
@@ -211,7 +213,7 @@ Public Class ClnEntregas
         Dim sql As New System.Text.StringBuilder
         sql.Append(" SELECT  entregas.sequencia as Seq, entregas.numpedido as Pedido, produtos.descricao as Produto, entregas.qtd, entregas.seqped as SeqPedido")
         sql.Append(" FROM entregas, produtos ")
-        sql.Append(" WHERE entregas.motorista = '" & strDescricao & "' and entregas.data = '" & _Data & "' and entregas.cod_pro = produtos.codigo")
+        sql.Append(" WHERE entregas.motorista = '" & Esc(strDescricao) & "' and entregas.data = '" & Esc(_Data) & "' and entregas.cod_pro = produtos.codigo")
         Dim obj As New ClConBanco
         Return obj.RetornaDataSet(sql.ToString)
     End Function
@@ -221,14 +223,14 @@ Public Class ClnEntregas
         Dim sql As New System.Text.StringBuilder
         sql.Append(" SELECT  entregas.data, entregas.numpedido as Pedido, entregas.DescPro as Descricao, entregas.qtd, entregas.obs, entregas.motorista, entregas.estatus as ST, entregas.sequencia, entregas.cod_pro, entregas.seqped as seq")
         sql.Append(" FROM entregas")
-        sql.Append(" WHERE entregas.numpedido = '" & strDescricao & "'")
+        sql.Append(" WHERE entregas.numpedido = '" & Esc(strDescricao) & "'")
 
         Dim obj As New ClConBanco
         Return obj.RetornaDataSet(sql.ToString)
     End Function
 
     Public Function PesSeqEnt(ByVal nome As String) As SqlClient.SqlDataReader
-        Dim strLista As String = "select * from entregas where sequencia = '" & Trim(nome) & "'"
+        Dim strLista As String = "select * from entregas where sequencia = '" & Esc(Trim(nome)) & "'"
 
         Dim obj As New ClConBanco
         Return obj.RetornaDataReader(strLista.ToString)
@@ -252,17 +254,17 @@ Public Class ClnEntregas
         sql.Append(", DescPro ")
         sql.Append(" ) ")
         sql.Append(" VALUES ( ")
-        sql.Append(" '" & _Data & "' ")
-        sql.Append(", '" & _numpedido & "' ")
-        sql.Append(", '" & _Cod_Pro & "'")
-        sql.Append(", '" & _qtd & "'")
-        sql.Append(", '" & _estatus & "' ")
-        sql.Append(", '" & _obs & "' ")
-        sql.Append(", '" & _obsstatus & "' ")
-        sql.Append(", '" & _motorista & "' ")
-        sql.Append(", '" & _SeqPed & "' ")
-        sql.Append(", '" & _Ordem & "' ")
-        sql.Append(", '" & _Descricao & "' ")
+        sql.Append(" '" & Esc(_Data) & "' ")
+        sql.Append(", '" & Esc(_numpedido) & "' ")
+        sql.Append(", '" & Esc(_Cod_Pro) & "'")
+        sql.Append(", '" & Esc(_qtd) & "'")
+        sql.Append(", '" & Esc(_estatus) & "' ")
+        sql.Append(", '" & Esc(_obs) & "' ")
+        sql.Append(", '" & Esc(_obsstatus) & "' ")
+        sql.Append(", '" & Esc(_motorista) & "' ")
+        sql.Append(", '" & Esc(_SeqPed) & "' ")
+        sql.Append(", '" & Esc(_Ordem) & "' ")
+        sql.Append(", '" & Esc(_Descricao) & "' ")
         sql.Append(" ); ")
 
 
@@ -292,7 +294,7 @@ Public Class ClnEntregas
         sql.Append(" estatus = '/' ")
         sql.Append(", qtd = '" & _qtd & "' ")
         sql.Append(" WHERE ")
-        sql.Append(" numpedido = '" & _numpedido & "' and cod_pro = '" & _Cod_Pro & "' and sequencia = " & _Sequencia)
+        sql.Append(" numpedido = '" & Esc(_numpedido) & "' and cod_pro = '" & Esc(_Cod_Pro) & "' and sequencia = '" & Esc(_Sequencia) & "'")
         Dim obj As New ClConBanco
         obj.ExecutaComando(sql.ToString)
 
@@ -417,7 +419,7 @@ Public Class ClnEntregas
     Public Sub Excluir(ByVal Nome As String)
         Dim sql As New System.Text.StringBuilder
         sql.Append(" DELETE FROM entregas ")
-        sql.Append(" WHERE sequencia = '" & Trim(Nome) & "'")
+        sql.Append(" WHERE sequencia = '" & Esc(Trim(Nome)) & "'")
 
         Dim obj As New ClConBanco
         obj.ExecutaComando(sql.ToString)
@@ -427,7 +429,7 @@ Public Class ClnEntregas
     Public Sub ExcluirPro(ByVal Nome As String)
         Dim sql As New System.Text.StringBuilder
         sql.Append(" DELETE FROM entregas ")
-        sql.Append(" WHERE cod_pro = '" & Trim(Nome) & "'")
+        sql.Append(" WHERE cod_pro = '" & Esc(Trim(Nome)) & "'")
 
         Dim obj As New ClConBanco
         obj.ExecutaComando(sql.ToString)
@@ -445,11 +447,16 @@ Public Class ClnEntregas
     End Sub
 
     Public Function ListEntregas(ByVal nome As String) As SqlClient.SqlDataReader
-        Dim strLista As String = "select * from entregas where numpedido = '" & Trim(nome) & "'"
+        Dim strLista As String = "select * from entregas where numpedido = '" & Esc(Trim(nome)) & "'"
 
         Dim obj As New ClConBanco
         Return obj.RetornaDataReader(strLista.ToString)
 
+    End Function
+
+    Private Function Esc(ByVal valor As String) As String
+        If valor Is Nothing Then Return valor
+        Return valor.Replace("'", "''")
     End Function
 
 End Class
