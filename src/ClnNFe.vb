@@ -247,7 +247,7 @@ Public Class ClnNFe
         strSQL.Append(", '" & Aspas(_Valor) & "' ")
         strSQL.Append(", '" & Aspas(_Desconto) & "' ")
         strSQL.Append(", '" & Aspas(_ICM) & "' ")
-        strSQL.Append(", '0' ")
+        strSQL.Append(", '" & Aspas(If(String.IsNullOrEmpty(_IPI), "0", _IPI)) & "' ")
         strSQL.Append(", '" & Aspas(_NCM) & "' ")
         strSQL.Append(", '0' ")
         strSQL.Append(", '0' ")
