@@ -1073,7 +1073,7 @@ Public Class ClnVendas
     Public Function ListaPedido(ByRef strDescricao As String) As DataSet
 
         Dim sql As New Text.StringBuilder
-        sql.Append(" SELECT  numpedido, data, nome, telefone, endereco, valor, descontoval, (valor - (valor * (descontoval / 100))) as Total")
+        sql.Append(" SELECT  numpedido, data, nome, telefone, endereco, valor, descontoval, (valor - descontoval) as Total")
         sql.Append(" FROM pedido ")
         sql.Append(" WHERE controle = ' ' and estatus = 'P'  and data >= '" & SqlTexto(_Data) & "' and " & _CampoPesq & " like '" & SqlTexto(strDescricao) & "%' order by data,numpedido desc")
 
@@ -1087,7 +1087,7 @@ Public Class ClnVendas
     Public Function Lista2(ByRef strDescricao As String) As DataSet
 
         Dim sql As New Text.StringBuilder
-        sql.Append(" SELECT  pedido.numpedido, pedido.data, pedido.nome, pedido.telefone, pedido.endereco, pedido.valor, pedido.descontoval, (pedido.valor - (pedido.valor * (pedido.descontoval / 100)))")
+        sql.Append(" SELECT  pedido.numpedido, pedido.data, pedido.nome, pedido.telefone, pedido.endereco, pedido.valor, pedido.descontoval, (pedido.valor - pedido.descontoval)")
         sql.Append(" FROM pedido, cliente ")
         sql.Append(" WHERE pedido.controle = ' ' and pedido.estatus = 'P' and pedido.cod_cli = cliente.cod_cli and pedido.data >= '" & SqlTexto(_Data) & "' and pedido.nome like '" & SqlTexto(strDescricao) & "%' order by pedido.data, pedido.numpedido desc")
 
@@ -1525,13 +1525,13 @@ Public Class ClnVendas
         sql.Append(", '" & _valor & "' ")
         sql.Append(", '" & _estatus & "' ")
         sql.Append(", '" & _controle & "' ")
-        sql.Append(", '" & _Nome & "' ")
-        sql.Append(", '" & _Endereco & "' ")
-        sql.Append(", '" & _EnderecoEnt & "' ")
-        sql.Append(", '" & _Bairro & "' ")
-        sql.Append(", '" & _BairroEnt & "' ")
-        sql.Append(", '" & _Cidade & "' ")
-        sql.Append(", '" & _Telefone & "' ")
+        sql.Append(", '" & SqlTexto(_Nome) & "' ")
+        sql.Append(", '" & SqlTexto(_Endereco) & "' ")
+        sql.Append(", '" & SqlTexto(_EnderecoEnt) & "' ")
+        sql.Append(", '" & SqlTexto(_Bairro) & "' ")
+        sql.Append(", '" & SqlTexto(_BairroEnt) & "' ")
+        sql.Append(", '" & SqlTexto(_Cidade) & "' ")
+        sql.Append(", '" & SqlTexto(_Telefone) & "' ")
         sql.Append(", '" & _CEP & "' ")
         sql.Append(", '" & _CEPEnt & "' ")
         sql.Append(", '" & _Cpf_cnpj & "' ")
@@ -1539,12 +1539,12 @@ Public Class ClnVendas
         sql.Append(", '" & _TipoPedido & "' ")
         sql.Append(", '" & _DescontoV & "' ")
         sql.Append(", '" & _DescontoP & "' ")
-        sql.Append(", '" & _Observacao & "' ")
+        sql.Append(", '" & SqlTexto(_Observacao) & "' ")
         sql.Append(", '" & _Disponivel & "' ")
         sql.Append(", '" & _Impresso & "' ")
         sql.Append(", '" & _RegistroPed & "' ")
         sql.Append(", 'B' ")
-        sql.Append(", '" & _Objetivo & "' ")
+        sql.Append(", '" & SqlTexto(_Objetivo) & "' ")
         sql.Append(", '" & _Frete & "' ")
         sql.Append(" ); ")
 
@@ -1690,13 +1690,13 @@ Public Class ClnVendas
         sql.Append(" SET ")
 
         sql.Append(" valor = '" & _valor & "' ")
-        sql.Append(", nome = '" & _Nome & "' ")
-        sql.Append(", endereco = '" & _Endereco & "' ")
-        sql.Append(", enderecoent = '" & _EnderecoEnt & "' ")
-        sql.Append(", bairro = '" & _Bairro & "' ")
-        sql.Append(", bairroent = '" & _BairroEnt & "' ")
-        sql.Append(", cidade = '" & _Cidade & "' ")
-        sql.Append(", telefone = '" & _Telefone & "' ")
+        sql.Append(", nome = '" & SqlTexto(_Nome) & "' ")
+        sql.Append(", endereco = '" & SqlTexto(_Endereco) & "' ")
+        sql.Append(", enderecoent = '" & SqlTexto(_EnderecoEnt) & "' ")
+        sql.Append(", bairro = '" & SqlTexto(_Bairro) & "' ")
+        sql.Append(", bairroent = '" & SqlTexto(_BairroEnt) & "' ")
+        sql.Append(", cidade = '" & SqlTexto(_Cidade) & "' ")
+        sql.Append(", telefone = '" & SqlTexto(_Telefone) & "' ")
         sql.Append(", cep = '" & _CEP & "' ")
         sql.Append(", cepent = '" & _CEPEnt & "' ")
         sql.Append(", cpf_cnpj = '" & _Cpf_cnpj & "' ")
@@ -1704,9 +1704,9 @@ Public Class ClnVendas
         sql.Append(", data = '" & _Data & "' ")
         sql.Append(", cond_ped = '" & _cond_ped & "' ")
         sql.Append(", tipopedido = '" & _TipoPedido & "' ")
-        sql.Append(", observacao = '" & _Observacao & "' ")
+        sql.Append(", observacao = '" & SqlTexto(_Observacao) & "' ")
         sql.Append(", disponivel = '" & _Disponivel & "' ")
-        sql.Append(", objetivo = '" & _Objetivo & "' ")
+        sql.Append(", objetivo = '" & SqlTexto(_Objetivo) & "' ")
         sql.Append(", PedidoAbre = 'B' ")
         sql.Append(", frete = '" & _Frete & "' ")
 

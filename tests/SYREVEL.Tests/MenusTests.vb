@@ -189,7 +189,7 @@ Public Class MenusTests
             p.TextBox1.Text = marca
             Assert.Equal({orc}, p.dgv.Rows.Cast(Of DataGridViewRow).Select(Function(r) CInt(r.Cells("numpedido").Value)))
             Assert.Equal({ped}, p.dgv2.Rows.Cast(Of DataGridViewRow).Select(Function(r) CInt(r.Cells("numpedido").Value)))
-            Assert.Equal(180D, CDec(p.dgv2.Rows(0).Cells("Total").Value))
+            Assert.Equal(190D, CDec(p.dgv2.Rows(0).Cells("Total").Value))
             Assert.Equal("C2", p.dgv2.Columns("Total").DefaultCellStyle.Format)
             p.dtpData.Value = Today.AddDays(1)
             Assert.Equal(0, p.dgv.RowCount + p.dgv2.RowCount)
