@@ -14,16 +14,21 @@ Public Class Cln_Pdf
         Dim strRetorno As System.Data.SqlClient.SqlDataReader
         strRetorno = objUser.ListarPedido(Pedido)
 
-        strRetorno.Read()
+        If Not strRetorno.Read() Then
+            strRetorno.Close()
+            Exit Sub
+        End If
 
 
         objUser2.cnpj = strRetorno("empresa")
+        strRetorno.Close()
 
         Dim strUsuarioRet As System.Data.SqlClient.SqlDataReader
         strUsuarioRet = objUser2.PesqFiliais(objUser2.cnpj)
 
 
         strUsuarioRet.Read()
+        strUsuarioRet.Close()
 
     End Sub
 End Class
