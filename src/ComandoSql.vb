@@ -15,7 +15,7 @@ Public Class ComandoSql
                 cln.ExecSql()
                 MessageBox.Show("Comando Executado com Sucesso", "Ok")
             Catch ex As Exception
-
+                MessageBox.Show(ex.Message, "Erro")
             End Try
 
         End If
