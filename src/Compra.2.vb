@@ -83,6 +83,7 @@ Partial Public Class Compra
             lblTotalNota.Text = "0"
         End If
 
+        rsTot.Close()
         rsTot = dalVer.TotalFrete(txtPedido.Text)
         If rsTot.Read = True Then
             Try
@@ -94,6 +95,7 @@ Partial Public Class Compra
             lblTotFrete.Text = "0"
         End If
 
+        rsTot.Close()
         rsTot = dalVer.TotalDescarga(txtPedido.Text)
         If rsTot.Read = True Then
             Try
@@ -106,6 +108,8 @@ Partial Public Class Compra
         End If
 
 
+        rsTot.Close()
+
         '_____________calcula_total_desconto___________
         Dim rs2 As SqlClient.SqlDataReader
         Dim da2 As New ClnCompra
@@ -117,6 +121,7 @@ Partial Public Class Compra
         Else
             wdesconto = 0
         End If
+        rs2.Close()
 
         Label16.Text = Format(Convert.ToDouble(lblTotalNota.Text), "##,##0.00")
         Label10.Text = Format(Convert.ToDouble(wdesconto), "##,##0.00")
@@ -155,6 +160,7 @@ Partial Public Class Compra
                 txtValPago.Text = 0
             End Try
         End If
+        rssaida.Close()
         ' From here lblPago holds the amount paid and txtValPago holds what is still owed.
         ' Example: total 1.250,00 and paid 1.000,00 leave txtValPago at "250,00".
         lblPago.Text = txtValPago.Text
@@ -229,6 +235,7 @@ Partial Public Class Compra
                 cmbForma.Items.Add(rs("codigo") & "  " & rs("forma"))
             End If
         Loop
+        rs.Close()
 
     End Sub
 End Class
