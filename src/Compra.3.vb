@@ -36,6 +36,7 @@ Partial Public Class Compra
                     ' This StreamWriter overload overwrites Texto.txt on every print, so only the
                     ' latest slip is kept.
                     arq = New StreamWriter(Princi.wLocalImp & "\Texto.txt")
+                    Try
 
                     wfrase = wfrase & Login.wEmpreNome & vbNewLine
                     wfrase = wfrase & Login.wEmpEnder & vbNewLine
@@ -127,6 +128,7 @@ Partial Public Class Compra
                             End If
 
                         End While
+                        rEntrega.Close()
 
                         ' A positive cell 9 is compared with cell 3. Equal values print "Retirado
                         ' Total"; otherwise the difference prints, e.g. 10 and 4 give "Resta.. 6".
@@ -206,8 +208,10 @@ Partial Public Class Compra
                     wfrase = Replace(wfrase.ToUpper, "Í", "I")
 
                     arq.Write(wfrase)
+                    Finally
                     ' Close flushes the text to disk before the batch file starts.
                     arq.Close()
+                    End Try
                     ' The batch file is named without a folder and is not waited on, so this
                     ' handler returns while it still runs.
                     Shell("impre.bat", AppWinStyle.MinimizedFocus, False)
@@ -324,6 +328,9 @@ Partial Public Class Compra
                     Else
                         txtNome.Focus()
                     End If
+                    f.Close()
+                    Dim wControle As String = CStr(Vendat("controle"))
+                    Vendat.Close()
                     CarregaGrid()
                     CarregaGrid2()
                     CarregaGrid3()
@@ -333,7 +340,7 @@ Partial Public Class Compra
                     txtNome.Focus()
                     ' This runs after the supplier block, so "*" in controle overrides the
                     ' enabling above. txtProduto stays enabled.
-                    If CStr(Vendat("controle")) = "*" Then
+                    If wControle = "*" Then
                         txtNome.Enabled = False
                         mskTelRep.Enabled = False
                         txtRepresenta.Enabled = False
@@ -360,6 +367,7 @@ Partial Public Class Compra
                 Else
                     ' No order with that number: the box is unlocked so the number can be typed
                     ' again.
+                    Vendat.Close()
                     txtNota.Text = 0
                     txtNome.BackColor = Color.Pink
                     txtPedido.Enabled = True
@@ -398,6 +406,7 @@ Partial Public Class Compra
                     txtPedido.Text = red("numpedido")
 
                 End If
+                red.Close()
                 Label18.Text = txtPedido.Text
                 Label18.Visible = True
                 txtPedido.Visible = False
@@ -503,16 +512,19 @@ Partial Public Class Compra
                     ' fallback. If neither exists, the previous picture stays. Image.FromFile
                     ' keeps the file open while the image is shown.
                     FOFO = System.IO.File.Exists(Application.StartupPath & "\Foto\" & Trim(wcdPro) & ".jpg")
+                    Dim wImgAnt As Image = picFotPro.Image
 
                     If FOFO = True Then
                         picFotPro.Visible = True
                         picFotPro.Image = Image.FromFile(Application.StartupPath & "\Foto\" & Trim(wcdPro) & ".jpg")
+                        If wImgAnt IsNot Nothing Then wImgAnt.Dispose()
                         picFotPro.SizeMode = (PictureBoxSizeMode.StretchImage)
                     Else
                         FOFO = System.IO.File.Exists(Application.StartupPath & "\Foto\" & "Deposito.jpg")
                         If FOFO = True Then
                             picFotPro.Visible = True
                             picFotPro.Image = Image.FromFile(Application.StartupPath & "\Foto\" & "Deposito.jpg")
+                            If wImgAnt IsNot Nothing Then wImgAnt.Dispose()
                             picFotPro.SizeMode = (PictureBoxSizeMode.StretchImage)
                         End If
                     End If
@@ -521,6 +533,7 @@ Partial Public Class Compra
                     txtLoc.Text = 0
 
                 End If
+                r.Close()
 
 
             End If
