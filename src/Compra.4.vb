@@ -124,12 +124,16 @@ Partial Public Class Compra
                     ' Image.FromFile keeps the file open while the image is in use.
                     If System.IO.File.Exists(Application.StartupPath + "\Foto\" & Trim(wcod) & ".jpg") Then
                         picFotPro.Visible = True
+                        Dim fotoAnt As System.Drawing.Image = picFotPro.Image
                         picFotPro.Image = System.Drawing.Image.FromFile(Application.StartupPath + "\Foto\" & Trim(wcod) & ".jpg")
+                        If fotoAnt IsNot Nothing Then fotoAnt.Dispose()
                         picFotPro.SizeMode = PictureBoxSizeMode.StretchImage
                     Else
                         If System.IO.File.Exists(Application.StartupPath + "\Foto\Deposito.jpg") Then
                             picFotPro.Visible = True
+                            Dim fotoAnt As System.Drawing.Image = picFotPro.Image
                             picFotPro.Image = System.Drawing.Image.FromFile(Application.StartupPath + "\Foto\Deposito.jpg")
+                            If fotoAnt IsNot Nothing Then fotoAnt.Dispose()
                             picFotPro.SizeMode = PictureBoxSizeMode.StretchImage
                         End If
                     End If
@@ -137,6 +141,7 @@ Partial Public Class Compra
                     txtQtd.Text = 0
                     txtCodigo.Clear()
                 End If
+                DRBusProd.Close()
             End If
             ' These resets run on every Enter, even when no code was given or the product was not
             ' found.
@@ -177,6 +182,7 @@ Partial Public Class Compra
         Else
             txtNome.Focus()
         End If
+        DRPesqForn.Close()
     End Sub
 
     Private Sub dtpDatEntrega_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles dtpDatEntrega.KeyPress
@@ -259,6 +265,7 @@ Partial Public Class Compra
                 lblDescricao.Text = DRBusProd.Item("descricao")
                 lblValUni.Text = DRBusProd.Item("custo")
             End If
+            DRBusProd.Close()
         Catch ex As Exception
         End Try
 
