@@ -3,8 +3,8 @@ Partial Public Class Compra
 
     Private Sub btnExcluir_Click(sender As System.Object, e As System.EventArgs) Handles btnExcluir.Click
         Dim EX_Item As Integer
-        Dim NumSeq As String = dgvItens.CurrentRow.Cells(0).Value
         Try
+            Dim NumSeq As String = dgvItens.CurrentRow.Cells(0).Value
 
             EX_Item = MessageBox.Show("Deseja excluir o Item? " & dgvItens.CurrentRow.Cells(1).Value, NumSeq, MessageBoxButtons.YesNo)
             If EX_Item = DialogResult.Yes Then
@@ -128,6 +128,7 @@ Partial Public Class Compra
                 CarregaGrid2()
                 CarregaGrid3()
             Catch ex As Exception
+                MessageBox.Show("Ocorreu um erro ao aplicar o desconto: " & ex.Message)
             End Try
 
         End If
@@ -325,7 +326,7 @@ Partial Public Class Compra
             ' The "Desc." line appears only for items with a discount above zero.
             If desconto > 0 Then
                 e.Graphics.DrawString("Desc.", bold3, Brushes.Black, MarginLeft + 10, y, New StringFormat())
-                e.Graphics.DrawString(FormatCurrency(CDbl(desconto), 2), bold3, Brushes.Black, MarginLeft + 10, y, New StringFormat())
+                e.Graphics.DrawString(FormatCurrency(CDbl(desconto), 2), bold3, Brushes.Black, New RectangleF(MarginLeft + 190, y, 90, bold3.Height), xFormat)
                 y = y + 10
             End If
             y = y + 5
@@ -420,6 +421,13 @@ Partial Public Class Compra
         ' Everything is drawn on a single page; rows that run past the page bottom are not carried
         ' over to another page.
         e.HasMorePages = False
+
+        blackPen.Dispose()
+        regular.Dispose()
+        bold.Dispose()
+        xBold.Dispose()
+        bold3.Dispose()
+        italic.Dispose()
 
     End Sub
 
