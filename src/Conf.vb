@@ -44,9 +44,9 @@ Public Class Conf
     End Sub
 
     Private Sub Conf_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Dim Reg As SqlClient.SqlDataReader = Nothing
         Try
             Dim rVenda As New ClnVendas
-            Dim Reg As SqlClient.SqlDataReader
             Reg = rVenda.VerifiEmp("")
             If Reg.Read Then
                 txtNome.Text = Reg("nome")
@@ -98,6 +98,8 @@ Public Class Conf
             End If
         Catch ex As Exception
 
+        Finally
+            If Reg IsNot Nothing Then Reg.Close()
         End Try
         If Val(Login.wAcesso) >= 9 Then
             btnLogo.Enabled = True
@@ -147,6 +149,10 @@ Public Class Conf
     End Sub
 
     Private Sub btnGravar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnGravar.Click
+        If Not IsNumeric(txtNumNFCe.Text) OrElse Not IsNumeric(txtNumNFe.Text) Then
+            MessageBox.Show("Informe um número válido para NFCe e NFe", "Atenção")
+            Exit Sub
+        End If
         btnGravar.Enabled = False
         txtAlicota.Text = Replace(txtAlicota.Text, ",", ".")
         txtFrete.Text = Replace(txtFrete.Text, ",", ".")
@@ -157,8 +163,8 @@ Public Class Conf
             .CNPJ = Trim(mskCNPJ.Text)
             .Razao = Trim(txtRazao.Text)
             .Telefone = Trim(mskTelefone.Text)
-            .ModImpressora = cmbImpressora.Text.Substring(0, 1)
-            .NomImpressora = cmbImpressora.Text.Substring(3, cmbImpressora.Text.Length - 3)
+            .ModImpressora = Strings.Left(cmbImpressora.Text, 1)
+            .NomImpressora = Mid(cmbImpressora.Text, 4)
             .InsE = txtIE.Text
             .CodigoAtiv = txtCodAtiv.Text
             .CodigoVinc = txtCodVinc.Text
@@ -249,7 +255,7 @@ Public Class Conf
 
             tmpFileSelect.Filter = "Jpg (*.jpg)|*.jpg"
             If tmpFileSelect.ShowDialog() = DialogResult.OK Then
-                ImageAUsar = Image.FromFile(tmpFileSelect.FileName)
+                ImageAUsar = Image.FromStream(New MemoryStream(File.ReadAllBytes(tmpFileSelect.FileName)))
                 Dim fle As New FileInfo(tmpFileSelect.FileName)
                 If fle.Length < 50000 Then
                     PicFoto.Image = ImageAUsar
@@ -286,6 +292,8 @@ Public Class Conf
                     End If
                 Else
                     MessageBox.Show("A imagem selecionada esta muito grande", "Reduzir Tamanho da Imagem")
+                    ImageAUsar.Dispose()
+                    ImageAUsar = Nothing
                 End If
             End If
         End Using
