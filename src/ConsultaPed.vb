@@ -103,6 +103,8 @@ Public Class ConsultaPed
 
         Loop
 
+        dad.Close()
+
         cmbPgmMotorista.Items.Add("* Todos *")
 
         CarregaGrid()
@@ -164,7 +166,7 @@ Public Class ConsultaPed
                     ent.ReprogramarDat()
 
                 Catch ex As Exception
-
+                    MessageBox.Show(ex.Message, "Erro de Registro")
                 End Try
 
                 CarregaGrid()
@@ -410,7 +412,7 @@ Public Class ConsultaPed
                     txtObservacao.Visible = False
 
                 Catch ex As Exception
-
+                    MessageBox.Show(ex.Message, "Erro de Registro")
                 End Try
 
             Catch ex As Exception
@@ -503,6 +505,7 @@ Public Class ConsultaPed
         ' The page is written to the startup folder under a name keyed by Login.wChaveCli,
         ' replacing any earlier file.
         Dim objWriter As New System.IO.StreamWriter(Application.StartupPath & "\Entregas" & Login.wChaveCli & ".html")
+        Try
 
         fic += "<DOCTYPE html>" & vbCrLf
         fic += "<html>" & vbCrLf
@@ -577,7 +580,9 @@ Public Class ConsultaPed
         fic += "</html>" & vbCrLf
 
         objWriter.Write(fic)
-        objWriter.Close()
+        Finally
+            objWriter.Close()
+        End Try
 
         ' The remote name matches the local one, so each upload replaces the previous page for
         ' that key.
