@@ -140,10 +140,8 @@ Public Class ContasR
                 ObjLogin = New ClnLogin()
                 With ObjLogin
                     .Usuario = Login.UsernameTextBox.Text
-                    ' The logged document number comes from the detail tab. That tab holds
-                    ' whatever bill was last loaded there, not necessarily the grid row just
-                    ' deleted.
-                    .Ocorrencia = "Contas a Receber Doc.: " & txtDocumento.Text & " foi Excluido"
+                    ' The logged document number comes from the grid row just deleted.
+                    .Ocorrencia = "Contas a Receber Doc.: " & CStr(dgvCr.CurrentRow.Cells("Documento").Value) & " foi Excluido"
                 End With
                 ObjLogin.GravOcorrencia()
             End If
@@ -223,7 +221,7 @@ Public Class ContasR
             Else
                 ObjCr.AlterarCr()
                 ' The cash entry is posted only after the update above. If GraLancFolhaCaixa
-                ' fails, the error is swallowed and the updated bill stays as saved.
+                ' fails, the user is told to post it by hand and the updated bill stays as saved.
                 If Val(txtValRec.Text) > 0 Then     'achou saldo a receber grava no caixa
                     ObjBanco = New ClnBancos()
                     With ObjBanco
@@ -245,6 +243,7 @@ Public Class ContasR
                     Try
                         ObjBanco.GraLancFolhaCaixa()
                     Catch ex As System.Exception
+                        MessageBox.Show("Ocorreu um erro, Efetuar o lançamento no caixa manualmente..")
                     End Try
                 End If
                 ' This block runs whenever a bank item is selected, whether or not the paid amount
@@ -320,6 +319,9 @@ Public Class ContasR
             cmbTipoDoc.Enabled = False
             txtDocumento.Enabled = False
             txtObs.Enabled = False
+            ' The amounts go back to the comma form the conversion above expects.
+            txtValor.Text = Replace(txtValor.Text, ".", ",")
+            txtValRec.Text = Replace(txtValRec.Text, ".", ",")
             TabControl1.SelectedIndex = 0
             btnGravar.Enabled = False
             btnExcluir.Enabled = True
@@ -523,7 +525,7 @@ Public Class ContasR
                 Case 2000000 To 999999999
                     rest3 = number Mod 1000000
                     If rest3 = 0 Then
-                        Return (getInteger(number \ 1000000) & " Milhões")
+                        Return (getInteger(number \ 1000000) & "Milhões ")
                     ElseIf rest3 <= 100 Then
                         Return (getInteger(number \ 1000000) & "Milhões e " & _
                         getInteger(number Mod 1000000))
@@ -547,7 +549,7 @@ Public Class ContasR
                 Case Else
                     rest5 = number Mod 1000000000
                     If rest5 = 0 Then
-                        Return (getInteger(number \ 1000000000) & " Bilhões")
+                        Return (getInteger(number \ 1000000000) & "Bilhões ")
                     ElseIf rest5 <= 100 Then
                         Return (getInteger(number \ 1000000000) & "Bilhões e " & _
                         getInteger(number Mod 1000000000))
@@ -670,8 +672,10 @@ Public Class ContasR
         Try
             ' Logo.jpg is read relative to the current directory. If it is missing or unreadable,
             ' the receipt prints without it.
-            e.Graphics.DrawImage(Image.FromFile("Logo.jpg"), 45, 40)
-            e.Graphics.DrawImage(Image.FromFile("Logo.jpg"), 45, 525)
+            Using wLogo As Image = Image.FromFile("Logo.jpg")
+                e.Graphics.DrawImage(wLogo, 45, 40)
+                e.Graphics.DrawImage(wLogo, 45, 525)
+            End Using
         Catch ex As System.Exception
         End Try
 
@@ -729,6 +733,7 @@ Public Class ContasR
                 btnAlterar.Enabled = True
                 btnReceber.Enabled = True
             Else
+                btnAlterar.Enabled = False
                 btnReceber.Enabled = False
             End If
             btnExcluir.Enabled = True
