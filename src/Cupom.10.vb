@@ -176,8 +176,8 @@ Partial Public Class Cupom
             ' txtDesconto. Example: discount 10, total 30, rows of 10 and 20 give 3.33… and 6.67…
             ' With a single row, that row gets the whole discount.
             Dim ValDesc As String
-            ' A non-numeric discount or total throws here and is swallowed. The later rows then
-            ' keep whatever discount cell 16 held before.
+            ' A non-numeric discount or total throws here; the user is told and no note is
+            ' built.
             Try
                 ValDesc = txtDesconto.Text
                 Do While wdados <= dgvItens.RowCount - 1
@@ -190,6 +190,8 @@ Partial Public Class Cupom
                     wdados = wdados + 1
                 Loop
             Catch ex As Exception
+                MessageBox.Show("Verifique os valores de Desconto e Total", "Desconto")
+                Exit Sub
             End Try
             ' Runs after the CFOP and discount cells have already been changed, so the grid keeps
             ' those edits even when the note is refused here.
@@ -230,7 +232,7 @@ Partial Public Class Cupom
                     ' The file name, the Id at 195 and the cDV at 210 each rebuild the same key
                     ' from Date.Now. The print command at 506 looks for NomeXml under the Validado
                     ' folder, so all of these must stay built the same way.
-                    Dim ArquivoE As StreamWriter = New StreamWriter(Login.wLocalNFeVali + "\NFe" + digito("35" + Format(Date.Now, "yy") + Format(Date.Now, "MM") + Login.wEmpreCnpj.Replace(".", "").Replace("/", "").Replace("-", "").Replace(" ", "") + "55001" + "000000000".Substring(0, 9 - txtNumNota.Text.Length) + txtNumNota.Text + "1" + "00000000".Substring(0, 8 - txtPedido.Text.Length) + txtPedido.Text) + "-" + "nfe.xml")
+                    Dim ArquivoE As StreamWriter
                     wxml += "<?xml version='1.0' encoding='UTF-8' ?>" + vbCrLf
                     wxml += "<NFe xmlns='http://www.portalfiscal.inf.br/nfe'>" + vbCrLf
                     wxml += "   <infNFe Id = '" + "NFe" + digito("35" + Format(Date.Now, "yy") + Format(Date.Now, "MM") + Login.wEmpreCnpj.Replace(".", "").Replace("/", "").Replace("-", "").Replace(" ", "") + "55001" + "000000000".Substring(0, 9 - txtNumNota.Text.Length) + txtNumNota.Text + "1" + "00000000".Substring(0, 8 - txtPedido.Text.Length) + txtPedido.Text) + "' versao='" + Login.wLayoutNFe + "'>" + vbCrLf
@@ -323,10 +325,10 @@ Partial Public Class Cupom
                         wxml += "            <xLgr>" + Trim(txtNFeEnd.Text.Replace("&", "e").Replace("'", "")) + "</xLgr>" + vbCrLf 'verificar se tem o caracter &
                         wxml += "            <nro>0</nro>" + vbCrLf
                         wxml += "            <xCpl>0</xCpl>" + vbCrLf
-                        wxml += "            <xBairro>" + Trim(txtNFeBai.Text.Replace("  ", "")) + "</xBairro>" + vbCrLf
+                        wxml += "            <xBairro>" + System.Security.SecurityElement.Escape(Trim(txtNFeBai.Text.Replace("  ", ""))) + "</xBairro>" + vbCrLf
                         wxml += "            <cMun>" + txtNFeCMu.Text + "</cMun>" + vbCrLf
-                        wxml += "            <xMun>" + Trim(txtNFeMun.Text.Replace("  ", "")) + "</xMun>" + vbCrLf
-                        wxml += "            <UF>SP</UF>" + vbCrLf
+                        wxml += "            <xMun>" + System.Security.SecurityElement.Escape(Trim(txtNFeMun.Text.Replace("  ", ""))) + "</xMun>" + vbCrLf
+                        wxml += "            <UF>" + Trim(txtNFeUF.Text) + "</UF>" + vbCrLf
                         wxml += "            <CEP>" + Trim(txtNFeCEP.Text.Replace("-", "")) + "</CEP>" + vbCrLf
                         wxml += "            <cPais>1058</cPais>" + vbCrLf
                         wxml += "            <xPais>Brasil</xPais>" + vbCrLf
@@ -363,6 +365,7 @@ Partial Public Class Cupom
                                 wkcStat = "0.00"
                             End Try
                         End If
+                        DRProd.Close()
                         If CDbl(wkcStat) = 0 Then
                             wkcStat = "0.00"
                         End If
@@ -381,7 +384,7 @@ Partial Public Class Cupom
                             Else
                                 wxml += "            <cEAN/>" + vbCrLf
                             End If
-                            wxml += "            <xProd>" + CStr(dgvItens.Rows(wdados).Cells(1).Value).Replace("  ", "") + "</xProd>" + vbCrLf
+                            wxml += "            <xProd>" + System.Security.SecurityElement.Escape(CStr(dgvItens.Rows(wdados).Cells(1).Value).Replace("  ", "")) + "</xProd>" + vbCrLf
                             wxml += "            <NCM>" + CStr(dgvItens.Rows(wdados).Cells(12).Value) + "</NCM>" + vbCrLf
                             ' Cell 18 from the CFOP adjustment is used only for returns. Warranty
                             ' and ECF/NFCe notes use x949, and every other nature uses x102, in
@@ -568,6 +571,9 @@ Partial Public Class Cupom
                     End If
                     wxml += "         </detPag>" + vbCrLf
                     wxml += "      </pag>" + vbCrLf
+                    wxml += "      <infAdic>" + vbCrLf
+                    wxml += "         <infCpl>" + Trim(txtNFeObs.Text.Replace("&", "e").Replace("'", "") + " " + Trim(txtComplemento.Text.Replace("&", "e").Replace("'", ""))) + "</infCpl>" + vbCrLf
+                    wxml += "      </infAdic>" + vbCrLf
                     ' Responsavel Tecnico 
                     If Login.wCSRT.Length > 10 Then
                         wxml += "      <infRespTec>" + vbCrLf
@@ -577,10 +583,6 @@ Partial Public Class Cupom
                         wxml += "         <fone>11900000000</fone>" + vbCrLf
                         wxml += "         <hashCSRT>" + Login.wCSRT + "</hashCSRT>" + vbCrLf
                         wxml += "      </infRespTec>" + vbCrLf
-                    Else
-                        wxml += "      <infAdic>" + vbCrLf
-                        wxml += "         <infCpl>" + Trim(txtNFeObs.Text.Replace("&", "e").Replace("'", "") + " " + Trim(txtComplemento.Text.Replace("&", "e").Replace("'", ""))) + "</infCpl>" + vbCrLf
-                        wxml += "      </infAdic>" + vbCrLf
                     End If
                     wxml += "   </infNFe>" + vbCrLf
                     wxml += "</NFe>" + vbCrLf
@@ -589,6 +591,7 @@ Partial Public Class Cupom
                     ' apostrophes are stripped from user text in names and addresses: one left in
                     ' would turn into a stray double quote in the file.
                     wxml = Replace(wxml, "'", Chr(34))
+                    ArquivoE = New StreamWriter(Login.wLocalNFeVali + "\NFe" + digito("35" + Format(Date.Now, "yy") + Format(Date.Now, "MM") + Login.wEmpreCnpj.Replace(".", "").Replace("/", "").Replace("-", "").Replace(" ", "") + "55001" + "000000000".Substring(0, 9 - txtNumNota.Text.Length) + txtNumNota.Text + "1" + "00000000".Substring(0, 8 - txtPedido.Text.Length) + txtPedido.Text) + "-" + "nfe.xml")
                     ArquivoE.Write(wxml)
                     ArquivoE.Close()
 
@@ -603,7 +606,7 @@ Partial Public Class Cupom
                 Else
                     MsgBox(cmbCPF_CNPJ.Text + " Inválido")
                     If cmbCPF_CNPJ.Text = "CNPJ" Then
-                        mskCPF.Mask = "  ,   ,   /    -"
+                        mskCPF.Text = "  ,   ,   /    -"
                     Else
                         mskCPF.Text = "   ,   ,   -"
                     End If
