@@ -93,7 +93,7 @@ Partial Public Class Cupom
     End Sub
 
     Private Sub btnCC_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCC.Click
-        If txtChavNFe.Text.Length > 40 Then
+        If txtChavNFe.Text.Length > 46 Then
             Dim carta As Object
             Dim Title, Msg, Default1 As String
             Dim wExist As Integer
@@ -105,16 +105,21 @@ Partial Public Class Cupom
             carta = InputBox(Title, Msg, Default1, 30, 500)
             ' InputBox returns an empty string on Cancel, so a cancel and a blank reason both stop
             ' here.
-            If Not Trim(carta) = "" Then
+            If Trim(carta).Length >= 15 Then
                 wExist = MessageBox.Show("Deseja realmente Emitir a Carta de Correção? ", "Carta de Correção de NF-e", MessageBoxButtons.YesNo)
                 ' MessageBox.Show returns DialogResult.Yes, whose value equals vbYes.
                 If wExist = vbYes Then
                     Dim primLinha As String = ""
-                    ' Both writers are created before the text is built, and neither creation is
-                    ' inside a Try. A failure to open either file leaves the handler before
-                    ' anything is written.
+                    ' Both writers are created before the text is built. A failure to open either
+                    ' file leaves the handler before anything is written.
                     Dim log2 As New IO.StreamWriter(Application.StartupPath & "\" & txtChavNFe.Text.Replace(" ", "") & "-01-env-cce.txt")
-                    Dim log21 As New IO.StreamWriter(Login.wLocalNFe & "\" & txtChavNFe.Text.Replace(" ", "") & "-01-env-cce.txt")
+                    Dim log21 As IO.StreamWriter = Nothing
+                    Try
+                        log21 = New IO.StreamWriter(Login.wLocalNFe & "\" & txtChavNFe.Text.Replace(" ", "") & "-01-env-cce.txt")
+                    Catch
+                        log2.Close()
+                        Throw
+                    End Try
                     ' The lot id is "00" followed by the trimmed order number.
                     primLinha = primLinha & "idLote|00" & Trim(txtPedido.Text) & vbNewLine
                     primLinha = primLinha & "evento|1" & vbNewLine
@@ -316,6 +321,7 @@ Partial Public Class Cupom
         m_Contador = m_Contador + 20
         e.Graphics.DrawString("*", m_FontNota, Brushes.Black, wEsquerda + 10, m_Contador, New StringFormat())
 
+        m_Pen.Dispose() : m_Font.Dispose() : m_FontTitulo.Dispose() : m_FontSubTitulo.Dispose() : m_FontDados.Dispose() : m_FontNota.Dispose()
         e.HasMorePages = False
     End Sub
 
@@ -450,9 +456,12 @@ Partial Public Class Cupom
         Try
             ' The logo goes in an 80 by 50 box at the top, above the header that starts at y 60. A
             ' missing or unreadable logo.jpg is ignored.
-            e.Graphics.DrawImage(Image.FromFile(Application.StartupPath & "\logo.jpg"), 100, 0, 80, 50)
+            Using logo As Image = Image.FromFile(Application.StartupPath & "\logo.jpg")
+                e.Graphics.DrawImage(logo, 100, 0, 80, 50)
+            End Using
         Catch ex As Exception
         End Try
+        m_Pen.Dispose() : m_Font.Dispose() : m_FontTitulo.Dispose() : m_FontSubTitulo.Dispose() : m_FontDados.Dispose() : m_FontNota.Dispose()
         e.HasMorePages = False
     End Sub
 
