@@ -12,11 +12,10 @@ Partial Public Class Cupom
         Valor2 = "0"
         wSangria = 0
         wRecolher = InputBox("Informe o valor da Sangria", "Sangria de Valores", Valor2, 30, 500)
-        ' An empty reply (including Cancel) becomes 0. It still passes IsNumeric and prints a
-        ' slip.
+        ' An empty reply (including Cancel) prints no slip.
         If wRecolher <> "" Then
         Else
-            wRecolher = 0
+            Exit Sub
         End If
 
         If IsNumeric(wRecolher) = True Then
@@ -138,6 +137,9 @@ Partial Public Class Cupom
 
     Private Sub btnUltEvento_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnUltEvento.Click
 
+        If Label71.Text.Length < 9 Then
+            Exit Sub
+        End If
         Dim w5 As StreamWriter = New StreamWriter(Login.wLocalACBr & "\ENT.Txt", False)
         ' The event XML folder is "20" followed by two two-character pieces of Label71 (positions
         ' 5 and 7), for example "202403". Label71 therefore needs at least 9 characters.
@@ -148,7 +150,7 @@ Partial Public Class Cupom
 
     Private Sub btnConSefaz_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnConSefaz.Click
 
-        If txtChavNFe.Text.Length > 40 Then
+        If txtChavNFe.Text.Length > 46 Then
             ' Substring(3, 44) reads the 44 characters that follow a 3-character prefix.
             System.Diagnostics.Process.Start("http://www.nfe.fazenda.gov.br/portal/consultaRecaptcha.aspx?tipoConteudo=XbSeqxE8pl8=&tipoConsulta=completa&nfe=" & txtChavNFe.Text.Substring(3, 44) & "&")
         End If
@@ -159,6 +161,9 @@ Partial Public Class Cupom
 
         ' Text of 30 characters or fewer does nothing at all.
         If txtCupom.Text.Length > 30 Then
+            If WModeloFiscal <> "2" AndAlso txtCupom.Text.Length < 47 Then
+                Exit Sub
+            End If
 
             Dim sEmail, xEmail As String, wEmail
             sEmail = "Email do Cliente"
