@@ -87,6 +87,7 @@ Partial Public Class Cupom
         Else
             txtTotal.Text = "0"
         End If
+        ldado2.Close()
 
         Dim kl As New ClnVendas
         Dim ldado As SqlDataReader
@@ -96,6 +97,7 @@ Partial Public Class Cupom
         Else
             descval = 0
         End If
+        ldado.Close()
         ' A negative discount is treated as none, so it never raises the total.
         If descval < 0 Then
             descval = 0
