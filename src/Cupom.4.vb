@@ -80,6 +80,7 @@ Partial Public Class Cupom
                     PicImp.Image = My.Resources.sol_orca
                 End Try
             End If
+            Rs.Close()
         Catch ex As Exception
             MessageBox.Show("Acesso negado..")
         End Try
@@ -163,7 +164,7 @@ Partial Public Class Cupom
                 btnEmitir.Enabled = False
             End If
 
-            If txtPedido.Text <> "" AndAlso txtPedido.Text <> 0 Then
+            If txtPedido.Text <> "" AndAlso IsNumeric(txtPedido.Text) AndAlso CDbl(txtPedido.Text) <> 0 Then
                 Dim cln As New ClnVendas
                 Dim Rs As SqlDataReader
                 Rs = cln.PesquisaVenda(txtPedido.Text)
@@ -234,9 +235,8 @@ Partial Public Class Cupom
                     CarregaGrid()
                     CarregaGrid2()
                     ' Substring needs at least 47 characters. It skips a 3-character prefix and
-                    ' takes the 44-digit access key. A CFe value of 4 to 46 characters throws
-                    ' here.
-                    If txtCupom.Text.Length > 3 Then
+                    ' takes the 44-digit access key. A shorter CFe value is treated as no coupon.
+                    If txtCupom.Text.Length > 46 Then
                         cmbNatOper.Enabled = False
                         cmbNatOper.Text = "Lançamento efetuado em decorrência de emissão de documento fiscal ECF/NFCe"
                         txtNFRef1.Text = txtCupom.Text.Substring(3, 44)
@@ -303,6 +303,7 @@ Partial Public Class Cupom
 
                             End Try
                         End If
+                        Rs1.Close()
                         If wTotTrib = 0 Then
                             wTotTrib = "0.00"
                         End If
@@ -325,20 +326,26 @@ Partial Public Class Cupom
                     ' When the order is not found, the box is unlocked so another number can be
                     ' typed.
                     txtPedido.Enabled = True
+                    btnEmitir.Enabled = False
                     txtPedido.Focus()
                 End If
+                Rs.Close()
+            Else
+                txtPedido.Enabled = True
+                btnEmitir.Enabled = False
+                txtPedido.Focus()
             End If
+        End If
 
-            If e.KeyChar = "." Then
-                e.KeyChar = ","
-            End If
+        If e.KeyChar = "." Then
+            e.KeyChar = ","
+        End If
 
-            If e.KeyChar = "," And InStr(txtPedido.Text, ",") <> 0 Then
-                e.KeyChar = Chr(0)
+        If e.KeyChar = "," And InStr(txtPedido.Text, ",") <> 0 Then
+            e.KeyChar = Chr(0)
 
-            ElseIf (e.KeyChar < "0" Or e.KeyChar > "9") And e.KeyChar <> vbBack And e.KeyChar <> "," Then
-                e.KeyChar = Chr(0)
-            End If
+        ElseIf (e.KeyChar < "0" Or e.KeyChar > "9") And e.KeyChar <> vbBack And e.KeyChar <> "," Then
+            e.KeyChar = Chr(0)
         End If
 
     End Sub
@@ -363,14 +370,14 @@ Partial Public Class Cupom
                 ' When no customer row is found, the fields keep whatever they already held.
                 If Rs.Read Then
                     Try
-                        txtNome.Text = Trim(Rs.Item("nome"))
-                        txtNFeEnd.Text = Trim(Rs.Item("endereco"))
-                        txtNFeBai.Text = Trim(Rs.Item("bairro"))
-                        txtNFeCEP.Text = Trim(CStr(Rs.Item("cep")).Replace("-", ""))
-                        txtNFeIE.Text = Trim(Rs.Item("ins_estadual"))
-                        txtNFeIM.Text = Rs.Item("ins_municipal")
-                        txtNFeTel.Text = Trim(CStr(Rs.Item("telefone")).Replace("-", ""))
-                        txtEmailCli.Text = Trim(Rs.Item("email"))
+                        txtNome.Text = Trim(Rs.Item("nome").ToString())
+                        txtNFeEnd.Text = Trim(Rs.Item("endereco").ToString())
+                        txtNFeBai.Text = Trim(Rs.Item("bairro").ToString())
+                        txtNFeCEP.Text = Trim(Rs.Item("cep").ToString().Replace("-", ""))
+                        txtNFeIE.Text = Trim(Rs.Item("ins_estadual").ToString())
+                        txtNFeIM.Text = Rs.Item("ins_municipal").ToString()
+                        txtNFeTel.Text = Trim(Rs.Item("telefone").ToString().Replace("-", ""))
+                        txtEmailCli.Text = Trim(Rs.Item("email").ToString())
                     Catch ex As Exception
                         txtNome.Text = ""
                         txtNFeEnd.Text = ""
@@ -382,6 +389,7 @@ Partial Public Class Cupom
                         txtEmailCli.Text = Login.wwwtxtEmail
                     End Try
                 End If
+                Rs.Close()
             End If
 
             ' Changing the tax ID drops any earlier validation, so the NF-e must be validated
