@@ -34,7 +34,7 @@ Partial Public Class Cupom
         ' disables the button again further down.
         If Login.wwwSTFin = "N" Then btnEmitir.Enabled = False
         txtPedido.Text = dgvPedidos.CurrentRow.Cells(0).Value
-        If txtPedido.Text <> 0 And txtPedido.Text <> "" Then
+        If txtPedido.Text <> "" AndAlso txtPedido.Text <> 0 Then
             Dim mCliente As New ClnVendas
             Dim mDados As SqlClient.SqlDataReader
             mDados = mCliente.PesquisaVenda(txtPedido.Text)
@@ -104,11 +104,11 @@ Partial Public Class Cupom
 
                 Call CarregaGrid()
                 Call CarregaGrid2()
-                If txtCupom.Text.Length > 3 Then
+                If txtCupom.Text.Length > 46 Then
                     cmbNatOper.Enabled = False
                     cmbNatOper.Text = "Lançamento efetuado em decorrência de emissão de documento fiscal ECF/NFCe"
-                    ' Skips the first three characters and takes the next 44, so the value needs
-                    ' at least 47 characters.
+                    ' Skips the first three characters and takes the next 44; a shorter value is
+                    ' treated as no coupon.
                     txtNFRef1.Text = txtCupom.Text.Substring(3, 44)
                     txtNFRef1.Enabled = False
                     txtNFRef2.Text = ""
@@ -153,6 +153,7 @@ Partial Public Class Cupom
                         txtNFeTel.Text = ""
                     End Try
                 End If
+                mLeitura.Close()
                 wdados = 0
                 Do While wdados <= dgvItens.RowCount - 1
                     Dim mNcm As New ClnProduto
@@ -168,6 +169,7 @@ Partial Public Class Cupom
 
                         End Try
                     End If
+                    mResult.Close()
                     If wTotTrib = 0.0 Then wTotTrib = "0.00"
                     wdados = wdados + 1
                 Loop
@@ -202,6 +204,7 @@ Partial Public Class Cupom
                 txtPedido.Enabled = True
                 txtPedido.Focus()
             End If
+            mDados.Close()
             wdados = 0
             wDescPer = txtDesconto.Text / txtTotBruto.Text
             ' Spreads the total discount over the items in proportion to cell 6, each share
@@ -218,12 +221,14 @@ Partial Public Class Cupom
                         ' Once the remainder reaches zero, rows before the last are not written
                         ' and keep the value already in cell 16.
                         If wDescs > 0 Then
+                            Dim wResto As Double = CDbl(wDescs)
                             wDescs = FormatNumber(wDescs - FormatNumber((dgvItens.Rows(wdados).Cells(6).Value * wDescPer), 2), 2)
                             If wDescs < 0 Then
                                 Do While wDescs < 0
                                     wDescs = wDescs + 0.01
                                 Loop
-                                dgvItens.Rows(wdados).Cells(16).Value = FormatNumber(wDescs, 2)
+                                dgvItens.Rows(wdados).Cells(16).Value = FormatNumber(wResto, 2)
+                                wDescs = 0
                             Else
                                 dgvItens.Rows(wdados).Cells(16).Value = FormatNumber(dgvItens.Rows(wdados).Cells(6).Value * wDescPer, 2)
                             End If
@@ -307,9 +312,9 @@ Partial Public Class Cupom
             wEmpSat = Login.wEmpreCASAT
             TextoRetorno = LerArqTxt(Application.StartupPath & "\SUCFe.xml")
 
+            ret = ""
             Try
-                ' If the call throws, ret keeps whatever it held before, and the checks below read
-                ' that value.
+                ' If the call throws, ret stays empty, and the checks below read that value.
                 ret = Runtime.InteropServices.Marshal.PtrToStringAnsi(Declaracao_Func_SAT.EnviarDadosVenda(numeroSessao, ConverterToUTF8(Login.wEmpreCASAT), TextoRetorno))
             Catch ex As Exception
 
