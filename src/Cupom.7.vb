@@ -33,6 +33,7 @@ Partial Public Class Cupom
                 ImpBruta = ""
 
                 WriteText = New IO.StreamWriter(Login.wLocalImp & "\" & "Texto.txt")
+                Try
 
                 wValor = 0
 
@@ -107,8 +108,10 @@ Partial Public Class Cupom
                 ImpBruta = Replace(ImpBruta.ToUpper(), "Í", "I")
                 WriteText.Write(ImpBruta)
 
+                Finally
                 ' Closing flushes the slip to Texto.txt before either print path runs.
                 WriteText.Close()
+                End Try
                 If Login.wModeloImpressora = "5" Then
                     erro = SI300_iImprimirTexto(ImpBruta, 0)
                 Else
