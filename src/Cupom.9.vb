@@ -76,13 +76,15 @@ Partial Public Class Cupom
                 Dim Obj As SqlDataReader
 
                 Obj = Venda.VerifiEmp("")
+                Obj.Close()
 
                 Try
-                    ' Any failure here shows the same message. The request files and log entry
-                    ' already exist by this point.
+                    ' Any failure here shows the error and stops before printing. The request files
+                    ' and log entry already exist by this point.
                     Venda.AtunNFePedCanc(Me.txtPedido.Text)
                 Catch Erro As Exception
-                    MessageBox.Show("Acesso negado..")
+                    MessageBox.Show("Acesso negado.." & vbNewLine & Erro.Message)
+                    Exit Sub
                 End Try
 
                 ' This blocks the UI thread for seven seconds before the print command is written.
@@ -109,13 +111,22 @@ Partial Public Class Cupom
                 .Method = Net.WebRequestMethods.Ftp.UploadFile
             End With
             ' The whole local file is read into memory and must exist in the startup folder.
-            Dim Buffer As Byte() = IO.File.ReadAllBytes(Application.StartupPath & "\" & Me.txtChavNFe.Text & ".xml")
-            Dim Stream As Stream = FTPRequest.GetRequestStream
-            With Stream
-                .Write(Buffer, 0, Buffer.Length)
-                .Close()
-                .Dispose()
-            End With
+            Dim Stream As Stream = Nothing
+            Try
+                Dim Buffer As Byte() = IO.File.ReadAllBytes(Application.StartupPath & "\" & Me.txtChavNFe.Text & ".xml")
+                Stream = FTPRequest.GetRequestStream
+                With Stream
+                    .Write(Buffer, 0, Buffer.Length)
+                    .Close()
+                    .Dispose()
+                End With
+                FTPRequest.GetResponse().Close()
+            Catch Erro As Exception
+                MessageBox.Show(Erro.Message, "Envio de NF-e para Verificação")
+                Exit Sub
+            Finally
+                If Stream IsNot Nothing Then Stream.Dispose()
+            End Try
 
             MessageBox.Show("NF-e Encaminhada", "Envio de NF-e para Verificação")
         End If
@@ -138,9 +149,9 @@ Partial Public Class Cupom
 
     Private Sub DownloadViaFTP(ByVal arquivoFonte As String, ByVal userName As String, ByVal password As String)
         Dim FTPRequest As System.Net.FtpWebRequest
-        Dim FTPResponse As System.Net.FtpWebResponse
-        Dim FTPStream As IO.Stream
-        Dim FileStream As IO.FileStream
+        Dim FTPResponse As System.Net.FtpWebResponse = Nothing
+        Dim FTPStream As IO.Stream = Nothing
+        Dim FileStream As IO.FileStream = Nothing
         Dim buffer(4095) As Byte
         Dim bytesRead As Integer
         ' The local name is the last segment of the URL, saved under Login.wLocalNFe.
@@ -172,6 +183,9 @@ Partial Public Class Cupom
             MsgBox("Download completo! " & vbNewLine & ArquivoTmp)
         Catch e As Exception
             MsgBox("Erro durante a realização do FTP " & vbNewLine & e.Message)
+            If FileStream IsNot Nothing Then FileStream.Close()
+            If FTPStream IsNot Nothing Then FTPStream.Close()
+            If FTPResponse IsNot Nothing Then FTPResponse.Close()
             Exit Sub
         End Try
         For i As Integer = 0 To 100 Step 1
