@@ -143,6 +143,12 @@ Public Class DespFun
             Exit Sub
         End If
 
+        If cmbFormaPgto.Text.Length < 3 Then
+            MessageBox.Show("Selecione uma Forma de Pagamento")
+            cmbFormaPgto.Focus()
+            Exit Sub
+        End If
+
         Dim valorpg As String
 
         ' Under a culture with a comma decimal separator, "1234,5" × -1 gives -1234.5, which
@@ -176,9 +182,8 @@ Public Class DespFun
         Dim Banco As SqlDataReader
         Dim cln As New ClnFormaPgt
         forma = "0"
-        ' The first two characters of the item "codigo  forma" are used as the lookup key. With no
-        ' payment form listed the text is empty, Substring throws, and nothing in this method
-        ' catches it.
+        ' The first two characters of the item "codigo  forma" are used as the lookup key. A
+        ' missing payment form is rejected at the start of this method.
         Banco = cln.PesqForma(Trim(cmbFormaPgto.Text.Substring(0, 2)))
         ' If no payment form matches, forma stays "0" and the bank movement is posted with that
         ' code.
@@ -202,12 +207,14 @@ Public Class DespFun
             .Banco = forma
             .Tipo = "$"
         End With
-        ' A failure posting the bank movement is swallowed, so the ledger entry and the balance
-        ' change below still run.
+        ' A failure posting the bank movement is reported and ends the save, so the ledger entry
+        ' and the balance change below do not run.
         Try
             clnb.GraLancFolhaCaixa()
         Catch ex As Exception
-
+            txtValor.Text = Replace(txtValor.Text, ".", ",")
+            MessageBox.Show(ex.Message)
+            Exit Sub
         End Try
 
         ' RB2 is the employee mode, and lblCodigo must already hold the employee chosen by
@@ -248,8 +255,8 @@ Public Class DespFun
             Dim cln2 As New ClnVendas
             With cln2
                 .formapgto = cmbFormaPgto.Text.Substring(0, 2)
-                ' The expense is dated with the current date, not the date in dtpData.
-                .Data = Format(Date.Now, "dd/MM/yyyy")
+                ' The expense is dated with the date in dtpData.
+                .Data = Trim(Format(dtpData.Value, "dd/MM/yyyy"))
                 If cmbTipLan.Text = "Crédito" Then
                     .ValorCred = txtValor.Text
                     .valor = 0
@@ -414,7 +421,7 @@ Public Class DespFun
             If valor = vbYes Then
                 Dim cln As New ClnContas
                 cln.ExcluirFu(dgv2.CurrentRow.Cells(4).Value)
-                MessageBox.Show("Registro excluído com sucesso", dgv.CurrentRow.Cells(2).Value, MessageBoxButtons.OK, MessageBoxIcon.Information)
+                MessageBox.Show("Registro excluído com sucesso", "Ok.", MessageBoxButtons.OK, MessageBoxIcon.Information)
             End If
             ' The grids are reloaded even when the user answers No.
             CarregaGrid2()
@@ -482,8 +489,6 @@ Public Class DespFun
                 Dim SFD As New SaveFileDialog
                 Dim cText As String = ""
 
-                SW = New System.IO.StreamWriter(Login.wLocalImp + "\" + "Texto.txt")
-
                 cText = cText + "------------------------------------------" + vbNewLine
 
                 cText = cText + Login.wEmpreNome + vbNewLine
@@ -533,6 +538,7 @@ Public Class DespFun
                 cText = Replace(cText.ToUpper, "Ó", "O")
                 cText = Replace(cText.ToUpper, "É", "E")
                 cText = Replace(cText.ToUpper, "Í", "I")
+                SW = New System.IO.StreamWriter(Login.wLocalImp + "\" + "Texto.txt")
                 SW.Write(cText)
                 SW.Close()
 
@@ -588,7 +594,7 @@ Public Class DespFun
                     cText = cText + "*----------------------------------------*" + vbNewLine
                 Else
 
-                    cText = cText + "| Pagamento.." + FormatCurrency(CDbl(CStr(dgv3.CurrentRow.Cells(1).Value)), 2) + vbNewLine
+                    cText = cText + "| Pagamento.." + FormatCurrency(CDbl(CStr(dgv3.CurrentRow.Cells(3).Value)), 2) + vbNewLine
                     cText = cText + "| " + vbNewLine
                     cText = cText + "+----------------------------------------+" + vbNewLine
                     cText = cText + "|                                        |" + vbNewLine
@@ -776,7 +782,9 @@ Public Class DespFun
 
         ' The logo is optional, and a missing or unreadable logo.jpg is ignored.
         Try
-            e.Graphics.DrawImage(Image.FromFile(Application.StartupPath & "\logo.jpg"), 150, 0, 80, 50)
+            Using img As Image = Image.FromFile(Application.StartupPath & "\logo.jpg")
+                e.Graphics.DrawImage(img, 150, 0, 80, 50)
+            End Using
         Catch ex As Exception
         End Try
         e.HasMorePages = False
@@ -787,6 +795,7 @@ Public Class DespFun
     ''' handler attaches to the new document.
     ''' </summary>
     Private Sub btnRecibo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRecibo.Click
+        If dgv2.CurrentRow Is Nothing Then Exit Sub
         m_PrintDocument1 = New System.Drawing.Printing.PrintDocument
         Me.PrintPreviewDialog1.Text = "Vizualizando Impressão"
         m_PrintDocument1.PrinterSettings.DefaultPageSettings.Landscape = True
