@@ -63,10 +63,10 @@ Public Class Entregas
                     lblEndereco.Text = rsVenda.Item("enderecoent")
                     lblBairro.Text = rsVenda.Item("bairroent")
                     lblCEP.Text = rsVenda.Item("cepent")
-                    lblTelefone.Text = rsVenda.Item("Telefone")
+                    lblTelefone.Text = Convert.ToString(rsVenda.Item("Telefone"))
                     ' Each label is filled in turn. If a field is null the assignment throws, and
                     ' the later labels keep the previous order's text.
-                    lblObservacao.Text = rsVenda.Item("Observacao")
+                    lblObservacao.Text = Convert.ToString(rsVenda.Item("Observacao"))
                 End If
             Catch ex As Exception
 
@@ -213,7 +213,7 @@ Public Class Entregas
             lblSeq.Text = DgvItemPed.CurrentRow.Cells(0).Value
 
             lblCodigo.Text = DgvItemPed.CurrentRow.Cells(4).Value
-            lblObs.Text = DgvItemPed.CurrentRow.Cells(5).Value
+            lblObs.Text = Convert.ToString(DgvItemPed.CurrentRow.Cells(5).Value)
             lblProduto.Text = DgvItemPed.CurrentRow.Cells(1).Value
             txtQtd.Text = DgvItemPed.CurrentRow.Cells(2).Value
         Catch ex As Exception
@@ -298,8 +298,6 @@ Public Class Entregas
                     Dim Arquivo As StreamWriter
                     Dim rsVenda, rsItens As SqlDataReader
 
-                    ' The file name is fixed, so each print overwrites the previous text.
-                    Arquivo = New StreamWriter(Login.wLocalImp & "\Texto.txt")
                     Dim wNomeFant As String = ""
                     Texto = Texto & Login.wEmpreNome & vbCrLf 'Imprime o Nome da Empresa
                     Texto = Texto & Login.wEmpEnder & vbCrLf
@@ -437,6 +435,8 @@ Public Class Entregas
                     Texto = Replace(Texto.ToUpper, "Ç", "C")
                     Texto = Replace(Texto.ToUpper, "Ã", "A")
                     Texto = Replace(Texto.ToUpper, "Õ", "O")
+                    ' The file name is fixed, so each print overwrites the previous text.
+                    Arquivo = New StreamWriter(Login.wLocalImp & "\Texto.txt")
                     Arquivo.Write(Texto)
                     Arquivo.Close()
                     ' Model "5" receives the text directly through SI300_iImprimirTexto, and the
@@ -575,10 +575,11 @@ Public Class Entregas
                 ' obscli after "Telefone:".
                 telefone = RsVendaI.Item("cpf_cnpj")
                 obscli = RsVendaI.Item("telefone")
-                ' When objetivo cannot be read, Ador keeps the value it held before this row.
+                ' When objetivo cannot be read, Ador is left empty.
                 Try
                     Ador = RsVendaI.Item("objetivo")
                 Catch ex As Exception
+                    Ador = ""
                 End Try
             Else
                 Endereco = ""
@@ -714,6 +715,10 @@ Public Class Entregas
 
 
     End Sub
+    Private Sub m_PrintDocument_BeginPrint(ByVal sender As Object, ByVal e As PrintEventArgs) Handles m_PrintDocument.BeginPrint
+        paginaAtual = 1
+        wdados = 0
+    End Sub
     Private Sub m_PrintDocument2_PrintPage(ByVal sender As Object, _
         ByVal e As PrintPageEventArgs) Handles m_PrintDocument2.PrintPage
         Dim pen As Pen
@@ -754,12 +759,12 @@ Public Class Entregas
         e.Graphics.DrawString("Cliente", Fonte8, Brushes.Black, leftMargin + 100, 120, New StringFormat())
         e.Graphics.DrawString("Status", Fonte8, Brushes.Black, leftMargin + 600, 120, New StringFormat())
         yPos = 90
-        linhasPorPagina = e.MarginBounds.Height / FonteT10.GetHeight(e.Graphics) - 10
+        linhasPorPagina = (e.MarginBounds.Height - 100) / 20 - 1
         yPos = topMargin + (impr * FonteT10.GetHeight(e.Graphics))
         impr = impr + 1
 
-        ' Each order uses 3 counted lines. Starting at 1 with a 50-line limit, 17 orders fit
-        ' before impr reaches 52.
+        ' Each order uses 3 counted lines of 20 units. The limit stops before an order would
+        ' pass the bottom margin.
         While impr < linhasPorPagina And wdados <= Dgv.RowCount - 1
             contlinhas = contlinhas + 1
             Pedido = Dgv.Rows(wdados).Cells(0).Value
@@ -998,12 +1003,13 @@ Public Class Entregas
             ' Cancel or an empty answer returns "", so nothing is reassigned. The grids still
             ' reload below.
             If Msg <> "" Then
+                Dim falhou As Boolean = False
                 wdados = 0
                 ' Every row currently shown is reassigned, not just the selected one. What moves
                 ' depends on the driver and order filters in force.
                 While wdados <= dgvEntrega.RowCount - 1
-                    ' Each row has its own Try, so a failing row is skipped silently and the rest
-                    ' continue.
+                    ' Each row has its own Try, so a failing row is skipped and the rest
+                    ' continue. The user is told afterwards.
                     Try
                         Dim Pedido As String = dgvEntrega.Rows(wdados).Cells(0).Value
                         Dim Vendas As New ClnVendas
@@ -1021,10 +1027,13 @@ Public Class Entregas
                         End With
                         Entrega.AlterarOrdemMot()
                     Catch ex As Exception
-
+                        falhou = True
                     End Try
                     wdados = wdados + 1
                 End While
+                If falhou Then
+                    MessageBox.Show("Alguns itens não puderam ser trocados de motorista.")
+                End If
 
             End If
             CarregaGrid()
@@ -1541,7 +1550,9 @@ Public Class Entregas
         Try
             ' The logo is read from logo.jpg in the application folder. A missing or unreadable
             ' file just leaves the logo out.
-            e.Graphics.DrawImage(Drawing.Image.FromFile(Application.StartupPath & "\logo.jpg"), 100, 0, 100, 50)
+            Using logo As Drawing.Image = Drawing.Image.FromFile(Application.StartupPath & "\logo.jpg")
+                e.Graphics.DrawImage(logo, 100, 0, 100, 50)
+            End Using
         Catch ex As Exception
         End Try
 
