@@ -16,8 +16,8 @@ Public Class Estoque
     Dim wcusto As String = 0
     ''' <summary>
     ''' Rebuilds the grid from ListaEstoque filtered by the search text, with ContValidade "S" when
-    ''' the checkbox is ticked. Any error, including a missing column name, is swallowed and leaves
-    ''' the grid partly formatted.
+    ''' the checkbox is ticked. Any error, including a missing column name, is shown in a message and
+    ''' may leave the grid partly formatted.
     ''' </summary>
     Private Sub CarregaGrid()
         Try
@@ -75,6 +75,7 @@ Public Class Estoque
             End With
 
         Catch ex As System.Exception
+            MessageBox.Show(ex.Message, My.Application.Info.Title, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
@@ -104,6 +105,7 @@ Public Class Estoque
             Try
                 wcusto = dgv.Rows(wdados).Cells(5).Value
             Catch ex As Exception
+                wcusto = ""
             End Try
 
             Dim watacado As String = dgv.Rows(wdados).Cells(6).Value
@@ -256,11 +258,12 @@ Public Class Estoque
             txtCusto.Text = 0
             txtMargem.Text = 0
         End If
+        dr.Close()
     End Sub
 
     ''' <summary>
     ''' Converts comma decimals to points before handing the text to AtualiEst. Any failure there is
-    ''' ignored without a message, and the form is reset either way.
+    ''' shown in a message and leaves the form as it is; otherwise the form is reset.
     ''' </summary>
     Private Sub btnConfirma_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnConfirma.Click
         txtCusto.Text = Replace(txtCusto.Text, ",", ".")
@@ -279,6 +282,11 @@ Public Class Estoque
         Try
             Pro.AtualiEst()
         Catch ex As Exception
+            txtCusto.Text = Replace(txtCusto.Text, ".", ",")
+            txtMargem.Text = Replace(txtMargem.Text, ".", ",")
+            txtVenda.Text = Replace(txtVenda.Text, ".", ",")
+            MessageBox.Show(ex.Message, "Operação não realizada")
+            Exit Sub
         End Try
 
         CarregaGrid()
@@ -333,8 +341,8 @@ Public Class Estoque
     Private Sub txtQtd_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtQtd.KeyPress
         If e.KeyChar = Convert.ToChar(13) Then
             e.Handled = True
-            If txtMargem.Text = "" Then
-                txtMargem.Text = 0
+            If txtQtd.Text = "" Then
+                txtQtd.Text = 0
             End If
             SendKeys.Send("{TAB}")
         End If
@@ -368,12 +376,13 @@ Public Class Estoque
         Dim Pro As New ClnProduto
         wdados = 0
         Do While wdados <= dgv.RowCount - 1
-            If CStr(dgv.Rows(wdados).Cells(8).Value).Length > 3 Then
+            If Convert.ToString(dgv.Rows(wdados).Cells(8).Value).Length > 3 Then
                 Try
                     dr = Pro.PesqCEST(CStr(dgv.Rows(wdados).Cells(8).Value).Substring(0, 4)) 'Procurar com 4 posições
                     If dr.Read = True Then
                         dgv.Rows(wdados).Cells(11).Value = dr.Item("codigo")
                     End If
+                    dr.Close()
                 Catch ex As System.Exception
                 End Try
 
@@ -385,6 +394,7 @@ Public Class Estoque
                     If dr.Read = True Then
                         dgv.Rows(wdados).Cells(11).Value = dr.Item("codigo")
                     End If
+                    dr.Close()
                 Catch ex As System.Exception
                 End Try
             End If
@@ -416,7 +426,6 @@ Public Class Estoque
                 Dim emitir As New SaveFileDialog
                 Dim texto As String = ""
                 Dim strwriter As System.IO.StreamWriter
-                strwriter = New System.IO.StreamWriter(Login.wLocalImp & "\Texto.txt")
                 Dim nm As String = ""
                 Dim espaco As String = " "
                 Dim conta As Integer = 0
@@ -441,7 +450,7 @@ Public Class Estoque
                         ref = dgv.Rows(wdados).Cells(0).Value
                         des = dgv.Rows(wdados).Cells(3).Value
                         qtd = dgv.Rows(wdados).Cells(5).Value
-                        validade = dgv.Rows(wdados).Cells(12).Value
+                        validade = If(IsDBNull(dgv.Rows(wdados).Cells(12).Value), "", dgv.Rows(wdados).Cells(12).Value)
                         nm = des
                         If nm.Length > 20 Then
                             nm = nm.Substring(0, 20)
@@ -468,13 +477,6 @@ Public Class Estoque
                 texto = texto & " " & vbNewLine
                 texto = texto & " " & vbNewLine
                 texto = texto & "------------------------------------------" & vbNewLine
-                'Fechar Pagina / Cortar
-                If Val(Login.wModeloImpressora) = 7 Then
-                    texto = texto & Chr(27) & "i" & vbNewLine
-                Else                             'Mp-4200th
-                    texto = texto & "w" & vbNewLine
-                End If
-
                 ' Uppercasing first means the lowercase forms of these letters are caught too.
                 ' Accented letters not listed pass through unchanged.
                 texto = Replace(texto.ToUpper, "Ç", "C")
@@ -484,8 +486,16 @@ Public Class Estoque
                 texto = Replace(texto.ToUpper, "É", "E")
                 texto = Replace(texto.ToUpper, "Í", "I")
 
+                'Fechar Pagina / Cortar
+                If Val(Login.wModeloImpressora) = 7 Then
+                    texto = texto & Chr(27) & "i" & vbNewLine
+                Else                             'Mp-4200th
+                    texto = texto & "w" & vbNewLine
+                End If
+
                 ' The file is closed before the batch file runs, so the batch reads the complete
                 ' report.
+                strwriter = New System.IO.StreamWriter(Login.wLocalImp & "\Texto.txt")
                 strwriter.Write(texto)
                 strwriter.Close()
                 Shell("impre.bat", AppWinStyle.MinimizedFocus)
@@ -520,6 +530,11 @@ Public Class Estoque
             PrintPreviewDialog1.ShowDialog()
         End If
 
+    End Sub
+
+    Private Sub m_PrintDocument_BeginPrint(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintEventArgs) Handles m_PrintDocument.BeginPrint
+        paginaAtual = 1
+        wdados = 0
     End Sub
 
     ''' <summary>
@@ -598,8 +613,8 @@ Public Class Estoque
             WLinha = dgv.Rows(wdados).Cells(3).Value
             auxval = dgv.Rows(wdados).Cells(5).Value
             auxvalor = dgv.Rows(wdados).Cells(7).Value
-            auxcodbar = dgv.Rows(wdados).Cells(9).Value
-            Wnome = dgv.Rows(wdados).Cells(12).Value
+            auxcodbar = Convert.ToString(dgv.Rows(wdados).Cells(9).Value)
+            Wnome = If(IsDBNull(dgv.Rows(wdados).Cells(12).Value), "", dgv.Rows(wdados).Cells(12).Value)
 
             Yconta = ymargem + contaLinha * FonteConteudo.GetHeight(e.Graphics)
             e.Graphics.DrawString(auxcod, FonteCabecalho, Brushes.Black, Xmargem + 10, Yconta, New StringFormat)
