@@ -149,6 +149,7 @@ Partial Public Class Funcionarios
             If PesquisaNomeVale.Read = True Then
                 cmbTipVT.Text = CStr(PesquisaNomeVale("cod_vt")) & "   " & CStr(PesquisaNomeVale("nome")) & " " & CStr(PesquisaNomeVale("valor"))
             End If
+            PesquisaNomeVale.Close()
 
         End If
 
@@ -193,6 +194,7 @@ Partial Public Class Funcionarios
 
         End Try
 
+        PesquisaFoto.Close()
     End Sub
 
     ''' <summary>
@@ -220,6 +222,7 @@ Partial Public Class Funcionarios
         While (PesquisaNomeVale.Read = True)
             cmbTipVT.Items.Add(PesquisaNomeVale("cod_vt") & "   " & PesquisaNomeVale("nome") & " " & PesquisaNomeVale("valor"))
         End While
+        PesquisaNomeVale.Close()
         ' This throws if ListarVt returns no vouchers, because index 0 would not exist.
         cmbTipVT.SelectedIndex = 0
 
@@ -354,6 +357,7 @@ Partial Public Class Funcionarios
             If PesquisaNomeVale1.Read = True Then
                 cmbTipVT.Text = CStr(PesquisaNomeVale1("cod_vt")) & "   " & CStr(PesquisaNomeVale1("nome")) & " " & CStr(PesquisaNomeVale1("valor"))
             End If
+            PesquisaNomeVale1.Close()
 
             Dim Buscafoto As Byte()
 
@@ -368,6 +372,7 @@ Partial Public Class Funcionarios
             End Try
 
         End If
+        PesquisaFoto.Close()
     End Sub
 
     ''' <summary>
