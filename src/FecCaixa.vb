@@ -521,9 +521,11 @@ Public Class FecCaixa
             ' This is the duplicate guard. If any credit already exists for the start date,
             ' nothing is generated, so running it twice does not post twice.
             If drr.Read = True Then
+                drr.Close()
                 MessageBox.Show("Não é possivel Realizar o Procedimento, pois ja existem Registros desta Data", "* * ATENÇÃO * *", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 Return
             End If
+            drr.Close()
 
             'Sincroniza Datas
             If Me.dtpIni.Text <> dtpData2.Text Then
@@ -569,15 +571,15 @@ Public Class FecCaixa
                 ' With no match for the payment code, wFPgto stays empty, Substring(0, 3) raises,
                 ' and the row posts nothing.
                 If drc.Read = True Then
-                    ' The seven trailing spaces pad the field, but parsing below reads ten
-                    ' 3-character slots at offsets 0, 4, 8 … 36, so the padded text must reach 39
-                    ' characters. A shorter one raises at the first slot past its end, and the
-                    ' catch then skips the whole row with nothing posted.
-                    wFPgto = CStr(drc("credito")) + "       "
+                    ' The seven trailing spaces pad the field, and parsing below reads ten
+                    ' 3-character slots at offsets 0, 4, 8 … 36, so the padded text is widened to
+                    ' 39 characters and slots past the stored text read as blank.
+                    wFPgto = (CStr(drc("credito")) + "       ").PadRight(39)
                     wTxCredito = CStr(drc("taxa"))
                     wCartao = CStr(drc("banco"))
                     wValorCartao = CStr(drc("disporc"))
                 End If
+                drc.Close()
                 Try
                     Dim i As Integer = 0
                     ' Slots are 3 characters with one separator between them, so slot k starts at
@@ -697,7 +699,7 @@ Public Class FecCaixa
             Dim clnB As New ClnBancos
 
             ' One ledger entry is written per row of the payment-method summary, always to bank 1.
-            ' A failed write is dropped, and the loop continues.
+            ' A failed write is reported, and the loop continues.
             Do While wdados <= dgv7.RowCount - 1
                 ' The cell is numeric, so it goes through CStr in the current culture and then the
                 ' comma-to-dot conversion.
@@ -723,7 +725,7 @@ Public Class FecCaixa
                 Try
                     clnB.GraLancFolhaCaixa()
                 Catch ex As Exception
-
+                    MessageBox.Show(ex.Message, "Créditos do Caixa de :" + Me.dtpIni.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End Try
 
                 wdados = wdados + 1
@@ -752,9 +754,6 @@ Public Class FecCaixa
             If Login.wTipoPedido <> "P" Then
                 Dim dlg As New SaveFileDialog
                 Dim s As String = ""
-                ' The file is overwritten on each print, and it must be closed before impre.bat
-                ' runs so the batch reads the full text.
-                Dim objWriter As New System.IO.StreamWriter(Login.wLocalImp + "\" + "Texto.txt")
                 Dim wJst As String = " "
                 Dim wCont As Integer = 0
                 s = s + "------------------------------------------" + Chr(13) + Chr(10)
@@ -879,6 +878,9 @@ Public Class FecCaixa
                 s = Replace(s.ToUpper, "É", "E")
                 s = Replace(s.ToUpper, "Í", "I")
 
+                ' The file is overwritten on each print, and it must be closed before impre.bat
+                ' runs so the batch reads the full text.
+                Dim objWriter As New System.IO.StreamWriter(Login.wLocalImp + "\" + "Texto.txt")
                 objWriter.Write(s)
                 objWriter.Close()
 
@@ -917,6 +919,7 @@ Public Class FecCaixa
             Dim mMens As String = "Informe o Valor a Registrar na Folha Caixa: "
             Dim W_Resp As Object = InputBox(mMens, qMens, wOOKP, 200, 200)
             wOOKP = CStr(W_Resp)
+            If Trim(wOOKP) = "" Then Return
             Dim clnB As New ClnBancos
             ' Typed input in comma-decimal form is converted, so "1.234,56" becomes "1234.56".
             wOOKP = Replace(wOOKP, ".", "")
@@ -938,6 +941,8 @@ Public Class FecCaixa
             Try
                 clnB.GraLancFolhaCaixa()
             Catch ex As Exception
+                MessageBox.Show(ex.Message, "Folha Caixa", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Return
             End Try
             MessageBox.Show("Lançamento Efetuado", "Folha Caixa")
         End If
@@ -1044,10 +1049,17 @@ Public Class FecCaixa
         ' The logo is drawn last, so it overlays the header at the top. A missing or unreadable
         ' file is ignored.
         Try
-            e.Graphics.DrawImage(Image.FromFile(Application.StartupPath + "\logo.jpg"), 100, 10, 80, 50)
+            Using img As Image = Image.FromFile(Application.StartupPath + "\logo.jpg")
+                e.Graphics.DrawImage(img, 100, 10, 80, 50)
+            End Using
         Catch ex As Exception
         End Try
 
+        pen.Dispose()
+        fontNota.Dispose()
+        Cab.Dispose()
+        fontItal.Dispose()
+        font.Dispose()
 
         ' Everything goes on one page. Rows past the bottom edge are not printed.
         e.HasMorePages = False
