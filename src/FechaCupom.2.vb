@@ -35,7 +35,7 @@ Partial Public Class FechaCupom
     Private Sub txtPedido_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtPedido.KeyPress
 
         ' Enter is not a digit, so it is swallowed here too. The Enter branch below still runs.
-        If Not Char.IsNumber(e.KeyChar) Then
+        If Not Char.IsNumber(e.KeyChar) AndAlso e.KeyChar <> ChrW(8) Then
             e.Handled = True
         End If
 
@@ -47,7 +47,7 @@ Partial Public Class FechaCupom
             mskCPF.Enabled = True
             cmbCPF_CNPJ.Enabled = True
             btnFechar.Enabled = True
-            If txtPedido.Text <> 0 And txtPedido.Text <> "" Then
+            If txtPedido.Text <> "" AndAlso txtPedido.Text <> 0 Then
                 Dim VendaControl As New ClnVendas
                 Dim wvendas As Data.SqlClient.SqlDataReader
                 wvendas = VendaControl.PesquisaVenda(txtPedido.Text)
@@ -130,6 +130,7 @@ Partial Public Class FechaCupom
                     txtPedido.Enabled = True
                     txtPedido.Focus()
                 End If
+                wvendas.Close()
             End If
             Dim wx As String
             wx = txtValPago.Text
@@ -190,6 +191,7 @@ Partial Public Class FechaCupom
                         End If
                         btnEmitir.Enabled = False
                     End If
+                    wvendas.Close()
                     Dim VendaControl As New ClnVendas
                     With VendaControl
                         .NumPedido = Trim(txtPedido.Text)
@@ -247,6 +249,7 @@ Partial Public Class FechaCupom
             If rsVendas.Read = True Then
                 WModeloFiscal = rsVendas.Item("modimpressora")
             End If
+            rsVendas.Close()
         Catch ex As Exception
             MessageBox.Show("Acesso negado..")
         End Try
@@ -266,6 +269,7 @@ Partial Public Class FechaCupom
                 cmbForma.Items.Add(wForma.Item("codigo") & "  " & wForma.Item("forma"))
             End If
         End While
+        wForma.Close()
         ' At least one form must qualify, or setting index 0 on an empty list throws.
         cmbForma.SelectedIndex = 0
         txtPedido.Text = 0
@@ -423,20 +427,23 @@ Partial Public Class FechaCupom
                 Catch ex As Exception
                 End Try
             End If
+            wfrmvalor.Close()
             ' This literal is the mask with nothing typed. With it, no receivable or employee
             ' entry is made.
             If mskCPF.Text <> "   .   .   -" Then
                 Dim w_ClienteControl As New clnClientes
                 Dim ws_codigo As Data.SqlClient.SqlDataReader
                 ws_codigo = w_ClienteControl.TotalCredito(mskCPF.Text)
+                ww_Codcli = ""
                 If ws_codigo.Read = True Then
                     Try
-                        ' ww_Codcli is a form field. If no customer matches, it keeps the code
-                        ' from an earlier lookup.
+                        ' ww_Codcli is a form field. It is cleared before each lookup, so it
+                        ' stays empty if no customer matches.
                         ww_Codcli = ws_codigo.Item("cod_cli")
                     Catch ex As Exception
                     End Try
                 End If
+                ws_codigo.Close()
                 Dim w_FuncControl As New clnFuncionarios
                 Dim ws_Funcodigo As Data.SqlClient.SqlDataReader
                 ws_Funcodigo = w_FuncControl.ListaCompra(mskCPF.Text)
@@ -446,6 +453,7 @@ Partial Public Class FechaCupom
                     Catch ex As Exception
                     End Try
                 End If
+                ws_Funcodigo.Close()
                 Dim wft_dias As String
                 wft_dias = 0
                 ' For forms with gercred "S", the user is asked for days until due. Empty or
