@@ -128,7 +128,7 @@ Partial Public Class FechaCupom
                                     Try
                                         ' Approximate tax per item is column 6 times impost1
                                         ' percent. For example, 50.00 at 12.5 gives 6.25.
-                                        vIcmsISS = Format(CDbl(dgvItens.Rows(wdados).Cells(6).Value) * CDbl(TRegPreco("impost1") / 100), "##,##0.00")
+                                        vIcmsISS = Format(CDbl(dgvItens.Rows(wdados).Cells(6).Value) * CDbl(TRegPreco("impost1") / 100), "####0.00")
                                         ' The running total keeps the unrounded products; it is
                                         ' rounded to two places only when written at 196 and 200.
                                         wTotTrib += dgvItens.Rows(wdados).Cells(6).Value * CDbl(TRegPreco("impost1") / 100)
@@ -136,6 +136,7 @@ Partial Public Class FechaCupom
                                         vIcmsISS = "0.00"
                                     End Try
                                 End If
+                                TRegPreco.Close()
                                 ' The string is compared as a number, so "0,00" also counts as
                                 ' zero here.
                                 If vIcmsISS = 0 Then
@@ -283,6 +284,7 @@ Partial Public Class FechaCupom
                                 ret = Marshal.PtrToStringAnsi(Declaracao_Func_SAT.EnviarDadosVenda(CInt(txtPedido.Text), ConverterToUTF8(Login.wEmpreCASAT), arqGrav))
                             Catch ex As Exception
                                 MessageBox.Show("Verifique se a porta USB esta em ordem..", "Falha de comunicação com o SAT!")
+                                streamWriter2.Close()
                                 Exit Sub
                             End Try
 
@@ -344,7 +346,11 @@ Partial Public Class FechaCupom
                                     ' 250000 ms is a 250-second wait for the SMTP server.
                                     smtp.Timeout = 250000
                                     'Envio do Email
-                                    smtp.Send(email)
+                                    Try
+                                        smtp.Send(email)
+                                    Finally
+                                        email.Dispose()
+                                    End Try
                                     MessageBox.Show("Arquivo Enviado com sucesso")
                                 End If
 
@@ -445,15 +451,15 @@ Partial Public Class FechaCupom
                                         ' the rows keep whatever column 16 already held.
                                         If DescItem > 0 Then
                                             ' DescItem is the discount still to hand out. When a
-                                            ' share would push it below zero, it is raised back to
-                                            ' zero in 0.01 steps, and that remainder goes to this
-                                            ' row.
+                                            ' share would push it below zero, this row gets what
+                                            ' was left before its share, and DescItem is raised
+                                            ' back to zero in 0.01 steps.
                                             DescItem = FormatNumber(DescItem - FormatNumber((dgvItens.Rows(wdados).Cells(6).Value * Perc_dif), 2), 2)
                                             If DescItem < 0 Then
+                                                dgvItens.Rows(wdados).Cells(16).Value = CDbl(FormatNumber(CDbl(FormatNumber(dgvItens.Rows(wdados).Cells(6).Value * Perc_dif, 2)) + CDbl(DescItem), 2))
                                                 While DescItem < 0
                                                     DescItem = DescItem + 0.01
                                                 End While
-                                                dgvItens.Rows(wdados).Cells(16).Value = CDbl(FormatNumber(DescItem, 2))
                                             Else
                                                 dgvItens.Rows(wdados).Cells(16).Value = FormatNumber(dgvItens.Rows(wdados).Cells(6).Value * Perc_dif, 2)
                                             End If
@@ -510,7 +516,7 @@ Partial Public Class FechaCupom
                             ' The connection test and wContinNFe together choose the file names.
                             ' Online and not in contingency uses digit 1 and -nfe.xml. Online in
                             ' contingency uses digit 9, with the transmitter copy named
-                            ' -env-dpec.xml. Offline gives -env-dpec.xml with digit 1.
+                            ' -env-dpec.xml. Offline gives -env-dpec.xml with the same digit as the Id.
                             If pd2VDAO.ExiteConexaoInternet("http://www.google.com") = True Then
                                 If Login.wContinNFe = "N" Then
 
@@ -563,7 +569,7 @@ Partial Public Class FechaCupom
                                 & Login.wEmpreCnpj.Replace(".", "").Replace("/", "").Replace("-", "").Replace(" ", "") _
                                 & "65578" _
                                 & "000000000".Substring(0, 9 - wNumVencNfce.Length) & wNumVencNfce _
-                                & "1" & "00000000".Substring(0, 8 - txtPedido.Text.Length) & txtPedido.Text) & "-env-dpec.xml")
+                                & If(Login.wContinNFe = "N", "1", "9") & "00000000".Substring(0, 8 - txtPedido.Text.Length) & txtPedido.Text) & "-env-dpec.xml")
 
 
                                 streamWriter2 = New StreamWriter(Login.wLocalNFe & "\NFe" & digito("35" _
@@ -571,7 +577,7 @@ Partial Public Class FechaCupom
                                 & Login.wEmpreCnpj.Replace(".", "").Replace("/", "").Replace("-", "").Replace(" ", "") _
                                 & "65578" _
                                 & "000000000".Substring(0, 9 - wNumVencNfce.Length) & wNumVencNfce _
-                                & "1" & "00000000".Substring(0, 8 - txtPedido.Text.Length) & txtPedido.Text) & "-env-dpec.xml")
+                                & If(Login.wContinNFe = "N", "1", "9") & "00000000".Substring(0, 8 - txtPedido.Text.Length) & txtPedido.Text) & "-env-dpec.xml")
                             End If
                             'DECLARAÇÃO DO XmlNota.
                             notaRecebuUni &= "<?xml version='1.0' encoding='UTF-8' ?>" & vbNewLine
@@ -740,7 +746,6 @@ Partial Public Class FechaCupom
                                     'INFORMAÇÕES DO PRODUTO
                                     If vIcmsISS2 = 0 Then
                                         vIcmsISS2 = "0.00"
-                                        wTotTrib = "0.00"
                                     End If
                                     ' conts counts only the items written, so nItem runs 1, 2, 3
                                     ' without gaps.
@@ -997,22 +1002,22 @@ Partial Public Class FechaCupom
 
                             End Try
 
-                            ' arqNFe and txtCupom always use emission digit "1", whatever
-                            ' wContinNFe holds. So in contingency they do not match the key
-                            ' written in the file names and the Id above.
+                            ' arqNFe and txtCupom use the same emission digit as the key
+                            ' written in the file names and the Id above, following
+                            ' wContinNFe.
                             arqNFe = "NFe" & digito("35" _
                                     & Format(Date.Now, "yy") & Format(Date.Now, "MM") _
                                     & Login.wEmpreCnpj.Replace(".", "").Replace("/", "").Replace("-", "").Replace(" ", "") _
                                     & "65578" _
                                     & "000000000".Substring(0, 9 - wNumVencNfce.Length) & wNumVencNfce _
-                                    & "1" & "00000000".Substring(0, 8 - txtPedido.Text.Length) & txtPedido.Text) & "-nfe.xml"
+                                    & If(Login.wContinNFe = "N", "1", "9") & "00000000".Substring(0, 8 - txtPedido.Text.Length) & txtPedido.Text) & "-nfe.xml"
 
                             txtCupom.Text = "NFe" & digito("35" _
                                     & Format(Date.Now, "yy") & Format(Date.Now, "MM") _
                                     & Login.wEmpreCnpj.Replace(".", "").Replace("/", "").Replace("-", "").Replace(" ", "") _
                                     & "65578" _
                                     & "000000000".Substring(0, 9 - wNumVencNfce.Length) & wNumVencNfce _
-                                    & "1" & "00000000".Substring(0, 8 - txtPedido.Text.Length) & txtPedido.Text)
+                                    & If(Login.wContinNFe = "N", "1", "9") & "00000000".Substring(0, 8 - txtPedido.Text.Length) & txtPedido.Text)
 
 
                             'GRAVAR OCORRENCIA PRESSUPOSTO
@@ -1020,7 +1025,7 @@ Partial Public Class FechaCupom
                             verOcorVDAO = New ClnLogin
                             With verOcorVDAO
                                 .Usuario = Login.UsernameTextBox.Text
-                                .Ocorrencia = "NFe " & "000000000".Substring(0, 9 - wNumVencNfce.Length) & txtPedido.Text & " Gerada por " & Login.UsernameTextBox.Text
+                                .Ocorrencia = "NFe " & "000000000".Substring(0, 9 - wNumVencNfce.Length) & wNumVencNfce & " Gerada por " & Login.UsernameTextBox.Text
                             End With
                             verOcorVDAO.GravOcorrencia()
 
@@ -1037,7 +1042,7 @@ Partial Public Class FechaCupom
                                     & Login.wEmpreCnpj.Replace(".", "").Replace("/", "").Replace("-", "").Replace(" ", "") _
                                     & "65578" _
                                     & "000000000".Substring(0, 9 - wNumVencNfce.Length) & wNumVencNfce _
-                                    & "1" & "00000000".Substring(0, 8 - txtPedido.Text.Length) & txtPedido.Text)
+                                    & If(Login.wContinNFe = "N", "1", "9") & "00000000".Substring(0, 8 - txtPedido.Text.Length) & txtPedido.Text)
                                     ' The order is marked as NFC-e sale type "V" with its NFC-e
                                     ' number.
                                     .TipoPedido = "V"      'NFC-e
