@@ -55,6 +55,7 @@ Partial Public Class FechaCupom
                     Dim doc As New XmlDocument
 
                     doc.Load(dadosNota)
+                    dadosNota.Close()
 
                     cnpjCPF = ""
 
@@ -125,8 +126,8 @@ Partial Public Class FechaCupom
                         FormataTX("DADOS DO CUPOM FISCAL ELETRÔNICO CANCELADO " & vbCrLf, 1, 0, 0, 0, 0)
 
                         Try
-                            If Not doc("CFe")("infCFe")("dest").IsEmpty Then
-                                cnpjCPF = doc("CFe")("infCFe")("dest")("CPF").InnerText
+                            If Not doc("CFeCanc")("infCFe")("dest").IsEmpty Then
+                                cnpjCPF = doc("CFeCanc")("infCFe")("dest")("CPF").InnerText
 
                                 FormataTX("CPF/CNPJ Consumidor: " & cnpjCPF & vbCrLf, 1, 0, 0, 0, 0)
                             End If
@@ -136,8 +137,8 @@ Partial Public Class FechaCupom
                         End Try
 
                         Try
-                            If Not doc("CFe")("infCFe")("dest").IsEmpty Then
-                                cnpjCPF = doc("CFe")("infCFe")("dest")("CNPJ").InnerText
+                            If Not doc("CFeCanc")("infCFe")("dest").IsEmpty Then
+                                cnpjCPF = doc("CFeCanc")("infCFe")("dest")("CNPJ").InnerText
 
                                 FormataTX("CPF/CNPJ Consumidor: " & cnpjCPF & vbCrLf, 1, 0, 0, 0, 0)
                             End If
@@ -205,8 +206,8 @@ Partial Public Class FechaCupom
 
                         BematechTX("".PadLeft(48, "-") & vbCrLf)
 
-                        ' This second block reads the cancellation's own CFeCanc data, where the
-                        ' first block read the CFe path.
+                        ' This second block reads the cancellation's own CFeCanc data, as the
+                        ' first block does.
                         FormataTX("DADOS DO CUPOM FISCAL ELETRÔNICO CANCELADO " & vbCrLf, 1, 0, 0, 0, 0)
 
                         Try
@@ -389,7 +390,7 @@ Partial Public Class FechaCupom
                         ' The signed adjustment is vOutro minus vDesc. For example, vDesc 2.50 and
                         ' vOutro 1.00 give -1.5. Both elements must exist, and this step has no
                         ' Try. The line prints only when the result is non-zero.
-                        descontoAcrescimo = Convert.ToDouble(doc("CFe")("infCFe")("total")("ICMSTot")("vDesc").InnerText) * -1 + Convert.ToDouble(doc("CFe")("infCFe")("total")("ICMSTot")("vOutro").InnerText)
+                        descontoAcrescimo = Convert.ToDouble(doc("CFe")("infCFe")("total")("ICMSTot")("vDesc").InnerText, Globalization.CultureInfo.InvariantCulture) * -1 + Convert.ToDouble(doc("CFe")("infCFe")("total")("ICMSTot")("vOutro").InnerText, Globalization.CultureInfo.InvariantCulture)
 
                         If (descontoAcrescimo <> 0) Then
                             FormataTX("Total de desconto/acréscimo sobre item " & descontoAcrescimo.ToString.PadLeft(24, " ") & vbCrLf, 1, 0, 0, 0, 0)
