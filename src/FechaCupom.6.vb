@@ -99,8 +99,15 @@ Partial Public Class FechaCupom
                             clienteSMTP.Port = (Login.wwwtxtPorta)
                             ' 200000 ms is 200 seconds.
                             clienteSMTP.Timeout = 200000
-                            clienteSMTP.Send(msg)
-                            MessageBox.Show("Arquivo Enviado com sucesso")
+                            Try
+                                clienteSMTP.Send(msg)
+                                MessageBox.Show("Arquivo Enviado com sucesso")
+                            Catch ex
+                                MessageBox.Show("Falha ao enviar o arquivo: " & ex.Message, "ERRO", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                            Finally
+                                msg.Dispose()
+                                clienteSMTP.Dispose()
+                            End Try
                         End If
                     End If
 
