@@ -126,6 +126,7 @@ Partial Public Class FechaCupom
         Else
             lblTotalNota.Text = "0"
         End If
+        dr13.Close()
 
         Dim oPedidoD As New ClnVendas
         Dim dr1 As SqlDataReader = oPedidoD.PesquisaVenda(txtPedido.Text)
@@ -134,6 +135,7 @@ Partial Public Class FechaCupom
         Else
             wwdesco = 0
         End If
+        dr1.Close()
 
         ' lblTotal keeps the gross total. The discount is subtracted from the unformatted total
         ' before lblTotalNota is formatted, e.g. gross 150 with discount 20 shows a net of 130.00.
@@ -153,6 +155,7 @@ Partial Public Class FechaCupom
 
             End Try
         End If
+        dr11.Close()
         Dim dr12 As SqlDataReader = oPedidoT.TotalIPedido(txtPedido.Text)
         If dr12.Read Then
             Try
@@ -161,6 +164,7 @@ Partial Public Class FechaCupom
 
             End Try
         End If
+        dr12.Close()
 
     End Sub
     Private Sub CarregaGrid3()
@@ -199,6 +203,7 @@ Partial Public Class FechaCupom
                     txtValPago.Text = 0
                 End Try
             End If
+            dr15.Close()
 
             ' From here on, lblPago holds the amount paid and txtValPago the balance still due.
             lblPago.Text = txtValPago.Text
