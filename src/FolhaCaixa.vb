@@ -38,8 +38,8 @@ Public Class FolhaCaixa
 
             dgv.AlternatingRowsDefaultCellStyle.BackColor = Color.Gainsboro
 
-            ' A missing column name throws here, and the empty Catch leaves the grid partly
-            ' formatted with no message.
+            ' A missing column name throws here, and the Catch shows the message and leaves the
+            ' grid partly formatted.
             dgv.Columns("Seq").Width = 40
             dgv.Columns("Data").Width = 70
             dgv.Columns("Descricao").Width = 200
@@ -76,7 +76,7 @@ Public Class FolhaCaixa
 
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, "Erro")
         End Try
 
     End Sub
@@ -287,10 +287,11 @@ Public Class FolhaCaixa
                 .Tipo = cmbTipLan.Text.Substring(0, 1)
             End With
             Try
-                ' Save errors are swallowed, and the grid is reloaded either way.
+                ' On a save error the message is shown and the inputs are kept.
                 dbw.GraLancFolhaCaixa()
             Catch ex As Exception
-
+                MessageBox.Show(ex.Message, "Erro")
+                Exit Sub
             End Try
             txtLanDeb.Text = 0.0
             txtLanCred.Text = 0.0
@@ -316,10 +317,9 @@ Public Class FolhaCaixa
             wdados = 0
             Dim dbc As New ClnBancos
             Dim dbs3 As SqlDataReader
-            ' Only the credit cell of each "Registro" row is refreshed here. Debit cells keep the
-            ' values from CarregaGrid.
+            ' The credit and debit cells of each "Registro" row are refreshed here.
             Do While wdados <= dgv.RowCount - 1
-                If dgv.Rows(wdados).Cells(2).Value = "REGISTRO" Then
+                If dgv.Rows(wdados).Cells(2).Value.ToString.ToUpper = "REGISTRO" Then
                     With dbc
                         .Registro = dgv.Rows(wdados).Cells(1).Value
                         .Unidade = 0
@@ -331,6 +331,14 @@ Public Class FolhaCaixa
                         End If
                     Catch ex As Exception
                         dgv.Rows(wdados).Cells(3).Value = 0.0
+                    End Try
+                    dbs3 = dbc.SomaDebitos(Trim(cmbBanco.Text.Substring(0, 2)))
+                    Try
+                        If dbs3.Read = True Then
+                            dgv.Rows(wdados).Cells(4).Value = dbs3("VDeb")
+                        End If
+                    Catch ex As Exception
+                        dgv.Rows(wdados).Cells(4).Value = 0.0
                     End Try
                 End If
                 wdados = wdados + 1
@@ -390,7 +398,7 @@ Public Class FolhaCaixa
             lblData.Text = dgv.CurrentRow.Cells(1).Value
             lblDataCor.Text = dgv.CurrentRow.Cells(1).Value
             GroupBox4.Text = "Saldo em..: " & dgv.CurrentRow.Cells(1).Value
-            If dgv.CurrentRow.Cells(5).Value = "?" Then
+            If dgv.CurrentRow.Cells(6).Value = "?" Then
                 cmbTipCor.Text = "? - Previsão"
                 cmbTipLan.Text = "? - Previsão"
             Else
@@ -479,7 +487,8 @@ Public Class FolhaCaixa
             Try
                 dbw.AltFolhaCaixa()
             Catch ex As Exception
-
+                MessageBox.Show(ex.Message, "Erro")
+                Exit Sub
             End Try
             txtCredito.Text = 0.0
             txtDebito.Text = 0.0
@@ -502,7 +511,7 @@ Public Class FolhaCaixa
             Dim dbc As New ClnBancos
             Dim dbs3 As SqlDataReader
             Do While wdados <= dgv.RowCount - 1
-                If dgv.Rows(wdados).Cells(2).Value = "REGISTRO" Then
+                If dgv.Rows(wdados).Cells(2).Value.ToString.ToUpper = "REGISTRO" Then
                     With dbc
                         .Registro = dgv.Rows(wdados).Cells(1).Value
                         .Unidade = 0
@@ -514,6 +523,14 @@ Public Class FolhaCaixa
                         End If
                     Catch ex As Exception
                         dgv.Rows(wdados).Cells(3).Value = 0.0
+                    End Try
+                    dbs3 = dbc.SomaDebitos(Trim(cmbBanco.Text.Substring(0, 2)))
+                    Try
+                        If dbs3.Read = True Then
+                            dgv.Rows(wdados).Cells(4).Value = dbs3("VDeb")
+                        End If
+                    Catch ex As Exception
+                        dgv.Rows(wdados).Cells(4).Value = 0.0
                     End Try
                 End If
                 wdados = wdados + 1
@@ -574,7 +591,8 @@ Public Class FolhaCaixa
                     Try
                         dbe.ExcluirFolhaCaixa(lblSequencia.Text)
                     Catch ex As Exception
-
+                        MessageBox.Show(ex.Message, "Erro")
+                        Exit Sub
                     End Try
                     MessageBox.Show("Registro excluído com sucesso", lblSequencia.Text, MessageBoxButtons.OK, MessageBoxIcon.Information)
                     lblSequencia.Text = 0
@@ -583,7 +601,7 @@ Public Class FolhaCaixa
                     Dim dbc As New ClnBancos
                     Dim dbs3 As SqlDataReader
                     Do While wdados <= dgv.RowCount - 1
-                        If dgv.Rows(wdados).Cells(2).Value = "REGISTRO" Then
+                        If dgv.Rows(wdados).Cells(2).Value.ToString.ToUpper = "REGISTRO" Then
                             With dbc
                                 .Registro = dgv.Rows(wdados).Cells(1).Value
                                 .Unidade = 0
@@ -595,6 +613,14 @@ Public Class FolhaCaixa
                                 End If
                             Catch ex As Exception
                                 dgv.Rows(wdados).Cells(3).Value = 0.0
+                            End Try
+                            dbs3 = dbc.SomaDebitos(Trim(cmbBanco.Text.Substring(0, 2)))
+                            Try
+                                If dbs3.Read = True Then
+                                    dgv.Rows(wdados).Cells(4).Value = dbs3("VDeb")
+                                End If
+                            Catch ex As Exception
+                                dgv.Rows(wdados).Cells(4).Value = 0.0
                             End Try
                         End If
                         wdados = wdados + 1
@@ -869,10 +895,13 @@ Public Class FolhaCaixa
         i = i + 1
         e.Graphics.DrawString("Pg : " & paginaAtual, printerFont4, Brushes.Black, riteX - 50, botY, New StringFormat)
         paginaAtual = paginaAtual + 1
+        pen.Dispose()
+        printerFont.Dispose() : printerFont2.Dispose() : printerFont3.Dispose() : printerFont4.Dispose() : printerFont5.Dispose()
         ' Pages continue while rows remain, because wdados carries over to the next PrintPage
         ' call.
         If wdados >= dgv.RowCount Then
             e.HasMorePages = False
+            wdados = 0 : paginaAtual = 1
         Else
             e.HasMorePages = True
         End If
@@ -993,7 +1022,9 @@ Public Class FolhaCaixa
         Try
             ' The logo is read from logo.jpg in the startup folder. If it cannot be loaded, the
             ' page prints without it.
-            e.Graphics.DrawImage(Image.FromFile(Application.StartupPath & "\logo.jpg"), 100, 0, 80, 50)
+            Using logo As Image = Image.FromFile(Application.StartupPath & "\logo.jpg")
+                e.Graphics.DrawImage(logo, 100, 0, 80, 50)
+            End Using
         Catch ex As Exception
 
         End Try
