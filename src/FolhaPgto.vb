@@ -15,6 +15,7 @@ Public Class FolhaPgto
     ''' </summary>
     Private wdados As Integer = 0
     Private wdados2 As Integer = 0
+    Private wTotalRelacao As Double = 0
     Dim wLinhas As Integer = 0
     ''' <summary>
     ''' wTMes is the divisor for the 13th salary averages shown in cmbDescricao_KeyPress.
@@ -393,6 +394,7 @@ Public Class FolhaPgto
                 Wvale = " "
             End Try
         End If
+        dr.Close()
 
         If Wvale <> "S" And cmbDescricao.Text.ToUpper = "VALE TRANSPORTE" Then
             MessageBox.Show("Lançamento não Realizado, pois o Funcionário não Pega Vale Transporte.", dgv.CurrentRow.Cells(0).Value, MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -410,6 +412,7 @@ Public Class FolhaPgto
                 Dim dr2 As SqlClient.SqlDataReader
                 dr2 = clnRec.Valor1Par(dgv.CurrentRow.Cells(3).Value)
 
+                wValor1 = 0
                 Try
                     If dr2.Read Then
                         wValor1 = dr2.Item("valor") * (-1)
@@ -417,6 +420,7 @@ Public Class FolhaPgto
                 Catch ex As Exception
                     wValor1 = 0.0
                 End Try
+                dr2.Close()
 
 
                 wValor1 = Replace(wValor1, ",", ".")
@@ -617,6 +621,7 @@ Public Class FolhaPgto
                 Catch ex As Exception
                     lblSalario.Text = 0.0
                 End Try
+                dr.Close()
 
 
                 dr = clnVal.Calc13V(dgv.CurrentRow.Cells(3).Value)
@@ -627,6 +632,7 @@ Public Class FolhaPgto
                 Catch ex As Exception
                     lblVendas.Text = 0.0
                 End Try
+                dr.Close()
 
             Else
                 Label8.Visible = False
@@ -894,8 +900,9 @@ Public Class FolhaPgto
 
 
         If System.IO.File.Exists(Application.StartupPath & "\fotos\logo.jpg") = True Then
-            e.Graphics.DrawImage(Image.FromFile(Application.StartupPath & "\fotos\logo.jpg"), _
-            30, 20)
+            Using logo As Image = Image.FromFile(Application.StartupPath & "\fotos\logo.jpg")
+                e.Graphics.DrawImage(logo, 30, 20)
+            End Using
         End If
 
 
@@ -939,6 +946,13 @@ Public Class FolhaPgto
             PrintPreviewDialog1.Document = (m_PrintDocument2)
             PrintPreviewDialog1.ShowDialog()
         End If
+    End Sub
+    Private Sub m_PrintDocument2_BeginPrint(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintEventArgs) Handles m_PrintDocument2.BeginPrint
+        paginaAtual = 1
+        wdados = 0
+        wLinhas = 0
+        wValorBrutoFolha = 0
+        wValorLiquidoFolha = 0
     End Sub
     Private Sub m_PrintDocument2_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles m_PrintDocument2.PrintPage
         Dim YPos As Single = 0
@@ -1289,7 +1303,7 @@ Public Class FolhaPgto
 
         ' Qlinha4 counts printed lines, not units. The last test ends the job once every employee
         ' in dgv has been printed.
-        If Qlinha4 > 80 And wdados <= dgv.RowCount Then
+        If wdados <= dgv.RowCount - 1 Then
             e.HasMorePages = True
         Else
             e.HasMorePages = False
@@ -1302,6 +1316,7 @@ Public Class FolhaPgto
 
     Private Sub btnRelacao_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRelacao.Click
         wdados = 0
+        wTotalRelacao = 0
 
         paginaAtual = 1
 
@@ -1339,7 +1354,7 @@ Public Class FolhaPgto
         Dim wProv As String
         Dim wDesco As String
         Dim wFuncODEAnterior As String = ""
-        Dim wCalculoTotal As Double = 0
+        Dim wCalculoTotal As Double = wTotalRelacao
 
 
         leftMargin = 20
@@ -1378,7 +1393,7 @@ Public Class FolhaPgto
 
         YPos = 90
 
-        While wdados <= dgv2.RowCount - 1
+        While wdados <= dgv2.RowCount - 1 AndAlso YPos + 80 <= bottomMargin
 
             ' The company is matched on the first two characters, trimmed, while CarregaGrid sends
             ' three untrimmed. "1    - Matriz" gives "1" here.
@@ -1416,7 +1431,10 @@ Public Class FolhaPgto
 
             wdados = wdados + 1
         End While
-        e.Graphics.DrawString(Format(wCalculoTotal, "c2"), textfontTit4, Brushes.Black, leftMargin + 470, YPos, New StringFormat)
+        wTotalRelacao = wCalculoTotal
+        If wdados > dgv2.RowCount - 1 Then
+            e.Graphics.DrawString(Format(wCalculoTotal, "c2"), textfontTit4, Brushes.Black, leftMargin + 470, YPos, New StringFormat)
+        End If
 
         If System.IO.File.Exists(Application.StartupPath & "\fotos\logo.jpg") = True Then
             e.Graphics.DrawImage(Image.FromFile(Application.StartupPath & "\fotos\logo.jpg"), _
@@ -1430,8 +1448,8 @@ Public Class FolhaPgto
         Qlinha4 = Qlinha4 + 1
         e.Graphics.DrawString("Pg : " & paginaAtual, textfontTit4, Brushes.Black, rightMargin - 50, bottomMargin, New StringFormat)
         paginaAtual = paginaAtual + 1
-        ' The payment list is always a single page.
-        e.HasMorePages = False
+        ' The payment list continues on further pages while dgv2 rows remain.
+        e.HasMorePages = wdados <= dgv2.RowCount - 1
 
     End Sub
 
