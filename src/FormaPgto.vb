@@ -50,6 +50,7 @@ Public Class FormaPgto
             ' Label8.
             cmbBanco.Items.Add(dbn("codigo"))
         End While
+        dbn.Close()
 
         CarregaGrid()
         Try
@@ -180,6 +181,9 @@ Public Class FormaPgto
 
             If V_TipoGravacao = 1 Then
                 cln.Gravar()
+                Dim dru As SqlClient.SqlDataReader = cln.UltimoRegistro("")
+                If dru.Read Then txtCodigo.Text = dru("codigo")
+                dru.Close()
             Else
                 cln.Alterar()
             End If
@@ -324,11 +328,14 @@ Public Class FormaPgto
 
                 txtTaxa.Text = 0
             End If
+            dr.Close()
             btnExcluir.Enabled = True
             btnAlterar.Enabled = True
             btnNovo.Enabled = True
         Catch ex As Exception
-
+            If dgv.CurrentRow IsNot Nothing Then MessageBox.Show(ex.Message)
+            btnExcluir.Enabled = False
+            btnAlterar.Enabled = False
         End Try
 
         Dim dr2 As SqlClient.SqlDataReader
@@ -341,6 +348,7 @@ Public Class FormaPgto
             Else
                 Label8.Text = ".."
             End If
+            dr2.Close()
         Catch ex As Exception
 
         End Try
@@ -356,6 +364,7 @@ Public Class FormaPgto
             Else
                 Label8.Text = "Bancos"
             End If
+            dr.Close()
         Catch ex As Exception
 
         End Try
