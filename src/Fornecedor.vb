@@ -65,8 +65,7 @@ Public Class Fornecedor
             Dim Fornecedor As New ClnContas
 
 
-            ' Depends on dgv's current row in the same way. Any failure leaves this grid as it
-            ' was.
+            ' Depends on dgv's current row in the same way. Any failure empties this grid.
             dgvContasP.DataSource = Fornecedor.ListaP(CStr(dgv.CurrentRow.Cells(4).Value)).Tables(0)
             dgvContasP.AlternatingRowsDefaultCellStyle.BackColor = Color.Wheat
             dgvContasP.Columns("Pedido").Width = 50
@@ -87,7 +86,7 @@ Public Class Fornecedor
 
             End With
         Catch ex As Exception
-
+            dgvContasP.DataSource = Nothing
         End Try
 
     End Sub
@@ -241,8 +240,8 @@ Public Class Fornecedor
         TabControl1.SelectedIndex = 0
         btnGravar.Enabled = False
         btnNovo.Enabled = True
-        btnExcluir.Enabled = True
-        btnAlterar.Enabled = True
+        btnExcluir.Enabled = Val(Login.wAcesso) >= 3
+        btnAlterar.Enabled = Val(Login.wAcesso) >= 3
         CarregaGrid()
         CarregaGrid2()
         CarregaGrid3()
@@ -276,7 +275,7 @@ Public Class Fornecedor
 
     Private Sub txtNomes_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtNomes.TextChanged
         ' Clears the tax-number box so CarregaGrid, which prefers it, searches by name.
-        TextBox1.Clear()
+        If txtNomes.Text.Length > 0 Then TextBox1.Clear()
         CarregaGrid()
         CarregaGrid2()
         CarregaGrid3()
@@ -330,26 +329,27 @@ Public Class Fornecedor
 
             If rst.Read Then
                 TextBox3.Text = rst("cod_for")
-                txtNome.Text = rst("razao")
-                txtNomeFant.Text = rst("nomefantasia")
-                txtEndereco.Text = rst("endereco")
-                txtBairro.Text = rst("bairro")
-                txtCidade.Text = rst("cidade")
-                txtEmail.Text = rst("email")
-                txtcontato.Text = rst("contato")
-                cmbEstado.Text = rst("estado")
-                mskCEP.Text = rst("cep")
-                mskCPF_CNPJ.Text = rst("cnpj")
-                mskTelefone.Text = CStr(rst("telefone")).Replace(" ", "")
+                txtNome.Text = rst("razao").ToString()
+                txtNomeFant.Text = rst("nomefantasia").ToString()
+                txtEndereco.Text = rst("endereco").ToString()
+                txtBairro.Text = rst("bairro").ToString()
+                txtCidade.Text = rst("cidade").ToString()
+                txtEmail.Text = rst("email").ToString()
+                txtcontato.Text = rst("contato").ToString()
+                cmbEstado.Text = rst("estado").ToString()
+                mskCEP.Text = rst("cep").ToString()
+                mskCPF_CNPJ.Text = rst("cnpj").ToString()
+                mskTelefone.Text = rst("telefone").ToString().Replace(" ", "")
                 ' Formatting as dd/MM/yyyy drops the time part before CDate parses it back with
                 ' the current culture.
                 dtpData.Value = CDate(Format(rst("Data"), "dd/MM/yyyy"))
-                txtSite.Text = rst("site")
-                mskFax.Text = CStr(rst("fax")).Replace(" ", "")
+                txtSite.Text = rst("site").ToString()
+                mskFax.Text = rst("fax").ToString().Replace(" ", "")
             End If
+            rst.Close()
             TabControl1.SelectedIndex = 1
-            btnAlterar.Enabled = True
-            btnExcluir.Enabled = True
+            btnAlterar.Enabled = Val(Login.wAcesso) >= 3
+            btnExcluir.Enabled = Val(Login.wAcesso) >= 3
         Catch ex As Exception
 
         End Try
@@ -368,9 +368,10 @@ Public Class Fornecedor
             cmbBanco.Items.Add(rst("codigo") & "  " & rst("Conta") & " - " & rst("Banco"))
 
         End While
+        rst.Close()
 
-        ' Throws if no bank was listed, since index 0 then does not exist.
-        cmbBanco.SelectedIndex = 0
+        ' Left unselected if no bank was listed, since index 0 then does not exist.
+        If cmbBanco.Items.Count > 0 Then cmbBanco.SelectedIndex = 0
         CarregaGrid()
         CarregaGrid2()
         CarregaGrid3()
@@ -398,7 +399,7 @@ Public Class Fornecedor
 
     Private Sub TextBox1_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBox1.TextChanged
         ' Clears the name box so only one filter is ever shown as active.
-        txtNomes.Clear()
+        If TextBox1.Text.Length > 0 Then txtNomes.Clear()
         CarregaGrid()
         CarregaGrid2()
         CarregaGrid3()
@@ -517,16 +518,16 @@ Public Class Fornecedor
                     ' The bank code is the first two characters of the item built in
                     ' Fornecedor_Load, trimmed, so a code "7" in "7  1234 - X" yields "7". Codes
                     ' longer than two characters would be cut.
-                    .Banco = Trim(Me.cmbBanco.Text.Substring(0, 2))
+                    .Banco = Trim(Strings.Left(Me.cmbBanco.Text, 2))
                     .Tipo = "$"
                 End With
                 Try
 
-                    ' Errors from the cash-book entry are ignored, and the bill update made by
+                    ' Errors from the cash-book entry are reported, but the bill update made by
                     ' AlterarPg above is not undone.
                     ObjBcos.GraLancFolhaCaixa()
                 Catch ex As Exception
-
+                    MessageBox.Show("Ocorreu um erro, Efetuar o lançamento no caixa manualmente..")
                 End Try
 
             End If
