@@ -29,9 +29,8 @@ Partial Public Class Funcionarios
             End With
 
         Catch ex As Exception
-            ' Any Word or clipboard error ends the replacement silently, leaving later occurrences
-            ' of this marker in the document.
-            Exit Sub
+            ' Any Word or clipboard error ends the replacement and is passed on to the caller.
+            Throw
         End Try
 
     End Sub
@@ -78,9 +77,8 @@ Partial Public Class Funcionarios
             End If
             If System.IO.File.Exists(Application.StartupPath + "\Modelos\ModeloFic.doc") = True Then
 
-                ' The copy is made before any marker is filled. If the user then declines,
-                ' fechaWord discards the fills but the copied file stays, and the next click opens
-                ' it as an existing file with its markers instead of filling it again.
+                ' The copy is made before any marker is filled. The filled document is saved before
+                ' the user is asked, so the next click opens it as an existing, filled file.
                 FileCopy(Application.StartupPath + "\Modelos\ModeloFic.doc", Application.StartupPath + "\Documento\Ficha" + TextBox3.Text + ".doc")
                 objWord.Documents.Open(Application.StartupPath + "\Documento\Ficha" + TextBox3.Text + ".doc")
 
@@ -179,15 +177,19 @@ Partial Public Class Funcionarios
                     SubstituiVariavel("@padep5", " ")
                 End If
                 SubstituiVariavel("@OBS", txtObservacao.Text + " ")
+                objWord.ActiveDocument.Save()
 
                 If MsgBox("Confirma abertura do documento?", vbYesNo, "Microsoft Word - Ficha.doc") = vbYes Then
                     objWord.visible = True
                 Else
                     fechaWord()
                 End If
+            Else
+                objWord.Quit()
+                objWord = Nothing
             End If
         Catch ex As Exception
-            objWord.ActiveDocument.Close(False)
+            If objWord.Documents.Count > 0 Then objWord.ActiveDocument.Close(False)
             objWord.Quit()
             objWord = Nothing
             MsgBox(ex.Message)
@@ -212,8 +214,9 @@ Partial Public Class Funcionarios
                 Return "Zero Reais"
             End If
             Dim decimais As Integer
-            ' The Integer assignment rounds the cents: 10.255 gives 25.5, which rounds half to
-            ' even to 26.
+            ' The amount is first rounded to cents, half to even: 10.255 gives 10.26, and 10.999
+            ' gives 11.00.
+            number = Math.Round(number, 2)
             decimais = (number - Int(number)) * 100
             number = Int(number)
             If decimais > 0 Then
@@ -255,7 +258,7 @@ Partial Public Class Funcionarios
                     If number Mod 10 = 0 Then
                         getDecimal = numbers(number \ 10 - 2) + " "
                     Else
-                        getDecimal = numbers(number \ 10 - 2) + " e " + getDecimal(number Mod 10) + " "
+                        getDecimal = numbers(number \ 10 - 2) + " e " + getDecimal(number Mod 10)
                     End If
                 Case Else
                     getDecimal = ""
@@ -336,7 +339,7 @@ Partial Public Class Funcionarios
                 Case 2000000 To 999999999
                     Dim millions As Decimal = number Mod 1000000
                     If millions = 0 Then
-                        Return getInteger(number \ 1000000) + " Milhões"
+                        Return getInteger(number \ 1000000) + "Milhões "
                     ElseIf millions <= 100 Then
                         Return getInteger(number \ 1000000) + "Milhões e " + getInteger(number Mod 1000000)
                     Else
@@ -354,7 +357,7 @@ Partial Public Class Funcionarios
                 Case Else
                     Dim billons As Decimal = number Mod 1000000000
                     If billons = 0 Then
-                        Return getInteger(number \ 1000000000) + " Bilhões"
+                        Return getInteger(number \ 1000000000) + "Bilhões "
                     ElseIf billons <= 100 Then
                         Return getInteger(number \ 1000000000) + "Bilhões e " + getInteger(number Mod 1000000000)
                     Else
@@ -401,7 +404,7 @@ Partial Public Class Funcionarios
             PrintPreviewDialog1.Text = "Vizualizando Impressão"
 
             ' Portrait orientation.
-            m_PrintDocument.PrinterSettings.DefaultPageSettings.Landscape = False
+            m_PrintDocument.DefaultPageSettings.Landscape = False
 
             ' This sends the timesheet to the default printer with no print dialog.
             m_PrintDocument.Print()

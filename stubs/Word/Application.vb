@@ -59,7 +59,7 @@ Public Class Document
         Selection = New Selection(Me)
     End Sub
 
-    Friend Sub Save()
+    Public Sub Save()
         IO.File.WriteAllText(mCaminho, Texto)
     End Sub
 
