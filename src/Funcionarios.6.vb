@@ -167,6 +167,13 @@ Partial Public Class Funcionarios
         ' The timesheet is always a single page. No y position is checked against posFinalY.
         e.HasMorePages = False
 
+        objCanetaLinha.Dispose()
+        objFonteNegrito.Dispose()
+        objFonteMaior.Dispose()
+        objFontePequena.Dispose()
+        objFonteTComPedido.Dispose()
+        objFonteBotaoOK.Dispose()
+
     End Sub
 
     ''' <summary>
@@ -201,9 +208,9 @@ Partial Public Class Funcionarios
             Loop
             sr.Close()
         Else
-            ' Close does not end this method. The code below still runs, with wArquivoLido left
-            ' empty.
+            ' Close does not end this method, so it returns here explicitly.
             Me.Close()
+            Exit Sub
         End If
         wLocalArquivoEnvio = wArquivoLido & "\Documento\"
         ' For TextBox3 " 12 ", this is <base>\Documento\Ficha12.doc.
@@ -212,13 +219,18 @@ Partial Public Class Funcionarios
         ' address of 10 characters or fewer is rejected the same way.
         If Trim(oEmail).Length > 10 Then
             If File.Exists(wAnexo) Then
-                Dim client As New System.Net.Mail.SmtpClient() 'Instanciando a classe SmtpClient
-                ' This is outside the Try. An address that passes the length test but is not a
-                ' valid address throws a FormatException here instead of showing the failure
-                ' message.
-                Dim recipient As New System.Net.Mail.MailAddress(oEmail) 'Instanciando
+                Using client As New System.Net.Mail.SmtpClient() 'Instanciando a classe SmtpClient
+                ' An address that passes the length test but is not a valid address shows the
+                ' failure message.
+                Dim recipient As System.Net.Mail.MailAddress = Nothing
+                Try
+                    recipient = New System.Net.Mail.MailAddress(oEmail) 'Instanciando
+                Catch ex As FormatException
+                    MessageBox.Show("Falha ao Enviar Ficha.. " & TextBox3.Text)
+                    Exit Sub
+                End Try
                 Dim email As New System.Net.Mail.MailAddress("administracao@empresa.example") 'Informando o email
-                Dim message As New System.Net.Mail.MailMessage(email, recipient) 'Instanciando
+                Using message As New System.Net.Mail.MailMessage(email, recipient) 'Instanciando
                 Dim mensagemHTML As String 'Declarando variável
                 mensagemHTML = "Segue Ficha em anexo" & vbNewLine 'Mensagem recebida
                 mensagemHTML = mensagemHTML & vbNewLine & "-----------------------------------------" & vbNewLine
@@ -243,6 +255,8 @@ Partial Public Class Funcionarios
                 Catch ex As Exception 'Caso o email não possa ser enviado
                     MessageBox.Show("Falha ao Enviar Ficha.. " & TextBox3.Text)
                 End Try
+                End Using
+                End Using
             Else
 
                 MessageBox.Show("Não foi gerado Ficha.. " & TextBox3.Text)
@@ -291,10 +305,16 @@ Partial Public Class Funcionarios
         wAnexo = wLocalArquivoEnvio & "Contrato" & Trim(TextBox3.Text) & ".doc"
         If Trim(oEmail).Length > 10 Then
             If File.Exists(wAnexo) Then
-                Dim client As New System.Net.Mail.SmtpClient() 'Instanciando a classe SmtpClient
-                Dim recipient As New System.Net.Mail.MailAddress(oEmail) 'Instanciando
+                Using client As New System.Net.Mail.SmtpClient() 'Instanciando a classe SmtpClient
+                Dim recipient As System.Net.Mail.MailAddress = Nothing
+                Try
+                    recipient = New System.Net.Mail.MailAddress(oEmail) 'Instanciando
+                Catch ex As FormatException
+                    MessageBox.Show("Falha ao Enviar Contrato.. " & TextBox3.Text)
+                    Exit Sub
+                End Try
                 Dim email As New System.Net.Mail.MailAddress("administracao@empresa.example") 'Informando o email
-                Dim message As New System.Net.Mail.MailMessage(email, recipient) 'Instanciando
+                Using message As New System.Net.Mail.MailMessage(email, recipient) 'Instanciando
                 Dim mensagemHTML As String 'Declarando variável
                 mensagemHTML = "Segue Contrato em anexo" & vbNewLine 'Mensagem recebida
                 mensagemHTML = mensagemHTML & vbNewLine & "-----------------------------------------" & vbNewLine
@@ -328,6 +348,8 @@ Partial Public Class Funcionarios
                 Catch ex As Exception 'Caso o email não possa ser enviado
                     MessageBox.Show("Falha ao Enviar Contrato.. " & TextBox3.Text)
                 End Try
+                End Using
+                End Using
             Else
                 MessageBox.Show("Não foi gerado Contrato.. " & TextBox3.Text)
 
