@@ -8,7 +8,7 @@ Partial Public Class Funcionarios
     ''' Picks the document by the first character of cmbCarta.Text: 0 notice, 1 termination, 2
     ''' warning, 3 extension, 8 transport voucher declaration, B registration sheet preview, C
     ''' transport voucher receipt preview, and anything else the reference letter. If cmbCarta.Text
-    ''' is empty, Substring(0, 1) throws outside any Try.
+    ''' is empty, no document is produced.
     ''' </summary>
     Private Sub btnImpCarta_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnImpCarta.Click
         Dim empresa, cnpjemp, endemp, socio, empatv As String
@@ -29,14 +29,15 @@ Partial Public Class Funcionarios
                 empresa = Trim(dr("Nome"))
             End If
         Catch myerror As Exception
-            ' After the message the selected document is still produced, with an empty company
-            ' name.
-            MessageBox.Show("Acesso negado..")
+            ' After the message no document is produced.
+            MessageBox.Show(myerror.Message)
+            Exit Sub
         End Try
 
 
         ' Every Word branch below starts its own Word instance through COM, so Word must be
         ' installed.
+        If String.IsNullOrEmpty(cmbCarta.Text) Then Exit Sub
         If cmbCarta.Text.Substring(0, 1) = "0" Then
 
             Try
