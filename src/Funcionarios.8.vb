@@ -100,7 +100,7 @@ Partial Public Class Funcionarios
         e.Graphics.DrawString("Brasileiro", FonteRodapeE, Brushes.Black, LeftMargin + 800, 125, New StringFormat())
 
         e.Graphics.DrawString(txtMae.Text, FonteRodapeE, Brushes.Black, LeftMargin + 200, 155, New StringFormat())
-        e.Graphics.DrawString("Basileira", FonteRodapeE, Brushes.Black, LeftMargin + 800, 155, New StringFormat())
+        e.Graphics.DrawString("Brasileira", FonteRodapeE, Brushes.Black, LeftMargin + 800, 155, New StringFormat())
 
         e.Graphics.DrawString(dtpNascimento.Text, FonteRodapeE, Brushes.Black, LeftMargin + 150, 195, New StringFormat())
         e.Graphics.DrawString("___", FonteRodapeE, Brushes.Black, LeftMargin + 280, 195, New StringFormat())
@@ -170,12 +170,19 @@ Partial Public Class Funcionarios
         ' page is not printed.
         e.Graphics.DrawString(mskHorTrabSS.Text.Substring(0, 5), FonteRodapeE, Brushes.Black, LeftMargin + 500, 680, New StringFormat())
         e.Graphics.DrawString(mskAlmSS.Text, FonteRodapeE, Brushes.Black, LeftMargin + 600, 680, New StringFormat())
-        If mskHorTrabSS.Text.Length >= 13 Then
+        If mskHorTrabSS.Text.Length >= 14 Then
             ' The end time is read as five characters starting at position 9 of the mask.
             e.Graphics.DrawString(mskHorTrabSS.Text.Substring(9, 5), FonteRodapeE, Brushes.Black, LeftMargin + 750, 680, New StringFormat())
         End If
         cont += CInt(FonteRodapeE.GetHeight(e.Graphics))
         cont += 1
+
+        Caneta.Dispose()
+        FonteTitulo.Dispose()
+        FonteGrande.Dispose()
+        FonteNegrito.Dispose()
+        FonteRodape.Dispose()
+        FonteRodapeE.Dispose()
 
         ' Both printed documents are always a single page.
         e.HasMorePages = False
@@ -242,6 +249,7 @@ Partial Public Class Funcionarios
             If dr_Consulta.Read Then
                 wRTrab = Trim(dr_Consulta("Nome"))
             End If
+            dr_Consulta.Close()
 
         Catch Ex As Exception
 
@@ -322,6 +330,13 @@ Partial Public Class Funcionarios
         ' The counter goes up once per printed receipt and is not reset in this method.
         paginaAtual += 1
 
+        Caneta.Dispose()
+        FonteTitulo.Dispose()
+        FonteGrande.Dispose()
+        FonteNegrito.Dispose()
+        FonteRodape.Dispose()
+        FonteRodapeE.Dispose()
+
         e.HasMorePages = False
     End Sub
 
@@ -341,7 +356,9 @@ Partial Public Class Funcionarios
                 Dim fi As New FileInfo(OFD.FileName)
                 ' Files of 50000 bytes or more are rejected before anything is shown or saved.
                 If fi.Length < 50000 Then
+                    Dim imagemAnterior As System.Drawing.Image = PicFoto.Image
                     PicFoto.Image = ImageAUsar
+                    If imagemAnterior IsNot Nothing AndAlso imagemAnterior IsNot ImageAUsar Then imagemAnterior.Dispose()
 
 
                     Dim TempStream As MemoryStream = New MemoryStream
@@ -363,8 +380,12 @@ Partial Public Class Funcionarios
                                     ' the original JPG unchanged.
                                     cmd.Parameters.AddWithValue("@Imagem", GetFoto(OFD.FileName))
                                     ' The employee code comes from the sixth cell of the grid's
-                                    ' current row. A row must be selected, or CurrentRow is
-                                    ' Nothing and this line throws.
+                                    ' current row. A row must be selected, or the photo is not
+                                    ' registered.
+                                    If dgv.CurrentRow Is Nothing Then
+                                        MessageBox.Show("Não foi Registrada a Foto", "Atenção")
+                                        Return
+                                    End If
                                     cmd.Parameters.AddWithValue("@CodFun", dgv.CurrentRow.Cells(5).Value)
                                     cnx.Open()
                                     Try
@@ -390,6 +411,8 @@ Partial Public Class Funcionarios
                         wIndice = "NULL"
                     End If
                 Else
+                    ImageAUsar.Dispose()
+                    ImageAUsar = PicFoto.Image
                     MessageBox.Show("A imagem selecionada esta muito grande", "Reduzir Tamanho da Imagem")
                 End If
             End If
