@@ -1,8 +1,8 @@
 Public Class GerArqEntrega
     Dim wdados As Integer = 0
     ''' <summary>
-    ''' Runs on load and on every date change. Any error is ignored and the remaining steps are
-    ''' skipped without a message.
+    ''' Runs on load and on every date change. On any error the grid is emptied and the remaining
+    ''' steps are skipped without a message.
     ''' </summary>
     Private Sub CarregaGrid()
         Try
@@ -29,6 +29,7 @@ Public Class GerArqEntrega
                 .DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomRight
             End With
         Catch ex As Exception
+            dgvEntrega.DataSource = Nothing
 
         End Try
     End Sub
@@ -51,9 +52,9 @@ Public Class GerArqEntrega
     End Sub
 
     Private Sub btnGerar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnGerar.Click
+        Dim file As System.IO.StreamWriter = Nothing
         Try
             wdados = 0
-            Dim file As System.IO.StreamWriter
             Dim local As New SaveFileDialog
             Dim wtexto As String = ""
             ' Branch "01" writes SuEntFig.txt and any other value writes SuEntCia.txt. The drive
@@ -97,6 +98,7 @@ Public Class GerArqEntrega
             file.Close()
             MessageBox.Show("Arquivo Gerado com Sucesso.")
         Catch ex As Exception
+            If file IsNot Nothing Then file.Dispose()
             MessageBox.Show("Falha ao Gerar Arquivo.")
         End Try
     End Sub
