@@ -18,6 +18,7 @@ Public Class Grupos
     ''' wdados is the index of the next grid row to print and survives between PrintPage calls.
     ''' </summary>
     Dim wdados As Integer = 0
+    Dim mGrupoListado As String = ""
 
 #End Region
 
@@ -64,11 +65,11 @@ Public Class Grupos
         Try
 
             Dim mCod As String
-            ' When dgv has no current row, the exception is swallowed and dgv2 keeps its previous
-            ' contents.
+            ' When dgv has no current row, the exception is swallowed and dgv2 is cleared.
             mCod = dgv.CurrentRow.Cells(0).Value
             Dim obj As New ClnProduto
             dgv2.DataSource = obj.ListaPGru(mCod).Tables(0)
+            mGrupoListado = Convert.ToString(dgv.CurrentRow.Cells(1).Value)
 
 
             dgv2.AlternatingRowsDefaultCellStyle.BackColor = Color.LightCyan
@@ -104,6 +105,8 @@ Public Class Grupos
             End With
             '-----
         Catch Ex As Exception
+            dgv2.DataSource = Nothing
+            mGrupoListado = ""
         End Try
     End Sub
 
@@ -173,6 +176,9 @@ Public Class Grupos
 
             If V_TipoGravacao = 1 Then
                 obj.Gravar()
+                Dim dru As SqlClient.SqlDataReader = obj.UltimoRegistro("")
+                If dru.Read Then txtCodigo.Text = dru("cod_gru")
+                dru.Close()
             Else
                 obj.Alterar()
             End If
@@ -196,8 +202,8 @@ Public Class Grupos
     End Sub
 
     ''' <summary>
-    ''' Click also fires on headers and empty areas. Any resulting exception is ignored and the text
-    ''' boxes keep their values.
+    ''' Click also fires on headers and empty areas. With no current row the exception is ignored
+    ''' and the text boxes keep their values.
     ''' </summary>
     Private Sub dgv_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles dgv.Click
 
@@ -211,18 +217,20 @@ Public Class Grupos
             If mdr.Read Then
                 txtCodigo.Text = mdr("cod_gru")
                 txtNome.Text = mdr("Grupo")
-                txtDescricao.Text = mdr("Descricao")
+                txtDescricao.Text = mdr("Descricao").ToString()
             Else
                 txtCodigo.Clear()
                 txtNome.Clear()
                 txtDescricao.Clear()
             End If
+            mdr.Close()
 
             btnExcluir.Enabled = True
             btnAlterar.Enabled = True
             btnNovo.Enabled = True
             CarregaGrid2()
         Catch ex As Exception
+            If dgv.CurrentRow IsNot Nothing Then MessageBox.Show(ex.Message)
         End Try
 
     End Sub
@@ -264,12 +272,13 @@ Public Class Grupos
             If mdr.Read Then
                 txtCodigo.Text = mdr("cod_gru")
                 txtNome.Text = mdr("Grupo")
-                txtDescricao.Text = mdr("Descricao")
+                txtDescricao.Text = mdr("Descricao").ToString()
             Else
                 txtCodigo.Clear()
                 txtNome.Clear()
                 txtDescricao.Clear()
             End If
+            mdr.Close()
 
             btnExcluir.Enabled = True
             btnAlterar.Enabled = True
@@ -295,7 +304,7 @@ Public Class Grupos
         ' PageSetupDialog edits the document's own page settings, so the group report starts in
         ' portrait whatever was set on the printer settings above.
         PageSetupDialog1.PageSettings.Landscape = False
-        PageSetupDialog1.ShowDialog()
+        If PageSetupDialog1.ShowDialog() <> DialogResult.OK Then Exit Sub
         m_PrintDocument.Print()
         ' The page counter is also reset before printing, so each report numbers its pages from 1.
         paginaAtual = 1
@@ -408,6 +417,13 @@ Public Class Grupos
             e.HasMorePages = True
         End If
 
+        penLinha.Dispose()
+        fonteCOLUNA.Dispose()
+        FonteEstabelecimento2.Dispose()
+        fonteTitulo.Dispose()
+        fonteDADOS.Dispose()
+        fonteCOLUNA_B.Dispose()
+
     End Sub
 
 
@@ -423,7 +439,7 @@ Public Class Grupos
         PageSetupDialog1.Document = m_PrintDocument1
         ' The product list needs landscape because its columns reach margemEsquerda + 980.
         PageSetupDialog1.PageSettings.Landscape = True
-        PageSetupDialog1.ShowDialog()
+        If PageSetupDialog1.ShowDialog() <> DialogResult.OK Then Exit Sub
         m_PrintDocument1.Print()
         paginaAtual = 1
     End Sub
@@ -460,9 +476,9 @@ Public Class Grupos
 
         'PRINT TITULO
         e.Graphics.DrawString(Pessoal.Label5.Text, fonteTitulo, Brushes.Blue, margemEsquerda + 90, 35, New StringFormat())
-        ' The title takes its group name from the current dgv row, while the rows printed come
-        ' from dgv2. The two match only while dgv2 reflects that selection.
-        e.Graphics.DrawString("Listagem do Grupo: " & dgv.CurrentRow.Cells(1).Value, fonteCOLUNA, Brushes.Black, margemEsquerda + 90, 65, New StringFormat)
+        ' The title takes the group name recorded when dgv2 was last loaded, so it names the group
+        ' whose rows are printed from dgv2.
+        e.Graphics.DrawString("Listagem do Grupo: " & mGrupoListado, fonteCOLUNA, Brushes.Black, margemEsquerda + 90, 65, New StringFormat)
         e.Graphics.DrawString("Data: " & Date.Now, fonteDADOS, Brushes.Maroon, margemEsquerda + 520, 65, New StringFormat)
         e.Graphics.DrawString("Operador: " & Login.UsernameTextBox.Text, fonteDADOS, Brushes.Maroon, margemEsquerda + 520, 85, New StringFormat)
 
@@ -526,6 +542,13 @@ Public Class Grupos
         Else
             e.HasMorePages = True
         End If
+
+        penLinha.Dispose()
+        fonteCOLUNA.Dispose()
+        FonteEstabelecimento2.Dispose()
+        fonteTitulo.Dispose()
+        fonteDADOS.Dispose()
+        fonteCOLUNA_B.Dispose()
 
     End Sub
 
