@@ -44,6 +44,7 @@ Public Class ImpOrcamento
         Else
             wDesconto = 0
         End If
+        dr.Close()
 
         ' Cash price is the Pedido total minus wDesconto percent. For example, 200.00 with a
         ' discount of 5 gives 200 - 10 = 190.00. Both labels end in vbNewLine, so receipt lines
@@ -331,8 +332,8 @@ Public Class ImpOrcamento
     End Sub
 
     ''' <summary>
-    ''' Always draws a single page. The row loop stops at the end of the grid or when iCount reaches
-    ''' LineCount, whichever comes first.
+    ''' Draws one page per call. The row loop stops at the end of the grid or when iCount reaches
+    ''' LineCount, whichever comes first; another page is requested while rows remain.
     ''' </summary>
     Private Sub m_PrintDocument_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles m_PrintDocument.PrintPage
         Dim LineCount As Single = 0
@@ -436,6 +437,16 @@ Public Class ImpOrcamento
             iCount += 1
             wdados = wdados + 1
         Loop
+        If iCount > 4 AndAlso wdados <= (Pedido.dgvItens.RowCount - 1) Then
+            e.HasMorePages = True
+            DesignPen.Dispose()
+            wFont.Dispose()
+            wFont1.Dispose()
+            wFont2.Dispose()
+            wFont3.Dispose()
+            wFont4.Dispose()
+            Return
+        End If
         iCount += 2
 
         NextTop = TopMargin + (iCount * wFont3.GetHeight(e.Graphics))
@@ -478,6 +489,12 @@ Public Class ImpOrcamento
         iCount += CInt(wFont2.GetHeight(e.Graphics))
         iCount += 1
         e.HasMorePages = False
+        DesignPen.Dispose()
+        wFont.Dispose()
+        wFont1.Dispose()
+        wFont2.Dispose()
+        wFont3.Dispose()
+        wFont4.Dispose()
 
     End Sub
 
@@ -782,12 +799,20 @@ Public Class ImpOrcamento
         ' The logo is read from the startup folder and drawn last at the top. Any failure, such as
         ' a missing file, is swallowed, so the receipt still prints without it.
         Try
-            e.Graphics.DrawImage(Image.FromFile(Application.StartupPath + "\logo.jpg"), 110, 0, 80, 50)
+            Using logo As Image = Image.FromFile(Application.StartupPath + "\logo.jpg")
+                e.Graphics.DrawImage(logo, 110, 0, 80, 50)
+            End Using
         Catch ex As Exception
         End Try
         ' The receipt is always one page. Content past the page bottom is not carried onto a new
         ' page.
         e.HasMorePages = False
+        DesignPen.Dispose()
+        wFont.Dispose()
+        wFont1.Dispose()
+        wFont2.Dispose()
+        wFont3.Dispose()
+        wFont4.Dispose()
 
     End Sub
 End Class
