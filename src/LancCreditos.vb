@@ -6,8 +6,8 @@ Public Class LancCreditos
     ''' <summary>
     ''' Fills the sales grid for the chosen range: the end date goes in through Data, the start date
     ''' as the argument. btnGerar reads this grid by index (0 date, 1 payment code, 3 value, 4
-    ''' document), so the column order must stay. Any error is swallowed and the grid keeps its
-    ''' previous content.
+    ''' document), so the column order must stay. Any error is swallowed and the grid is left
+    ''' empty.
     ''' </summary>
     Private Sub CarregaGrid()
         Try
@@ -38,6 +38,7 @@ Public Class LancCreditos
             End With
 
         Catch ex As Exception
+            Me.dgv.DataSource = Nothing
         End Try
     End Sub
     ''' <summary>
@@ -76,6 +77,8 @@ Public Class LancCreditos
             End With
 
         Catch ex As Exception
+            Me.dgv2.DataSource = Nothing
+            Me.dgv.DataSource = Nothing
         End Try
     End Sub
 
@@ -168,14 +171,15 @@ Public Class LancCreditos
                 Dim mcl As New ClnFormaPgt
                 Dim dr As SqlClient.SqlDataReader = mcl.PesqForma(dgv.Rows.Item(wdados).Cells(1).Value)
                 If dr.Read Then
-                    ' The seven spaces keep short strings readable up to the last slot. The fields
+                    ' Padding to 39 characters keeps short strings readable up to the last slot. The fields
                     ' are 3-character slots at offsets 0, 4, 8 … 36. If no form is found, credito
                     ' is "", and the first Substring throws, so the Catch below skips the row.
-                    credito = dr("credito") & "       "
+                    credito = (dr("credito") & "       ").PadRight(39)
                     taxa = dr("taxa")
                     Banco = dr("banco")
                     Disp = dr("disporc")
                 End If
+                dr.Close()
 
                 Try
                     Dim Contador As Integer = 0
