@@ -187,8 +187,10 @@ Public Class LerNFe
                     Dim produto As New ClnProduto
                     Dim rdr As SqlDataReader
                     rdr = produto.PesqProdBarras(strCodBar)
+                    Dim existe As Boolean = strCodBar <> "" AndAlso rdr.Read
+                    rdr.Close()
 
-                    If rdr.Read Then
+                    If existe Then
                         Dim Prod As New ClnProduto
                         With Prod
                             .CodigoBar = strCodBar
@@ -294,8 +296,10 @@ Public Class LerNFe
                 Dim produto As New ClnProduto
                 Dim rdr As SqlDataReader
                 rdr = produto.PesqProdBarras(CodBarraEAN)
+                Dim existe As Boolean = rdr.Read
+                rdr.Close()
 
-                If rdr.Read Then
+                If existe Then
                     dgvItens.Rows(i).Cells(10).Value = "A"
                     cont2 += 1
 
