@@ -516,7 +516,7 @@ Public Class Login
             Close()
         End If
         If strLinha2.Length < 6 Then
-            strLinha2 = strLinha2 & "300"
+            strLinha2 = (strLinha2 & "300").PadRight(6)
         End If
         If strLinha2.Substring(0, 1) = "I" Then
             wAlicota = strLinha2.Substring(1, 4)
@@ -561,7 +561,7 @@ Public Class Login
         wcxbanco = "Server=" & wLinha1 & "user id=sa;pwd=SENHA_SA"
 
         'Carrega Endereço do Computador Servidor
-        If wLinha1.Substring(0, 9) = "127.0.0.1" Then
+        If wLinha1.StartsWith("127.0.0.1", StringComparison.Ordinal) Then
             Dim Cln11 As New ClnVendas()
             Dim rk11 As SqlClient.SqlDataReader
             rk11 = Cln11.VerifiEmp("")
