@@ -204,6 +204,11 @@ Public Class MapaVendas
 
     End Sub
 
+    Private Sub m_PrintDocument_BeginPrint(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintEventArgs) Handles m_PrintDocument.BeginPrint
+        paginaAtual = 1
+        wDados = 0
+    End Sub
+
     ''' <summary>
     ''' Runs once per printed page. wDados is the row cursor carried between calls, so each page
     ''' resumes where the last one stopped. paginaAtual is the page number shown in the footer.
@@ -357,6 +362,13 @@ Public Class MapaVendas
             e.HasMorePages = True
         End If
 
+        myPen.Dispose()
+        Fonte.Dispose()
+        FonteEmp.Dispose()
+        FonteRazao.Dispose()
+        FontePq.Dispose()
+        Fonte8.Dispose()
+
     End Sub
 
     Private Sub btnEmail_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEmail.Click
@@ -380,8 +392,8 @@ Public Class MapaVendas
 
         Resp = InputBox(Mensagem, Lin, Login.wEmailFiscal, 350, 250)
 
-        If Resp <> "" Then
-
+        If Resp = "" Then
+            Exit Sub
         End If
 
         ' The file name is built from the start month, end month and end year without leading
@@ -396,7 +408,7 @@ Public Class MapaVendas
         wDados = 0
         wCont = 0
         TextLine = "<head><title> Mapa de Movimentação </title></head>"
-        TextLine = "<h3> Periodo: " & dtpIni.Text & " a " & dtpFin.Text & " </h3>"
+        TextLine = TextLine & "<h3> Periodo: " & dtpIni.Text & " a " & dtpFin.Text & " </h3>"
         TextLine = TextLine & "<br>"
         TextLine = TextLine & "<table border=1>"
         If chkFiltro.Checked = False Then
@@ -405,9 +417,9 @@ Public Class MapaVendas
             TextLine = TextLine & "<tr><td bgcolor=LightSkyBlue> Codigo <td bgcolor=LightSkyBlue> Descricao <td bgcolor=LightGreen> Vendido <td bgcolor=LightGreen> Recebido <td bgcolor=LightGreen> Custo/Venda <td bgcolor=Gold> Fam  <td bgcolor=Gold> NCM </tr>"
         End If
         While wDados <= dgvMapa.RowCount - 1
-            ' wCont stays 0, so a row goes into the e-mail only when column 2 is above zero and
-            ' column 3 or column 5 is above zero.
-            If dgvMapa.Rows.Item(wDados).Cells(2).Value > wCont And (dgvMapa.Rows.Item(wDados).Cells(3).Value > 0 Or dgvMapa.Rows.Item(wDados).Cells(5).Value > 0) Then
+            ' A row goes into the e-mail only when column 3 or column 4 is above zero, as on the
+            ' printed map.
+            If (dgvMapa.Rows.Item(wDados).Cells(3).Value > 0 Or dgvMapa.Rows.Item(wDados).Cells(4).Value > 0) Then
                 If chkFiltro.Checked = False Then
                     ' Under the Estoque heading this writes the computed column 9, not the loaded
                     ' stock in column 2.
@@ -471,7 +483,7 @@ Public Class MapaVendas
         ' routine, or the monitor attaches a different name.
         sWriter = New System.IO.StreamWriter(Login.wLocalACBr & "\ENT.Txt", False)
         'Saida de Produtos
-        sWriter.WriteLine("EMAIL.AdicionaAnexo(" & Application.StartupPath & "\" & Month(dtpIni.Text) & "_" & Month(dtpFin.Text) & "_" & Year(dtpFin.Text) & "-RMp.html")
+        sWriter.WriteLine("EMAIL.AdicionaAnexo(" & Application.StartupPath & "\" & Month(dtpIni.Text) & "_" & Month(dtpFin.Text) & "_" & Year(dtpFin.Text) & "-RMp.html)")
 
         sWriter.Close()
 
