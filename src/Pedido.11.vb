@@ -15,7 +15,7 @@ Partial Public Class Pedido
     End Sub
 
     Private Sub txtObservacao_Validated(sender As Object, e As EventArgs) Handles txtObservacao.Validated
-        txtQtd.BackColor = Color.LightCyan
+        txtObservacao.BackColor = Color.LightCyan
     End Sub
 
     Private Sub txtProduto_Validated(sender As Object, e As EventArgs) Handles txtProduto.Validated
@@ -65,6 +65,7 @@ Partial Public Class Pedido
 
                     End Try
                 End If
+                Credito.Close()
 
                 ' The button is disabled before anything is written, so a second click cannot
                 ' apply the credit again. It stays disabled even if the writes below fail.
@@ -88,7 +89,7 @@ Partial Public Class Pedido
 
                 ' The discount is saved and the grids are reloaded before the credit is debited
                 ' and its use is recorded. If any step throws, the remaining steps are skipped and
-                ' no message is shown.
+                ' the error message is shown.
                 Try
                     'QUAL FOI O CREDITO COM SEU VALOR
                     Dim ValorSt As String = tCredito
@@ -134,7 +135,7 @@ Partial Public Class Pedido
                     wgrav.GravarOcorCredPed()
 
                 Catch ex As Exception
-
+                    MessageBox.Show(ex.Message, "Erro")
                 End Try
 
                 'ATUALIZA A TELA COM O VALOR DO CREDITO 
@@ -146,6 +147,7 @@ Partial Public Class Pedido
 
                     End Try
                 End If
+                Credito.Close()
 
             End If
         End If
@@ -215,6 +217,7 @@ Partial Public Class Pedido
                     wFCal = leprod("formacalculo")
                     txtFator1.Text = leprod("campo3")
                 End If
+                leprod.Close()
 
                 ' "0" hides the calculator fields and any other value shows them. Values outside 1
                 ' to 6 leave the labels as they were.
@@ -264,7 +267,7 @@ Partial Public Class Pedido
     Private Sub Button1_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         ' The quote only opens with an order number and at least one item, and never for a closed
         ' order.
-        If txtPedido.Text > 0 And dgvItens.RowCount > 0 Then
+        If Val(txtPedido.Text) > 0 And dgvItens.RowCount > 0 Then
             If lblEstatus.Text <> "Pedido Fechado" Then
                 'abre a tela do orçamento
 
