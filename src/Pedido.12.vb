@@ -49,6 +49,7 @@ Partial Public Class Pedido
             ' e.g. order 1234 gives "1234-Orc.html". A later send for the same order overwrites
             ' it.
             oData = New StreamWriter(Application.StartupPath & "\" & txtPedido.Text & "-Orc" & ".html")
+            Try
             Cond_Ped = " " 'pegar a condicao do pedido
             Cond_Ent = " "
 
@@ -245,7 +246,9 @@ Partial Public Class Pedido
 
             End If
             oData.Write(mensagem)
+            Finally
             oData.Close()
+            End Try
             Princi.ToolStripStatusLabel4.Text = "Arquivo preparado"
 
             'Apresentacao do cabecalho do E-mail
