@@ -279,6 +279,7 @@ Partial Public Class Pedido
                     End If
                 End If
             End While
+            lerEntregas.Close()
 
             ' The remaining or withdrawn line appears only when some quantity has been delivered.
             If wEntregue > 0 Then
@@ -288,7 +289,7 @@ Partial Public Class Pedido
                 ' Both wEntregue and p4 are strings here, so this compares text rather than
                 ' numbers. The subtraction below converts them to numbers, e.g. "10" and "4" give
                 ' "Resta.. 6".
-                If wEntregue <> p4 Then
+                If CDbl(wEntregue) <> CDbl(p4) Then
                     e.Graphics.DrawString("Resta.. " & (p4 - wEntregue).ToString(), rfont, Brushes.Black, leftMargin + 50, large, New StringFormat())
                     large = large + 15
                 Else
@@ -452,10 +453,14 @@ Partial Public Class Pedido
         Try
 
             If File.Exists(Application.StartupPath & "\logo.jpg") = True Then
-                e.Graphics.DrawImage(Image.FromFile(Application.StartupPath & "\logo.jpg"), (CInt(110)), (CInt(0)), (CInt(80)), (CInt(50)))
+                Using imgLogo As Image = Image.FromFile(Application.StartupPath & "\logo.jpg")
+                    e.Graphics.DrawImage(imgLogo, (CInt(110)), (CInt(0)), (CInt(80)), (CInt(50)))
+                End Using
 
             ElseIf File.Exists(Application.StartupPath & "\logo.jpeg") = True Then
-                e.Graphics.DrawImage(Image.FromFile(Application.StartupPath & "\logo.jpeg"), (CInt(110)), (CInt(0)), (CInt(80)), (CInt(50)))
+                Using imgLogo As Image = Image.FromFile(Application.StartupPath & "\logo.jpeg")
+                    e.Graphics.DrawImage(imgLogo, (CInt(110)), (CInt(0)), (CInt(80)), (CInt(50)))
+                End Using
             End If
 
         Catch ex As Exception
@@ -464,6 +469,14 @@ Partial Public Class Pedido
 
         End Try
 
+
+        penLinha.Dispose()
+        bFont.Dispose()
+        bFont12.Dispose()
+        bFont8.Dispose()
+        bFontIt.Dispose()
+        rfont.Dispose()
+        oStringFormatR.Dispose()
 
         ' The receipt always ends on this page.
         e.HasMorePages = False
