@@ -514,9 +514,9 @@ Public Class ClnCompra
     Public Function Lista2(ByRef strDescricao As String) As DataSet
         Dim sb As New StringBuilder
         Dim stSQL As String
-        ' The last column is the value net of descontoval taken as a percentage. For example,
-        ' valor 200 with descontoval 10 gives 200 - 20 = 180. The column has no alias.
-        sb.Append(" SELECT  compra.numpedido, compra.data, fornecedor.razao, fornecedor.telefone, fornecedor.endereco, compra.valor, compra.descontoval, (compra.valor - (compra.valor * (compra.descontoval / 100)))")
+        ' The last column is the value net of descontoval, the discount's amount. For example,
+        ' valor 200 with descontoval 10 gives 190. The column has no alias.
+        sb.Append(" SELECT  compra.numpedido, compra.data, fornecedor.razao, fornecedor.telefone, fornecedor.endereco, compra.valor, compra.descontoval, (compra.valor - compra.descontoval)")
         sb.Append(" FROM compra, fornecedor ")
         ' Data must be set first, because it is the lower bound on the order date. Only
         ' unconfirmed orders with estatus 'P' are listed. DESC applies only to numpedido, so dates
@@ -606,8 +606,8 @@ Public Class ClnCompra
         sb.Append(", controle ")
         sb.Append(", cond_ped ")
         sb.Append(", tipopedido ")
-        ' descontoval takes DescontoV and descontoper takes DescontoP. Lista2 later treats
-        ' descontoval as a percentage.
+        ' descontoval takes DescontoV and descontoper takes DescontoP. Lista2 later subtracts
+        ' descontoval from the value.
         sb.Append(", descontoval ")
         sb.Append(", descontoper ")
         sb.Append(", observacao ")
