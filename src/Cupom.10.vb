@@ -64,9 +64,9 @@ Partial Public Class Cupom
             ArquivoI.WriteLine("EMAIL.AdicionaAnexo(" + Login.wLocalNFeXML + "\" + "20" + txtChavNFe.Text.Substring(5, 2) + txtChavNFe.Text.Substring(7, 2) + "\" + txtChavNFe.Text + "-procNFe.xml)")
             ArquivoI.Close()
             ' Substring(3, 44) drops a three-character prefix, so txtChavNFe must hold at least 47
-            ' characters. The PDF is attached only when the file already exists; the XML is
-            ' attached without a check.
-            If System.IO.File.Exists(Login.wLocalNFePDF + "\" + "20" + txtChavNFe.Text.Substring(5, 2) + txtChavNFe.Text.Substring(7, 2) + "\" + "NFe" + "\" + txtChavNFe.Text.Substring(3, 44) + "-nfe.pdf") = True Then
+            ' characters. The PDF is attached only when the key is that long and the file already
+            ' exists; the XML is attached without a check.
+            If txtChavNFe.Text.Length > 46 AndAlso System.IO.File.Exists(Login.wLocalNFePDF + "\" + "20" + txtChavNFe.Text.Substring(5, 2) + txtChavNFe.Text.Substring(7, 2) + "\" + "NFe" + "\" + txtChavNFe.Text.Substring(3, 44) + "-nfe.pdf") = True Then
                 System.Threading.Thread.Sleep(1000)
                 'Criando o arquivo texto Ini
                 ArquivoI = New StreamWriter(Login.wLocalACBr + "\ENT.Txt", False)
@@ -248,7 +248,11 @@ Partial Public Class Cupom
                     wxml += "         <dhEmi>" + Date.Now.ToString("yyyy-MM-ddTHH:mm:sszzz") + "</dhEmi>" + vbCrLf
                     wxml += "         <dhSaiEnt>" + Date.Now.ToString("yyyy-MM-ddTHH:mm:sszzz") + "</dhSaiEnt>" + vbCrLf
                     wxml += "         <tpNF>1</tpNF>" + vbCrLf
-                    wxml += "         <idDest>1</idDest>" + vbCrLf
+                    If txtNFeUF.Text <> "SP" Then
+                        wxml += "         <idDest>2</idDest>" + vbCrLf
+                    Else
+                        wxml += "         <idDest>1</idDest>" + vbCrLf
+                    End If
                     wxml += "         <cMunFG>" + Login.wEmpcMuniFG + "</cMunFG>" + vbCrLf
                     wxml += "         <tpImp>1</tpImp>" + vbCrLf
                     wxml += "         <tpEmis>1</tpEmis>" + vbCrLf
@@ -530,8 +534,8 @@ Partial Public Class Cupom
                         End If
                         wxml += "            <xNome>" + Trim(txtNomeTransp.Text.Replace("  ", "").Replace("&", "e").Replace("'", "").Replace("""", "")) + "</xNome>" + vbCrLf
                         wxml += "            <IE>" + txtIETransp.Text.Replace(".", "").Replace("/", "").Replace("-", "").Replace(" ", "") + "</IE>" + vbCrLf
-                        wxml += "            <xEnder>" + Trim(txtEndTransp.Text) + "</xEnder>" + vbCrLf
-                        wxml += "            <xMun>" + Trim(txtMunTransp.Text) + "</xMun>" + vbCrLf
+                        wxml += "            <xEnder>" + System.Security.SecurityElement.Escape(Trim(txtEndTransp.Text)) + "</xEnder>" + vbCrLf
+                        wxml += "            <xMun>" + System.Security.SecurityElement.Escape(Trim(txtMunTransp.Text)) + "</xMun>" + vbCrLf
                         wxml += "            <UF>" + Trim(txtUFTransp.Text) + "</UF>" + vbCrLf
                     Else
                         wxml += "            <UF>SP</UF>" + vbCrLf

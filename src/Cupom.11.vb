@@ -178,7 +178,7 @@ Partial Public Class Cupom
                             ' exception from the update is shown as "Acesso negado..".
                             .NNFe = txtChavNFe.Text.Substring(3, 44) & "_01"
                         End With
-                        objVend1.AtuUENFePedido(txtPedido.Text)
+                        objVend1.AtuUENFePedido(txtPedido.Text).Close()
                     Catch ex As Exception
                         MessageBox.Show("Acesso negado..")
                     End Try

@@ -150,7 +150,7 @@ Partial Public Class Cupom
                                         ' The approximate tax is the item total times impost1
                                         ' percent: 50,00 at 12,5 gives 6,25. A conversion error
                                         ' writes 0.00 instead.
-                                        wVImposto = Format(CDbl(dgvItens.Rows(wdados).Cells(6).Value) * CDbl(drNCM("impost1") / 100), "##,##0.00") ' acrescenta o impost1 no Valor caso tenha NCM cadstrado
+                                        wVImposto = Format(CDbl(dgvItens.Rows(wdados).Cells(6).Value) * CDbl(drNCM("impost1") / 100), "####0.00") ' acrescenta o impost1 no Valor caso tenha NCM cadstrado
                                         ' wTotTrib adds the unrounded value, and the total tag
                                         ' formats it once at the end.
                                         wTotTrib = wTotTrib + dgvItens.Rows(wdados).Cells(6).Value * CDbl(drNCM("impost1") / 100)
@@ -160,6 +160,7 @@ Partial Public Class Cupom
                                     End Try
 
                                 End If
+                                drNCM.Close()
                                 If wVImposto = 0 Then
                                     wVImposto = "0.00"
                                 End If
@@ -336,6 +337,7 @@ Partial Public Class Cupom
 
                             Catch ex As Exception
                                 MessageBox.Show("Verifique se a porta USB esta em ordem..", "Falha de comunicação com o SAT!")
+                                ArqRet.Close()
                                 ' Exit Sub skips the screen reset and CarregaGrid3 at the end. The
                                 ' order stays loaded and btnEmitir stays disabled.
                                 Exit Sub
@@ -386,11 +388,15 @@ Partial Public Class Cupom
                                     ' it throws.
                                     mImap.Timeout = 250000
 
-                                    ' Send is not wrapped in a Try, so an SMTP error leaves the
-                                    ' handler here and skips the reset below.
-                                    mImap.Send(mMsg)
-
-                                    MessageBox.Show("Arquivo Enviado com sucesso")
+                                    Try
+                                        mImap.Send(mMsg)
+                                        MessageBox.Show("Arquivo Enviado com sucesso")
+                                    Catch ex As Exception
+                                        MessageBox.Show("Falha ao enviar o arquivo: " & ex.Message, "ERRO", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                                    Finally
+                                        mMsg.Dispose()
+                                        mImap.Dispose()
+                                    End Try
 
                                 End If
                             End If
@@ -459,6 +465,7 @@ Partial Public Class Cupom
                                 Dim vendasSAT As New ClnVendas
 
                                 Verifica = vendasSAT.VerifiEmp("")
+                                Verifica.Close()
 
                                 Try
 
@@ -469,7 +476,7 @@ Partial Public Class Cupom
 
                                     ' The key is stored on the order, and any failure is ignored,
                                     ' so the printed CFe can end up not linked to its order.
-                                    vendasSAT.AtunCFePedido(txtPedido.Text)
+                                    vendasSAT.AtunCFePedido(txtPedido.Text).Close()
 
                                 Catch ex As Exception
 
@@ -511,14 +518,14 @@ Partial Public Class Cupom
                                         If CDbl(vDescFor) > 0 Then
 
                                             vDescFor = FormatNumber(CDbl(vDescFor) - FormatNumber(dgvItens.Rows(wdados).Cells(6).Value * PercDesc, 2), 2)
-                                            ' If rounding took the remainder below zero, it is
-                                            ' raised in 0.01 steps until it is not negative. That
-                                            ' value, not the row's share, is written to the row.
+                                            ' If rounding took the remainder below zero, this row
+                                            ' gets what was left before its share, and the
+                                            ' remainder is raised back to zero in 0.01 steps.
                                             If CDbl(vDescFor) < 0 Then
+                                                dgvItens.Rows(wdados).Cells(16).Value = CDbl(FormatNumber(CDbl(FormatNumber(dgvItens.Rows(wdados).Cells(6).Value * PercDesc, 2)) + CDbl(vDescFor), 2))
                                                 Do Until CDbl(vDescFor) >= 0
                                                     vDescFor = CDbl(vDescFor) + 0.01
                                                 Loop
-                                                dgvItens.Rows(wdados).Cells(16).Value = CDbl(FormatNumber(vDescFor, 2))
                                             Else
                                                 dgvItens.Rows(wdados).Cells(16).Value = FormatNumber(dgvItens.Rows(wdados).Cells(6).Value * PercDesc, 2)
                                             End If
@@ -556,6 +563,7 @@ Partial Public Class Cupom
                             Dim strEmNF As New ClnVendas
 
                             drEmNF = strEmNF.VerifiEmp("")
+                            drEmNF.Close()
 
 
                             Try
@@ -571,6 +579,7 @@ Partial Public Class Cupom
                                     ' message.
                                     seq = drTotEmit("NumNFce") + 1
                                 End If
+                                drTotEmit.Close()
 
 
                             Catch ex As Exception
@@ -589,8 +598,8 @@ Partial Public Class Cupom
                             ' The reachability check and wContinNFe choose the file names. Online
                             ' with wContinNFe "N" uses emission digit 1 and "-nfe.xml" for both
                             ' copies. Online in contingency uses digit 9, with "-nfe.xml" in the
-                            ' startup folder and "-env-dpec.xml" in wLocalNFe. Offline uses digit
-                            ' 1 and "-env-dpec.xml" for both.
+                            ' startup folder and "-env-dpec.xml" in wLocalNFe. Offline uses the
+                            ' same digit as the Id and "-env-dpec.xml" for both.
                             If tempEnvia.ExiteConexaoInternet("http://www.google.com") = True Then
 
                                 If Login.wContinNFe = "N" Then
@@ -616,9 +625,9 @@ Partial Public Class Cupom
                                 End If
                             Else
 
-                                arquivo_DPEC_NFe = New StreamWriter(Application.StartupPath + "\NFe" + digito("35" + Format(Date.Now, "yy") + Format(Date.Now, "MM") + Login.wEmpreCnpj.Replace(".", "").Replace("/", "").Replace("-", "").Replace(" ", "") + "65578" + "000000000".Substring(0, 9 - (seq.Length)) + seq + "1" + "00000000".Substring(0, 8 - (txtPedido.Text.Length)) + txtPedido.Text) + "-env-dpec.xml")
+                                arquivo_DPEC_NFe = New StreamWriter(Application.StartupPath + "\NFe" + digito("35" + Format(Date.Now, "yy") + Format(Date.Now, "MM") + Login.wEmpreCnpj.Replace(".", "").Replace("/", "").Replace("-", "").Replace(" ", "") + "65578" + "000000000".Substring(0, 9 - (seq.Length)) + seq + If(Login.wContinNFe = "N", "1", "9") + "00000000".Substring(0, 8 - (txtPedido.Text.Length)) + txtPedido.Text) + "-env-dpec.xml")
 
-                                arquivo_Contin_NFe = New StreamWriter(Login.wLocalNFe + "\NFe" + digito("35" + Format(Date.Now, "yy") + Format(Date.Now, "MM") + Login.wEmpreCnpj.Replace(".", "").Replace("/", "").Replace("-", "").Replace(" ", "") + "65578" + "000000000".Substring(0, 9 - (seq.Length)) + seq + "1" + "00000000".Substring(0, 8 - (txtPedido.Text.Length)) + txtPedido.Text) + "-env-dpec.xml")
+                                arquivo_Contin_NFe = New StreamWriter(Login.wLocalNFe + "\NFe" + digito("35" + Format(Date.Now, "yy") + Format(Date.Now, "MM") + Login.wEmpreCnpj.Replace(".", "").Replace("/", "").Replace("-", "").Replace(" ", "") + "65578" + "000000000".Substring(0, 9 - (seq.Length)) + seq + If(Login.wContinNFe = "N", "1", "9") + "00000000".Substring(0, 8 - (txtPedido.Text.Length)) + txtPedido.Text) + "-env-dpec.xml")
 
                             End If
 
@@ -759,13 +768,13 @@ Partial Public Class Cupom
                                         End Try
 
                                     End If
+                                    drNCM.Close()
                                     If wVImposto = 0 Then
                                         wVImposto = "0.00"
                                     End If
 
                                     If wVImposto = 0 Then
                                         wVImposto = "0.00"
-                                        wTotTrib = "0.00"
                                     End If
 
                                     ' nItem counts only items actually written, so it runs 1, 2, 3
@@ -1073,21 +1082,21 @@ Partial Public Class Cupom
                                 ' The counter is advanced only after both files have been written.
                                 ' An error here is ignored, leaving NumNFce unchanged, so the next
                                 ' issue computes the same seq.
-                                vendasPedComu.AtuNumeracaoNFCe("")
+                                vendasPedComu.AtuNumeracaoNFCe("").Close()
                             Catch ex As Exception
 
                             End Try
 
-                            nota = "NFe" + digito("35" + Format(Date.Now, "yy") + Format(Date.Now, "MM") + Login.wEmpreCnpj.Replace(".", "").Replace("/", "").Replace("-", "").Replace(" ", "") + "65578" + "000000000".Substring(0, 9 - (seq.Length)) + seq + "1" + "00000000".Substring(0, 8 - (txtPedido.Text.Length)) + txtPedido.Text) + "-nfe.xml"
+                            nota = "NFe" + digito("35" + Format(Date.Now, "yy") + Format(Date.Now, "MM") + Login.wEmpreCnpj.Replace(".", "").Replace("/", "").Replace("-", "").Replace(" ", "") + "65578" + "000000000".Substring(0, 9 - (seq.Length)) + seq + If(Login.wContinNFe = "N", "1", "9") + "00000000".Substring(0, 8 - (txtPedido.Text.Length)) + txtPedido.Text) + "-nfe.xml"
 
 
-                            txtCupom.Text = "NFe" + digito("35" + Format(Date.Now, "yy") + Format(Date.Now, "MM") + Login.wEmpreCnpj.Replace(".", "").Replace("/", "").Replace("-", "").Replace(" ", "") + "65578" + "000000000".Substring(0, 9 - (seq.Length)) + seq + "1" + "00000000".Substring(0, 8 - (txtPedido.Text.Length)) + txtPedido.Text)
+                            txtCupom.Text = "NFe" + digito("35" + Format(Date.Now, "yy") + Format(Date.Now, "MM") + Login.wEmpreCnpj.Replace(".", "").Replace("/", "").Replace("-", "").Replace(" ", "") + "65578" + "000000000".Substring(0, 9 - (seq.Length)) + seq + If(Login.wContinNFe = "N", "1", "9") + "00000000".Substring(0, 8 - (txtPedido.Text.Length)) + txtPedido.Text)
 
                             'GRAVAÇÃO DO LOG DE NFCe
                             Dim vendas_ocor2 = New ClnLogin
                             With vendas_ocor2
                                 .Usuario = Login.UsernameTextBox.Text
-                                .Ocorrencia = "NFe " + "000000000".Substring(0, 9 - (seq.Length)) + txtPedido.Text + " Gerada por " + Login.UsernameTextBox.Text
+                                .Ocorrencia = "NFe " + "000000000".Substring(0, 9 - (seq.Length)) + seq + " Gerada por " + Login.UsernameTextBox.Text
                             End With
 
                             vendas_ocor2.GravOcorrencia()
@@ -1096,13 +1105,14 @@ Partial Public Class Cupom
 
                             Dim verifica_c As SqlDataReader
                             verifica_c = vendasS.VerifiEmp("")
+                            verifica_c.Close()
 
                             wdados = 0
 
                             Do Until wdados > dgvItens.RowCount - 1
 
                                 With vendasS
-                                    .NCFe = "NFe" + digito("35" + Format(Date.Now, "yy") + Format(Date.Now, "MM") + Login.wEmpreCnpj.Replace(".", "").Replace("/", "").Replace("-", "").Replace(" ", "") + "65578" + "000000000".Substring(0, 9 - (seq.Length)) + seq + "1" + "00000000".Substring(0, 8 - (txtPedido.Text.Length)) + txtPedido.Text)
+                                    .NCFe = "NFe" + digito("35" + Format(Date.Now, "yy") + Format(Date.Now, "MM") + Login.wEmpreCnpj.Replace(".", "").Replace("/", "").Replace("-", "").Replace(" ", "") + "65578" + "000000000".Substring(0, 9 - (seq.Length)) + seq + If(Login.wContinNFe = "N", "1", "9") + "00000000".Substring(0, 8 - (txtPedido.Text.Length)) + txtPedido.Text)
                                     .TipoPedido = "V"
                                     .Sequencia = CStr(seq)
 
@@ -1111,7 +1121,7 @@ Partial Public Class Cupom
                                 ''Sequencia já esta sendo gravada no NFCe - mais o pedido é zerado quando da emissão - ai gravo nele a inutilzação da nota
 
                                 Try
-                                    vendasS.AtunCFePedido(txtPedido.Text)
+                                    vendasS.AtunCFePedido(txtPedido.Text).Close()
 
                                 Catch ex As Exception
                                     MessageBox.Show("Acesso negado..")

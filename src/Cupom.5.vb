@@ -8,8 +8,8 @@ Partial Public Class Cupom
     Private Sub Button2_Click(sender As System.Object, e As System.EventArgs) Handles btnCanCupom.Click
 
 
-        ' txtPedido.Text is compared as a number, so it must hold numeric text.
-        If Login.wCupomFisc = "I" And txtPedido.Text > 0 And WModeloFiscal = "2" Then
+        ' txtPedido.Text is read with Val, so an empty order number counts as 0.
+        If Login.wCupomFisc = "I" And Val(txtPedido.Text) > 0 And WModeloFiscal = "2" Then
 
             If txtCupom.Text.Length > 30 Then
                 Dim respostacan As Integer
@@ -118,10 +118,15 @@ Partial Public Class Cupom
                             ' The timeout is in milliseconds: 200000 is 200 seconds.
                             SmtpServer.Timeout = 200000
 
-                            SmtpServer.Send(mail)
-
-
-                            MessageBox.Show("Arquivo Enviado com sucesso")
+                            Try
+                                SmtpServer.Send(mail)
+                                MessageBox.Show("Arquivo Enviado com sucesso")
+                            Catch ex As Exception
+                                MessageBox.Show("Falha ao enviar o arquivo: " & ex.Message, "ERRO", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                            Finally
+                                mail.Dispose()
+                                SmtpServer.Dispose()
+                            End Try
 
                         End If
 

@@ -90,14 +90,6 @@ Partial Public Class Cupom
                 ImpBruta = ImpBruta + " " + Chr(13) + Chr(10)
                 ImpBruta = ImpBruta & "------------------------------------------" & Chr(13) & Chr(10)
 
-                ' The control line that ends the slip depends on the printer model.
-                If Val(Login.wModeloImpressora) = 7 Then
-                    ImpBruta = ImpBruta & Chr(27) & "i" & Chr(13) & Chr(10)
-                Else
-                    ImpBruta = ImpBruta & "w" & Chr(13) & Chr(10)
-
-                End If
-
                 ' Uppercasing first turns lowercase accented letters into the capitals replaced
                 ' here. Only these six letters are mapped.
                 ImpBruta = Replace(ImpBruta.ToUpper(), "Ç", "C")
@@ -106,6 +98,14 @@ Partial Public Class Cupom
                 ImpBruta = Replace(ImpBruta.ToUpper(), "Ó", "O")
                 ImpBruta = Replace(ImpBruta.ToUpper(), "É", "E")
                 ImpBruta = Replace(ImpBruta.ToUpper(), "Í", "I")
+
+                ' The control line that ends the slip depends on the printer model.
+                If Val(Login.wModeloImpressora) = 7 Then
+                    ImpBruta = ImpBruta & Chr(27) & "i" & Chr(13) & Chr(10)
+                Else
+                    ImpBruta = ImpBruta & "w" & Chr(13) & Chr(10)
+
+                End If
                 WriteText.Write(ImpBruta)
 
                 Finally

@@ -319,9 +319,9 @@ Partial Public Class Cupom
                     strLine += "            <xLgr>" & Trim(txtNFeEnd.Text.Replace("&", "e").Replace("'", "").Replace("""", "").Replace("´", "").Replace("`", "")) & "</xLgr>" & vbCrLf
                     strLine += "            <nro>.</nro>" & vbCrLf
                     strLine += "            <xCpl>.</xCpl>" & vbCrLf
-                    strLine += "            <xBairro>" & Trim(txtNFeBai.Text.Replace("  ", "").Replace("""", "").Replace("´", "").Replace("`", "")) & "</xBairro>" & vbCrLf
+                    strLine += "            <xBairro>" & System.Security.SecurityElement.Escape(Trim(txtNFeBai.Text.Replace("  ", "").Replace("""", "").Replace("´", "").Replace("`", ""))) & "</xBairro>" & vbCrLf
                     strLine += "            <cMun>" & txtNFeCMu.Text & "</cMun>" & vbCrLf
-                    strLine += "            <xMun>" & Trim(txtNFeMun.Text.Replace("  ", "")) & "</xMun>" & vbCrLf
+                    strLine += "            <xMun>" & System.Security.SecurityElement.Escape(Trim(txtNFeMun.Text.Replace("  ", ""))) & "</xMun>" & vbCrLf
                     strLine += "            <UF>" & Trim(txtNFeUF.Text.Replace("  ", "")) & "</UF>" & vbCrLf
                     strLine += "            <CEP>" & Trim(txtNFeCEP.Text.Replace("-", "")) & "</CEP>" & vbCrLf
                     strLine += "            <cPais>1058</cPais>" & vbCrLf
@@ -564,8 +564,8 @@ Partial Public Class Cupom
                 strLine += "      <transp>" & vbCrLf
                 strLine += "         <modFrete>" & cmbFrete.Text.Substring(0, 1) & "</modFrete>" & vbCrLf
                 strLine += "         <transporta>" & vbCrLf
-                ' The CNPJ/CPF choice is made on the length before punctuation is stripped. The
-                ' carrier's UF is always written as SP.
+                ' The CNPJ/CPF choice is made on the length before punctuation is stripped. Without
+                ' a carrier, only the UF is written, as SP.
                 If Trim(txtCNPJTransp.Text).Length > 10 Then
                     If Trim(txtCNPJTransp.Text).Length > 12 Then
                         strLine += "            <CNPJ>" & Trim(txtCNPJTransp.Text.Replace(".", "").Replace("/", "").Replace("-", "").Replace(" ", "")) & "</CNPJ>" & vbCrLf
@@ -574,9 +574,9 @@ Partial Public Class Cupom
                     End If
                     strLine += "            <xNome>" & Trim(txtNomeTransp.Text.Replace("  ", "").Replace("&", "e").Replace("'", "").Replace("""", "")) & "</xNome>" & vbCrLf
                     strLine += "            <IE>" & txtIETransp.Text.Replace(".", "").Replace("/", "").Replace("-", "").Replace(" ", "") & "</IE>" & vbCrLf
-                    strLine += "            <xEnder>" & Trim(txtEndTransp.Text) & "</xEnder>" & vbCrLf
-                    strLine += "            <xMun>" & Trim(txtMunTransp.Text) & "</xMun>" & vbCrLf
-                    strLine += "            <UF>SP</UF>" & vbCrLf
+                    strLine += "            <xEnder>" & System.Security.SecurityElement.Escape(Trim(txtEndTransp.Text)) & "</xEnder>" & vbCrLf
+                    strLine += "            <xMun>" & System.Security.SecurityElement.Escape(Trim(txtMunTransp.Text)) & "</xMun>" & vbCrLf
+                    strLine += "            <UF>" & Trim(txtUFTransp.Text) & "</UF>" & vbCrLf
                 Else
                     strLine += "            <UF>SP</UF>" & vbCrLf
                 End If
@@ -614,8 +614,10 @@ Partial Public Class Cupom
                 End If
                 strLine += "         </detPag>" & vbCrLf
                 strLine += "      </pag>" & vbCrLf
-                ' With a CSRT configured, infRespTec is written instead of infAdic, so the
-                ' observation and complement text are then left out of the XML.
+                strLine += "      <infAdic>" & vbCrLf
+                strLine += "         <infCpl>" & Trim(txtNFeObs.Text.Replace("&", "e").Replace("'", "") & " " & Trim(txtComplemento.Text.Replace("&", "e").Replace("'", ""))) & "</infCpl>" & vbCrLf
+                strLine += "      </infAdic>" & vbCrLf
+                ' With a CSRT configured, infRespTec follows infAdic.
                 If Login.wCSRT.Length > 10 Then
                     strLine += "      <infRespTec>" & vbCrLf
                     strLine += "         <CNPJ>11222333000181</CNPJ>" & vbCrLf
@@ -624,10 +626,6 @@ Partial Public Class Cupom
                     strLine += "         <fone>11900000000</fone>" & vbCrLf
                     strLine += "         <hashCSRT>" & Login.wCSRT & "</hashCSRT>" & vbCrLf
                     strLine += "      </infRespTec>" & vbCrLf
-                Else
-                    strLine += "      <infAdic>" & vbCrLf
-                    strLine += "         <infCpl>" & Trim(txtNFeObs.Text.Replace("&", "e").Replace("'", "") & " " & Trim(txtComplemento.Text.Replace("&", "e").Replace("'", ""))) & "</infCpl>" & vbCrLf
-                    strLine += "      </infAdic>" & vbCrLf
                 End If
                 strLine += "   </infNFe>" & vbCrLf
                 strLine += "</NFe>" & vbCrLf
@@ -649,7 +647,7 @@ Partial Public Class Cupom
                 Dim ClnNFe As New ClnVendas
                 ' Numbering advances right after the files are written and before the log and the
                 ' order update. Nothing later in this method rolls it back.
-                ClnNFe.AtuNumeracaoNfe("")
+                ClnNFe.AtuNumeracaoNfe("").Close()
                 Princi.ToolStripStatusLabel4.Text = "Atualizando Numeração"
                 Princi.StatusStrip1.Refresh()
 
@@ -671,6 +669,7 @@ Partial Public Class Cupom
                 Dim dados As SqlDataReader
 
                 dados = VendaNFe.VerifiEmp("")
+                dados.Close()
 
                 Try
 
@@ -679,7 +678,7 @@ Partial Public Class Cupom
                         .TipoPedido = cmbNatOper.Text.Substring(0, 1)
                         .Sequencia = txtNumNota.Text
                     End With
-                    VendaNFe.AtunNFePedido(txtPedido.Text)
+                    VendaNFe.AtunNFePedido(txtPedido.Text).Close()
                 Catch ex As Exception
                     MessageBox.Show("Acesso negado..")
                 End Try
@@ -693,6 +692,7 @@ Partial Public Class Cupom
                         txtNumNota.Text = dad("NumNFe") + 1
                         lblCondNFe.Text = dad("modonfe")
                     End If
+                    dad.Close()
                 Catch ex3 As Exception
                     MessageBox.Show("Acesso negado..")
                 End Try

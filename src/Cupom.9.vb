@@ -81,7 +81,7 @@ Partial Public Class Cupom
                 Try
                     ' Any failure here shows the error and stops before printing. The request files
                     ' and log entry already exist by this point.
-                    Venda.AtunNFePedCanc(Me.txtPedido.Text)
+                    Venda.AtunNFePedCanc(Me.txtPedido.Text).Close()
                 Catch Erro As Exception
                     MessageBox.Show("Acesso negado.." & vbNewLine & Erro.Message)
                     Exit Sub

@@ -863,12 +863,6 @@ Public Class FecCaixa
                 s = s + " " + Chr(13) + Chr(10)
                 s = s + " " + Chr(13) + Chr(10)
                 s = s + "------------------------------------------" + Chr(13) + Chr(10)
-                ' Model 7 gets one trailer sequence, and every other model gets the other.
-                If Val(Login.wModeloImpressora) = 7 Then
-                    s = s + Chr(27) + "i" + Chr(13) + Chr(10)
-                Else
-                    s = s + Chr(119) + Chr(13) + Chr(10)
-                End If
                 ' The text is uppercased, and only these six accented capitals are replaced. Other
                 ' accented letters reach the printer unchanged.
                 s = Replace(s.ToUpper, "Ç", "C")
@@ -877,6 +871,12 @@ Public Class FecCaixa
                 s = Replace(s.ToUpper, "Ó", "O")
                 s = Replace(s.ToUpper, "É", "E")
                 s = Replace(s.ToUpper, "Í", "I")
+                ' Model 7 gets one trailer sequence, and every other model gets the other.
+                If Val(Login.wModeloImpressora) = 7 Then
+                    s = s + Chr(27) + "i" + Chr(13) + Chr(10)
+                Else
+                    s = s + Chr(119) + Chr(13) + Chr(10)
+                End If
 
                 ' The file is overwritten on each print, and it must be closed before impre.bat
                 ' runs so the batch reads the full text.

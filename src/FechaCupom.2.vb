@@ -447,6 +447,7 @@ Partial Public Class FechaCupom
                 Dim w_FuncControl As New clnFuncionarios
                 Dim ws_Funcodigo As Data.SqlClient.SqlDataReader
                 ws_Funcodigo = w_FuncControl.ListaCompra(mskCPF.Text)
+                ww_CodFun = ""
                 If ws_Funcodigo.Read = True Then
                     Try
                         ww_CodFun = ws_Funcodigo.Item("cod_fun")

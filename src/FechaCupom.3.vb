@@ -348,10 +348,12 @@ Partial Public Class FechaCupom
                                     'Envio do Email
                                     Try
                                         smtp.Send(email)
+                                        MessageBox.Show("Arquivo Enviado com sucesso")
+                                    Catch ex As Exception
+                                        MessageBox.Show("Falha ao enviar o arquivo: " & ex.Message, "ERRO", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                     Finally
                                         email.Dispose()
                                     End Try
-                                    MessageBox.Show("Arquivo Enviado com sucesso")
                                 End If
 
                             End If
@@ -409,6 +411,7 @@ Partial Public Class FechaCupom
                                 retVDAO = New ClnVendas
                                 Dim rsetEMP As SqlDataReader
                                 rsetEMP = retVDAO.VerifiEmp("")
+                                rsetEMP.Close()
 
                                 'ALTERANDO DADOS EM VENDAS
                                 Try
@@ -417,7 +420,7 @@ Partial Public Class FechaCupom
                                     End With
                                     ' Any failure saving the number is ignored; by then the
                                     ' receipt is already issued and printed.
-                                    retVDAO.AtunCFePedido(txtPedido.Text)
+                                    retVDAO.AtunCFePedido(txtPedido.Text).Close()
                                 Catch ex As Exception
 
                                 End Try
@@ -490,6 +493,7 @@ Partial Public Class FechaCupom
 
                             ''Seleciona Empresa
                             rsetEMPA = retMedVDAO.VerifiEmp("")
+                            rsetEMPA.Close()
 
                             'ACHA NUM NOTA COMPLETO
                             Try
@@ -505,6 +509,7 @@ Partial Public Class FechaCupom
                                     ' the files are written.
                                     wNumVencNfce = rsetEMPA2("NumNFce") + 1
                                 End If
+                                rsetEMPA2.Close()
                             Catch ex As Exception
                                 MessageBox.Show("Acesso negado..")
                             End Try
@@ -739,6 +744,7 @@ Partial Public Class FechaCupom
                                             vIcmsISS2 = "0.00"
                                         End Try
                                     End If
+                                    TRegPreco3.Close()
                                     If vIcmsISS2 = 0 Then
                                         vIcmsISS2 = "0.00"
                                     End If
@@ -996,7 +1002,7 @@ Partial Public Class FechaCupom
                             Try
                                 ' Failure to advance the stored number is ignored; the files are
                                 ' already written.
-                                pedido3VDAO.AtuNumeracaoNFCe("")
+                                pedido3VDAO.AtuNumeracaoNFCe("").Close()
 
                             Catch ex As Exception
 
@@ -1033,6 +1039,7 @@ Partial Public Class FechaCupom
                             retPd2VDAO = New ClnVendas
                             Dim rsetEMPA3 As SqlDataReader
                             rsetEMPA3 = retPd2VDAO.VerifiEmp("")
+                            rsetEMPA3.Close()
 
                             For wdados = 0 To dgvItens.RowCount - 1
                                 ''LE NUMERO DO PEDIDO PARA O CUPOM
@@ -1051,7 +1058,7 @@ Partial Public Class FechaCupom
 
 
                                 Try
-                                    retPd2VDAO.AtunCFePedido(txtPedido.Text)
+                                    retPd2VDAO.AtunCFePedido(txtPedido.Text).Close()
                                 Catch ex As Exception
                                     MessageBox.Show("Acesso negado..")
                                 End Try

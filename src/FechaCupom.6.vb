@@ -22,7 +22,7 @@ Partial Public Class FechaCupom
         Dim xmlUlt As XmlDocument
         Dim exc As Exception
         ' Runs only when wCupomFisc is "I" and the order number compares as greater than zero.
-        If Login.wCupomFisc = "I" And txtPedido.Text > 0 Then
+        If Login.wCupomFisc = "I" And Val(txtPedido.Text) > 0 Then
             ' A printer model above 1 together with a receipt key longer than 30 characters
             ' selects the device cancellation path. Otherwise only the last printed receipt is
             ' cancelled.

@@ -171,7 +171,7 @@ Partial Public Class FechaCupom
 
         ' Payments are loaded only for a nonzero order number. The balance is measured against
         ' lblTotal, which CarregaGrid2 fills.
-        If txtPedido.Text > 0 Then
+        If Val(txtPedido.Text) > 0 Then
             Dim oVenda7 As New ClnVendas
 
             dgvPgto.DataSource = oVenda7.ListaCaixa(txtPedido.Text).Tables(0)
