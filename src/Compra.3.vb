@@ -134,7 +134,7 @@ Partial Public Class Compra
                         ' Total"; otherwise the difference prints, e.g. 10 and 4 give "Resta.. 6".
                         If wobserv > 0 Then
                             wfrase = wfrase & "            ----------------------------------" & vbLf & vbCr
-                            If wobserv <> wval Then
+                            If CDbl(wobserv) <> CDbl(wval) Then
                                 wfrase = wfrase & "            Resta.. " & (wval - wobserv).ToString & "  " & wdeposito & vbLf & vbCr
                             Else
                                 wfrase = wfrase & "            Retirado Total  " & vbLf & vbCr

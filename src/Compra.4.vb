@@ -426,6 +426,7 @@ Partial Public Class Compra
 
                 End Try
             End If
+            DRBusca.Close()
             Dim wdt As String = 0
             ' A method that generates credit ("S") opens the payable as "A" with nothing paid, due
             ' the chosen number of days after the order date. Any other method records it as paid
@@ -520,6 +521,7 @@ Partial Public Class Compra
                 wFCal = DRBusProd.Item("formacalculo")
                 txticm.Text = DRBusProd.Item("icm")
             End If
+            DRBusProd.Close()
 
         Catch ex As Exception
 
@@ -543,6 +545,7 @@ Partial Public Class Compra
                 wFCal = DRBusProd.Item("formacalculo")
                 txticm.Text = DRBusProd.Item("icm")
             End If
+            DRBusProd.Close()
             txtQtd.Focus()
         End If
     End Sub

@@ -53,6 +53,7 @@ Public Class LerNFe
             ' Each entry is the supplier code, three spaces, then the company name.
             cmbFornecedor.Items.Add(rdr("cod_for") & "   " & rdr("razao"))
         Loop
+        rdr.Close()
         If cmbFornecedor.Items.Count > 0 Then
             cmbFornecedor.SelectedIndex = 0
         End If

@@ -13,7 +13,7 @@ Partial Public Class Pedido
 
     Private Sub btnAtualiza_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAtualiza.Click
 
-        If txtPedido.Text > 0 And mskCPF.Text.Length > 0 Then
+        If Val(txtPedido.Text) > 0 And mskCPF.Text.Length > 0 Then
             If txtFrete.Text = "" Then
                 txtFrete.Text = 0
                 lblFrete.Text = 0
@@ -450,7 +450,7 @@ Partial Public Class Pedido
 
     Private Sub btnAguardaItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAguardaItem.Click
 
-        If txtPedido.Text > 0 And dgvItens.RowCount > 0 Then
+        If Val(txtPedido.Text) > 0 And dgvItens.RowCount > 0 Then
             Dim resposta As Integer
 
             Dim WSEQPED As String = dgvItens.CurrentRow.Cells(0).Value

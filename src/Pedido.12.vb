@@ -153,17 +153,18 @@ Partial Public Class Pedido
                         End If
                     End If
                 End While
+                RegEntregas.Close()
                 'FIM BUSCA ENTREGAS PRCIAIS JA REALIZADAS
 
                 ' BUSCA SE ITEM FOI ENTREGUE OU RETIRADO PARCIAL POR BALANCA
 
                 If CDbl(Desconto_do_Item) > 0 Then
-                    ' Cell 7 holds the quantity already taken. When its text differs from the
+                    ' Cell 7 holds the quantity already taken. When its amount differs from the
                     ' quantity, the remainder is shown, e.g. 10 ordered and 4 taken gives "Resta..
-                    ' 6"; equal text shows "Retirado Total".
+                    ' 6"; equal amounts show "Retirado Total".
                     mensagem = mensagem & "<tr><td coldpsn='2'><i><font color='black'>            ------------------------------</i></td></tr>"
 
-                    If Desconto_do_Item <> qtd Then
+                    If CDbl(Desconto_do_Item) <> CDbl(qtd) Then
                         mensagem = mensagem & "<tr><td coldpsn='2'><i><font color='orange'>            Resta.. " & (CDbl(qtd) - CDbl(Desconto_do_Item)).ToString & "  " & unid & "</i></td></tr>"
                     Else
                         mensagem = mensagem & "<tr><td coldpsn='2'><i><font color='red'>            Retirado Total  </i></td></tr>"
@@ -220,6 +221,7 @@ Partial Public Class Pedido
                 Else
                     wdesconto = CStr(0)
                 End If
+                LeNet_pgto.Close()
 
                 If CDbl(wdesconto) <> 0 Then
                     ' The cash price takes the percentage of payment method "1" off the total. For
@@ -415,6 +417,12 @@ Partial Public Class Pedido
 
             pegada = pegada & "----------------------------------------------" & Chr(13) + Chr(10)
 
+            ' The text is upper-cased and only Ç, Ã and Õ are replaced with plain letters; other
+            ' accented letters pass through unchanged.
+            pegada = Replace(pegada.ToUpper, "Ç", "C")
+            pegada = Replace(pegada.ToUpper, "Ã", "A")
+            pegada = Replace(pegada.ToUpper, "Õ", "O")
+
             ' The model number is read with Val here but compared as text below, so both "7" and
             ' "07" select this trailer.
             If Val(Login.wModeloImpressora) = 7 Then
@@ -424,13 +432,6 @@ Partial Public Class Pedido
                 '' Parametros para impressora Bematech Espaço de 0,3333LPP
                 pegada = pegada & "w" & Chr(13) + Chr(10)
             End If
-
-
-            ' The text is upper-cased and only Ç, Ã and Õ are replaced with plain letters; other
-            ' accented letters pass through unchanged.
-            pegada = Replace(pegada.ToUpper, "Ç", "C")
-            pegada = Replace(pegada.ToUpper, "Ã", "A")
-            pegada = Replace(pegada.ToUpper, "Õ", "O")
 
             arquivo.Write(pegada)
             arquivo.Close()

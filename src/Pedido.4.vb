@@ -232,6 +232,7 @@ Partial Public Class Pedido
                         End If
 
                     End While
+                    WResultado.Close()
 
 
                     ' A positive wsaldo adds a pickup summary. The remainder printed is wqtd -
@@ -240,7 +241,7 @@ Partial Public Class Pedido
                     ' or less prints no summary.
                     If wsaldo > 0 Then
                         treg = treg & adl & "            ------------------------------" & adn & vbNewLine
-                        If wsaldo <> wqtd Then
+                        If CDbl(wsaldo) <> CDbl(wqtd) Then
 
                             treg = treg & adl & cn & "            Resta.. " & (wqtd - wsaldo).ToString() & "  " & wunidade & adn & vbNewLine
 

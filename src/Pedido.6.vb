@@ -56,6 +56,7 @@ Partial Public Class Pedido
 
                 End Try
             End If
+            dtrf.Close()
             If Trim(mskCPF.Text) <> "" Then
                 Dim newcliente As New clnClientes
                 Dim dtrc As SqlDataReader
@@ -67,16 +68,19 @@ Partial Public Class Pedido
 
                     End Try
                 End If
+                dtrc.Close()
 
                 Dim newlistarF As New clnFuncionarios
                 Dim dtrfun As SqlDataReader
                 dtrfun = newlistarF.ListaCompra(mskCPF.Text)
+                ww_CodFun = ""
                 If dtrfun.Read Then
                     Try
                         ww_CodFun = dtrfun("cod_fun")
                     Catch ex As Exception
                     End Try
                 End If
+                dtrfun.Close()
                 wvalpago = wValor
                 Dim wdiasPg As String = 0
                 If wgercred = "S" Then

@@ -371,9 +371,7 @@ Public Class Transfer
                 If CDbl(wQtdEntr) > 0 Then
                     ms = ms + "            ----------------------------------" + vbLf + vbCr
 
-                    ' This is a text comparison, so equal amounts written differently, such as
-                    ' "10" and "10,00", take the "Resta" branch.
-                    If wQtdEntr <> wvalor Then
+                    If CDbl(wQtdEntr) <> CDbl(wvalor) Then
                         ms = ms & "            " & "Resta.. " & (CDbl(wvalor) - CDbl(wQtdEntr)).ToString & "  " & wqtd & vbLf & vbCr
                     Else
                         ms = ms & "            " & "Retirado Total  " & vbLf & vbCr
