@@ -277,10 +277,10 @@ Public Class ClnEntregas
         Dim sql As New System.Text.StringBuilder
         sql.Append(" UPDATE entregas ")
         sql.Append(" SET ")
-        sql.Append(" motorista = '" & _motorista & "' ")
-        sql.Append(", qtd = '" & _qtd & "' ")
+        sql.Append(" motorista = '" & Esc(_motorista) & "' ")
+        sql.Append(", qtd = '" & Esc(_qtd) & "' ")
         sql.Append(" WHERE ")
-        sql.Append(" numpedido = '" & _numpedido & "' and cod_pro = '" & _Cod_Pro & "'")
+        sql.Append(" numpedido = '" & Esc(_numpedido) & "' and cod_pro = '" & Esc(_Cod_Pro) & "'")
 
         Dim obj As New ClConBanco
         obj.ExecutaComando(sql.ToString)
@@ -292,7 +292,7 @@ Public Class ClnEntregas
         sql.Append(" UPDATE entregas ")
         sql.Append(" SET ")
         sql.Append(" estatus = '/' ")
-        sql.Append(", qtd = '" & _qtd & "' ")
+        sql.Append(", qtd = '" & Esc(_qtd) & "' ")
         sql.Append(" WHERE ")
         sql.Append(" numpedido = '" & Esc(_numpedido) & "' and cod_pro = '" & Esc(_Cod_Pro) & "' and sequencia = '" & Esc(_Sequencia) & "'")
         Dim obj As New ClConBanco
@@ -304,9 +304,9 @@ Public Class ClnEntregas
         Dim sql As New System.Text.StringBuilder
         sql.Append(" UPDATE entregas ")
         sql.Append(" SET ")
-        sql.Append(" obs = '" & _obs & "' ")
+        sql.Append(" obs = '" & Esc(_obs) & "' ")
         sql.Append(" WHERE ")
-        sql.Append(" numpedido = '" & _numpedido & "' and cod_pro = '" & _Cod_Pro & "' and sequencia = " & _Sequencia)
+        sql.Append(" numpedido = '" & Esc(_numpedido) & "' and cod_pro = '" & Esc(_Cod_Pro) & "' and sequencia = '" & Esc(_Sequencia) & "'")
         Dim obj As New ClConBanco
         obj.ExecutaComando(sql.ToString)
 
@@ -318,7 +318,7 @@ Public Class ClnEntregas
         sql.Append(" SET ")
         sql.Append(" estatus = ' ' ")
         sql.Append(" WHERE ")
-        sql.Append(" numpedido = '" & _numpedido & "' and cod_pro = '" & _Cod_Pro & "' and sequencia = " & _Sequencia)
+        sql.Append(" numpedido = '" & Esc(_numpedido) & "' and cod_pro = '" & Esc(_Cod_Pro) & "' and sequencia = '" & Esc(_Sequencia) & "'")
         Dim obj As New ClConBanco
         obj.ExecutaComando(sql.ToString)
 
@@ -327,9 +327,9 @@ Public Class ClnEntregas
         Dim sql As New System.Text.StringBuilder
         sql.Append(" UPDATE entregas ")
         sql.Append(" SET ")
-        sql.Append(" data = '" & _Data & "' ")
+        sql.Append(" data = '" & Esc(_Data) & "' ")
         sql.Append(" WHERE ")
-        sql.Append(" sequencia = " & _Sequencia)
+        sql.Append(" sequencia = '" & Esc(_Sequencia) & "'")
 
         Dim obj As New ClConBanco
         obj.ExecutaComando(sql.ToString)
@@ -340,9 +340,9 @@ Public Class ClnEntregas
         sql.Append(" UPDATE entregas ")
         sql.Append(" SET ")
         sql.Append(" motorista = 'PROGRAMADO' ")
-        sql.Append(", data = '" & _Data & "' ")
+        sql.Append(", data = '" & Esc(_Data) & "' ")
         sql.Append(" WHERE ")
-        sql.Append(" sequencia = " & _Sequencia)
+        sql.Append(" sequencia = '" & Esc(_Sequencia) & "'")
 
         Dim obj As New ClConBanco
         obj.ExecutaComando(sql.ToString)
@@ -353,11 +353,11 @@ Public Class ClnEntregas
         Dim sql As New System.Text.StringBuilder
         sql.Append(" UPDATE entregas ")
         sql.Append(" SET ")
-        sql.Append(" motorista = '" & _motorista & "' ")
-        sql.Append(", obs = '" & _obs & "' ")
-        sql.Append(", ordem = '" & _Ordem & "' ")
+        sql.Append(" motorista = '" & Esc(_motorista) & "' ")
+        sql.Append(", obs = '" & Esc(_obs) & "' ")
+        sql.Append(", ordem = '" & Esc(_Ordem) & "' ")
         sql.Append(" WHERE ")
-        sql.Append(" numpedido = '" & _numpedido & "' and cod_pro = '" & _Cod_Pro & "' and sequencia = " & _Sequencia)
+        sql.Append(" numpedido = '" & Esc(_numpedido) & "' and cod_pro = '" & Esc(_Cod_Pro) & "' and sequencia = '" & Esc(_Sequencia) & "'")
 
         Dim obj As New ClConBanco
         obj.ExecutaComando(sql.ToString)
@@ -367,10 +367,10 @@ Public Class ClnEntregas
         Dim sql As New System.Text.StringBuilder
         sql.Append(" UPDATE entregas ")
         sql.Append(" SET ")
-        sql.Append(" motorista = '" & _motorista & "' ")
-        sql.Append(", ordem = '" & _Ordem & "' ")
+        sql.Append(" motorista = '" & Esc(_motorista) & "' ")
+        sql.Append(", ordem = '" & Esc(_Ordem) & "' ")
         sql.Append(" WHERE ")
-        sql.Append(" numpedido = '" & _numpedido & "' and cod_pro = '" & _Cod_Pro & "' and sequencia = " & _Sequencia)
+        sql.Append(" numpedido = '" & Esc(_numpedido) & "' and cod_pro = '" & Esc(_Cod_Pro) & "' and sequencia = '" & Esc(_Sequencia) & "'")
 
         Dim obj As New ClConBanco
         obj.ExecutaComando(sql.ToString)
@@ -381,9 +381,9 @@ Public Class ClnEntregas
         Dim sql As New System.Text.StringBuilder
         sql.Append(" UPDATE det_pedido ")
         sql.Append(" SET ")
-        sql.Append(" qtdent = qtdent + '" & _qtd & "'")
+        sql.Append(" qtdent = qtdent + '" & Esc(_qtd) & "'")
         sql.Append(" WHERE ")
-        sql.Append(" numpedido = '" & _numpedido & "' and cod_pro = '" & _Cod_Pro & "' and sequencia = " & _Sequencia)
+        sql.Append(" numpedido = '" & Esc(_numpedido) & "' and cod_pro = '" & Esc(_Cod_Pro) & "' and sequencia = '" & Esc(_Sequencia) & "'")
 
         Dim obj As New ClConBanco
         obj.ExecutaComando(sql.ToString)
@@ -393,9 +393,9 @@ Public Class ClnEntregas
         Dim sql As New System.Text.StringBuilder
         sql.Append(" UPDATE det_pedido ")
         sql.Append(" SET ")
-        sql.Append(" qtdent = qtdent + '" & _qtd & "'")
+        sql.Append(" qtdent = qtdent + '" & Esc(_qtd) & "'")
         sql.Append(" WHERE ")
-        sql.Append(" numpedido = '" & _numpedido & "' and cod_pro = '" & _Cod_Pro & "' and sequencia = " & _SeqPed)
+        sql.Append(" numpedido = '" & Esc(_numpedido) & "' and cod_pro = '" & Esc(_Cod_Pro) & "' and sequencia = '" & Esc(_SeqPed) & "'")
 
         Dim obj As New ClConBanco
         obj.ExecutaComando(sql.ToString)
@@ -405,9 +405,9 @@ Public Class ClnEntregas
         Dim sql As New System.Text.StringBuilder
         sql.Append(" UPDATE det_pedido ")
         sql.Append(" SET ")
-        sql.Append(" qtdent = qtdent - '" & _qtd & "' ")
+        sql.Append(" qtdent = qtdent - '" & Esc(_qtd) & "' ")
         sql.Append(" WHERE ")
-        sql.Append(" numpedido = '" & _numpedido & "' and cod_pro = '" & _Cod_Pro & "'")
+        sql.Append(" numpedido = '" & Esc(_numpedido) & "' and cod_pro = '" & Esc(_Cod_Pro) & "'")
 
         Dim obj As New ClConBanco
         obj.ExecutaComando(sql.ToString)
@@ -439,7 +439,7 @@ Public Class ClnEntregas
     Public Sub PesItem(ByVal Nome As String)
         Dim sql As New System.Text.StringBuilder
         sql.Append(" Select FROM det_pedido ")
-        sql.Append(" WHERE sequencia = '" & Trim(Nome) & "'")
+        sql.Append(" WHERE sequencia = '" & Esc(Trim(Nome)) & "'")
 
         Dim obj As New ClConBanco
         obj.ExecutaComando(sql.ToString)

@@ -1594,7 +1594,7 @@ Public Class ClnVendas
         sql.Append(", '" & _DescontoP & "' ")
         sql.Append(", '" & _DescontoV & "' ")
         sql.Append(", '" & _DataEnt & "' ")
-        sql.Append(", '" & _Observacao & "' ")
+        sql.Append(", '" & SqlTexto(_Observacao) & "' ")
         sql.Append(", '" & _Descricao & "' ")
 
         sql.Append(" ); ")
@@ -1873,7 +1873,7 @@ Public Class ClnVendas
         sql.Append(" UPDATE det_pedido ")
         sql.Append(" SET ")
 
-        sql.Append(" Observacao = '" & _Observacao & "' ")
+        sql.Append(" Observacao = '" & SqlTexto(_Observacao) & "' ")
 
         sql.Append(" WHERE ")
         sql.Append(" numpedido = '" & _NumPedido & "' and sequencia = " & _Sequencia)

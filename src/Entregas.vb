@@ -192,8 +192,8 @@ Public Class Entregas
                 lblEndereco.Text = rsVenda.Item("enderecoent")
                 lblBairro.Text = rsVenda.Item("bairroent")
                 lblCEP.Text = rsVenda.Item("cepent")
-                lblTelefone.Text = rsVenda.Item("Telefone")
-                lblObservacao.Text = rsVenda.Item("Observacao")
+                lblTelefone.Text = Convert.ToString(rsVenda.Item("Telefone"))
+                lblObservacao.Text = Convert.ToString(rsVenda.Item("Observacao"))
             End If
         Catch ex As Exception
 
@@ -422,6 +422,12 @@ Public Class Entregas
                     Texto = Texto & " " & vbCrLf
                     Texto = Texto & " " & vbCrLf
                     Texto = Texto & "----------------------------------------------" & vbCrLf
+                    ' Each step upper-cases again, so lower-case accented letters are replaced
+                    ' too. For example, "Observação" becomes "OBSERVACAO". Only Ç, Ã and Õ are
+                    ' replaced; other accents stay.
+                    Texto = Replace(Texto.ToUpper, "Ç", "C")
+                    Texto = Replace(Texto.ToUpper, "Ã", "A")
+                    Texto = Replace(Texto.ToUpper, "Õ", "O")
                     ' Model 7 gets its own closing byte sequence. Every other model gets a literal
                     ' "w" line.
                     If Val(Login.wModeloImpressora) = 7 Then 'EPSON SP300
@@ -429,12 +435,6 @@ Public Class Entregas
                     Else 'Generica
                         Texto = Texto & "w" & vbCrLf
                     End If
-                    ' Each step upper-cases again, so lower-case accented letters are replaced
-                    ' too. For example, "Observação" becomes "OBSERVACAO". Only Ç, Ã and Õ are
-                    ' replaced; other accents stay.
-                    Texto = Replace(Texto.ToUpper, "Ç", "C")
-                    Texto = Replace(Texto.ToUpper, "Ã", "A")
-                    Texto = Replace(Texto.ToUpper, "Õ", "O")
                     ' The file name is fixed, so each print overwrites the previous text.
                     Arquivo = New StreamWriter(Login.wLocalImp & "\Texto.txt")
                     Arquivo.Write(Texto)
@@ -712,10 +712,20 @@ Public Class Entregas
         Else
             e.HasMorePages = False
         End If
+        pen.Dispose()
+        Fonte8.Dispose()
+        FonteT10.Dispose()
+        bold.Dispose()
+        Fontnegrito.Dispose()
+        xNegrito.Dispose()
 
 
     End Sub
     Private Sub m_PrintDocument_BeginPrint(ByVal sender As Object, ByVal e As PrintEventArgs) Handles m_PrintDocument.BeginPrint
+        paginaAtual = 1
+        wdados = 0
+    End Sub
+    Private Sub m_PrintDocument2_BeginPrint(ByVal sender As Object, ByVal e As PrintEventArgs) Handles m_PrintDocument2.BeginPrint
         paginaAtual = 1
         wdados = 0
     End Sub
@@ -817,6 +827,12 @@ Public Class Entregas
         Else
             e.HasMorePages = True
         End If
+        pen.Dispose()
+        Fonte8.Dispose()
+        FonteT10.Dispose()
+        bold.Dispose()
+        Fontnegrito.Dispose()
+        xNegrito.Dispose()
 
     End Sub
 
@@ -836,7 +852,6 @@ Public Class Entregas
                     Dim Texto As String = ""
                     Dim Arquivo As StreamWriter
                     Dim rsVenda As SqlDataReader
-                    Arquivo = New StreamWriter(Login.wLocalImp & "\Texto.txt")
                     ' This listing ends most lines with LF followed by CR, the reverse of the
                     ' vbCrLf used in the route and voucher texts. It also skips their upper-casing
                     ' and accent replacement.
@@ -895,6 +910,7 @@ Public Class Entregas
                         Texto = Texto & "w" & vbCrLf
                     End If
 
+                    Arquivo = New StreamWriter(Login.wLocalImp & "\Texto.txt")
                     Arquivo.Write(Texto)
                     Arquivo.Close()
                     If Login.wModeloImpressora = "5" Then
@@ -1100,7 +1116,6 @@ Public Class Entregas
             Dim Texto As String = ""
             Dim Arquivo As StreamWriter
             Dim rsitenspedidos As SqlDataReader
-            Arquivo = New StreamWriter(Login.wLocalImp & "\Texto.txt")
             Dim observacao As String = ""
             Texto = Texto & Login.wEmpreNome & vbCrLf 'Imprime o Nome da Empresa
             Texto = Texto & Login.wEmpEnder & vbCrLf
@@ -1159,14 +1174,15 @@ Public Class Entregas
             Texto = Texto & " " & vbCrLf
             Texto = Texto & " " & vbCrLf
             Texto = Texto & "----------------------------------------------" & vbCrLf
+            Texto = Replace(Texto.ToUpper, "Ç", "C")
+            Texto = Replace(Texto.ToUpper, "Ã", "A")
+            Texto = Replace(Texto.ToUpper, "Õ", "O")
             If Val(Login.wModeloImpressora) = 7 Then 'EPSON SP300
                 Texto = Texto & Chr(27) & Chr(105) & vbCrLf
             Else 'Generica
                 Texto = Texto & "w" & vbCrLf
             End If
-            Texto = Replace(Texto.ToUpper, "Ç", "C")
-            Texto = Replace(Texto.ToUpper, "Ã", "A")
-            Texto = Replace(Texto.ToUpper, "Õ", "O")
+            Arquivo = New StreamWriter(Login.wLocalImp & "\Texto.txt")
             Arquivo.Write(Texto)
             Arquivo.Close()
             ' The voucher has no page-printer path. It always goes through the text file or the
@@ -1424,6 +1440,12 @@ Public Class Entregas
         ' The route always ends on this page. Rows drawn past the page bottom are not carried
         ' over.
         e.HasMorePages = False
+        pen.Dispose()
+        Fonte8.Dispose()
+        FonteT10.Dispose()
+        bold.Dispose()
+        Fontnegrito.Dispose()
+        xNegrito.Dispose()
 
 
     End Sub
@@ -1557,6 +1579,12 @@ Public Class Entregas
         End Try
 
         e.HasMorePages = False
+        pen.Dispose()
+        Fonte8.Dispose()
+        FonteT10.Dispose()
+        bold.Dispose()
+        Fontnegrito.Dispose()
+        xNegrito.Dispose()
 
 
     End Sub

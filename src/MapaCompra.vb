@@ -263,7 +263,7 @@ Public Class MapaCompra
         m_PrintDocument = New PrintDocument
         PrintPreviewDialog1.Text = "Vizualizando Impressão"
         'se for landscape é com o true
-        m_PrintDocument.PrinterSettings.DefaultPageSettings.Landscape = False
+        m_PrintDocument.DefaultPageSettings.Landscape = False
 
         PrintPreviewDialog1.Document = m_PrintDocument
         PrintPreviewDialog1.ShowDialog()
@@ -389,7 +389,9 @@ Public Class MapaCompra
 
         ' The logo is optional and is drawn only when the file exists next to the executable.
         If System.IO.File.Exists(Application.StartupPath & "\fotos\logo.jpg") = True Then
-            e.Graphics.DrawImage(System.Drawing.Image.FromFile(Application.StartupPath & "\fotos\logo.jpg"), 20, 10)
+            Using logo As System.Drawing.Image = System.Drawing.Image.FromFile(Application.StartupPath & "\fotos\logo.jpg")
+                e.Graphics.DrawImage(logo, 20, 10)
+            End Using
         End If
 
         ' The footer sits on the bottom margin of the page, whatever the length of the list.
@@ -402,6 +404,12 @@ Public Class MapaCompra
 
         ' Always a single page: rows that pass the bottom margin are not carried to a new page.
         e.HasMorePages = False
+        canetaAzul.Dispose()
+        fonte.Dispose()
+        fonte1.Dispose()
+        fonte2.Dispose()
+        fonte5.Dispose()
+        fonte6.Dispose()
 
     End Sub
 
