@@ -50,6 +50,7 @@ Public Class DespFun
             End With
 
         Catch ex As Exception
+            dgv2.DataSource = Nothing
         End Try
     End Sub
     Sub CarregaGrid3()
@@ -81,6 +82,7 @@ Public Class DespFun
             End With
 
         Catch ex As Exception
+            dgv3.DataSource = Nothing
         End Try
     End Sub
     Private Sub btnSair_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSair.Click
@@ -93,6 +95,7 @@ Public Class DespFun
         Do While dr.Read
             cmbBanco.Items.Add(dr("codigo") & "   " & dr("Banco"))
         Loop
+        dr.Close()
         ' Setting the index raises SelectedValueChanged, which already fills cmbFormaPgto; the
         ' block below fills it again the same way. With no banks returned this line throws.
         cmbBanco.SelectedIndex = 0
@@ -113,6 +116,7 @@ Public Class DespFun
                 cmbFormaPgto.Items.Add(DR2("codigo") & "  " & DR2("forma"))
             End If
         End While
+        DR2.Close()
 
         ' When no form matches, setting index 0 throws. The combo is then left empty and the error
         ' is ignored.
@@ -190,6 +194,7 @@ Public Class DespFun
         If Banco.Read Then
             forma = Banco("banco")
         End If
+        Banco.Close()
 
         'grava lancamento na movimentação bancaria
         Dim clnb As New ClnBancos
@@ -293,6 +298,7 @@ Public Class DespFun
         If Banco2.Read Then
             valor = Banco2("banco")
         End If
+        Banco2.Close()
 
         'acrescenta ou retira valor no saldo da conta
         Dim clnB3 As New ClnBancos
@@ -565,8 +571,6 @@ Public Class DespFun
                 Dim SFD As New SaveFileDialog
                 Dim cText As String = ""
 
-                SW = New System.IO.StreamWriter(Login.wLocalImp + "\" + "Texto.txt")
-
                 cText = cText + "------------------------------------------" + vbNewLine
 
                 cText = cText + Login.wEmpreNome + vbNewLine
@@ -626,6 +630,7 @@ Public Class DespFun
                 cText = Replace(cText.ToUpper, "Ó", "O")
                 cText = Replace(cText.ToUpper, "É", "E")
                 cText = Replace(cText.ToUpper, "Í", "I")
+                SW = New System.IO.StreamWriter(Login.wLocalImp + "\" + "Texto.txt")
                 SW.Write(cText)
                 SW.Close()
 
@@ -682,6 +687,7 @@ Public Class DespFun
                 cmbFormaPgto.Items.Add(DR2("codigo") & "  " & DR2("forma"))
             End If
         End While
+        DR2.Close()
         Try
             cmbFormaPgto.SelectedIndex = 0
         Catch ex As Exception
@@ -788,6 +794,13 @@ Public Class DespFun
         Catch ex As Exception
         End Try
         e.HasMorePages = False
+
+        MPen1.Dispose()
+        Mfonte1.Dispose()
+        Mfonte2.Dispose()
+        wfontnf.Dispose()
+        wfontnf2.Dispose()
+        wfontnf3.Dispose()
     End Sub
 
     ''' <summary>

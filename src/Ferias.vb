@@ -520,7 +520,7 @@ Public Class Ferias
 
         m_PrintDocument = New Printing.PrintDocument()
         PrintPreviewDialog1.Text = "Vizualizando Impressão"
-        m_PrintDocument.PrinterSettings.DefaultPageSettings.Landscape = False
+        m_PrintDocument.DefaultPageSettings.Landscape = False
         PrintPreviewDialog1.Document = m_PrintDocument
         PrintPreviewDialog1.ShowDialog()
     End Sub
@@ -642,9 +642,13 @@ Public Class Ferias
         stringPageNumber = e.MarginBounds.Height / writeFont10.GetHeight(e.Graphics) - 20
 
         If System.IO.File.Exists(Application.StartupPath & "\Fotos\" & Trim(Funcionarios.TextBox3.Text) & ".jpg") Then
-            e.Graphics.DrawImage(Image.FromFile(Application.StartupPath & "\Fotos\" & Trim(Funcionarios.TextBox3.Text) & ".jpg"), 100, 20, 60, 80)
+            Using img As Image = Image.FromFile(Application.StartupPath & "\Fotos\" & Trim(Funcionarios.TextBox3.Text) & ".jpg")
+                e.Graphics.DrawImage(img, 100, 20, 60, 80)
+            End Using
         ElseIf System.IO.File.Exists(Application.StartupPath & "\Fotos\Telritro.jpg") Then
-            e.Graphics.DrawImage(Image.FromFile(Application.StartupPath & "\Fotos\Telritro.jpg"), 100, 20, 60, 80)
+            Using img As Image = Image.FromFile(Application.StartupPath & "\Fotos\Telritro.jpg")
+                e.Graphics.DrawImage(img, 100, 20, 60, 80)
+            End Using
         End If
 
         e.Graphics.DrawLine(penCaneta, leftMargen, bottomMargin, rightMargin, bottomMargin)
@@ -830,7 +834,7 @@ Public Class Ferias
                     Dim rest As Decimal = number Mod 1000000
 
                     If rest = 0 Then
-                        Return (getInteger(number \ 1000000) + " Milhões")
+                        Return (getInteger(number \ 1000000) + "Milhões ")
                     ElseIf (rest <= 100) Then
                         Return (getInteger(number \ 1000000) + _
                             "Milhões e " + getInteger(number Mod 1000000))
@@ -854,7 +858,7 @@ Public Class Ferias
                     Dim rest As Decimal = number Mod 1000000000
 
                     If rest = 0 Then
-                        Return (getInteger(number \ 1000000000) + " Bilhões")
+                        Return (getInteger(number \ 1000000000) + "Bilhões ")
                     ElseIf (rest <= 100) Then
                         Return (getInteger(number \ 1000000000) + _
                             "Bilhões e " + getInteger(number Mod 1000000000))

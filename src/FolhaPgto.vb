@@ -775,13 +775,6 @@ Public Class FolhaPgto
             Texto = Texto & " " & Chr(13) & Chr(10)
             Texto = Texto & "------------------------------------------" & Chr(13) & Chr(10)
 
-            ' Printer model 7 gets its own closing sequence; every other model gets a "w" line.
-            If Val(Login.wModeloImpressora) = 7 Then
-                Texto = Texto & Chr(27) & "i" & Chr(13) & Chr(10)
-            Else
-                Texto = Texto & "w" & Chr(13) & Chr(10)
-            End If
-
             ' The text is uppercased, and only Ç, Ã, Õ, É and Í are replaced. Other accented
             ' letters, such as Á, pass through.
             Texto = Replace(Texto.ToUpper, "Ç", "C")
@@ -789,6 +782,13 @@ Public Class FolhaPgto
             Texto = Replace(Texto.ToUpper, "Õ", "O")
             Texto = Replace(Texto.ToUpper, "É", "E")
             Texto = Replace(Texto.ToUpper, "Í", "I")
+
+            ' Printer model 7 gets its own closing sequence; every other model gets a "w" line.
+            If Val(Login.wModeloImpressora) = 7 Then
+                Texto = Texto & Chr(27) & "i" & Chr(13) & Chr(10)
+            Else
+                Texto = Texto & "w" & Chr(13) & Chr(10)
+            End If
 
             arquivo.Write(Texto)
             arquivo.Close()
@@ -806,7 +806,7 @@ Public Class FolhaPgto
             ' starts from the wdados reset above.
             m_PrintDocument = New System.Drawing.Printing.PrintDocument
             PrintPreviewDialog1.Text = "Vizualizando Impressão"
-            m_PrintDocument.PrinterSettings.DefaultPageSettings.Landscape = False
+            m_PrintDocument.DefaultPageSettings.Landscape = False
             m_PrintDocument.Print()
 
         End If
@@ -915,6 +915,13 @@ Public Class FolhaPgto
         paginaAtual = paginaAtual + 1
         ' The payslip is always a single page.
         e.HasMorePages = False
+
+        LinePen.Dispose()
+        textfont.Dispose()
+        textfont1.Dispose()
+        textfontTit0.Dispose()
+        textfontTit3.Dispose()
+        textfontTit4.Dispose()
     End Sub
 
     Private Sub btnFolha_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnFolha.Click
@@ -934,7 +941,7 @@ Public Class FolhaPgto
             m_PrintDocument2.PrinterSettings.DefaultPageSettings.Landscape = False
             PageSetupDialog1.Document = m_PrintDocument2
             PageSetupDialog1.PageSettings.Landscape = False
-            PageSetupDialog1.ShowDialog()
+            If PageSetupDialog1.ShowDialog() <> DialogResult.OK Then Exit Sub
             m_PrintDocument2.Print()
         Else
             m_PrintDocument2 = New System.Drawing.Printing.PrintDocument
@@ -1312,6 +1319,13 @@ Public Class FolhaPgto
             e.HasMorePages = False
         End If
 
+        LinePen.Dispose()
+        textfont.Dispose()
+        textfont1.Dispose()
+        textfontTit0.Dispose()
+        textfontTit3.Dispose()
+        textfontTit4.Dispose()
+
     End Sub
 
     Private Sub btnRelacao_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRelacao.Click
@@ -1325,7 +1339,7 @@ Public Class FolhaPgto
         m_PrintDocument3.PrinterSettings.DefaultPageSettings.Landscape = False
         PageSetupDialog1.Document = m_PrintDocument3
         PageSetupDialog1.PageSettings.Landscape = False
-        PageSetupDialog1.ShowDialog()
+        If PageSetupDialog1.ShowDialog() <> DialogResult.OK Then Exit Sub
         m_PrintDocument3.Print()
 
     End Sub
@@ -1437,8 +1451,9 @@ Public Class FolhaPgto
         End If
 
         If System.IO.File.Exists(Application.StartupPath & "\fotos\logo.jpg") = True Then
-            e.Graphics.DrawImage(Image.FromFile(Application.StartupPath & "\fotos\logo.jpg"), _
-            20, 10)
+            Using logo As Image = Image.FromFile(Application.StartupPath & "\fotos\logo.jpg")
+                e.Graphics.DrawImage(logo, 20, 10)
+            End Using
         End If
 
         e.Graphics.DrawLine(LinePen, leftMargin, bottomMargin, rightMargin, bottomMargin)
@@ -1450,6 +1465,13 @@ Public Class FolhaPgto
         paginaAtual = paginaAtual + 1
         ' The payment list continues on further pages while dgv2 rows remain.
         e.HasMorePages = wdados <= dgv2.RowCount - 1
+
+        LinePen.Dispose()
+        textfont.Dispose()
+        textfont1.Dispose()
+        textfontTit0.Dispose()
+        textfontTit3.Dispose()
+        textfontTit4.Dispose()
 
     End Sub
 

@@ -134,6 +134,7 @@ Partial Public Class Funcionarios
                     If uf.Read Then
                         cmbTipVT.Text = CStr(uf("cod_vt")) & "   " & CStr(uf("nome")) & " " & CStr(uf("valor"))
                     End If
+                    uf.Close()
 
                     Dim rep As ClnFiliais = New ClnFiliais
                     Dim Rus As SqlDataReader = rep.ListarUsuario(Ruse("empresa"))
@@ -144,6 +145,7 @@ Partial Public Class Funcionarios
                         ' trailing space included.
                         cmbEmpresa.Text = CStr(Rus("cod_fil")) & "   " & CStr(Rus("razao"))
                     End If
+                    Rus.Close()
                     ' Foto  do Funcionario
                     Try
                         Dim ArrData As Byte() = DirectCast(Ruse("FotoFunc"), Byte())
@@ -160,6 +162,7 @@ Partial Public Class Funcionarios
 
                 End Try
             End If
+            Ruse.Close()
             txtNomes.Clear()
         Catch ex As Exception
 
@@ -232,6 +235,7 @@ Partial Public Class Funcionarios
                     MRG = ""
                     mEmpresa = ""
                 End If
+                cmb.Close()
 
                 ' Each value gets a trailing space appended, so an empty field still replaces its
                 ' tag with one space.
@@ -272,11 +276,14 @@ Partial Public Class Funcionarios
                 Else
                     fechaWord()
                 End If
+            Else
+                objWord.Quit()
+                objWord = Nothing
             End If
 
         Catch ex As Exception
-            ' This assumes a document is open in Word.
-            objWord.ActiveDocument.Close(False)
+            ' The document is closed only if one is open in Word.
+            If objWord.Documents.Count > 0 Then objWord.ActiveDocument.Close(False)
             objWord.Quit()
             objWord = Nothing
             MsgBox(ex.Message)

@@ -299,6 +299,7 @@ Partial Public Class Funcionarios
             sr.Close()
         Else
             Me.Close()
+            Exit Sub
         End If
         wLocalArquivoEnvio = wArquivoLido & "\Documento\"
         ' For TextBox3 "12", this is <base>\Documento\Contrato12.doc.

@@ -28,6 +28,7 @@ Partial Public Class Funcionarios
             If dr.Read Then
                 empresa = Trim(dr("Nome"))
             End If
+            dr.Close()
         Catch myerror As Exception
             ' After the message no document is produced.
             MessageBox.Show(myerror.Message)
@@ -75,11 +76,14 @@ Partial Public Class Funcionarios
                     Else
                         fechaWord()
                     End If
+                Else
+                    objWord.Quit()
+                    objWord = Nothing
                 End If
             Catch erro As Exception
                 ' Closes the copy without saving and quits this Word instance so no hidden Word
                 ' process is left running.
-                objWord.ActiveDocument.Close(False)
+                If objWord.Documents.Count > 0 Then objWord.ActiveDocument.Close(False)
                 objWord.Quit()
                 objWord = Nothing
                 MsgBox(erro.Message)
@@ -106,9 +110,12 @@ Partial Public Class Funcionarios
                     Else
                         fechaWord()
                     End If
+                Else
+                    objWord.Quit()
+                    objWord = Nothing
                 End If
             Catch erro As Exception
-                objWord.ActiveDocument.Close(False)
+                If objWord.Documents.Count > 0 Then objWord.ActiveDocument.Close(False)
                 objWord.Quit()
                 objWord = Nothing
                 MsgBox(erro.Message)
@@ -135,9 +142,12 @@ Partial Public Class Funcionarios
                     Else
                         fechaWord()
                     End If
+                Else
+                    objWord.Quit()
+                    objWord = Nothing
                 End If
             Catch erro As Exception
-                objWord.ActiveDocument.Close(False)
+                If objWord.Documents.Count > 0 Then objWord.ActiveDocument.Close(False)
                 objWord.Quit()
                 objWord = Nothing
                 MsgBox(erro.Message)
@@ -162,9 +172,12 @@ Partial Public Class Funcionarios
                     Else
                         fechaWord()
                     End If
+                Else
+                    objWord.Quit()
+                    objWord = Nothing
                 End If
             Catch erro As Exception
-                objWord.ActiveDocument.Close(False)
+                If objWord.Documents.Count > 0 Then objWord.ActiveDocument.Close(False)
                 objWord.Quit()
                 objWord = Nothing
                 MsgBox(erro.Message)
@@ -188,9 +201,12 @@ Partial Public Class Funcionarios
                     Else
                         fechaWord()
                     End If
+                Else
+                    objWord.Quit()
+                    objWord = Nothing
                 End If
             Catch erro As Exception
-                objWord.ActiveDocument.Close(False)
+                If objWord.Documents.Count > 0 Then objWord.ActiveDocument.Close(False)
                 objWord.Quit()
                 objWord = Nothing
                 MsgBox(erro.Message)
@@ -284,9 +300,12 @@ Partial Public Class Funcionarios
                     Else
                         fechaWord()
                     End If
+                Else
+                    objWord.Quit()
+                    objWord = Nothing
                 End If
             Catch erro As Exception
-                objWord.ActiveDocument.Close(False)
+                If objWord.Documents.Count > 0 Then objWord.ActiveDocument.Close(False)
                 objWord.Quit()
                 objWord = Nothing
                 MsgBox(erro.Message)

@@ -73,7 +73,7 @@ Public Class FolhaPgtoTests
                 ' The second employee has no debit: his salary still counts in the gross.
                 lanca(nome & " B", {({"Crédito", "Salário", "1000", "0"})})
                 Dim inicio = Now.AddSeconds(-1)
-                ApoioTelas.Dialogos(Sub() f.btnFolha.PerformClick(), DialogResult.Yes)
+                ApoioTelas.Dialogos(Sub() f.btnFolha.PerformClick(), DialogResult.Yes, New Action(Of Form)(Sub(c) c.DialogResult = DialogResult.OK))
                 Assert.Matches("TOTAL BRUTO -> +R\$ 3\.160,00 +/ +TOTAL LIQUIDO: +R\$ 2\.810,00", CupomTests.Impresso(inicio, "TOTAL BRUTO"))
             End Using
         Finally
