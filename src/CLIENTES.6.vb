@@ -12,6 +12,11 @@ Partial Public Class Clientes
     Private WithEvents m_PrintDocument3 As PrintDocument
     Private WithEvents m_PrintDocument4 As PrintDocument
 
+    Private Sub m_PrintDocument3_BeginPrint(ByVal sender As System.Object, ByVal e As System.Drawing.Printing.PrintEventArgs) Handles m_PrintDocument3.BeginPrint
+        paginaAtual = 1
+        wdados = 0
+    End Sub
+
     Private Sub m_PrintDocument3_PrintPage(ByVal sender As System.Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles m_PrintDocument3.PrintPage
         Dim lapisCheio As Pen
         Dim fFit1 As Font
@@ -166,6 +171,13 @@ Partial Public Class Clientes
         Else
             e.HasMorePages = True
         End If
+
+        lapisCheio.Dispose()
+        negrito.Dispose()
+        titulo.Dispose()
+        fFit1.Dispose()
+        itálico.Dispose()
+        Comuns.Dispose()
 
     End Sub
     Private Sub btnCEP_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCEP.Click
@@ -486,6 +498,12 @@ Partial Public Class Clientes
             e.HasMorePages = True
         End If
 
+        lapisCheio.Dispose()
+        negrito.Dispose()
+        titulo.Dispose()
+        fFit1.Dispose()
+        itálico.Dispose()
+        Comuns.Dispose()
 
     End Sub
 

@@ -8,7 +8,7 @@ Partial Public Class Clientes
             Dim CnsRMP As New ClnContas With {.Data = Trim(Format(Date.Now.AddDays(-730), "dd/MM/yyyy"))}
 
             ' The selected customer's key is read from grid column 4. With no current row, the
-            ' exception is swallowed and the grid keeps its previous contents.
+            ' exception is swallowed and the grid is emptied.
             dgvCtaPagas.DataSource = CnsRMP.ListaR2(dgv.CurrentRow.Cells(4).Value).Tables(0)
             dgvCtaPagas.AlternatingRowsDefaultCellStyle.BackColor = Color.LightSkyBlue
 
@@ -49,7 +49,7 @@ Partial Public Class Clientes
             End With
 
         Catch ex As Exception
-
+            dgvCtaPagas.DataSource = Nothing
         End Try
     End Sub
     Private Sub CarregaGrid5()
@@ -77,7 +77,7 @@ Partial Public Class Clientes
             End With
 
         Catch ex As Exception
-
+            dgvEntregas.DataSource = Nothing
         End Try
     End Sub
     ''' <summary>
@@ -142,7 +142,7 @@ Partial Public Class Clientes
             End With
 
         Catch ex As Exception
-
+            dgvIE.DataSource = Nothing
         End Try
     End Sub
     Private Sub CarregaGrid8()
@@ -166,7 +166,7 @@ Partial Public Class Clientes
                 .DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomRight
             End With
         Catch ex As Exception
-
+            dgvOcor.DataSource = Nothing
         End Try
 
     End Sub
@@ -507,9 +507,9 @@ Partial Public Class Clientes
         CheckBox1.Enabled = False
         btnGravar.Enabled = False
 
-        ' A failure anywhere below is swallowed. That includes no current row, a missing column,
-        ' or a null value assigned to a text field. The fields loaded so far stay filled, and the
-        ' button reset at the end is skipped.
+        ' A failure anywhere below is reported, except no current row, which is swallowed. That
+        ' includes a missing column or a null value assigned to a text field. The fields loaded so
+        ' far stay filled, and the button reset at the end is skipped.
         Try
 
             Dim cln As New clnClientes
@@ -577,6 +577,7 @@ Partial Public Class Clientes
                 End If
 
             End If
+            dr.Close()
             txtCredito.Enabled = False
             txtDesconto.Enabled = False
 
@@ -606,7 +607,7 @@ Partial Public Class Clientes
                 btnExcluir.Enabled = True
             End If
         Catch ex As Exception
-
+            If dgv.CurrentRow IsNot Nothing Then MsgBox(ex.Message)
         End Try
 
     End Sub

@@ -233,9 +233,9 @@ Partial Public Class Clientes
             End If
         End While
         rd.Close()
-        ' SelectedIndex = 0 throws ArgumentOutOfRangeException when no payment method qualifies.
-        cmbForma.SelectedIndex = 0
-        cmbFormaOcor.SelectedIndex = 0
+        ' Left unselected when no payment method qualifies, since index 0 then does not exist.
+        If cmbForma.Items.Count > 0 Then cmbForma.SelectedIndex = 0
+        If cmbFormaOcor.Items.Count > 0 Then cmbFormaOcor.SelectedIndex = 0
         CarregaGrid()
         CarregaGrid3()
         CarregaGrid2()

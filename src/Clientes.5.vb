@@ -173,11 +173,11 @@ Partial Public Class Clientes
                 .Banco = wLancP ' Banco lancado da forma de pgto
                 .Tipo = "$" ' $ - Caixa informado automaticamente no dinheiro
             End With
-            ' A failure here is ignored, and the sales entry below is still written.
+            ' A failure here is reported, and the sales entry below is still written.
             Try
                 objBanco.GraLancFolhaCaixa()
             Catch ex As Exception
-
+                MessageBox.Show("Ocorreu um erro, Efetuar o lançamento no caixa manualmente..")
             End Try
 
             ' gravar em Vendas

@@ -23,6 +23,7 @@ Partial Public Class Clientes
                 If Rsf.Read = True Then
                     wTbBanco = Rsf("banco")
                 End If
+                Rsf.Close()
                 'atualiza caixa folha---------
                 Dim fcx2 As New ClnBancos
                 With fcx2

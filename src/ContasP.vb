@@ -199,6 +199,7 @@ Public Class ContasP
                     Try
                         ObjBanco.GraLancFolhaCaixa()
                     Catch ex As System.Exception
+                        MessageBox.Show("Ocorreu um erro, Efetuar o lançamento no caixa manualmente..")
                     End Try
                     ObjBanco = New ClnBancos()
                     ObjBanco.Saldo = txtValPago.Text

@@ -102,6 +102,7 @@ Public Class ContasR
             ' the bank code back from the start of this text.
             cmbBanco.Items.Add(Dr("codigo") & "  " & Dr("conta") & "  " & Dr("banco"))
         End While
+        Dr.Close()
         CarregaGrid()
         CarregaGrid2()
     End Sub
@@ -164,9 +165,9 @@ Public Class ContasR
         txtValRec.Enabled = True
         cmbBanco.Enabled = True
         txtValRec.Text = 0.0
-        ' This needs at least one bank loaded in Load, or this line throws. Selecting an item also
-        ' makes cmbBanco.Text non-empty, so btnGravar_Click will run its balance step.
-        cmbBanco.SelectedIndex = 0
+        ' Left unselected if no bank was loaded in Load. Selecting an item also makes
+        ' cmbBanco.Text non-empty, so btnGravar_Click will run its balance step.
+        If cmbBanco.Items.Count > 0 Then cmbBanco.SelectedIndex = 0
         txtObs.Clear()
         btnGravar.Enabled = True
         btnAlterar.Enabled = False
@@ -237,7 +238,7 @@ Public Class ContasR
                         .Ano = CDate(dtpRecebe.Text).Year
                         ' The bank code is the first two characters of the item built in
                         ' ContasR_Load.
-                        .Banco = cmbBanco.Text.Substring(0, 2)
+                        .Banco = Strings.Left(cmbBanco.Text, 2)
                         .Tipo = "$"
                     End With
                     Try
@@ -259,6 +260,7 @@ Public Class ContasR
                     If wDr.Read() Then
                         wBanco = wDr.Item("banco")
                     End If
+                    wDr.Close()
                     ObjBanco = New ClnBancos()
                     ObjBanco.Saldo = txtValRec.Text
                     ObjBanco.Codigo = wBanco
@@ -325,7 +327,7 @@ Public Class ContasR
             TabControl1.SelectedIndex = 0
             btnGravar.Enabled = False
             btnExcluir.Enabled = True
-            btnAlterar.Enabled = True
+            btnAlterar.Enabled = (wControle = "A")
             CarregaGrid()
             CarregaGrid2()
         End If
@@ -682,6 +684,13 @@ Public Class ContasR
         CountLines = CountLines + CInt(printFont4.GetHeight(e.Graphics))
         CountLines = CountLines + 1
 
+        myPen.Dispose()
+        printFont.Dispose()
+        printFont1.Dispose()
+        printFont2.Dispose()
+        printFont3.Dispose()
+        printFont4.Dispose()
+
         ' The receipt always fits on one page.
         e.HasMorePages = False
     End Sub
@@ -719,12 +728,14 @@ Public Class ContasR
                 wControle = Dr("controle")
                 txtDocumento.Text = Dr("documento")
             End If
+            Dr.Close()
 
             ObjCc = New clnClientes()
             Dr1 = ObjCc.ListarUsuario(txtCodigo.Text)
             If Dr1.Read() Then
                 Label11.Text = Dr1("nome")
             End If
+            Dr1.Close()
 
             TabControl1.SelectedIndex = 1
             ' Only open bills can be edited or settled. Delete stays enabled for both open and

@@ -101,6 +101,7 @@ Public Class FolhaCaixa
             ' Substring(0, 2).
             cmbBanco.Items.Add(dr("codigo") & "   " & dr("Banco") & " - " & dr("Conta"))
         End While
+        dr.Close()
         Try
             ' This throws when no bank was listed. The combo then stays empty, and later
             ' Substring(0, 2) calls on its text fail.
@@ -207,6 +208,7 @@ Public Class FolhaCaixa
                 Catch ex As Exception
                     dgv.Rows(wdados).Cells(3).Value = 0.0
                 End Try
+                dbs3.Close()
                 dbs3 = dbc.SomaDebitos(Trim(cmbBanco.Text.Substring(0, 2)))
                 Try
                     If dbs3.Read = True Then
@@ -215,6 +217,7 @@ Public Class FolhaCaixa
                 Catch ex As Exception
                     dgv.Rows(wdados).Cells(4).Value = 0.0
                 End Try
+                dbs3.Close()
             End If
 
             wdados = wdados + 1
@@ -332,6 +335,7 @@ Public Class FolhaCaixa
                     Catch ex As Exception
                         dgv.Rows(wdados).Cells(3).Value = 0.0
                     End Try
+                    dbs3.Close()
                     dbs3 = dbc.SomaDebitos(Trim(cmbBanco.Text.Substring(0, 2)))
                     Try
                         If dbs3.Read = True Then
@@ -340,6 +344,7 @@ Public Class FolhaCaixa
                     Catch ex As Exception
                         dgv.Rows(wdados).Cells(4).Value = 0.0
                     End Try
+                    dbs3.Close()
                 End If
                 wdados = wdados + 1
             Loop
@@ -374,8 +379,10 @@ Public Class FolhaCaixa
             Dim dr As SqlDataReader
             dr = dbs.SomaCreDia(dgv.CurrentRow.Cells(1).Value)
             If dr.Read = True Then lblValMan.Text = dr("Tot")
+            dr.Close()
             dr = dbs.SomaCreDiaC(dgv.CurrentRow.Cells(1).Value)
             If dr.Read = True Then lblValAut.Text = dr("VCred")
+            dr.Close()
             ' Example: manual 150 plus automatic 300 gives a day total of 450,00.
             lblTotdDia.Text = CDbl(lblValMan.Text) + CDbl(lblValAut.Text)
             lblTotdDia.Text = Format(Convert.ToDouble(lblTotdDia.Text), "##,##0.00")
@@ -420,8 +427,10 @@ Public Class FolhaCaixa
         Dim dr As SqlDataReader
         dr = dbs.SomaCreDia(dgv.CurrentRow.Cells(1).Value)
         If dr.Read = True Then lblValMan.Text = dr("Tot")
+        dr.Close()
         dr = dbs.SomaCreDiaC(dgv.CurrentRow.Cells(1).Value)
         If dr.Read = True Then lblValAut.Text = dr("VCred")
+        dr.Close()
         lblTotdDia.Text = CDbl(lblValMan.Text) + CDbl(lblValAut.Text)
         lblTotdDia.Text = Format(Convert.ToDouble(lblTotdDia.Text), "##,##0.00")
         lblValAut.Text = Format(Convert.ToDouble(lblValAut.Text), "##,##0.00")
@@ -445,6 +454,7 @@ Public Class FolhaCaixa
                     lblTipoLanc.Text = dr("fator")
                     txtDescCorre.Text = dr("descricao")
                 End If
+                dr.Close()
                 ' The description is locked for rows whose Fator is numeric.
                 If IsNumeric(lblTipoLanc.Text) Then
                     txtDescCorre.Enabled = False
@@ -524,6 +534,7 @@ Public Class FolhaCaixa
                     Catch ex As Exception
                         dgv.Rows(wdados).Cells(3).Value = 0.0
                     End Try
+                    dbs3.Close()
                     dbs3 = dbc.SomaDebitos(Trim(cmbBanco.Text.Substring(0, 2)))
                     Try
                         If dbs3.Read = True Then
@@ -532,6 +543,7 @@ Public Class FolhaCaixa
                     Catch ex As Exception
                         dgv.Rows(wdados).Cells(4).Value = 0.0
                     End Try
+                    dbs3.Close()
                 End If
                 wdados = wdados + 1
             Loop
@@ -565,8 +577,10 @@ Public Class FolhaCaixa
             Dim dr As SqlDataReader
             dr = dbs.SomaCreDia(dgv.CurrentRow.Cells(1).Value)
             If dr.Read = True Then lblValMan.Text = dr("Tot")
+            dr.Close()
             dr = dbs.SomaCreDiaC(dgv.CurrentRow.Cells(1).Value)
             If dr.Read = True Then lblValAut.Text = dr("VCred")
+            dr.Close()
             lblTotdDia.Text = CDbl(lblValMan.Text) + CDbl(lblValAut.Text)
             lblTotdDia.Text = Format(Convert.ToDouble(lblTotdDia.Text), "##,##0.00")
             lblValAut.Text = Format(Convert.ToDouble(lblValAut.Text), "##,##0.00")
@@ -614,6 +628,7 @@ Public Class FolhaCaixa
                             Catch ex As Exception
                                 dgv.Rows(wdados).Cells(3).Value = 0.0
                             End Try
+                            dbs3.Close()
                             dbs3 = dbc.SomaDebitos(Trim(cmbBanco.Text.Substring(0, 2)))
                             Try
                                 If dbs3.Read = True Then
@@ -622,6 +637,7 @@ Public Class FolhaCaixa
                             Catch ex As Exception
                                 dgv.Rows(wdados).Cells(4).Value = 0.0
                             End Try
+                            dbs3.Close()
                         End If
                         wdados = wdados + 1
                     Loop
@@ -654,8 +670,10 @@ Public Class FolhaCaixa
                     Dim dr As SqlDataReader
                     dr = dbs.SomaCreDia(dgv.CurrentRow.Cells(1).Value)
                     If dr.Read = True Then lblValMan.Text = dr("Tot")
+                    dr.Close()
                     dr = dbs.SomaCreDiaC(dgv.CurrentRow.Cells(1).Value)
                     If dr.Read = True Then lblValAut.Text = dr("VCred")
+                    dr.Close()
                     lblTotdDia.Text = CDbl(lblValMan.Text) + CDbl(lblValAut.Text)
                     lblTotdDia.Text = Format(Convert.ToDouble(lblTotdDia.Text), "##,##0.00")
                     lblValAut.Text = Format(Convert.ToDouble(lblValAut.Text), "##,##0.00")
@@ -1028,6 +1046,8 @@ Public Class FolhaCaixa
         Catch ex As Exception
 
         End Try
+        pen.Dispose()
+        printerFont.Dispose() : printerFont2.Dispose() : printerFont3.Dispose() : printerFont4.Dispose() : printerFont5.Dispose()
         e.HasMorePages = False
     End Sub
 

@@ -89,6 +89,7 @@ Public Class FormaPgto
 
                 txtTaxa.Text = 0
             End If
+            dr.Close()
             btnExcluir.Enabled = True
             btnAlterar.Enabled = True
             btnNovo.Enabled = True
@@ -108,6 +109,7 @@ Public Class FormaPgto
                 ' shows "Bancos" instead.
                 Label8.Text = ".."
             End If
+            dr2.Close()
         Catch ex As Exception
 
         End Try

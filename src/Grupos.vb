@@ -373,7 +373,7 @@ Public Class Grupos
         While Linhas < intDecimal AndAlso wdados <= (dgv.RowCount - 1)
 
             Dim cod As String = dgv.Rows(wdados).Cells(0).Value
-            Dim nome As String = dgv.Rows(wdados).Cells(1).Value
+            Dim nome As String = Convert.ToString(dgv.Rows(wdados).Cells(1).Value)
             Dim qtd As String = dgv.Rows(wdados).Cells(2).Value
             Dim custo As String = dgv.Rows(wdados).Cells(3).Value
             Dim varejo As String = dgv.Rows(wdados).Cells(4).Value
@@ -502,9 +502,9 @@ Public Class Grupos
         While Linhas < intDecimal AndAlso wdados <= (dgv2.RowCount - 1)
 
             Dim cod As String = dgv2.Rows(wdados).Cells(0).Value
-            Dim referencia As String = dgv2.Rows(wdados).Cells(1).Value
-            Dim nome As String = dgv2.Rows(wdados).Cells(2).Value
-            Dim unidade As String = dgv2.Rows(wdados).Cells(3).Value
+            Dim referencia As String = Convert.ToString(dgv2.Rows(wdados).Cells(1).Value)
+            Dim nome As String = Convert.ToString(dgv2.Rows(wdados).Cells(2).Value)
+            Dim unidade As String = Convert.ToString(dgv2.Rows(wdados).Cells(3).Value)
             Dim qtd As String = dgv2.Rows(wdados).Cells(4).Value
             Dim custo As String = dgv2.Rows(wdados).Cells(5).Value
             Dim varejo As String = dgv2.Rows(wdados).Cells(6).Value

@@ -317,9 +317,8 @@ Public Class PrevFinanceira
 
         PageSetupDialog1.Document = m_PrintDocument
         PageSetupDialog1.PageSettings.Landscape = False
-        ' The dialog result is not checked. Printing or preview follows whether the user confirms
-        ' or cancels.
-        PageSetupDialog1.ShowDialog()
+        ' Cancelling the page setup cancels the printing or preview.
+        If PageSetupDialog1.ShowDialog() <> DialogResult.OK Then Exit Sub
 
         ' Unchecked sends the page straight to the printer. Checked opens the preview.
         If chkTelaImp.Checked = False Then
@@ -431,7 +430,9 @@ Public Class PrevFinanceira
         If IO.File.Exists(Application.StartupPath & "\fotos\logo.jpg") Then
             ' The logo is drawn only when the file exists in the fotos folder under the startup
             ' path. It is read from disk on each page.
-            e.Graphics.DrawImage(Image.FromFile(Application.StartupPath & "\fotos\logo.jpg"), 30, 20)
+            Using logo As Image = Image.FromFile(Application.StartupPath & "\fotos\logo.jpg")
+                e.Graphics.DrawImage(logo, 30, 20)
+            End Using
         End If
 
         ' desenha o retangulo serve com um box
@@ -461,7 +462,7 @@ Public Class PrevFinanceira
 
         PageSetupDialog1.Document = m_PrintDocument2
         PageSetupDialog1.PageSettings.Landscape = False
-        PageSetupDialog1.ShowDialog()
+        If PageSetupDialog1.ShowDialog() <> DialogResult.OK Then Exit Sub
 
         If chkTelaImp.Checked = False Then
             m_PrintDocument2.Print()
@@ -548,7 +549,9 @@ Public Class PrevFinanceira
         ' Monta Rodapé
 
         If IO.File.Exists(Application.StartupPath & "\fotos\logo.jpg") Then
-            e.Graphics.DrawImage(Image.FromFile(Application.StartupPath & "\fotos\logo.jpg"), 20, 10)
+            Using logo As Image = Image.FromFile(Application.StartupPath & "\fotos\logo.jpg")
+                e.Graphics.DrawImage(logo, 20, 10)
+            End Using
         End If
 
         ' desenha o retangulo serve com um box
@@ -578,7 +581,7 @@ Public Class PrevFinanceira
 
         PageSetupDialog1.Document = m_PrintDocument3
         PageSetupDialog1.PageSettings.Landscape = False
-        PageSetupDialog1.ShowDialog()
+        If PageSetupDialog1.ShowDialog() <> DialogResult.OK Then Exit Sub
 
         If chkTelaImp.Checked = False Then
             m_PrintDocument3.Print()
@@ -665,7 +668,9 @@ Public Class PrevFinanceira
         ' Monta Rodapé
 
         If IO.File.Exists(Application.StartupPath & "\fotos\logo.jpg") Then
-            e.Graphics.DrawImage(Image.FromFile(Application.StartupPath & "\fotos\logo.jpg"), 20, 10)
+            Using logo As Image = Image.FromFile(Application.StartupPath & "\fotos\logo.jpg")
+                e.Graphics.DrawImage(logo, 20, 10)
+            End Using
         End If
 
         ' desenha o retangulo serve com um box
