@@ -88,7 +88,7 @@ Public Class CadNCM
                     Try
                         With New ClnProduto
                             .Sequencia = Seq
-                            .AcertaVNCM(Valor)
+                            .AcertaVNCM(Valor).Close()
                         End With
                         CarregaGrid()
 

@@ -430,6 +430,16 @@ Public Class Estatisticas
                 CMD1 = CMD1 & " " & vbNewLine
 
                 CMD1 = CMD1 & "------------------------------------------" & vbNewLine
+                ' Each Replace upper-cases the whole text again, so lowercase accented letters are
+                ' upper-cased first and then mapped. Only these six letters are mapped; any other
+                ' accented letter passes through. The trailer is appended after this block so it
+                ' keeps its case.
+                CMD1 = Replace(CMD1.ToUpper, "Ç", "C")
+                CMD1 = Replace(CMD1.ToUpper, "Ã", "A")
+                CMD1 = Replace(CMD1.ToUpper, "Õ", "O")
+                CMD1 = Replace(CMD1.ToUpper, "Ó", "O")
+                CMD1 = Replace(CMD1.ToUpper, "É", "E")
+                CMD1 = Replace(CMD1.ToUpper, "Í", "I")
                 ' Val turns an empty or non-numeric model into 0, so every model except 7 gets the
                 ' "w" trailer.
                 If Val(Login.wModeloImpressora) = 7 Then
@@ -437,17 +447,6 @@ Public Class Estatisticas
                 Else
                     CMD1 = CMD1 & "w" + vbNewLine
                 End If
-                ' Each Replace upper-cases the whole text again, so lowercase accented letters are
-                ' upper-cased first and then mapped. Only these six letters are mapped; any other
-                ' accented letter passes through. The upper-casing also reaches the trailer
-                ' appended just above, so anything that must keep its case has to be added after
-                ' this block.
-                CMD1 = Replace(CMD1.ToUpper, "Ç", "C")
-                CMD1 = Replace(CMD1.ToUpper, "Ã", "A")
-                CMD1 = Replace(CMD1.ToUpper, "Õ", "O")
-                CMD1 = Replace(CMD1.ToUpper, "Ó", "O")
-                CMD1 = Replace(CMD1.ToUpper, "É", "E")
-                CMD1 = Replace(CMD1.ToUpper, "Í", "I")
                 arquivo.Write(CMD1)
                 arquivo.Close()
                 ' The model is tested as the exact text "5" here, while the trailer choice above
@@ -489,6 +488,11 @@ Public Class Estatisticas
             Me.PageSetupDialog1.ShowDialog()
             Me.PrintPreviewDialog1.ShowDialog()
         End If
+    End Sub
+
+    Private Sub m_PrintDocument_BeginPrint(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintEventArgs) Handles m_PrintDocument.BeginPrint
+        paginaAtual = 1
+        wdados = 0
     End Sub
 
     ''' <summary>

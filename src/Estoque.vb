@@ -448,8 +448,8 @@ Public Class Estoque
                         Dim qtd As String
                         Dim validade As String
                         ref = dgv.Rows(wdados).Cells(0).Value
-                        des = dgv.Rows(wdados).Cells(3).Value
-                        qtd = dgv.Rows(wdados).Cells(5).Value
+                        des = If(IsDBNull(dgv.Rows(wdados).Cells(3).Value), "", dgv.Rows(wdados).Cells(3).Value)
+                        qtd = If(IsDBNull(dgv.Rows(wdados).Cells(5).Value), "", dgv.Rows(wdados).Cells(5).Value)
                         validade = If(IsDBNull(dgv.Rows(wdados).Cells(12).Value), "", dgv.Rows(wdados).Cells(12).Value)
                         nm = des
                         If nm.Length > 20 Then
@@ -610,9 +610,9 @@ Public Class Estoque
             contaDados = contaDados + 1
             auxcod = dgv.Rows(wdados).Cells(0).Value
             Wprod = dgv.Rows(wdados).Cells(2).Value
-            WLinha = dgv.Rows(wdados).Cells(3).Value
-            auxval = dgv.Rows(wdados).Cells(5).Value
-            auxvalor = dgv.Rows(wdados).Cells(7).Value
+            WLinha = If(IsDBNull(dgv.Rows(wdados).Cells(3).Value), "", dgv.Rows(wdados).Cells(3).Value)
+            auxval = If(IsDBNull(dgv.Rows(wdados).Cells(5).Value), "", dgv.Rows(wdados).Cells(5).Value)
+            auxvalor = If(IsDBNull(dgv.Rows(wdados).Cells(7).Value), "", dgv.Rows(wdados).Cells(7).Value)
             auxcodbar = Convert.ToString(dgv.Rows(wdados).Cells(9).Value)
             Wnome = If(IsDBNull(dgv.Rows(wdados).Cells(12).Value), "", dgv.Rows(wdados).Cells(12).Value)
 
@@ -627,9 +627,8 @@ Public Class Estoque
 
             End If
             e.Graphics.DrawString(auxval, FonteCabecalho, Brushes.Black, Xmargem + 500, Yconta, New StringFormat)
-            ' Column 7 must hold a number on every row. CDbl of an empty or null value throws and
-            ' ends the print.
-            e.Graphics.DrawString(FormatCurrency(CDbl(auxvalor)), FonteCabecalho, Brushes.Black, Xmargem + 580, Yconta, New StringFormat)
+            ' A null price in column 7 prints as an empty cell.
+            e.Graphics.DrawString(If(auxvalor = "", "", FormatCurrency(CDbl(auxvalor))), FonteCabecalho, Brushes.Black, Xmargem + 580, Yconta, New StringFormat)
             e.Graphics.DrawString(Wnome, FonteCabecalho, Brushes.Black, Xmargem + 650, Yconta, New StringFormat)
 
 
@@ -660,6 +659,12 @@ Public Class Estoque
               Brushes.Black, Xinfmargem - 50, yinfmargem, New StringFormat)
         ' Passa para a proxima pagina
         paginaAtual += 1
+        pnLinha.Dispose()
+        FonteTitulo.Dispose()
+        FonteTitulo15.Dispose()
+        FonteTitulo12.Dispose()
+        FonteCabecalho.Dispose()
+        FonteConteudo.Dispose()
         ' Stops only after the last grid row has been drawn. Otherwise PrintPage is called again
         ' for the next page.
         If wdados >= dgv.RowCount Then

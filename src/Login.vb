@@ -218,6 +218,7 @@ Public Class Login
 
                         End Try
                     End If
+                    rk1.Close()
                     wcxbanco = "workstation id=licencas.host.example;packet size=4096;user id=USUARIO_LICENCAS;pwd=SENHA_LICENCAS;data source=licencas.host.example;persist security info=False;initial catalog=Licencas"
                     lblVeriServ.Visible = True
                     lblVeriServ.Refresh()
@@ -263,6 +264,7 @@ Public Class Login
                 MessageBox.Show("Usuário não Cadastrado..!!!")
                 Me.UsernameTextBox.Focus()
             End If
+            leitor.Close()
         Catch ex As Exception
             UsernameTextBox.Clear()
             PasswordTextBox.Clear()
@@ -568,6 +570,7 @@ Public Class Login
             If rk11.Read Then 'Dados da Empresa
                 wEndMACServidor = Trim(rk11("EndServidor"))
             End If
+            rk11.Close()
         Else ' Caso a chave foi alterada no Servidor
             Dim strLinhaEnd As String = ""
             If File.Exists(Application.StartupPath & "\LogAcesso.txt") Then
@@ -588,6 +591,7 @@ Public Class Login
                 If rk12.Read Then 'Dados da Empresa
                     wEndMACServidor = Trim(rk12("EndServidor"))
                 End If
+                rk12.Close()
                 If wEndMACServidor <> Trim(strLinhaEnd) Then
                     wChv_Key = "0000000000"
                 End If

@@ -24,14 +24,17 @@ Public Class PesqProd
                     Dim venda As New ClnVendas
                     ' The photo is Foto\<codigo>.jpg beside the executable, with Foto\Deposito.jpg
                     ' as the default.
+                    Dim wImgAnt As Image = PicFoto.Image
                     If File.Exists(Application.StartupPath & "\Foto\" & Trim(lblCod.Text) & ".jpg") = True Then
                         PicFoto.Visible = True
                         PicFoto.Image = Image.FromFile(Application.StartupPath & "\Foto\" & Trim(lblCod.Text) & ".jpg")
+                        If wImgAnt IsNot Nothing Then wImgAnt.Dispose()
                         PicFoto.SizeMode = PictureBoxSizeMode.StretchImage
                     Else
                         If File.Exists(Application.StartupPath & "\Foto\Deposito.jpg") = True Then
                             PicFoto.Visible = True
                             PicFoto.Image = Image.FromFile(Application.StartupPath & "\Foto\Deposito.jpg")
+                            If wImgAnt IsNot Nothing Then wImgAnt.Dispose()
                             PicFoto.SizeMode = PictureBoxSizeMode.StretchImage
                         End If
                     End If

@@ -345,6 +345,7 @@ Partial Public Class Produto
             If drPesqGrupo.Read Then
                 cmbGrupo.Text = drPesqGrupo("cod_gru") & "   " & drPesqGrupo("grupo")
             End If
+            drPesqGrupo.Close()
         Catch ex As Exception
         End Try
 

@@ -189,6 +189,7 @@ Partial Public Class Produto
                 cmbGrupo.Text = dr("cod_gru") & "   " & dr("grupo")
 
             End If
+            dr.Close()
 
         Catch ex As Exception
 
@@ -431,6 +432,7 @@ Partial Public Class Produto
                 cmbGrupo.Text = dr("cod_gru") & "   " & dr("grupo")
 
             End If
+            dr.Close()
 
         Catch ex As Exception
 

@@ -502,7 +502,7 @@ Private Sub dtpFinal_TextChanged(ByVal sender As System.Object, ByVal e As Syste
 
             If dlg.ShowDialog() = Windows.Forms.DialogResult.OK Then
 
-                ImageAUsar = Image.FromFile(dlg.FileName)
+                ImageAUsar = Image.FromStream(New MemoryStream(File.ReadAllBytes(dlg.FileName)))
 
                 Dim fi As New FileInfo(dlg.FileName)
 
@@ -582,6 +582,8 @@ Private Sub dtpFinal_TextChanged(ByVal sender As System.Object, ByVal e As Syste
 
                 Else
                     MessageBox.Show("A imagem selecionada esta muito grande", "Reduzir Tamanho da Imagem")
+                    ImageAUsar.Dispose()
+                    ImageAUsar = Nothing
                 End If
 
             End If

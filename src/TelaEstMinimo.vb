@@ -6,8 +6,8 @@ Imports BemaFiscal
 Public Class TelaEstMinimo
 
     ''' <summary>
-    ''' Page number printed in the footer; PrintPage adds one per page, and only Button1_Click sets
-    ''' it back to 1.
+    ''' Page number printed in the footer; PrintPage adds one per page, and Button1_Click and
+    ''' BeginPrint set it back to 1.
     ''' </summary>
     Dim paginaAtual As Integer = 1
     ''' <summary>
@@ -185,6 +185,11 @@ Public Class TelaEstMinimo
             Me.PageSetupDialog1.ShowDialog()
             Me.PrintPreviewDialog1.ShowDialog()
         End If
+    End Sub
+
+    Private Sub m_PrintDocument_BeginPrint(ByVal sender As Object, ByVal e As Drawing.Printing.PrintEventArgs) Handles m_PrintDocument.BeginPrint
+        paginaAtual = 1
+        wdados = 0
     End Sub
 
     Private Sub m_PrintDocument_PrintPage(ByVal sender As Object, ByVal e As Drawing.Printing.PrintPageEventArgs) Handles m_PrintDocument.PrintPage
