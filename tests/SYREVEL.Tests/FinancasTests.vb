@@ -73,6 +73,14 @@ Public Class FinancasTests
                 f.Show()
                 f.txtNome.Text = marca
                 Duplo(f.dgvCr)
+                ' An open bill edited and saved twice keeps the amount typed.
+                For Each valor In {"12,50", Nothing}
+                    f.btnAlterar.PerformClick()
+                    If valor IsNot Nothing Then f.txtValor.Text = valor
+                    ApoioTelas.Responde(DialogResult.OK, Sub() f.btnGravar.PerformClick())
+                Next
+                Assert.Equal(12.5D, CDec(ApoioTelas.Escalar("select valor from ContasR where codigo = @p0", cliente)))
+                Duplo(f.dgvCr)
                 Dim msgs = ApoioTelas.Responde(DialogResult.Yes, Sub() f.btnExcluir.PerformClick())
                 Assert.Equal("Registro excluído com sucesso", msgs.Last())
             End Using
@@ -116,6 +124,8 @@ Public Class FinancasTests
                 f.txtTaxa.Text = "2,5"
                 f.btnGravar.PerformClick()
                 Assert.Equal(2.5D, CDec(ApoioTelas.Escalar("select taxa from FormaPgto where forma = @p0", marca & "X")))
+                ' The new form's code is on screen, so Excluir deletes it and no form 0.
+                Assert.Equal(CStr(ApoioTelas.Escalar("select codigo from FormaPgto where forma = @p0", marca & "X")), f.txtCodigo.Text)
                 f.txtCodigo.Text = ApoioTelas.Escalar("select codigo from FormaPgto where forma = @p0", marca & "X")
                 Dim msgs = ApoioTelas.Responde(DialogResult.Yes, Sub() f.btnExcluir.PerformClick())
                 Assert.Equal("Registro excluído com sucesso", msgs.Last())
@@ -156,6 +166,10 @@ Public Class FinancasTests
                 msgs = ApoioTelas.Responde(DialogResult.Yes, Sub() f.btnExcluir.PerformClick())
                 Assert.Equal("Creditos excluídos com sucesso", msgs.Last())
                 Assert.Equal(0, f.dgv2.Rows.Count)
+                ' A schedule stored as typed, without the mask's empty slots, gives the same two credits.
+                ApoioTelas.Executa("update FormaPgto set credito = '030/060' where codigo = @p0", forma)
+                Assert.Equal("Processo Finalizado", ApoioTelas.Responde(DialogResult.Yes, Sub() f.btnGerar.PerformClick()).Last())
+                Assert.Equal(2, f.dgv2.Rows.Count)
             End Using
         Finally
             Limpa(banco, forma)

@@ -80,6 +80,18 @@ Public Class FolhaPgtoTests
             ApoioTelas.Executa("delete from ContasFun where codigo in (select cod_fun from Funcionario where Nome in (@p0, @p1)); delete from Funcionario where Nome in (@p0, @p1)", nome, nome & " B")
         End Try
     End Sub
+
+    ' Amounts in words on contracts and receipts: cents that round up carry to the reais, and an exact
+    ' number of millions reads as such, in Funcionarios (contracts) and ContasR (receipts).
+    <Fact>
+    Public Sub ValorPorExtenso()
+        Using f As New SYREVEL.Funcionarios, r As New SYREVEL.ContasR
+            Assert.Equal("Onze Reais", f.NumeroToExtenso(10.999D).Trim())
+            Assert.Equal("Vinte e Um centavos", f.NumeroToExtenso(0.21D).Trim())
+            Assert.Equal("Dois Milhões Reais", f.NumeroToExtenso(2000000D).Trim())
+            Assert.Equal("Dois Milhões Reais", r.NumeroToExtenso(2000000D).Trim())
+        End Using
+    End Sub
 End Class
 
 ' Ferias (M11): the vacation of the employee viewed in Funcionarios, from the last months' salary entries.
