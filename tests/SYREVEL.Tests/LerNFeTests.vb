@@ -46,4 +46,32 @@ Public Class LerNFeTests
             ApoioTelas.Executa("delete from Produtos where codbarras in (@p0, @p1)", conhecido, novo)
         End Try
     End Sub
+    ' An item "SEM GTIN" becomes a new product: the products registered without a barcode keep their stock.
+    <Fact>
+    Public Sub ItemSemGtinEntraComoProdutoNovo()
+        Ambiente.Prepara()
+        Dim t = Now.Ticks Mod 100000000
+        Dim arquivo = Path.Combine(Path.GetTempPath(), "nfe" & t & ".xml")
+        Dim nfe = <nfeProc xmlns="http://www.portalfiscal.inf.br/nfe" versao="4.00"><NFe><infNFe versao="4.00">
+                      <ide><mod>55</mod><serie>1</serie><nNF>4568</nNF></ide>
+                      <emit><CNPJ>12345678000190</CNPJ><xNome>DISTRIBUIDORA CIMENTO FORTE LTDA</xNome><enderEmit><xLgr>RUA DAS INDUSTRIAS</xLgr></enderEmit></emit>
+                      <det nItem="1"><prod><cProd>AREIA</cProd><cEAN>SEM GTIN</cEAN><xProd>AREIA <%= t %></xProd><NCM>25051000</NCM><CFOP>5102</CFOP><uCom>M3</uCom><qCom>4.0000</qCom><vUnCom>90.0000</vUnCom><vProd>360.00</vProd></prod></det>
+                  </infNFe></NFe></nfeProc>
+        nfe.Save(arquivo)
+        Dim cod As Integer = ApoioTelas.Escalar("insert into Produtos (descricao, referencia, codbarras, unidade, qtd, locacao, custo, margem, venda, cod_gru, estatus, atacado) values (@p0, 'RN', '', 'UN', 1, 0, 15, 40, 21, 1, 'A', 0); select max(codigo) from Produtos where descricao = @p0", "SEM BARRAS " & t)
+        Try
+            Using f As New SYREVEL.LerNFe
+                f.Show()
+                f.txtArquivo.Text = arquivo
+                f.btnLer.PerformClick()
+                ApoioTelas.Responde(DialogResult.OK, Sub() f.btnValidar.PerformClick())
+                ApoioTelas.Responde(DialogResult.OK, Sub() f.btnConfirmar.PerformClick())
+            End Using
+            Assert.Equal(1D, CDec(ApoioTelas.Escalar("select qtd from Produtos where codigo = @p0", cod)))
+            Assert.Equal(4D, CDec(ApoioTelas.Escalar("select qtd from Produtos where descricao = @p0", "AREIA " & t)))
+        Finally
+            File.Delete(arquivo)
+            ApoioTelas.Executa("delete from Produtos where descricao in (@p0, @p1)", "SEM BARRAS " & t, "AREIA " & t)
+        End Try
+    End Sub
 End Class
