@@ -18,6 +18,8 @@ Public Class FechaCupomTests
     Public Sub CaixaRecebeOPagamentoELiberaAEmissaoECancelaOsPagamentos()
         Dim num = PedidoFiscal.Novo(0)
         Using f = Abre()
+            ' Enter on a cleared order field loads nothing.
+            PedidoFiscal.Carrega(f, "")
             PedidoFiscal.Carrega(f, num)
             Assert.Equal("65,00", f.lblDesconto.Text)
             f.cmbForma.SelectedIndex = f.cmbForma.Items.Cast(Of String).ToList().FindIndex(Function(x) x.EndsWith("  DINHEIRO CAIXA"))
