@@ -188,6 +188,46 @@ Public Class FolhaCaixa
             ' Reloads so the new rows are in the grid before the sums below.
             CarregaGrid()
         End If
+        SomaRegistros()
+        wdados = 0
+        wSaldo = 0
+        lblSaldo.Text = 0.0 : lblCredito.Text = 0.0 : lblDebito.Text = 0.0
+        ' The balance accumulates from the first grid row, so the opening row must come first.
+        ' Example: opening credit 1000, then credit 200 with debit 50, gives balances 1000 and
+        ' 1150.
+        Do While wdados <= dgv.RowCount - 1
+            wSaldo = wSaldo + (dgv.Rows(wdados).Cells(3).Value - dgv.Rows(wdados).Cells(4).Value)
+            ' The label text is String and the cell is numeric, so + adds rather than joins. The
+            ' label carries the partial sum between rows and is formatted only after the loop.
+            lblCredito.Text = lblCredito.Text + dgv.Rows(wdados).Cells(3).Value
+            lblDebito.Text = lblDebito.Text + dgv.Rows(wdados).Cells(4).Value
+            dgv.Rows(wdados).Cells(5).Value = wSaldo
+            ' A negative running balance turns that row's Saldo red.
+            If wSaldo < 0 Then dgv.Rows(wdados).Cells(5).Style.ForeColor = Color.Red
+
+            ' Forecast ("?") debits are brown and credits green. Confirmed ("$") debits are red
+            ' and credits blue. Zero amounts keep the default colour.
+            If dgv.Rows(wdados).Cells(4).Value > 0 And dgv.Rows(wdados).Cells(6).Value = "?" Then dgv.Rows(wdados).Cells(4).Style.ForeColor = Color.Brown
+            If dgv.Rows(wdados).Cells(3).Value > 0 And dgv.Rows(wdados).Cells(6).Value = "?" Then dgv.Rows(wdados).Cells(3).Style.ForeColor = Color.Green
+            If dgv.Rows(wdados).Cells(4).Value > 0 And dgv.Rows(wdados).Cells(6).Value = "$" Then dgv.Rows(wdados).Cells(4).Style.ForeColor = Color.Red
+            If dgv.Rows(wdados).Cells(3).Value > 0 And dgv.Rows(wdados).Cells(6).Value = "$" Then dgv.Rows(wdados).Cells(3).Style.ForeColor = Color.Blue
+
+
+            wdados = wdados + 1
+        Loop
+        ' "##,##0.00" groups thousands and keeps two decimals, using the current culture's
+        ' separators.
+        lblCredito.Text = Format(Convert.ToDouble(lblCredito.Text), "##,##0.00")
+        lblDebito.Text = Format(Convert.ToDouble(lblDebito.Text), "##,##0.00")
+        lblSaldo.Text = Format(Convert.ToDouble(wSaldo), "##,##0.00")
+
+    End Sub
+
+    ''' <summary>
+    ''' Puts the day's credit and debit sums for the chosen bank into each "Registro" row, for the
+    ''' refresh button and after an entry is saved, corrected or deleted.
+    ''' </summary>
+    Private Sub SomaRegistros()
         wdados = 0
         Dim dbc As New ClnBancos
         Dim dbs3 As SqlDataReader
@@ -222,38 +262,6 @@ Public Class FolhaCaixa
 
             wdados = wdados + 1
         Loop
-        wdados = 0
-        wSaldo = 0
-        lblSaldo.Text = 0.0 : lblCredito.Text = 0.0 : lblDebito.Text = 0.0
-        ' The balance accumulates from the first grid row, so the opening row must come first.
-        ' Example: opening credit 1000, then credit 200 with debit 50, gives balances 1000 and
-        ' 1150.
-        Do While wdados <= dgv.RowCount - 1
-            wSaldo = wSaldo + (dgv.Rows(wdados).Cells(3).Value - dgv.Rows(wdados).Cells(4).Value)
-            ' The label text is String and the cell is numeric, so + adds rather than joins. The
-            ' label carries the partial sum between rows and is formatted only after the loop.
-            lblCredito.Text = lblCredito.Text + dgv.Rows(wdados).Cells(3).Value
-            lblDebito.Text = lblDebito.Text + dgv.Rows(wdados).Cells(4).Value
-            dgv.Rows(wdados).Cells(5).Value = wSaldo
-            ' A negative running balance turns that row's Saldo red.
-            If wSaldo < 0 Then dgv.Rows(wdados).Cells(5).Style.ForeColor = Color.Red
-
-            ' Forecast ("?") debits are brown and credits green. Confirmed ("$") debits are red
-            ' and credits blue. Zero amounts keep the default colour.
-            If dgv.Rows(wdados).Cells(4).Value > 0 And dgv.Rows(wdados).Cells(6).Value = "?" Then dgv.Rows(wdados).Cells(4).Style.ForeColor = Color.Brown
-            If dgv.Rows(wdados).Cells(3).Value > 0 And dgv.Rows(wdados).Cells(6).Value = "?" Then dgv.Rows(wdados).Cells(3).Style.ForeColor = Color.Green
-            If dgv.Rows(wdados).Cells(4).Value > 0 And dgv.Rows(wdados).Cells(6).Value = "$" Then dgv.Rows(wdados).Cells(4).Style.ForeColor = Color.Red
-            If dgv.Rows(wdados).Cells(3).Value > 0 And dgv.Rows(wdados).Cells(6).Value = "$" Then dgv.Rows(wdados).Cells(3).Style.ForeColor = Color.Blue
-
-
-            wdados = wdados + 1
-        Loop
-        ' "##,##0.00" groups thousands and keeps two decimals, using the current culture's
-        ' separators.
-        lblCredito.Text = Format(Convert.ToDouble(lblCredito.Text), "##,##0.00")
-        lblDebito.Text = Format(Convert.ToDouble(lblDebito.Text), "##,##0.00")
-        lblSaldo.Text = Format(Convert.ToDouble(wSaldo), "##,##0.00")
-
     End Sub
 
     Private Sub btnGravLan_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnGravLan.Click
@@ -317,37 +325,7 @@ Public Class FolhaCaixa
                 End If
                 wdados = wdados + 1
             Loop
-            wdados = 0
-            Dim dbc As New ClnBancos
-            Dim dbs3 As SqlDataReader
-            ' The credit and debit cells of each "Registro" row are refreshed here.
-            Do While wdados <= dgv.RowCount - 1
-                If dgv.Rows(wdados).Cells(2).Value.ToString.ToUpper = "REGISTRO" Then
-                    With dbc
-                        .Registro = dgv.Rows(wdados).Cells(1).Value
-                        .Unidade = 0
-                    End With
-                    dbs3 = dbc.SomaCreditos(Trim(cmbBanco.Text.Substring(0, 2)))
-                    Try
-                        If dbs3.Read = True Then
-                            dgv.Rows(wdados).Cells(3).Value = dbs3("VCred")
-                        End If
-                    Catch ex As Exception
-                        dgv.Rows(wdados).Cells(3).Value = 0.0
-                    End Try
-                    dbs3.Close()
-                    dbs3 = dbc.SomaDebitos(Trim(cmbBanco.Text.Substring(0, 2)))
-                    Try
-                        If dbs3.Read = True Then
-                            dgv.Rows(wdados).Cells(4).Value = dbs3("VDeb")
-                        End If
-                    Catch ex As Exception
-                        dgv.Rows(wdados).Cells(4).Value = 0.0
-                    End Try
-                    dbs3.Close()
-                End If
-                wdados = wdados + 1
-            Loop
+            SomaRegistros()
             wdados = 0
             wSaldo = 0
             lblSaldo.Text = 0.0 : lblCredito.Text = 0.0 : lblDebito.Text = 0.0
@@ -517,36 +495,7 @@ Public Class FolhaCaixa
                 wdados = wdados + 1
             Loop
 
-            wdados = 0
-            Dim dbc As New ClnBancos
-            Dim dbs3 As SqlDataReader
-            Do While wdados <= dgv.RowCount - 1
-                If dgv.Rows(wdados).Cells(2).Value.ToString.ToUpper = "REGISTRO" Then
-                    With dbc
-                        .Registro = dgv.Rows(wdados).Cells(1).Value
-                        .Unidade = 0
-                    End With
-                    dbs3 = dbc.SomaCreditos(Trim(cmbBanco.Text.Substring(0, 2)))
-                    Try
-                        If dbs3.Read = True Then
-                            dgv.Rows(wdados).Cells(3).Value = dbs3("VCred")
-                        End If
-                    Catch ex As Exception
-                        dgv.Rows(wdados).Cells(3).Value = 0.0
-                    End Try
-                    dbs3.Close()
-                    dbs3 = dbc.SomaDebitos(Trim(cmbBanco.Text.Substring(0, 2)))
-                    Try
-                        If dbs3.Read = True Then
-                            dgv.Rows(wdados).Cells(4).Value = dbs3("VDeb")
-                        End If
-                    Catch ex As Exception
-                        dgv.Rows(wdados).Cells(4).Value = 0.0
-                    End Try
-                    dbs3.Close()
-                End If
-                wdados = wdados + 1
-            Loop
+            SomaRegistros()
 
             wdados = 0
             wSaldo = 0
@@ -611,36 +560,7 @@ Public Class FolhaCaixa
                     MessageBox.Show("Registro excluído com sucesso", lblSequencia.Text, MessageBoxButtons.OK, MessageBoxIcon.Information)
                     lblSequencia.Text = 0
                     CarregaGrid()
-                    wdados = 0
-                    Dim dbc As New ClnBancos
-                    Dim dbs3 As SqlDataReader
-                    Do While wdados <= dgv.RowCount - 1
-                        If dgv.Rows(wdados).Cells(2).Value.ToString.ToUpper = "REGISTRO" Then
-                            With dbc
-                                .Registro = dgv.Rows(wdados).Cells(1).Value
-                                .Unidade = 0
-                            End With
-                            dbs3 = dbc.SomaCreditos(Trim(cmbBanco.Text.Substring(0, 2)))
-                            Try
-                                If dbs3.Read = True Then
-                                    dgv.Rows(wdados).Cells(3).Value = dbs3("VCred")
-                                End If
-                            Catch ex As Exception
-                                dgv.Rows(wdados).Cells(3).Value = 0.0
-                            End Try
-                            dbs3.Close()
-                            dbs3 = dbc.SomaDebitos(Trim(cmbBanco.Text.Substring(0, 2)))
-                            Try
-                                If dbs3.Read = True Then
-                                    dgv.Rows(wdados).Cells(4).Value = dbs3("VDeb")
-                                End If
-                            Catch ex As Exception
-                                dgv.Rows(wdados).Cells(4).Value = 0.0
-                            End Try
-                            dbs3.Close()
-                        End If
-                        wdados = wdados + 1
-                    Loop
+                    SomaRegistros()
 
                     wdados = 0
                     wSaldo = 0
