@@ -7,7 +7,7 @@ Partial Public Class Pedido
         Dim erro As Exception
         Try
             Dim eg As New ClnEntregas
-            ' A failure is kept only in erro. The grid then keeps whatever was bound or styled up
+            ' A failure is kept in erro and shown. The grid then keeps whatever was bound or styled up
             ' to that point.
             dgvEntrega.DataSource = eg.ListaEntrega(Trim(txtPedido.Text)).Tables(0)
             dgvEntrega.AlternatingRowsDefaultCellStyle.BackColor = Color.Silver
@@ -28,6 +28,7 @@ Partial Public Class Pedido
 
         Catch ex As Exception
             erro = ex
+            MessageBox.Show(ex.Message, "Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
@@ -90,6 +91,7 @@ Partial Public Class Pedido
             End If
 
             'Calcula Total de Pedidos Entregues
+            leitor.Close()
             leitor = c.TotalPEntr(Trim(Format(dtpDatEntrega.Value, "dd/MM/yyyy")))
             If leitor.Read = True Then
                 Try
@@ -100,6 +102,7 @@ Partial Public Class Pedido
             Else
                 lblPedEntre.Text = 0
             End If
+            leitor.Close()
 
             Dim desco As String
             Dim conV As New ClnVendas
@@ -110,6 +113,7 @@ Partial Public Class Pedido
             Else
                 desco = 0
             End If
+            readerdesco.Close()
             Label16.Text = Format(Convert.ToDouble(lblTotalNota.Text), "##,##0.00")
             Label10.Text = Format(Convert.ToDouble(desco), "##,##0.00")
             ' Label16 keeps the gross total and Label10 the discount before the discount is taken
@@ -129,6 +133,7 @@ Partial Public Class Pedido
                 End Try
             End If
 
+            leitor.Close()
             leitor = c.TotalIPedido(txtPedido.Text)
             If leitor.Read = True Then
                 Try
@@ -137,6 +142,7 @@ Partial Public Class Pedido
 
                 End Try
             End If
+            leitor.Close()
             ' wTot is the scheduled total minus the ordered total. For example, 7 scheduled
             ' against 10 ordered gives -3, so items are unscheduled. Zero means they match. A
             ' positive value means more is scheduled than ordered.
@@ -190,6 +196,8 @@ Partial Public Class Pedido
                 txtValPago.Text = 0
             End Try
         End If
+
+        leitor.Close()
 
         ' From here lblPago holds the amount paid and txtValPago the amount still owed;
         ' lblTotalNota must already hold the net total set by CarregaGrid2. Example: total
@@ -249,8 +257,9 @@ Partial Public Class Pedido
                     dgv.Columns("referencia").Width = 60
                     dgv.Columns("descricao").Width = 260
                     dgv.Columns("unidade").Width = 30
-                    dgv.Columns("venda").DefaultCellStyle.Format = "C2"
-                    dgv.Columns("venda").Width = 70
+                    ' Column 4 is "venda", or "Venda" for wholesale (Mono looks names up by case).
+                    dgv.Columns(4).DefaultCellStyle.Format = "C2"
+                    dgv.Columns(4).Width = 70
 
                     dgv.Columns(0).DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomCenter
                     dgv.Columns(3).DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomRight
@@ -272,6 +281,7 @@ Partial Public Class Pedido
 
 
         Catch ex As Exception
+            MessageBox.Show(ex.Message, "Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
         End Try
     End Sub
@@ -297,6 +307,7 @@ Partial Public Class Pedido
 
         Catch ex As Exception
             erro = ex
+            MessageBox.Show(ex.Message, "Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
     Private Sub btnSair_Click(sender As Object, e As EventArgs) Handles btnSair.Click
@@ -307,11 +318,13 @@ Partial Public Class Pedido
 
         Dim v As New ClnVendas
 
-        ' CInt throws on non-numeric text, and that happens before any unlock or port close.
-        v.NumPedido = CInt(txtPedido.Text)
+        ' Non-numeric or empty text gives 0, so the port is still closed and the form closes.
+        Dim numPed As Integer
+        Integer.TryParse(txtPedido.Text, numPed)
+        v.NumPedido = numPed
 
         ' Only a real order number is unlocked, so other screens can open it again.
-        If txtPedido.Text > 0 Then
+        If numPed > 0 Then
 
             v.DesbloqueiaPed()
         End If
