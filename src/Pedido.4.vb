@@ -15,9 +15,9 @@ Partial Public Class Pedido
         paginaAtual = 1
 
 
-        ' Substring(0, 1) throws when the condition text is empty. A value starting with "E"
+        ' An empty condition text is not a delivery order. A value starting with "E"
         ' marks a delivery order.
-        If cmbCond_ped.Text.Substring(0, 1) = "E" Then
+        If cmbCond_ped.Text.StartsWith("E", StringComparison.Ordinal) Then
             If txtEndEntre.Text.Length < 1 Or txtBaiEntre.Text.Length < 1 Or txtEndEntre.Text.Length < 1 Then
 
                 ' This is a warning only, and printing continues with whatever address data
@@ -59,6 +59,7 @@ Partial Public Class Pedido
                 ' The StreamWriter replaces any earlier Texto.txt in wLocalImp, so only the
                 ' latest receipt stays on disk.
                 sw = New System.IO.StreamWriter(Login.wLocalImp & "\Texto.txt")
+                Try
                 Dim bufftipo As String
                 Dim nomeposto As String
 
@@ -105,7 +106,7 @@ Partial Public Class Pedido
                 treg = treg & ce & cn & txtNome.Text & "  " & mskTelefone.Text & ceb & vbNewLine
                 treg = treg & ce & "------------------------------------------" & ceb & vbNewLine
 
-                If cmbCond_ped.Text.Substring(0, 1) = "E" Then
+                If cmbCond_ped.Text.StartsWith("E", StringComparison.Ordinal) Then
                     treg = treg & ce & "*--------- LOCAL DE ENTREGA ---------*" & ceb & vbNewLine
                     treg = treg & wnegr & "...." & cmbTipoPed.Text.ToUpper & wItalic & vbNewLine
 
@@ -271,7 +272,7 @@ Partial Public Class Pedido
 
                 End If
 
-                If Val(ts) > 0 Then
+                If CDbl(ts) > 0 Then
                     treg = treg & wnegr & cn & "TOTAL.." & FormatCurrency(CDbl(tt), 2) & " Desc. S/Pedido." & FormatCurrency(CDbl(ts), 2) & wItalic & vbNewLine
 
                 Else
@@ -409,7 +410,10 @@ Partial Public Class Pedido
                     End If
                 End If
 
-                Emitindo.Close()
+                Finally
+                    sw.Close()
+                    Emitindo.Close()
+                End Try
 
             Else
 
