@@ -144,6 +144,7 @@ Partial Public Class Pedido
                     End If
                 End If
             Loop
+            listServ.Close()
             linha += 1
             wdados += 1
         Loop
@@ -240,6 +241,12 @@ Partial Public Class Pedido
         ' Only one page is ever produced, so item or payment rows that do not fit before yPos are
         ' not printed anywhere.
         e.HasMorePages = False
+        lpen1.Dispose()
+        fonte13.Dispose()
+        fonte18n.Dispose()
+        fonte10n.Dispose()
+        fonteTit.Dispose()
+        fonte12n.Dispose()
     End Sub
 
     Private Sub btnExcluir_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnExcluir.Click
@@ -247,8 +254,9 @@ Partial Public Class Pedido
         Dim SeqPed As String
         Dim Codigo As String
         Dim lLoc As String
-        ' CurrentRow is read before the Try, so an exception here, with no current row, is not
-        ' caught by this handler.
+        ' CurrentRow is read before the Try; with no current row the handler returns without
+        ' doing anything.
+        If dgvItens.CurrentRow Is Nothing Then Exit Sub
         SeqPed = dgvItens.CurrentRow.Cells(0).Value
         Codigo = dgvItens.CurrentRow.Cells(10).Value
         lLoc = dgvItens.CurrentRow.Cells(3).Value
@@ -282,16 +290,16 @@ Partial Public Class Pedido
 
                 With inst
                     .valor = lValor
-                    ' Double spaces are deleted, not collapsed, so "Rua  Sete" becomes "RuaSete".
-                    ' "&" becomes "e", and quotes and accent marks are removed.
-                    .Nome = txtNome.Text.Replace("  ", "").Replace("&", "e").Replace("'", "").Replace("""", "").Replace("´", "").Replace("`", "")
-                    .Endereco = txtEndereco.Text.Replace("  ", "").Replace("&", "e").Replace("'", "").Replace("""", "").Replace("´", "").Replace("`", "")
+                    ' A double space becomes one space, "&" becomes "e", and quotes and accent marks are
+                    ' removed.
+                    .Nome = txtNome.Text.Replace("  ", " ").Replace("&", "e").Replace("'", "").Replace("""", "").Replace("´", "").Replace("`", "")
+                    .Endereco = txtEndereco.Text.Replace("  ", " ").Replace("&", "e").Replace("'", "").Replace("""", "").Replace("´", "").Replace("`", "")
                     .Bairro = txtBairro.Text
                     .Cidade = txtCidade.Text
                     .Telefone = mskTelefone.Text
                     .NumPedido = txtPedido.Text
                     .Cpf_cnpj = mskCPF.Text
-                    .EnderecoEnt = txtEndEntre.Text.Replace("  ", "").Replace("&", "e").Replace("'", "").Replace("""", "").Replace("´", "").Replace("`", "")
+                    .EnderecoEnt = txtEndEntre.Text.Replace("  ", " ").Replace("&", "e").Replace("'", "").Replace("""", "").Replace("´", "").Replace("`", "")
                     .BairroEnt = txtBaiEntre.Text
                     .CEP = mskCEP.Text
                     .CEPEnt = mskCEPEntre.Text
@@ -303,7 +311,7 @@ Partial Public Class Pedido
                     ' the item is already deleted.
                     .Cond_Ped = cmbCond_ped.Text.Substring(0, 1)
                     .TipoPedido = cmbTipoPed.Text.Substring(0, 1)
-                    .Observacao = txtObs.Text.Replace("  ", "").Replace("&", "e").Replace("'", "").Replace("""", "").Replace("´", "").Replace("`", "")
+                    .Observacao = txtObs.Text.Replace("  ", " ").Replace("&", "e").Replace("'", "").Replace("""", "").Replace("´", "").Replace("`", "")
                     .Disponivel = lDispo
                     ' Only the comma is converted: "12,50" becomes "12.50".
                     .Frete = lblFrete.Text.Replace(",", ".")
