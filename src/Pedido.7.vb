@@ -107,6 +107,7 @@ Partial Public Class Pedido
             ' previous item's quantity.
             txtQtd.Text = 0
         End If
+        StProdutos.Close()
     End Sub
 
     Private Sub dgv_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles dgv.DoubleClick
@@ -168,6 +169,7 @@ Partial Public Class Pedido
                     lblCredito.Text = 0.00
                 End Try
             End If
+            Stclientes.Close()
         End If
     End Sub
 
@@ -220,6 +222,8 @@ Partial Public Class Pedido
                 txtFator1.Enabled = False
             End If
         Catch ex As Exception
+        Finally
+            If StProdutos IsNot Nothing Then StProdutos.Close()
         End Try
     End Sub
 
@@ -242,6 +246,8 @@ Partial Public Class Pedido
 
             End If
         Catch ex As Exception
+        Finally
+            If StProdutos IsNot Nothing Then StProdutos.Close()
         End Try
 
         If e.KeyChar = Convert.ToChar(13) Then
@@ -280,6 +286,7 @@ Partial Public Class Pedido
     Private Sub txtQtd_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtQtd.Validating
         Dim StProdutos As SqlDataReader
         Dim ClnProduto As ClnProduto
+        wDescItem = 0.00
         Try
             ClnProduto = New ClnProduto
             StProdutos = ClnProduto.PesqProd(txtCodigo.Text)
@@ -310,6 +317,7 @@ Partial Public Class Pedido
                 wDescMargem = Replace(wDescMargem, ",", ".")
                 wM1 = Replace(wM1, ",", ".")
                 wM2 = Replace(wM2, ",", ".")
+                wQtd = Replace(wQtd, ",", ".")
                 wDescItem = 0.00
                 ' Tiered per-unit discount, keyed to the product's minimum quantity. Up to the
                 ' minimum there is none, up to 3x it uses margemvenda, up to 11x campo1, and above
@@ -330,6 +338,8 @@ Partial Public Class Pedido
 
             End If
         Catch ex As Exception
+        Finally
+            If StProdutos IsNot Nothing Then StProdutos.Close()
         End Try
 
     End Sub
