@@ -22,9 +22,11 @@ Partial Public Class Pedido
         If wFCal = "1" Then
             Label24.Text = "Compr."
             Label25.Text = "Qtd.:"
-            ' The texts are multiplied through late-bound conversion to Double, so an empty or
-            ' non-numeric factor throws.
-            txtQtd.Text = txtFator1.Text * txtFator2.Text
+            ' The texts are multiplied through late-bound conversion to Double only when both
+            ' factors are numeric; otherwise Qtd is left as it is.
+            If IsNumeric(txtFator1.Text) AndAlso IsNumeric(txtFator2.Text) Then
+                txtQtd.Text = txtFator1.Text * txtFator2.Text
+            End If
             txtObservacao.Text = "Qtd " & txtFator1.Text & " Pç de " & txtFator2.Text & " Mt2"
         ElseIf wFCal = "2" Then
             Label25.Text = "Tam."
@@ -170,12 +172,12 @@ Partial Public Class Pedido
                     If Val(txtQtd.Text) >= Val(wmin) Then
                         wdesconto = 0
                     End If
-                    ' A warning appears only when 0 < balance <= minimum. A negative balance gives
-                    ' the zero-stock message, and a balance of exactly 0 gives neither.
+                    ' The low-stock warning appears when 0 < balance <= minimum. A balance of 0 or
+                    ' less gives the zero-stock message.
                     If Val(saldo) <= Val(wmin) And Val(saldo) > 0 Then
                         MessageBox.Show("Produto com Estoque abaixo do Mínimo..", "* A t e n ç ã o *")
                     End If
-                    If Val(saldo) < 0 Then
+                    If Val(saldo) <= 0 Then
                         MessageBox.Show("Produto com Estoque Zerado..", "* A t e n ç ã o *")
                     End If
                     If IsNumeric(txtQtd.Text) = False Then
@@ -289,6 +291,7 @@ Partial Public Class Pedido
                     txtCodigo.Clear()
 
                 End If
+                tabela.Close()
             End If
             ' These fields are cleared and the focus returns to the product field on every Enter,
             ' including when no code was typed or no product was found.
@@ -305,7 +308,7 @@ Partial Public Class Pedido
     ''' and price in cell 4.
     ''' </summary>
     Private Sub dgv_KeyDown(sender As System.Object, e As System.Windows.Forms.KeyEventArgs) Handles dgv.KeyDown
-        Dim tabela As SqlDataReader
+        Dim tabela As SqlDataReader = Nothing
         Try
             txtCodigo.Text = dgv.CurrentRow.Cells(5).Value
             lblDescricao.Text = dgv.CurrentRow.Cells(2).Value
@@ -351,6 +354,8 @@ Partial Public Class Pedido
                 Label24.Text = "Qtd.:"
             End If
         Catch ex As Exception
+        Finally
+            If tabela IsNot Nothing Then tabela.Close()
         End Try
         If e.KeyValue = Keys.Enter Then
             ' Rule 6 goes straight to Fator2 because Fator1 is already filled from campo3.
