@@ -13,6 +13,9 @@ Public Class PesqProd
             Else
                 Dim pp As New ClnProduto
                 Dim rd As SqlDataReader = pp.PesqProdBarras(txtBarras.Text)
+                Dim fotoAnterior As Image = PicFoto.Image
+                PicFoto.Image = Nothing
+                If fotoAnterior IsNot Nothing Then fotoAnterior.Dispose()
                 If rd.Read Then
                     lblBarras.Text = txtBarras.Text
                     lblRefer.Text = rd.Item("referencia")
@@ -24,17 +27,14 @@ Public Class PesqProd
                     Dim venda As New ClnVendas
                     ' The photo is Foto\<codigo>.jpg beside the executable, with Foto\Deposito.jpg
                     ' as the default.
-                    Dim wImgAnt As Image = PicFoto.Image
                     If File.Exists(Application.StartupPath & "\Foto\" & Trim(lblCod.Text) & ".jpg") = True Then
                         PicFoto.Visible = True
                         PicFoto.Image = Image.FromFile(Application.StartupPath & "\Foto\" & Trim(lblCod.Text) & ".jpg")
-                        If wImgAnt IsNot Nothing Then wImgAnt.Dispose()
                         PicFoto.SizeMode = PictureBoxSizeMode.StretchImage
                     Else
                         If File.Exists(Application.StartupPath & "\Foto\Deposito.jpg") = True Then
                             PicFoto.Visible = True
                             PicFoto.Image = Image.FromFile(Application.StartupPath & "\Foto\Deposito.jpg")
-                            If wImgAnt IsNot Nothing Then wImgAnt.Dispose()
                             PicFoto.SizeMode = PictureBoxSizeMode.StretchImage
                         End If
                     End If
@@ -47,6 +47,7 @@ Public Class PesqProd
                     PicFoto.Visible = True
                     PicFoto.SizeMode = PictureBoxSizeMode.StretchImage
                 End If
+                rd.Close()
                 ' Clearing after each search readies the field for the next scan, while the labels
                 ' keep the last result.
                 txtBarras.Clear()
