@@ -40,6 +40,7 @@ Partial Public Class Pessoal
                 .DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomCenter
             End With
         Catch ex As Exception
+            If Not IsDisposed Then MsgBox("Erro ao carregar a lista de férias" + vbCrLf + ex.Message)
         End Try
     End Sub
     'Experiencia
@@ -76,6 +77,7 @@ Partial Public Class Pessoal
                 .DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomCenter
             End With
         Catch ex As Exception
+            If Not IsDisposed Then MsgBox("Erro ao carregar a lista de experiência" + vbCrLf + ex.Message)
         End Try
     End Sub
     'Contas A Pagar
