@@ -6,7 +6,8 @@ Partial Public Class Princi
 
     ''' <summary>
     ''' Lists quotes filtered by dtpData, the field chosen in cmbCampo and the trimmed TextBox1
-    ''' text. Any error is swallowed, which can leave the grid partly formatted.
+    ''' text. Any error is shown, unless the form has already closed, and can leave the grid partly
+    ''' formatted.
     ''' </summary>
     Private Sub CarregaGrid()
         Try
@@ -92,7 +93,7 @@ Partial Public Class Princi
             End With
 
         Catch ex As Exception
-
+            If Not IsDisposed Then MessageBox.Show(ex.Message, "Atenção")
         End Try
     End Sub
 
@@ -412,7 +413,7 @@ Partial Public Class Princi
 
         Try
             Dim objVendas As New ClnVendas
-            Dim dr1 As SqlClient.SqlDataReader = objVendas.VerifiEmp("")
+            Using dr1 As SqlClient.SqlDataReader = objVendas.VerifiEmp("")
             If dr1.Read() Then
                 ' The stored chave_key is passed through Login.Crypt before it is kept in wAtiv.
                 wAtiv = Login.Crypt(Trim(dr1.Item("chave_key")))
@@ -433,6 +434,7 @@ Partial Public Class Princi
                 End Try
 
             End If
+            End Using
         Catch ex As Exception
             ' Any failure in reading the company row shows this message, but the form still opens
             ' with the rest already loaded.
