@@ -37,9 +37,9 @@ Partial Public Class Princi
             CarregaGrid2()
             CarregaGrid4()
 
+            Dim DTpub As SqlDataReader = Nothing
             Try
 
-                Dim DTpub As SqlDataReader
                 Dim tbl As New ClnVendas
 
                 DTpub = tbl.SATECFImp("")
@@ -55,6 +55,8 @@ Partial Public Class Princi
                 End If
             Catch ex As Exception
 
+            Finally
+                If DTpub IsNot Nothing Then DTpub.Close()
             End Try
 
             ' Formatting to dd/MM/yyyy and parsing back with CDate drops the time of day, so dates
@@ -621,12 +623,19 @@ Partial Public Class Princi
             ' With no resolver, Load does not fetch external DTDs or entities named in the file.
             doc.XmlResolver = Nothing
             ' inserimos nosso texto no documento
-            doc.Load(leitor)
+            Try
+                doc.Load(leitor)
+            Catch ex As XmlException
+                MessageBox.Show("O arquivo selecionado não contém um XML válido.")
+                Exit Sub
+            Finally
+                leitor.Close()
+            End Try
 
             ' False truncates ENT.Txt, so only this command is left in it.
             Dim ARQ As New StreamWriter(Login.wLocalACBr & "\ENT.Txt", False)
 
-            ARQ.WriteLine("SAT.ImprimirExtratoCancelamento(" & wcaminhoarq & "," & wcaminhoarq)
+            ARQ.WriteLine("SAT.ImprimirExtratoCancelamento(" & wcaminhoarq & "," & wcaminhoarq & ")")
             ARQ.Close()
 
         End If

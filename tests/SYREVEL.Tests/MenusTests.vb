@@ -309,7 +309,7 @@ Public Class MenusTests
         Try
             p.Show()
             Dim cmds = ComandosACBr(Sub() ApoioTelas.Atende(arq, DialogResult.OK, Sub() p.BuscarCupomSATCanceladoToolStripMenuItem.PerformClick()))
-            Assert.Equal({"SAT.ImprimirExtratoCancelamento(" & arq & "," & arq}, cmds)
+            Assert.Equal({"SAT.ImprimirExtratoCancelamento(" & arq & "," & arq & ")"}, cmds)
         Finally
             Ambiente.Login.wCupomFisc = fisc
             p.Close()
