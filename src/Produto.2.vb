@@ -21,8 +21,8 @@ Partial Public Class Produto
                 End If
             End If
             dgv.AlternatingRowsDefaultCellStyle.BackColor = Color.LightCyan
-            ' The column names must match the returned DataTable. A missing name throws, and the
-            ' empty Catch hides it, so the remaining widths and formats are skipped.
+            ' The column names must match the returned DataTable. A missing name throws, the
+            ' Catch reports it, and the remaining widths and formats are skipped.
             dgv.Columns("codigo").Width = 40
             dgv.Columns("Grupo").Width = 100
             dgv.Columns("referencia").Width = 70
@@ -54,7 +54,7 @@ Partial Public Class Produto
                 .DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomRight
             End With
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
     Private Sub CarregaGrid2()
@@ -62,7 +62,7 @@ Partial Public Class Produto
             Dim objCl As New ClnProduto
             With objCl
                 ' Cell 0 of the selected row is taken as the product code. With no current row
-                ' this throws, and the Catch leaves dgv2 showing its previous contents.
+                ' this throws, and the Catch clears dgv2.
                 .Codigo = dgv.CurrentRow.Cells(0).Value
                 ' The dates are passed as the pickers' display text, so the format the lookup
                 ' receives follows the picker format.
@@ -83,7 +83,8 @@ Partial Public Class Produto
             End With
 
         Catch ex As Exception
-
+            dgv2.DataSource = Nothing
+            If dgv.CurrentRow IsNot Nothing Then MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
     Private Sub CarregaGrid3()
@@ -114,7 +115,8 @@ Partial Public Class Produto
             End With
 
         Catch ex As Exception
-
+            dgv3.DataSource = Nothing
+            If dgv.CurrentRow IsNot Nothing Then MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
     ''' <summary>
@@ -165,7 +167,7 @@ Partial Public Class Produto
                 If resp = vbYes Then
                     Dim objcls As New ClnProduto
                     ' If Excluir throws, the success message, the log entry and the grid reloads
-                    ' are all skipped, and only erro is set.
+                    ' are all skipped, erro is set and the error is shown.
                     objcls.Excluir(cod)
                     MessageBox.Show("Registro excluído com sucesso", cod, MessageBoxButtons.OK, MessageBoxIcon.Information)
                     ' The log is written only after Excluir returns, so each logged deletion
@@ -190,6 +192,7 @@ Partial Public Class Produto
                 CarregaGrid3()
             Catch ex As Exception
                 erro = 1
+                MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
             End Try
         End If
     End Sub
