@@ -46,7 +46,7 @@ Partial Public Class Produto
         Dim NomeFoto As String
         Dim imagemBytes As Byte()
         Dim cln As ClnProduto
-        Dim rs As SqlDataReader
+        Dim rs As SqlDataReader = Nothing
         Dim stream As MemoryStream
         ' Needs an access level above 3 and a Cod_Aux of at least two characters after trimming.
         ' Val reads non-numeric wAcesso as 0. If either test fails, the click does nothing.
@@ -130,6 +130,7 @@ Partial Public Class Produto
                 ' Endereco da empresa
                 ''''''''''''''''''
                 Login.wcxbanco = "Data Source=" & Login.wEmpEndRepli & ";Initial Catalog=DB_Deposito;user id=sa;pwd=DB_PASSWORD_PLACEHOLDER"
+                Try
                 ''''''''''''''''
                 ' Validar se Produto ja existe
                 '''''''''''''''''''''''''''
@@ -139,35 +140,38 @@ Partial Public Class Produto
                 '''''''''''''''''''''''
                 rs = roda.PesqProdCAux(Trim(txtCod_Aux.Text))
                 ' Login.wcxbanco is shared and points at the branch from the switch above until
-                ' the restore below. Any early exit added in between leaves later queries going to
-                ' the branch. A row here takes the update path; no row takes the insert path.
+                ' the restore below. The Finally block below restores it on any exit.
+                ' A row here takes the update path; no row takes the insert path.
                 If rs.Read = True Then
                     MessageBox.Show("Produto localizado, Tecle enter para atualizar..", "Replicação de Produtos")
                     ''''''''''''''''''
                     ' Update PRODUTO
                     '''''''''''''''''
                     Try
-                        ' An exception from the update is dropped, and the photo step still runs.
+                        ' An exception from the update is reported, and the photo step still runs.
                         cln.AlterarCx()
                     Catch ex As Exception
-
+                        MessageBox.Show("Problema na atualização do Produto: " & ex.Message, "Atenção")
                     End Try
                     stream = New MemoryStream()
                     ' With no photo, no update is issued, so the branch keeps its current
                     ' FotoProduto.
                     If IsNothing(picFoto.Image) = False Then
+                        Dim fotoOk As Boolean = True
                         Try
                             ' The photo is saved as JPEG whatever format the picture was loaded
                             ' in.
                             picFoto.Image.Save(stream, System.Drawing.Imaging.ImageFormat.Jpeg)
                         Catch ex As Exception
                             MessageBox.Show("Problema na Gravação da Imagem", "Atenção")
+                            fotoOk = False
                         End Try
-                        imagemBytes = stream.GetBuffer
+                        imagemBytes = stream.ToArray
                         NomeFoto = "?"
                         ''''''''''
                         'Grava foto Produto
                         ''''''''''''''''''
+                        If fotoOk Then
                         Using cnx As SqlConnection = New SqlConnection(Login.wcxbanco)
                             ' This is keyed by cod_aux, not by the product code, so every row with
                             ' this cod_aux gets the photo.
@@ -181,9 +185,11 @@ Partial Public Class Produto
                                     cmd.ExecuteNonQuery()
                                 Catch ex As Exception
                                     errorM = ex
+                                    MessageBox.Show("Problema na Gravação da Imagem: " & ex.Message, "Atenção")
                                 End Try
                             End Using
                         End Using
+                        End If
 
                         For Each b As Byte In imagemBytes
                             stream.WriteByte(b)
@@ -201,13 +207,16 @@ Partial Public Class Produto
                     Try
                         cln.Gravar()
                     Catch ex As Exception
-
+                        MessageBox.Show("Problema na replicação do Produto: " & ex.Message, "Atenção")
                     End Try
                 End If
+                Finally
+                If rs IsNot Nothing Then rs.Close()
                 ''''''''''''''''''''''''''''''''''''
                 ' Reataurar endereco da empresa
                 ''''''''''''''''''''''''''''''''''''
                 Login.wcxbanco = "Data Source=" & Login.wLinha1 & "user id=sa;pwd=DB_PASSWORD_PLACEHOLDER"
+                End Try
                 ' Only these fields go back to commas. Campo1 to Campo3, Max, Qtd, Locacao and the
                 ' index label keep their periods.
                 txtVenda.Text = Replace(txtVenda.Text.ToString, ".", ",")
