@@ -6,6 +6,7 @@ Public Class Reajuste
             ' Turns the percentage into a factor: 10 becomes 1 + 10/100 = 1.1, shown as "1,1"
             ' under a comma-decimal culture. The next two lines drop group periods and make the
             ' comma a period, giving "1.1".
+            If txtQtd.Text.Trim() = "" Then txtQtd.Text = "0"
             txtQtd.Text = 1 + (txtQtd.Text / 100)
             txtQtd.Text = Replace(txtQtd.Text, ".", "")
             txtQtd.Text = Replace(txtQtd.Text, ",", ".")
