@@ -22,8 +22,7 @@ Public Class RelEntregas
             End With
             ' The start date goes in as a dd/MM/yyyy argument and the end date through .Data.
             ' Cells 3, 5 and 6 are read later by index as Qtd, Total and I, so the query's column
-            ' order must stay fixed. Any error while loading is swallowed and leaves the grid as
-            ' it was.
+            ' order must stay fixed. Any error while loading is shown and leaves the grid empty.
             dgv.DataSource = resumo.RelEntrega(Trim(Format(Me.dtpInicio.Value, "dd/MM/yyyy"))).Tables(0)
             dgv.AlternatingRowsDefaultCellStyle.BackColor = Color.LightBlue
             dgv.Columns("Pedido").Width = 50
@@ -55,7 +54,8 @@ Public Class RelEntregas
                 .DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomCenter
             End With
         Catch ex As Exception
-
+            dgv.DataSource = Nothing
+            MessageBox.Show(ex.Message, "Relatório de Entregas")
         End Try
 
     End Sub
@@ -100,8 +100,6 @@ Public Class RelEntregas
         Dim objStream As StreamWriter
         Dim SaveFileDialog1 As New SaveFileDialog
         Dim wret As Integer
-        ' Each print overwrites Texto.txt in the printer folder before either print route runs.
-        objStream = New StreamWriter(Login.wLocalImp & "\Texto.txt")
         texto += "------------------------------------------" & Chr(10) & Chr(13)
         texto = texto & Login.wEmpreNome & Chr(13) & Chr(10)
         texto = texto & Login.wEmpEnder & Chr(13) & Chr(10)
@@ -149,8 +147,13 @@ Public Class RelEntregas
 
 
         texto += "------------------------------------------" & Chr(10) & Chr(13)
-        objStream.Write(texto)
-        objStream.Close()
+        ' Each print overwrites Texto.txt in the printer folder before either print route runs.
+        objStream = New StreamWriter(Login.wLocalImp & "\Texto.txt")
+        Try
+            objStream.Write(texto)
+        Finally
+            objStream.Close()
+        End Try
         ' Model "5" prints the text directly. Other models run impre.bat without waiting, so the
         ' message appears before the script ends.
         If Login.wModeloImpressora = "5" Then
