@@ -58,6 +58,8 @@ Public Class RelatorioTrib
             End With
 
         Catch ex As Exception
+            dgv.DataSource = Nothing
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
     Private Sub btnSair_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSair.Click
@@ -68,8 +70,8 @@ Public Class RelatorioTrib
         Princi.ToolStripStatusLabel4.Text = "Carregando Dados"
         Princi.StatusStrip1.Refresh()
         CarregaGrid()
-        btnEnviar.Enabled = True
-        btnImprimir.Enabled = True
+        btnEnviar.Enabled = dgv.RowCount > 0
+        btnImprimir.Enabled = dgv.RowCount > 0
     End Sub
 
     ''' <summary>
@@ -208,6 +210,14 @@ Public Class RelatorioTrib
         e.Graphics.DrawString("*", wFont8, Brushes.Black, xMargemL + 10, Total, New StringFormat)
         e.Graphics.DrawImage(My.Resources.Escala, 10, 10, 80, 50)
 
+        fm.Dispose()
+        Cf.Dispose()
+        wFont10.Dispose()
+        wFont14.Dispose()
+        wFont8b.Dispose()
+        wFont8i.Dispose()
+        wFont8.Dispose()
+
         ' The whole summary goes on one page. Lines past the bottom margin are not carried to
         ' another page.
         e.HasMorePages = False
@@ -228,12 +238,9 @@ Public Class RelatorioTrib
             caption = "Confirme o email"
 
             defaultValue = InputBox(msage, caption, Login.wEmailFiscal, 350, 250)
-            If defaultValue <> "" Then
+            If Trim(CStr(defaultValue)) = "" Then
+                Exit Sub
             End If
-            ' The file name is start month, end month and final year. For example, a range from
-            ' month 3 to month 5 of year Y gives 3_5_Y-RTr.html. The file is overwritten whenever
-            ' another range gives the same name.
-            Dim wArquivo As New StreamWriter(Application.StartupPath & "\" & Month(dtpInicio.Text) & "_" & Month(dtpFinal.Text) & "_" & Year(dtpFinal.Text) & "-RTr.html")
             Dim mensagem As New MailMessage()
             Dim wbody As String
             wdados = 0
@@ -276,8 +283,15 @@ Public Class RelatorioTrib
             wbody = wbody & "Enviado por.." & Login.UsernameTextBox.Text & "<br />"
             wbody = wbody & "_________________________________________<br />"
             wbody = wbody & Login.wwwtxtEmail & "<br />"
-            wArquivo.Write(wbody)
-            wArquivo.Close()
+            ' The file name is start month, end month and final year. For example, a range from
+            ' month 3 to month 5 of year Y gives 3_5_Y-RTr.html. The file is overwritten whenever
+            ' another range gives the same name.
+            Dim wArquivo As New StreamWriter(Application.StartupPath & "\" & Month(dtpInicio.Text) & "_" & Month(dtpFinal.Text) & "_" & Year(dtpFinal.Text) & "-RTr.html")
+            Try
+                wArquivo.Write(wbody)
+            Finally
+                wArquivo.Close()
+            End Try
             Princi.ToolStripStatusLabel4.Text = "Arquivo preparado"
             ' Each command to the monitor overwrites ENT.Txt in the folder Login.wLocalACBr
             ' instead of appending. The one-second sleeps give the monitor time to read one
