@@ -60,6 +60,7 @@ Public Class Rota
                 ' An existing entry is left as it is. On an OS version not listed below, nothing
                 ' is written and the check runs again next time.
                 If regKey.GetValue(Appfilename) Is Nothing Then
+                    regKey.Close()
                     regKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey(keyname, True)
                     regKeyapp = Microsoft.Win32.Registry.LocalMachine.CreateSubKey(keyname, Microsoft.Win32.RegistryKeyPermissionCheck.ReadWriteSubTree)
 
@@ -77,6 +78,7 @@ Public Class Rota
                     End If
                     regKeyapp.Close()
                 End If
+                If Not regKey Is Nothing Then regKey.Close()
             End If
 
         Catch ex As Exception
@@ -86,14 +88,14 @@ Public Class Rota
         End Try
 
     End Sub
-    Private Sub webBrowser1_DocumentCompleted(sender As Object, e As WebBrowserDocumentCompletedEventArgs)
+    Private Sub webBrowser1_DocumentCompleted(sender As Object, e As WebBrowserDocumentCompletedEventArgs) Handles WebBrowser1.DocumentCompleted
         ' This fires once per frame, and only the top-level document matches the control's Url.
         If (e.Url = WebBrowser1.Url) Then
             ProgressBar1.Style = ProgressBarStyle.Blocks
         End If
     End Sub
 
-    Private Sub webBrowser1_Navigated(sender As Object, e As WebBrowserNavigatedEventArgs)
+    Private Sub webBrowser1_Navigated(sender As Object, e As WebBrowserNavigatedEventArgs) Handles WebBrowser1.Navigated
         ProgressBar1.Style = ProgressBarStyle.Marquee
     End Sub
 
