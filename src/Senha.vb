@@ -18,7 +18,7 @@ Public Class Senha
     Private Sub btnConfirma_Click(sender As System.Object, e As System.EventArgs) Handles btnConfirma.Click
         ' Both entries must match after trimming, and the first must be at least 3 characters.
         ' MaxLength caps both at 10.
-        If Trim(txtSenha1.Text) = Trim(txtSenha2.Text) And txtSenha1.Text.Length >= 3 Then
+        If Trim(txtSenha1.Text) = Trim(txtSenha2.Text) And Trim(txtSenha1.Text).Length >= 3 Then
 
             Dim oLogin As New ClnLogin
             With oLogin
