@@ -21,7 +21,8 @@ Public Class Suporte
         Threading.Thread.Sleep(1000)
         objWriter = New System.IO.StreamWriter(Login.wLocalACBr + "\ENT.Txt", False)
         'Adiciona Corpo da mensagem
-        objWriter.WriteLine("EMAIL.TextoAlternativo(" + TextBox1.Text + ")")
+        ' The monitor takes one command a line, so the message's line breaks become spaces.
+        objWriter.WriteLine("EMAIL.TextoAlternativo(" + TextBox1.Text.Replace(vbCr, "").Replace(vbLf, " ") + ")")
         objWriter.Close()
         Threading.Thread.Sleep(1000)
         objWriter = New System.IO.StreamWriter(Login.wLocalACBr + "\ENT.Txt", False)
