@@ -779,15 +779,14 @@ Public Class clnFuncionarios
     ''' </summary>
     Public Function ListaVExp(ByRef strDescricao As String) As DataSet
         Dim sql As New System.Text.StringBuilder
-        ' The shown columns add 44 and 89 to registro, but the filter below adds 65 and 90. A row
-        ' therefore stays listed after the shown dates have passed, until the later offset reaches
-        ' _Data.
+        ' The shown columns and the filter below both add 44 and 89 to registro. A row therefore
+        ' stays listed until both shown dates are before _Data.
         sql.Append(" SELECT  Nome, cargo, registro, (registro + 44) as _1_Exp,  (registro + 89) as _2_Exp, cod_fun as Codigo")
         sql.Append(" FROM Funcionario ")
         ' The two offset checks are ORed, so a row is kept while either of them is still on or
         ' after _Data. Only rows with estatus 'A' and controle 'R' are listed, ordered by
         ' registro.
-        sql.Append(" WHERE nome like '" & Aspas(Trim(strDescricao)) & "%' and (((registro + 65) >= '" & Aspas(_Data) & "') or ((registro + 90) >= '" & Aspas(_Data) & "')) and estatus = 'A' and controle = 'R' order by registro")
+        sql.Append(" WHERE nome like '" & Aspas(Trim(strDescricao)) & "%' and (((registro + 44) >= '" & Aspas(_Data) & "') or ((registro + 89) >= '" & Aspas(_Data) & "')) and estatus = 'A' and controle = 'R' order by registro")
 
         Dim dao As New ClConBanco
 
