@@ -175,6 +175,7 @@ Partial Public Class Pedido
                     End If
                 End If
             Loop
+            dtr.Close()
             cmbForma.SelectedIndex = 0
             CarregaGrid()
             CarregaGrid2()
@@ -246,8 +247,10 @@ Partial Public Class Pedido
                     End With
                     Dim dtrc As SqlDataReader
                     dtrc = nc.PesqCliente(Trim(mskCPF.Text))
+                    Dim wExiste As Boolean = dtrc.Read
+                    dtrc.Close()
                     If mskCPF.Text <> "   .   .   -" Then
-                        If dtrc.Read Then
+                        If wExiste Then
                             nc.AltCliPed()
                         Else
                             nc.GraCliPed()
@@ -272,8 +275,12 @@ Partial Public Class Pedido
                     Dim nv As New ClnVendas
                     Dim rds As SqlDataReader
                     rds = nv.PesquisaVenda(txtPedido.Text)
-                    If rds.Read Then
-                        If CStr(rds("estatus")) = "P" Then
+                    Dim wLido As Boolean = rds.Read
+                    Dim wEstatus As String = ""
+                    If wLido Then wEstatus = CStr(rds("estatus"))
+                    rds.Close()
+                    If wLido Then
+                        If wEstatus = "P" Then
                             wdados = 0
                             Dim wLocacao As String = 0
                             Do While wdados <= dgvItens.RowCount - 1
@@ -333,6 +340,7 @@ Partial Public Class Pedido
             e.Handled = True
             If mskCPF.Text <> "1" And mskCPF.Text.Length < 8 Then
                 mskCPF.Focus()
+                Exit Sub
             End If
             txtQtd.Enabled = True
             txtProduto.Enabled = True
@@ -342,7 +350,8 @@ Partial Public Class Pedido
                 Dim n As New clnClientes()
                 Dim dtr As SqlDataReader
                 dtr = n.TotalCredito(mskCPF.Text)
-                If dtr.Read Then
+                Dim wAchou As Boolean = dtr.Read
+                If wAchou Then
                     Try
                         lblCredito.Text = dtr("credito")
                         txtNome.Text = dtr("nome")
@@ -383,13 +392,18 @@ Partial Public Class Pedido
                         lblCredito.Text = 0
                     End Try
                 End If
-                dtr = n.TotalCarteira(ww_Codcli)
-                If dtr.Read Then
-                    Try
-                        lblCarteira.Text = dtr("valor")
-                    Catch ex As Exception
-                        lblCarteira.Text = 0
-                    End Try
+                dtr.Close()
+                lblCarteira.Text = 0
+                If wAchou Then
+                    dtr = n.TotalCarteira(ww_Codcli)
+                    If dtr.Read Then
+                        Try
+                            lblCarteira.Text = dtr("valor")
+                        Catch ex As Exception
+                            lblCarteira.Text = 0
+                        End Try
+                    End If
+                    dtr.Close()
                 End If
 
             End If
