@@ -142,8 +142,9 @@ Public Class PrevFinanceira
                 cmbForma.Items.Add(leitor("codigo") & "  " & leitor("forma"))
             End If
         End While
-        ' If no row is active with type "V", index 0 does not exist and this raises an exception.
-        cmbForma.SelectedIndex = 0
+        leitor.Close()
+        ' If no row is active with type "V", the combo stays empty and no item is selected.
+        If cmbForma.Items.Count > 0 Then cmbForma.SelectedIndex = 0
 
         'somar o resultado e carregar labels
         wdados = 0
@@ -197,6 +198,7 @@ Public Class PrevFinanceira
             ' be set before the grids reload below.
             Label7.Text = leitor("descricao")
         End If
+        leitor.Close()
         CarregaGrid()
         CarregaGrid2()
         CarregaGrid3()
@@ -303,6 +305,7 @@ Public Class PrevFinanceira
 
     Private Sub btnMapFin_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnMapFin.Click
         wdados = 0
+        wdados2 = 0
         paginaAtual = 1
 
         ' Each click builds a new document. Because the field is declared WithEvents, the Handles
@@ -329,7 +332,7 @@ Public Class PrevFinanceira
     End Sub
 
     ''' <summary>
-    ''' The whole report is drawn on one page. HasMorePages is always set to False at the end.
+    ''' Rows that do not fit go on the next page. HasMorePages is set at the end while rows remain.
     ''' </summary>
     Private Sub m_PrintDocument_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles m_PrintDocument.PrintPage
         Dim tot_movs As Single = 0.0F
@@ -392,8 +395,15 @@ Public Class PrevFinanceira
         Loop
 
         wdados = 0
+        Do While wdados < wdados2
+            wvalor = wvalor + dgv.Rows(wdados).Cells(2).Value
+            wdados += 1
+        Loop
 
         Do While wdados <= dgv.RowCount - 1
+            If contador > 0 AndAlso y_start + contador * Fontcab.GetHeight(e.Graphics) + 40 > y_fim Then
+                Exit Do
+            End If
             contador2 += 1
             codigo = dgv.Rows(wdados).Cells(0).Value
             valor = dgv.Rows(wdados).Cells(1).Value
@@ -420,9 +430,11 @@ Public Class PrevFinanceira
         e.Graphics.DrawLine(Caneta, x_fim, 70, x_fim, y)
         contador += 1
         y += 20
-        ' This is the total of dgv column 2, printed under the value column at x_start + 400.
-        e.Graphics.DrawString(Format(CDbl(wvalor), "c2"), FontArial8, Brushes.Black, x_start + 400, y, New StringFormat)
-        e.Graphics.DrawString(Format(CDbl(wvalorA), "c2"), FontArial8, Brushes.Black, x_start + 600, y, New StringFormat)
+        ' This is the total of dgv column 2, printed on the last page under the value column at x_start + 400.
+        If wdados > dgv.RowCount - 1 Then
+            e.Graphics.DrawString(Format(CDbl(wvalor), "c2"), FontArial8, Brushes.Black, x_start + 400, y, New StringFormat)
+            e.Graphics.DrawString(Format(CDbl(wvalorA), "c2"), FontArial8, Brushes.Black, x_start + 600, y, New StringFormat)
+        End If
 
         '______________________________________________________________________________________
         ' Monta Rodapé
@@ -445,7 +457,8 @@ Public Class PrevFinanceira
         e.Graphics.DrawString("Pg : " & paginaAtual, FontArial8, Brushes.Black, x_fim - 50, y_fim, New StringFormat)
         ' The click handler resets this to 1 before each print, so every job starts at page 1.
         paginaAtual += 1
-        e.HasMorePages = False
+        e.HasMorePages = wdados <= dgv.RowCount - 1
+        If e.HasMorePages Then wdados2 = wdados Else wdados2 = 0
     End Sub
 
     Private Sub btnImpAcumula_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnImpAcumula.Click
