@@ -110,7 +110,7 @@ Partial Public Class Produto
         Dim drGrupo As SqlDataReader
         Dim clsGrupos As ClnGrupos
         Dim wgru As String
-        Dim drPesq As SqlDataReader
+        Dim drPesq As SqlDataReader = Nothing
 
 
         '----->>>>>> Retirar Custo e Margem
@@ -154,6 +154,7 @@ Partial Public Class Produto
             ' the first two characters, so codes must be two characters long.
             cmbGrupo.Items.Add(drGrupo("cod_gru") & "   " & drGrupo("grupo"))
         Loop
+        drGrupo.Close()
 
         ' This needs at least one group: setting index 0 on an empty list throws.
         cmbGrupo.SelectedIndex = 0
@@ -332,6 +333,8 @@ Partial Public Class Produto
             btnAlterar.Enabled = True
             btnNovo.Enabled = True
         Catch ex As Exception
+        Finally
+            If drPesq IsNot Nothing Then drPesq.Close()
         End Try
 
 
@@ -350,7 +353,7 @@ Partial Public Class Produto
         End Try
 
         txtNome.Focus()
-        cmbTipProd.SelectedIndex = 0
+        If cmbTipProd.SelectedIndex < 0 Then cmbTipProd.SelectedIndex = 0
 
     End Sub
 #End Region
@@ -461,15 +464,20 @@ Partial Public Class Produto
         End With
 
 
+        Dim wFalhou As Boolean = False
         If V_TipoGravacao = 1 Then
             Try
                 wProduto.Gravar()
             Catch ex As Exception
+                MessageBox.Show(ex.Message)
+                wFalhou = True
             End Try
         Else
             Try
                 wProduto.Alterar()
             Catch ex As Exception
+                MessageBox.Show(ex.Message)
+                wFalhou = True
             End Try
         End If
 
@@ -484,6 +492,8 @@ Partial Public Class Produto
         txtMarVenda.Text = Replace(txtMarVenda.Text, ".", ",")
         txtMin.Text = Replace(txtMin.Text, ".", ",")
         txtDensidade.Text = Replace(txtDensidade.Text, ".", ",")
+        ' A failed save leaves the form in edit mode, with the commas back for the next try.
+        If wFalhou Then Exit Sub
         dgv.Enabled = True
         dtpValidade.Enabled = False
         txtDescricao.Enabled = False
