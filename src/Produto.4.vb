@@ -17,38 +17,38 @@ Partial Public Class Produto
 
             Dim pCodigo As String = dgv.CurrentRow.Cells(0).Value
             Dim Cln As New ClnProduto
-            Dim dr As SqlClient.SqlDataReader = Cln.PesqProdTodos(pCodigo)
+            Using dr As SqlClient.SqlDataReader = Cln.PesqProdTodos(pCodigo)
 
 
-            ' Unwrapped columns throw on null and jump to the outer Catch. Later fields then keep
-            ' the previous product's values, and the buttons below are not enabled.
+            ' A null column is shown as empty text. Other errors jump to the outer Catch. Later
+            ' fields then keep the previous product's values, and the buttons below are not enabled.
             If dr.Read Then
 
-                txtCodigo.Text = dr("codigo")
-                txtCodiBar.Text = dr("codbarras")
-                txtDescricao.Text = dr("descricao")
-                txtNcm.Text = dr("cod_ncm")
-                txtObservacao.Text = dr("observacao")
-                txtReferencia.Text = dr("referencia")
-                txtObservacao.Text = dr("observacao")
-                txtQtd.Text = dr("qtd")
+                txtCodigo.Text = TextoCampo(dr("codigo"))
+                txtCodiBar.Text = TextoCampo(dr("codbarras"))
+                txtDescricao.Text = TextoCampo(dr("descricao"))
+                txtNcm.Text = TextoCampo(dr("cod_ncm"))
+                txtObservacao.Text = TextoCampo(dr("observacao"))
+                txtReferencia.Text = TextoCampo(dr("referencia"))
+                txtObservacao.Text = TextoCampo(dr("observacao"))
+                txtQtd.Text = TextoCampo(dr("qtd"))
                 ' wgru is kept at form level so the group lookup after this Try can use it. If
                 ' this load fails before here, that lookup uses the previous product's group.
                 wgru = dr("cod_gru")
-                txtLocacao.Text = dr("locacao")
-                txtMin.Text = dr("qtdminima")
-                txtMax.Text = dr("qtdmaxima")
-                txtMargem.Text = dr("margem")
-                txtMarVenda.Text = dr("margemvenda")
-                txtIPI.Text = dr("ipi")
-                txtIcm.Text = dr("icm")
-                txtCusto.Text = dr("custo")
-                txtVenda.Text = dr("venda")
-                txtAtacado.Text = dr("atacado")
+                txtLocacao.Text = TextoCampo(dr("locacao"))
+                txtMin.Text = TextoCampo(dr("qtdminima"))
+                txtMax.Text = TextoCampo(dr("qtdmaxima"))
+                txtMargem.Text = TextoCampo(dr("margem"))
+                txtMarVenda.Text = TextoCampo(dr("margemvenda"))
+                txtIPI.Text = TextoCampo(dr("ipi"))
+                txtIcm.Text = TextoCampo(dr("icm"))
+                txtCusto.Text = TextoCampo(dr("custo"))
+                txtVenda.Text = TextoCampo(dr("venda"))
+                txtAtacado.Text = TextoCampo(dr("atacado"))
                 ' The group lookup below overwrites this with "code   name". The bare code stays
                 ' only if that lookup fails or finds no row.
-                cmbGrupo.Text = dr("cod_gru")
-                cmbUnidade.Text = dr("unidade")
+                cmbGrupo.Text = TextoCampo(dr("cod_gru"))
+                cmbUnidade.Text = TextoCampo(dr("unidade"))
 
                 ' These inner Try blocks cover a null or absent column: the conversion throws and
                 ' the default in the Catch is shown.
@@ -76,11 +76,11 @@ Partial Public Class Produto
                     ' 0.0 converts to the text "0".
                     txtDensidade.Text = 0.0
                 End Try
-                txtCampo1.Text = dr("campo1")
-                txtCampo2.Text = dr("campo2")
-                txtCampo3.Text = dr("campo3")
-                txtCod_Aux.Text = dr("cod_aux")
-                txtCAProd.Text = dr("caprod")
+                txtCampo1.Text = TextoCampo(dr("campo1"))
+                txtCampo2.Text = TextoCampo(dr("campo2"))
+                txtCampo3.Text = TextoCampo(dr("campo3"))
+                txtCod_Aux.Text = TextoCampo(dr("cod_aux"))
+                txtCAProd.Text = TextoCampo(dr("caprod"))
 
                 Try
                     txtCest.Text = dr("cod_Cest")
@@ -103,14 +103,14 @@ Partial Public Class Produto
                 End Try
 
                 ' Any value other than "N" shows Importado.
-                If dr("tproduto") = "N" Then
+                If TextoCampo(dr("tproduto")) = "N" Then
                     cmbTipProd.Text = "Nacional"
                 Else
                     cmbTipProd.Text = "Importado"
                 End If
 
-                Dim pFormCalc As String = dr("formacalculo")
-                Dim pEstoqueNeg As String = dr("estoqueneg")
+                Dim pFormCalc As String = TextoCampo(dr("formacalculo"))
+                Dim pEstoqueNeg As String = TextoCampo(dr("estoqueneg"))
 
                 ' Only "S" shows Sim; any other value shows Não.
                 If pEstoqueNeg = "S" Then
@@ -136,7 +136,7 @@ Partial Public Class Produto
                     txtCampo3.Enabled = False
                     cmbCalFator.Text = "6 - Calculo de Piso (Qtd / F1)"
                 End If
-                Dim pEstatus As String = dr("estatus")
+                Dim pEstatus As String = TextoCampo(dr("estatus"))
                 ' Only "A" counts as active; every other status shows Inativo.
                 If pEstatus = "A" Then
                     cmbEstatus.Text = "Ativo"
@@ -171,6 +171,7 @@ Partial Public Class Produto
                 txtMax.Text = 0
 
             End If
+            End Using
 
 
             btnExcluir.Enabled = True
@@ -183,13 +184,13 @@ Partial Public Class Produto
         ' This runs even when the product load failed, and its own errors are swallowed.
         Try
             Dim gru As New ClnGrupos
-            Dim dr As SqlClient.SqlDataReader = gru.PesqGrupo(wgru)
+            Using dr As SqlClient.SqlDataReader = gru.PesqGrupo(wgru)
             If dr.Read Then
 
                 cmbGrupo.Text = dr("cod_gru") & "   " & dr("grupo")
 
             End If
-            dr.Close()
+            End Using
 
         Catch ex As Exception
 
@@ -229,6 +230,11 @@ Partial Public Class Produto
         Loop
 
     End Sub
+
+    Private Shared Function TextoCampo(valor As Object) As String
+        If IsDBNull(valor) Then Return ""
+        Return CStr(valor)
+    End Function
 
     ''' <summary>
     ''' Runs on every keystroke. It refilters the product grid, reloads both movement grids and
@@ -272,32 +278,32 @@ Partial Public Class Produto
 
             Dim pCodigo As String = dgv.CurrentRow.Cells(0).Value
             Dim Cln As New ClnProduto
-            Dim dr As SqlClient.SqlDataReader = Cln.PesqProdTodos(pCodigo)
+            Using dr As SqlClient.SqlDataReader = Cln.PesqProdTodos(pCodigo)
 
 
             If dr.Read Then
 
-                txtCodigo.Text = dr("codigo")
-                txtCodiBar.Text = dr("codbarras")
-                txtDescricao.Text = dr("descricao")
-                txtNcm.Text = dr("cod_ncm")
-                txtObservacao.Text = dr("observacao")
-                txtReferencia.Text = dr("referencia")
-                txtObservacao.Text = dr("observacao")
-                txtQtd.Text = dr("qtd")
+                txtCodigo.Text = TextoCampo(dr("codigo"))
+                txtCodiBar.Text = TextoCampo(dr("codbarras"))
+                txtDescricao.Text = TextoCampo(dr("descricao"))
+                txtNcm.Text = TextoCampo(dr("cod_ncm"))
+                txtObservacao.Text = TextoCampo(dr("observacao"))
+                txtReferencia.Text = TextoCampo(dr("referencia"))
+                txtObservacao.Text = TextoCampo(dr("observacao"))
+                txtQtd.Text = TextoCampo(dr("qtd"))
                 wgru = dr("cod_gru")
-                txtLocacao.Text = dr("locacao")
-                txtMin.Text = dr("qtdminima")
-                txtMax.Text = dr("qtdmaxima")
-                txtMargem.Text = dr("margem")
-                txtMarVenda.Text = dr("margemvenda")
-                txtIPI.Text = dr("ipi")
-                txtIcm.Text = dr("icm")
-                txtCusto.Text = dr("custo")
-                txtVenda.Text = dr("venda")
-                txtAtacado.Text = dr("atacado")
-                cmbGrupo.Text = dr("cod_gru")
-                cmbUnidade.Text = dr("unidade")
+                txtLocacao.Text = TextoCampo(dr("locacao"))
+                txtMin.Text = TextoCampo(dr("qtdminima"))
+                txtMax.Text = TextoCampo(dr("qtdmaxima"))
+                txtMargem.Text = TextoCampo(dr("margem"))
+                txtMarVenda.Text = TextoCampo(dr("margemvenda"))
+                txtIPI.Text = TextoCampo(dr("ipi"))
+                txtIcm.Text = TextoCampo(dr("icm"))
+                txtCusto.Text = TextoCampo(dr("custo"))
+                txtVenda.Text = TextoCampo(dr("venda"))
+                txtAtacado.Text = TextoCampo(dr("atacado"))
+                cmbGrupo.Text = TextoCampo(dr("cod_gru"))
+                cmbUnidade.Text = TextoCampo(dr("unidade"))
 
                 Try
                     txtCFOP.Text = dr("cfop")
@@ -311,11 +317,11 @@ Partial Public Class Produto
 
                     txtDensidade.Text = 0.0
                 End Try
-                txtCampo1.Text = dr("campo1")
-                txtCampo2.Text = dr("campo2")
-                txtCampo3.Text = dr("campo3")
-                txtCod_Aux.Text = dr("cod_aux")
-                txtCAProd.Text = dr("caprod")
+                txtCampo1.Text = TextoCampo(dr("campo1"))
+                txtCampo2.Text = TextoCampo(dr("campo2"))
+                txtCampo3.Text = TextoCampo(dr("campo3"))
+                txtCod_Aux.Text = TextoCampo(dr("cod_aux"))
+                txtCAProd.Text = TextoCampo(dr("caprod"))
 
                 Try
                     If dr("ContValidade") = "N" Then
@@ -348,14 +354,14 @@ Partial Public Class Produto
                     dtpValidade.Value = Date.Now
                 End Try
 
-                If dr("tproduto") = "N" Then
+                If TextoCampo(dr("tproduto")) = "N" Then
                     cmbTipProd.Text = "Nacional"
                 Else
                     cmbTipProd.Text = "Importado"
                 End If
 
-                Dim pFormCalc As String = dr("formacalculo")
-                Dim pEstoqueNeg As String = dr("estoqueneg")
+                Dim pFormCalc As String = TextoCampo(dr("formacalculo"))
+                Dim pEstoqueNeg As String = TextoCampo(dr("estoqueneg"))
 
                 If pEstoqueNeg = "S" Then
                     cmbEstNeg.Text = "Sim"
@@ -382,7 +388,7 @@ Partial Public Class Produto
                     cmbCalFator.Text = "6 - Calculo de Piso (Qtd / F1)"
                 End If
 
-                Dim pEstatus As String = dr("estatus")
+                Dim pEstatus As String = TextoCampo(dr("estatus"))
                 If pEstatus = "A" Then
 
                     cmbEstatus.Text = "Ativo"
@@ -415,6 +421,7 @@ Partial Public Class Produto
                 txtMax.Text = 0
 
             End If
+            End Using
 
 
             btnExcluir.Enabled = True
@@ -426,13 +433,13 @@ Partial Public Class Produto
 
         Try
             Dim gru As New ClnGrupos
-            Dim dr As SqlClient.SqlDataReader = gru.PesqGrupo(wgru)
+            Using dr As SqlClient.SqlDataReader = gru.PesqGrupo(wgru)
             If dr.Read Then
 
                 cmbGrupo.Text = dr("cod_gru") & "   " & dr("grupo")
 
             End If
-            dr.Close()
+            End Using
 
         Catch ex As Exception
 
