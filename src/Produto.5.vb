@@ -129,7 +129,7 @@ Partial Public Class Produto
         ' An empty or negative margin is reset to 0 and the sale price is left unchanged.
         If txtMargem.Text = "" Or Val(txtMargem.Text) < 0 Then
             txtMargem.Text = 0
-        Else
+        ElseIf txtCusto.Text <> "" Then
             ' Sale price = cost × (1 + margin/100). Cost 10 with margin 25 gives 12.5. The text is
             ' converted in the current culture, where comma is the decimal separator.
             txtVenda.Text = txtCusto.Text * ((txtMargem.Text / 100) + 1)
@@ -170,6 +170,11 @@ Partial Public Class Produto
         txtCAProd.Enabled = False
         txtCest.Enabled = False
         txtValorFixo.Enabled = False
+        btnDuplicar.Enabled = True
+        btnAlterar.Enabled = True
+        btnNovo.Enabled = True
+        btnExcluir.Enabled = True
+        btnGravar.Enabled = False
         dgv.Enabled = True
 
     End Sub
@@ -436,6 +441,7 @@ Private Sub dtpFinal_TextChanged(ByVal sender As System.Object, ByVal e As Syste
                 End Try
 
             End If
+            dr.Close()
 
             dr = ProdMov.PesqCEST(txtNcm.Text)
 
@@ -448,6 +454,7 @@ Private Sub dtpFinal_TextChanged(ByVal sender As System.Object, ByVal e As Syste
                 End Try
 
             End If
+            dr.Close()
 
         End If
 
@@ -460,11 +467,16 @@ Private Sub dtpFinal_TextChanged(ByVal sender As System.Object, ByVal e As Syste
         Dim CodigoDeControleCalculado As Integer
         Dim i As Integer
 
-        ' Only the length is checked before parsing, so any 13-character string reaches
+        ' The length and the digits are checked before parsing, so only 13 digits reach
         ' Integer.Parse.
         If CodigoEAN13.Length <> 13 Then
             Return False
         End If
+        For Each c As Char In CodigoEAN13
+            If c < "0"c Or c > "9"c Then
+                Return False
+            End If
+        Next
 
         ' O último dígito é o de controle
         CodigoDeControleInformado = Integer.Parse(CodigoEAN13(CodigoEAN13.Length - 1).ToString())
@@ -476,8 +488,7 @@ Private Sub dtpFinal_TextChanged(ByVal sender As System.Object, ByVal e As Syste
         ' Multiplica cada dígito pelo respectivo fator
         For i = 0 To SemDigito.Length - 1
             ' Each of the 12 data digits is weighted 1 or 3 alternately from the left and the
-            ' products are summed. A character that is not a digit makes Integer.Parse throw
-            ' instead of returning False.
+            ' products are summed. Only digits reach this point, as checked above.
             Soma += Integer.Parse(SemDigito(i).ToString()) * Integer.Parse("131313131313"(i).ToString())
         Next
         ' The outer Mod 10 turns a remainder of 0 into check digit 0 instead of 10. For
@@ -510,7 +521,9 @@ Private Sub dtpFinal_TextChanged(ByVal sender As System.Object, ByVal e As Syste
                 ' image size.
                 If fi.Length < 50000 Then
 
+                    Dim anterior As Image = picFoto.Image
                     picFoto.Image = ImageAUsar
+                    If anterior IsNot Nothing Then anterior.Dispose()
 
                     Dim ms As New MemoryStream
 
@@ -731,6 +744,14 @@ Private Sub dtpFinal_TextChanged(ByVal sender As System.Object, ByVal e As Syste
         ' The label always fits on one page.
         e.HasMorePages = False
 
+        pen1.Dispose()
+        Fonte1.Dispose()
+        fonteEndereco.Dispose()
+        Fonte2.Dispose()
+        Fonte3.Dispose()
+        fonteData.Dispose()
+        SimboloFont.Dispose()
+
     End Sub
 
     Private Sub btnOffLine_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOffLine.Click
@@ -749,7 +770,6 @@ Private Sub dtpFinal_TextChanged(ByVal sender As System.Object, ByVal e As Syste
             Dim wLinha As String = ""
             ' The file in the startup folder is overwritten on each export. The content is built
             ' in memory and written once at the end.
-            Dim sw As StreamWriter = New StreamWriter(Application.StartupPath & "\ProdutosOffLine.html")
 
             wLinha += "<info>" & vbCrLf
 
@@ -793,6 +813,7 @@ Private Sub dtpFinal_TextChanged(ByVal sender As System.Object, ByVal e As Syste
 
             wLinha += "</info>" & vbCrLf
 
+            Dim sw As StreamWriter = New StreamWriter(Application.StartupPath & "\ProdutosOffLine.html")
             sw.Write(wLinha)
             sw.Close()
 
@@ -805,7 +826,6 @@ Private Sub dtpFinal_TextChanged(ByVal sender As System.Object, ByVal e As Syste
     Private Sub btnCodBarras_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCodBarras.Click
         Dim wLinha As String = ""
         ' The command file is overwritten on each click. Every command line starts with Chr(2).
-        Dim sw As StreamWriter = New StreamWriter(Login.wLocalImp & "\Etiqueta.txt")
 
         wLinha += Chr(2) & "O0240" & vbCrLf
         wLinha += Chr(2) & "O0240" & vbCrLf
@@ -841,6 +861,7 @@ Private Sub dtpFinal_TextChanged(ByVal sender As System.Object, ByVal e As Syste
         wLinha += Chr(2) & "Q0001" & vbCrLf
         wLinha += Chr(2) & "E" & vbCrLf
 
+        Dim sw As StreamWriter = New StreamWriter(Login.wLocalImp & "\Etiqueta.txt")
         sw.Write(wLinha)
         sw.Close()
 
