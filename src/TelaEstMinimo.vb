@@ -48,6 +48,7 @@ Public Class TelaEstMinimo
             Me.dgv.Columns(6).DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomRight
             Me.dgv.Columns(7).DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomRight
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
     Private Sub btnSair_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSair.Click
@@ -62,6 +63,7 @@ Public Class TelaEstMinimo
         While dr.Read()
             cmbGrupo.Items.Add(dr("cod_gru") & "   " & dr("grupo"))
         End While
+        dr.Close()
         ' Needs at least one group; with none, index 0 is out of range. Setting the index also
         ' raises SelectedValueChanged, which loads the grid.
         cmbGrupo.SelectedIndex = 0
@@ -315,6 +317,12 @@ Public Class TelaEstMinimo
             e.HasMorePages = True
         End If
 
+        SolidPen.Dispose()
+        fontFb.Dispose()
+        fontFb15.Dispose()
+        fontFb12.Dispose()
+        fontFn.Dispose()
+        font8.Dispose()
     End Sub
 
 End Class
