@@ -255,6 +255,7 @@ Public Class Transfer
             txtPedido.Text = dr.Item("numpedido")
             lblPed.Text = dr.Item("numpedido")
         End If
+        dr.Close()
 
         txtObs.BackColor = Color.Pink
         txtObs.Focus()
@@ -290,6 +291,7 @@ Public Class Transfer
             ' Opening the writer overwrites Texto.txt in Princi.wLocalImp. It is closed before
             ' either print branch runs.
             Dim arquivo As New System.IO.StreamWriter(Princi.wLocalImp + "\Texto.txt")
+            Try
 
 
             Dim observacoes As String = " "
@@ -419,6 +421,9 @@ Public Class Transfer
 
             arquivo.Write(ms)
             arquivo.Close()
+            Finally
+                arquivo.Dispose()
+            End Try
 
             ' Model "5" receives the text directly. Every other model runs impre.bat without
             ' waiting, so no print result is checked on that path.
@@ -482,7 +487,7 @@ Public Class Transfer
 
     ''' <summary>
     ''' When the search returns no rows, CurrentRow is Nothing and the caught exception leaves
-    ''' txtCodigo with its previous code.
+    ''' txtCodigo empty.
     ''' </summary>
     Private Sub txtProduto_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtProduto.TextChanged
         txtProduto.BackColor = Color.Pink
@@ -491,6 +496,7 @@ Public Class Transfer
 
         Call CarregaGrid()
 
+        txtCodigo.Clear()
         Try
             ' Column 5 of the product grid holds the code that PesqProd expects.
             Dim DevAux As String = dgvProdutos.CurrentRow.Cells.Item(5).Value
@@ -503,6 +509,7 @@ Public Class Transfer
                     txtQtd.Text = 0
 
                 End If
+                dr.Close()
             End If
         Catch ex As Exception
 
@@ -534,6 +541,9 @@ Public Class Transfer
 
                     ' Adding 0 forces a numeric conversion, for example "05" becomes 5. The next
                     ' line turns a comma decimal into a point.
+                    If Trim(txtQtd.Text) = "" Then
+                        txtQtd.Text = 0
+                    End If
                     txtQtd.Text = 0 + txtQtd.Text
 
                     txtQtd.Text = txtQtd.Text.Replace(",", ".")
@@ -602,6 +612,7 @@ Public Class Transfer
 
 
                 End If
+                dr.Close()
             End If
             txtProduto.Clear()
             txtProduto.BackColor = Color.Pink
@@ -812,6 +823,7 @@ Public Class Transfer
         Else
             Label13.Text = ".."
         End If
+        dr.Close()
 
     End Sub
 
@@ -858,16 +870,17 @@ Public Class Transfer
     ''' </summary>
     Private Sub btnConfirma_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnConfirma.Click
 
+        Call CarregaGrid3()
         wdados = 0
         Dim Codigo As String
         Dim Locacao As String
 
-        While wdados <= dgvItens.RowCount - 1
+        While wdados <= dgvPesTransf.RowCount - 1
 
 
             ' The first pass takes the code from column 10 and the amount from column 3.
-            Codigo = dgvItens.Rows(wdados).Cells(10).Value
-            Locacao = dgvItens.Rows(wdados).Cells(3).Value
+            Codigo = dgvPesTransf.Rows(wdados).Cells(10).Value
+            Locacao = dgvPesTransf.Rows(wdados).Cells(3).Value
 
             ' Converts "1.234,50" to "1234.50": thousands points are removed first, then the
             ' decimal comma becomes a point. Reversing the two replaces would remove every point.
@@ -884,7 +897,7 @@ Public Class Transfer
             '*** EXPEDICAO
 
             CnP.BaixaEst()
-            CnP.AcertaLocProduto(dgvItens.Rows(wdados).Cells(10).Value)
+            CnP.AcertaLocProduto(dgvPesTransf.Rows(wdados).Cells(10).Value)
             wdados = wdados + 1
 
         End While
@@ -893,14 +906,14 @@ Public Class Transfer
         ' Must stay after the first loop and before the second.
         Login.wcxbanco = "Data Source=" + Login.wLinha2 + "user id=sa;pwd=YOUR_PASSWORD"
 
-
+        Try
         wdados = 0
-        While wdados <= dgvItens.RowCount - 1
+        While wdados <= dgvPesTransf.RowCount - 1
 
 
             ' The second pass takes the code from column 11 instead of column 10.
-            Codigo = dgvItens.Rows(wdados).Cells(11).Value
-            Locacao = dgvItens.Rows(wdados).Cells(3).Value
+            Codigo = dgvPesTransf.Rows(wdados).Cells(11).Value
+            Locacao = dgvPesTransf.Rows(wdados).Cells(3).Value
             Locacao = Replace(Locacao, ".", "")
             Locacao = Replace(Locacao, ",", ".")
 
@@ -913,15 +926,16 @@ Public Class Transfer
 
             '*** EXPEDICAO
             CnP.RemotoBaixaEst()
-            CnP.AcertaLocProduto(dgvItens.Rows(wdados).Cells(11).Value)
+            CnP.AcertaLocProduto(dgvPesTransf.Rows(wdados).Cells(11).Value)
             wdados = wdados + 1
 
         End While
 
         wdados = 0
-        ' Restores wLinha1. If the second loop throws, this line is never reached and wcxbanco
-        ' keeps wLinha2.
+        Finally
+        ' Restores wLinha1, also when the second loop throws.
         Login.wcxbanco = "Data Source=" + Login.wLinha1 + "user id=sa;pwd=YOUR_PASSWORD"
+        End Try
 
         Dim Movim As New ClnVendas
         With Movim
