@@ -304,9 +304,9 @@ Partial Public Class Clientes
 
         Dim CnsCLD As New clnClientes()
         With CnsCLD
-            ' Each double space is removed entirely, so "A  B" becomes "AB". "&" becomes "e"
+            ' Each double space becomes one, so "A  B" becomes "A B". "&" becomes "e"
             ' ("Silva & Filhos" becomes "Silva e Filhos"), and quote and accent marks are dropped.
-            .nome = Trim(txtNome.Text.Replace("  ", "").Replace("&", "e").Replace("'", "").Replace("""", "").Replace("´", "").Replace("`", ""))
+            .nome = Trim(txtNome.Text.Replace("  ", " ").Replace("&", "e").Replace("'", "").Replace("""", "").Replace("´", "").Replace("`", ""))
             .tipo_pessoa = V_tipo_pessoa
             .bairro = Trim(txtBairro.Text)
             .estado = Trim(cmbEstado.Text)
@@ -325,7 +325,7 @@ Partial Public Class Clientes
             .contato = Trim(txtContato.Text)
             .inscmun = Trim(txtInsc_Mun.Text)
             .inscest = Trim(txtInsc_Est.Text)
-            .endereco = Trim(txtEndereco.Text.Replace("  ", "").Replace("&", "e").Replace("'", "").Replace("""", "").Replace("´", "").Replace("`", ""))
+            .endereco = Trim(txtEndereco.Text.Replace("  ", " ").Replace("&", "e").Replace("'", "").Replace("""", "").Replace("´", "").Replace("`", ""))
             .Apelido = Trim(txtApelido.Text)
             .tipo_pessoa = V_tipo_pessoa
             .codigo = CInt(TextBox3.Text)

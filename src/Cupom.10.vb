@@ -323,15 +323,15 @@ Partial Public Class Cupom
                         Else
                             wxml += "         <CPF>" + mskCPF.Text.Replace(".", "").Replace("/", "").Replace("-", "").Replace(" ", "") + "</CPF>" + vbCrLf
                         End If
-                        wxml += "         <xNome>" + Trim(txtNome.Text.Replace("  ", "").Replace("&", "e").Replace("'", "")) + "</xNome>" + vbCrLf
+                        wxml += "         <xNome>" + Trim(txtNome.Text.Replace("  ", " ").Replace("&", "e").Replace("'", "")) + "</xNome>" + vbCrLf
 
                         wxml += "         <enderDest>" + vbCrLf
                         wxml += "            <xLgr>" + Trim(txtNFeEnd.Text.Replace("&", "e").Replace("'", "")) + "</xLgr>" + vbCrLf 'verificar se tem o caracter &
                         wxml += "            <nro>0</nro>" + vbCrLf
                         wxml += "            <xCpl>0</xCpl>" + vbCrLf
-                        wxml += "            <xBairro>" + System.Security.SecurityElement.Escape(Trim(txtNFeBai.Text.Replace("  ", ""))) + "</xBairro>" + vbCrLf
+                        wxml += "            <xBairro>" + System.Security.SecurityElement.Escape(Trim(txtNFeBai.Text.Replace("  ", " "))) + "</xBairro>" + vbCrLf
                         wxml += "            <cMun>" + txtNFeCMu.Text + "</cMun>" + vbCrLf
-                        wxml += "            <xMun>" + System.Security.SecurityElement.Escape(Trim(txtNFeMun.Text.Replace("  ", ""))) + "</xMun>" + vbCrLf
+                        wxml += "            <xMun>" + System.Security.SecurityElement.Escape(Trim(txtNFeMun.Text.Replace("  ", " "))) + "</xMun>" + vbCrLf
                         wxml += "            <UF>" + Trim(txtNFeUF.Text) + "</UF>" + vbCrLf
                         wxml += "            <CEP>" + Trim(txtNFeCEP.Text.Replace("-", "")) + "</CEP>" + vbCrLf
                         wxml += "            <cPais>1058</cPais>" + vbCrLf
@@ -388,7 +388,7 @@ Partial Public Class Cupom
                             Else
                                 wxml += "            <cEAN/>" + vbCrLf
                             End If
-                            wxml += "            <xProd>" + System.Security.SecurityElement.Escape(CStr(dgvItens.Rows(wdados).Cells(1).Value).Replace("  ", "")) + "</xProd>" + vbCrLf
+                            wxml += "            <xProd>" + System.Security.SecurityElement.Escape(CStr(dgvItens.Rows(wdados).Cells(1).Value).Replace("  ", " ")) + "</xProd>" + vbCrLf
                             wxml += "            <NCM>" + CStr(dgvItens.Rows(wdados).Cells(12).Value) + "</NCM>" + vbCrLf
                             ' Cell 18 from the CFOP adjustment is used only for returns. Warranty
                             ' and ECF/NFCe notes use x949, and every other nature uses x102, in
@@ -532,7 +532,7 @@ Partial Public Class Cupom
                         Else
                             wxml += "            <CPF>" + Trim(txtCNPJTransp.Text.Replace(".", "").Replace("/", "").Replace("-", "").Replace(" ", "")) + "</CPF>" + vbCrLf
                         End If
-                        wxml += "            <xNome>" + Trim(txtNomeTransp.Text.Replace("  ", "").Replace("&", "e").Replace("'", "").Replace("""", "")) + "</xNome>" + vbCrLf
+                        wxml += "            <xNome>" + Trim(txtNomeTransp.Text.Replace("  ", " ").Replace("&", "e").Replace("'", "").Replace("""", "")) + "</xNome>" + vbCrLf
                         wxml += "            <IE>" + txtIETransp.Text.Replace(".", "").Replace("/", "").Replace("-", "").Replace(" ", "") + "</IE>" + vbCrLf
                         wxml += "            <xEnder>" + System.Security.SecurityElement.Escape(Trim(txtEndTransp.Text)) + "</xEnder>" + vbCrLf
                         wxml += "            <xMun>" + System.Security.SecurityElement.Escape(Trim(txtMunTransp.Text)) + "</xMun>" + vbCrLf

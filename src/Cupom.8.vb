@@ -314,15 +314,15 @@ Partial Public Class Cupom
                     ' A raw & is not allowed in XML text, so it becomes "e". Quotes and accent
                     ' marks are removed because of the apostrophe-to-quote conversion applied to
                     ' the whole document.
-                    strLine += "         <xNome>" & Trim(txtNome.Text.Replace("  ", "").Replace("&", "e").Replace("'", "").Replace("""", "").Replace("´", "").Replace("`", "")) & "</xNome>" & vbCrLf
+                    strLine += "         <xNome>" & Trim(txtNome.Text.Replace("  ", " ").Replace("&", "e").Replace("'", "").Replace("""", "").Replace("´", "").Replace("`", "")) & "</xNome>" & vbCrLf
                     strLine += "         <enderDest>" & vbCrLf
                     strLine += "            <xLgr>" & Trim(txtNFeEnd.Text.Replace("&", "e").Replace("'", "").Replace("""", "").Replace("´", "").Replace("`", "")) & "</xLgr>" & vbCrLf
                     strLine += "            <nro>.</nro>" & vbCrLf
                     strLine += "            <xCpl>.</xCpl>" & vbCrLf
-                    strLine += "            <xBairro>" & System.Security.SecurityElement.Escape(Trim(txtNFeBai.Text.Replace("  ", "").Replace("""", "").Replace("´", "").Replace("`", ""))) & "</xBairro>" & vbCrLf
+                    strLine += "            <xBairro>" & System.Security.SecurityElement.Escape(Trim(txtNFeBai.Text.Replace("  ", " ").Replace("""", "").Replace("´", "").Replace("`", ""))) & "</xBairro>" & vbCrLf
                     strLine += "            <cMun>" & txtNFeCMu.Text & "</cMun>" & vbCrLf
-                    strLine += "            <xMun>" & System.Security.SecurityElement.Escape(Trim(txtNFeMun.Text.Replace("  ", ""))) & "</xMun>" & vbCrLf
-                    strLine += "            <UF>" & Trim(txtNFeUF.Text.Replace("  ", "")) & "</UF>" & vbCrLf
+                    strLine += "            <xMun>" & System.Security.SecurityElement.Escape(Trim(txtNFeMun.Text.Replace("  ", " "))) & "</xMun>" & vbCrLf
+                    strLine += "            <UF>" & Trim(txtNFeUF.Text.Replace("  ", " ")) & "</UF>" & vbCrLf
                     strLine += "            <CEP>" & Trim(txtNFeCEP.Text.Replace("-", "")) & "</CEP>" & vbCrLf
                     strLine += "            <cPais>1058</cPais>" & vbCrLf
                     strLine += "            <xPais>Brasil</xPais>" & vbCrLf
@@ -370,7 +370,7 @@ Partial Public Class Cupom
                         End If
                         ' Only ê, ç, á and ã are replaced. Other accented letters pass through
                         ' unchanged.
-                        strLine += "            <xProd>" & dgvItens.Rows(wdados).Cells(1).Value.ToString.Replace("  ", "").Replace("&", "e").Replace("ê", "e").Replace("ç", "c").Replace("á", "a").Replace("ã", "a").Replace("""", "") & "</xProd>" & vbCrLf
+                        strLine += "            <xProd>" & dgvItens.Rows(wdados).Cells(1).Value.ToString.Replace("  ", " ").Replace("&", "e").Replace("ê", "e").Replace("ç", "c").Replace("á", "a").Replace("ã", "a").Replace("""", "") & "</xProd>" & vbCrLf
                         strLine += "            <NCM>" & dgvItens.Rows(wdados).Cells(12).Value & "</NCM>" & vbCrLf
 
 
@@ -572,7 +572,7 @@ Partial Public Class Cupom
                     Else
                         strLine += "            <CPF>" & Trim(txtCNPJTransp.Text.Replace(".", "").Replace("/", "").Replace("-", "").Replace(" ", "")) & "</CPF>" & vbCrLf
                     End If
-                    strLine += "            <xNome>" & Trim(txtNomeTransp.Text.Replace("  ", "").Replace("&", "e").Replace("'", "").Replace("""", "")) & "</xNome>" & vbCrLf
+                    strLine += "            <xNome>" & Trim(txtNomeTransp.Text.Replace("  ", " ").Replace("&", "e").Replace("'", "").Replace("""", "")) & "</xNome>" & vbCrLf
                     strLine += "            <IE>" & txtIETransp.Text.Replace(".", "").Replace("/", "").Replace("-", "").Replace(" ", "") & "</IE>" & vbCrLf
                     strLine += "            <xEnder>" & System.Security.SecurityElement.Escape(Trim(txtEndTransp.Text)) & "</xEnder>" & vbCrLf
                     strLine += "            <xMun>" & System.Security.SecurityElement.Escape(Trim(txtMunTransp.Text)) & "</xMun>" & vbCrLf

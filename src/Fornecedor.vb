@@ -201,11 +201,11 @@ Public Class Fornecedor
 
         Dim Fornecedor As New clnFornecedor
         With Fornecedor
-            ' Double spaces are removed outright, not collapsed, so "A  B" becomes "AB". "&"
+            ' Double spaces become one, so "A  B" becomes "A B". "&"
             ' becomes "e" and quote characters are dropped. Only the two names and the address get
             ' this treatment.
-            .nome = Trim(txtNome.Text.Replace("  ", "").Replace("&", "e").Replace("'", "").Replace(ControlChars.Quote, "").Replace("´", "").Replace("`", ""))
-            .nomefantasia = Trim(txtNomeFant.Text.Replace("  ", "").Replace("&", "e").Replace("'", "").Replace(ControlChars.Quote, "").Replace("´", "").Replace("`", ""))
+            .nome = Trim(txtNome.Text.Replace("  ", " ").Replace("&", "e").Replace("'", "").Replace(ControlChars.Quote, "").Replace("´", "").Replace("`", ""))
+            .nomefantasia = Trim(txtNomeFant.Text.Replace("  ", " ").Replace("&", "e").Replace("'", "").Replace(ControlChars.Quote, "").Replace("´", "").Replace("`", ""))
             .bairro = Trim(txtBairro.Text)
             .estado = Trim(cmbEstado.Text)
             .cep = Trim(mskCEP.Text)
@@ -216,7 +216,7 @@ Public Class Fornecedor
             .email = Trim(txtEmail.Text)
             .site = Trim(txtSite.Text)
             .contato = Trim(txtcontato.Text)
-            .endereco = Trim(txtEndereco.Text.Replace("  ", "").Replace("&", "e").Replace("'", "").Replace(ControlChars.Quote, "").Replace("´", "").Replace("`", ""))
+            .endereco = Trim(txtEndereco.Text.Replace("  ", " ").Replace("&", "e").Replace("'", "").Replace(ControlChars.Quote, "").Replace("´", "").Replace("`", ""))
             .codigo = Trim(TextBox3.Text)
         End With
         If V_TipoGravacao = 1 Then

@@ -35,14 +35,14 @@ Partial Public Class Pedido
             With OCLNVENDAS
 
                 .valor = wavalor
-                .Nome = txtNome.Text.Replace("  ", "").Replace("&", "e").Replace("'", "").Replace("""", "").Replace("´", "").Replace("`", "")
-                .Endereco = txtEndereco.Text.Replace("  ", "").Replace("&", "e").Replace("'", "").Replace("""", "").Replace("´", "").Replace("`", "")
+                .Nome = txtNome.Text.Replace("  ", " ").Replace("&", "e").Replace("'", "").Replace("""", "").Replace("´", "").Replace("`", "")
+                .Endereco = txtEndereco.Text.Replace("  ", " ").Replace("&", "e").Replace("'", "").Replace("""", "").Replace("´", "").Replace("`", "")
                 .Bairro = txtBairro.Text
                 .Cidade = txtCidade.Text
                 .Telefone = mskTelefone.Text
                 .NumPedido = txtPedido.Text
                 .Cpf_cnpj = mskCPF.Text
-                .EnderecoEnt = txtEndEntre.Text.Replace("  ", "").Replace("&", "e").Replace("'", "").Replace("""", "").Replace("´", "").Replace("`", "")
+                .EnderecoEnt = txtEndEntre.Text.Replace("  ", " ").Replace("&", "e").Replace("'", "").Replace("""", "").Replace("´", "").Replace("`", "")
                 .BairroEnt = txtBaiEntre.Text
                 .CEP = mskCEP.Text
                 .CEPEnt = mskCEPEntre.Text
@@ -50,9 +50,9 @@ Partial Public Class Pedido
                 .Data = DtpData.Text
                 .Cond_Ped = cmbCond_ped.Text.Substring(0, 1)
                 .TipoPedido = cmbTipoPed.Text.Substring(0, 1)
-                .Observacao = txtObs.Text.Replace("  ", "").Replace("&", "e").Replace("'", "").Replace("""", "").Replace("´", "").Replace("`", "")
+                .Observacao = txtObs.Text.Replace("  ", " ").Replace("&", "e").Replace("'", "").Replace("""", "").Replace("´", "").Replace("`", "")
                 .Disponivel = WDISPON
-                .Objetivo = txtPontoDeRefer.Text.Replace("  ", "").Replace("&", "e").Replace("'", "").Replace("""", "").Replace("´", "").Replace("`", "")
+                .Objetivo = txtPontoDeRefer.Text.Replace("  ", " ").Replace("&", "e").Replace("'", "").Replace("""", "").Replace("´", "").Replace("`", "")
                 .Frete = lblFrete.Text.Replace(",", ".")
             End With
             OCLNVENDAS.Alterar()
@@ -60,15 +60,15 @@ Partial Public Class Pedido
 
             Dim OCLNCLIENTES As New clnClientes
             With OCLNCLIENTES
-                .nome = txtNome.Text.Replace("  ", "").Replace("&", "e").Replace("'", "").Replace("""", "").Replace("´", "").Replace("`", "")
-                .endereco = txtEndereco.Text.Replace("  ", "").Replace("&", "e").Replace("'", "").Replace("""", "").Replace("´", "").Replace("`", "")
+                .nome = txtNome.Text.Replace("  ", " ").Replace("&", "e").Replace("'", "").Replace("""", "").Replace("´", "").Replace("`", "")
+                .endereco = txtEndereco.Text.Replace("  ", " ").Replace("&", "e").Replace("'", "").Replace("""", "").Replace("´", "").Replace("`", "")
                 .bairro = txtBairro.Text
                 .cidade = txtCidade.Text
                 .telefone = mskTelefone.Text
                 .cpf_cnpj = mskCPF.Text
                 .cep = mskCEP.Text
                 .data = DtpData.Text
-                .observacao = txtObs.Text.Replace("  ", "").Replace("&", "e").Replace("'", "").Replace("""", "").Replace("´", "").Replace("`", "")
+                .observacao = txtObs.Text.Replace("  ", " ").Replace("&", "e").Replace("'", "").Replace("""", "").Replace("´", "").Replace("`", "")
             End With
             Dim dr As SqlDataReader
             dr = OCLNCLIENTES.PesqCliente(Trim(mskCPF.Text))

@@ -342,14 +342,14 @@ Partial Public Class Pedido
                     .valor = 0
                     .Cod_Usu = "1"
                     .cod_cli = "1"
-                    .Nome = Trim(txtNome.Text.Replace("  ", "").Replace("&", "e").Replace("'", "").Replace("""", "").Replace("´", "").Replace("`", ""))
-                    .Endereco = Trim(txtEndereco.Text.Replace("  ", "").Replace("&", "e").Replace("'", "").Replace("""", "").Replace("´", "").Replace("`", ""))
+                    .Nome = Trim(txtNome.Text.Replace("  ", " ").Replace("&", "e").Replace("'", "").Replace("""", "").Replace("´", "").Replace("`", ""))
+                    .Endereco = Trim(txtEndereco.Text.Replace("  ", " ").Replace("&", "e").Replace("'", "").Replace("""", "").Replace("´", "").Replace("`", ""))
                     .Bairro = Trim(txtBairro.Text)
                     .Cidade = Trim(txtCidade.Text)
                     .CEP = mskCEP.Text
                     .Telefone = Trim(mskTelefone.Text)
                     .Cpf_cnpj = Trim(mskCPF.Text.Replace(".", "").Replace("/", "").Replace("-", "").Replace("(", "").Replace(")", ""))
-                    .EnderecoEnt = Trim(txtEndEntre.Text.Replace("  ", "").Replace("&", "e").Replace("'", "").Replace("""", "").Replace("´", "").Replace("`", ""))
+                    .EnderecoEnt = Trim(txtEndEntre.Text.Replace("  ", " ").Replace("&", "e").Replace("'", "").Replace("""", "").Replace("´", "").Replace("`", ""))
                     .BairroEnt = Trim(txtBaiEntre.Text)
                     .CEPEnt = mskCEPEntre.Text
                     .DataEnt = Trim(Format(dtpDatEntrega.Value, "dd/MM/yyyy"))
@@ -358,8 +358,8 @@ Partial Public Class Pedido
                     .TipoPedido = cmbTipoPed.Text.Substring(0, 1)
                     .DescontoP = 0
                     .DescontoV = 0
-                    .Observacao = txtObs.Text.Replace("  ", "").Replace("&", "e").Replace("'", "").Replace("""", "").Replace("´", "").Replace("`", "")
-                    .Objetivo = txtPontoDeRefer.Text.Replace("  ", "").Replace("&", "e").Replace("'", "").Replace("""", "").Replace("´", "").Replace("`", "")
+                    .Observacao = txtObs.Text.Replace("  ", " ").Replace("&", "e").Replace("'", "").Replace("""", "").Replace("´", "").Replace("`", "")
+                    .Objetivo = txtPontoDeRefer.Text.Replace("  ", " ").Replace("&", "e").Replace("'", "").Replace("""", "").Replace("´", "").Replace("`", "")
 
                     .Disponivel = ldisp
                     .Impresso = ""

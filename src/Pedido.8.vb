@@ -252,16 +252,16 @@ Partial Public Class Pedido
                     Dim cln2 As New ClnVendas
                     With cln2
                         .valor = wvenda
-                        ' Doubled spaces, quotes and accent marks are removed and "&" becomes "e"
+                        ' Doubled spaces become one, quotes and accent marks are removed and "&" becomes "e"
                         ' before saving.
-                        .Nome = txtNome.Text.Replace("  ", "").Replace("&", "e").Replace("'", "").Replace(Chr(34), "").Replace("´", "").Replace("`", "")
-                        .Endereco = txtEndereco.Text.Replace("  ", "").Replace("&", "e").Replace("'", "").Replace(Chr(34), "").Replace("´", "").Replace("`", "")
+                        .Nome = txtNome.Text.Replace("  ", " ").Replace("&", "e").Replace("'", "").Replace(Chr(34), "").Replace("´", "").Replace("`", "")
+                        .Endereco = txtEndereco.Text.Replace("  ", " ").Replace("&", "e").Replace("'", "").Replace(Chr(34), "").Replace("´", "").Replace("`", "")
                         .Bairro = txtBairro.Text
                         .Cidade = txtCidade.Text
                         .Telefone = mskTelefone.Text
                         .NumPedido = txtPedido.Text
                         .Cpf_cnpj = mskCPF.Text
-                        .EnderecoEnt = txtEndEntre.Text.Replace("  ", "").Replace("&", "e").Replace("'", "").Replace(Chr(34), "").Replace("´", "").Replace("`", "")
+                        .EnderecoEnt = txtEndEntre.Text.Replace("  ", " ").Replace("&", "e").Replace("'", "").Replace(Chr(34), "").Replace("´", "").Replace("`", "")
                         .BairroEnt = txtBaiEntre.Text
                         .CEP = mskCEP.Text
                         .CEPEnt = mskCEPEntre.Text
@@ -271,7 +271,7 @@ Partial Public Class Pedido
                         ' empty string. Only its first character is stored.
                         .Cond_Ped = cmbCond_ped.Text.Substring(0, 1)
                         .TipoPedido = cmbTipoPed.Text.Substring(0, 1)
-                        .Observacao = txtObs.Text.Replace("  ", "").Replace("&", "e").Replace("'", "").Replace(Chr(34), "").Replace("´", "").Replace("`", "")
+                        .Observacao = txtObs.Text.Replace("  ", " ").Replace("&", "e").Replace("'", "").Replace(Chr(34), "").Replace("´", "").Replace("`", "")
                         .Disponivel = Disp
                         .Frete = lblFrete.Text.Replace(",", ".")
                     End With
