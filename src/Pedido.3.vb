@@ -211,7 +211,7 @@ Partial Public Class Pedido
                                 wmin = Replace(wmin, ",", ".")
                                 If Val(txtQtd.Text) >= Val(wmin) Then wdesconto = 0
                                 If Val(Dt_Periodo) <= Val(wmin) And Val(Dt_Periodo) > 0 Then MessageBox.Show("Estoque abaixo do Mínimo..", dgvItens.Rows(wdados).Cells(1).Value)
-                                If Val(Dt_Periodo) < 0 Then MessageBox.Show("Estoque Zerado..", dgvItens.Rows(wdados).Cells(1).Value)
+                                If Val(Dt_Periodo) <= 0 Then MessageBox.Show("Estoque Zerado..", dgvItens.Rows(wdados).Cells(1).Value)
 
                             End If
 
