@@ -269,7 +269,8 @@ Public Class PedidoTests
         Dim f = NovoPedido()
         Try
             f.mskCPF.Text = cpf
-            f.txtNome.Text = nome
+            ' Typed with double spaces, saved with single ones.
+            f.txtNome.Text = nome.Replace(" ", "  ")
             f.txtEndereco.Text = "Rua Nova 5"
             f.txtBairro.Text = "Lapa"
             f.cmbCond_ped.Text = "Entrega"
@@ -403,6 +404,8 @@ Public Class PedidoTests
         Assert.Equal({"Porta de comunicação aberta com sucesso."}, msgs)
         Dim n = Num(f)
         Try
+            ' An order discount of fifty cents, as Pedido keeps it.
+            Campo("update Pedido set descontoval = 0.5 where numpedido = @p0", n)
             Item(f, "VIGA PED " & t, "2")
             DoCliente(f)
             Fecha(f)
@@ -416,6 +419,7 @@ Public Class PedidoTests
             Dialogos(Sub() f.btnImpPEnt.PerformClick(), DialogResult.Yes, DialogResult.Yes)
             Assert.Contains(" PEDIDO: " & n, File.ReadAllText(texto))
             Assert.DoesNotContain("<b>", File.ReadAllText(texto))
+            Assert.Contains("Desc. S/Pedido.R$ 0,50", File.ReadAllText(texto))
 
             ' The full page goes to the default printer (the PDF queue).
             Dialogos(Sub() f.btnImpPEnt.PerformClick(), DialogResult.Yes, DialogResult.No)
@@ -530,6 +534,23 @@ Public Class PedidoTests
             Tecla(f, "txtPedido_KeyPress", ChrW(13))
             Item(f, "CAIXA PED " & t, "1")
             Assert.Equal(8D, Valor("select valor from Det_Pedido where numpedido = @p0", n))
+        Finally
+            Sai(f)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ProdutoSemEstoqueAvisaNoItem()
+        Ambiente.Prepara()
+        Dim t = Now.Ticks
+        Campo("update Produtos set qtd = 0 where codigo = @p0", Produto("AREIA PED " & t, 5D))
+        Dim f = NovoPedido()
+        Try
+            Tecla(f, "txtProduto_KeyPress", "A"c)
+            f.txtProduto.Text = "AREIA PED " & t
+            f.txtQtd.Text = "1"
+            Evento(f, "txtQtd_Validating", New ComponentModel.CancelEventArgs)
+            Assert.Contains("Produto com Estoque Zerado..", Dialogos(Sub() Tecla(f, "txtObservacao_KeyPress", ChrW(13))))
         Finally
             Sai(f)
         End Try

@@ -56,6 +56,8 @@ Public Class ProdutoTests
                 f.cmbPesquisa.Text = "Descricao"
                 f.txtNome.Text = nome
                 Apoio.Clique(f.dgv)
+                ' Its empty columns (minimum, margins, taxes) do not stop the load halfway.
+                Assert.Equal(15D, CDec(f.txtVenda.Text))
                 Dim antes = If(File.Exists(papel), File.ReadAllText(papel).Length, 0)
                 f.btnCodBarras.PerformClick()
                 Dim fim = Now.AddSeconds(5)
