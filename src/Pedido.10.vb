@@ -505,6 +505,7 @@ Partial Public Class Pedido
             lblPedEntre.Text = 0
 
         End If
+        DR.Close()
 
     End Sub
 
