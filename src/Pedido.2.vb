@@ -318,13 +318,11 @@ Partial Public Class Pedido
 
         Dim v As New ClnVendas
 
-        ' Non-numeric or empty text gives 0, so the port is still closed and the form closes.
-        Dim numPed As Integer
-        Integer.TryParse(txtPedido.Text, numPed)
-        v.NumPedido = numPed
+        ' Val reads empty text as 0, so the port is still closed and the form closes.
+        v.NumPedido = Val(txtPedido.Text)
 
         ' Only a real order number is unlocked, so other screens can open it again.
-        If numPed > 0 Then
+        If Val(txtPedido.Text) > 0 Then
 
             v.DesbloqueiaPed()
         End If
