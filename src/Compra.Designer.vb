@@ -1204,4 +1204,67 @@ Partial Class Compra
         Me.PerformLayout()
 
     End Sub
+
+    Friend WithEvents lblPedEntre As System.Windows.Forms.Label
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents TabControl1 As System.Windows.Forms.TabControl
+    Friend WithEvents TabPage1 As System.Windows.Forms.TabPage
+    Friend WithEvents dgvItens As System.Windows.Forms.DataGridView
+    Friend WithEvents btnDesconto As System.Windows.Forms.Button
+    Friend WithEvents lblValUni As System.Windows.Forms.Label
+    Friend WithEvents lblDescricao As System.Windows.Forms.Label
+    Friend WithEvents picFotPro As System.Windows.Forms.PictureBox
+    Friend WithEvents dgv As System.Windows.Forms.DataGridView
+    Friend WithEvents txtObservacao As System.Windows.Forms.TextBox
+    Friend WithEvents Label27 As System.Windows.Forms.Label
+    Friend WithEvents txtLoc As System.Windows.Forms.TextBox
+    Friend WithEvents Label25 As System.Windows.Forms.Label
+    Friend WithEvents txtQtd As System.Windows.Forms.TextBox
+    Friend WithEvents Label26 As System.Windows.Forms.Label
+    Friend WithEvents txtProduto As System.Windows.Forms.TextBox
+    Friend WithEvents Label23 As System.Windows.Forms.Label
+    Friend WithEvents Label16 As System.Windows.Forms.Label
+    Friend WithEvents Label17 As System.Windows.Forms.Label
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents Label15 As System.Windows.Forms.Label
+    Friend WithEvents btnPgto As System.Windows.Forms.Button
+    Friend WithEvents btnImpPEnt As System.Windows.Forms.Button
+    Friend WithEvents btnFechar As System.Windows.Forms.Button
+    Friend WithEvents lblTotalNota As System.Windows.Forms.Label
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents lblPago As System.Windows.Forms.Label
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents txtValPago As System.Windows.Forms.TextBox
+    Friend WithEvents cmbForma As System.Windows.Forms.ComboBox
+    Friend WithEvents dgvPgto As System.Windows.Forms.DataGridView
+    Friend WithEvents btnCancelar As System.Windows.Forms.Button
+    Friend WithEvents btnExcluir As System.Windows.Forms.Button
+    Friend WithEvents btnSair As System.Windows.Forms.Button
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+    Friend WithEvents Label21 As System.Windows.Forms.Label
+    Friend WithEvents dtpDatEntrega As System.Windows.Forms.DateTimePicker
+    Friend WithEvents txtObs As System.Windows.Forms.TextBox
+    Friend WithEvents Label38 As System.Windows.Forms.Label
+    Friend WithEvents lblEstatus As System.Windows.Forms.Label
+    Friend WithEvents Label18 As System.Windows.Forms.Label
+    Friend WithEvents mskTelefone As System.Windows.Forms.MaskedTextBox
+    Friend WithEvents txtRepresenta As System.Windows.Forms.TextBox
+    Friend WithEvents txtNome As System.Windows.Forms.TextBox
+    Friend WithEvents txtPedido As System.Windows.Forms.TextBox
+    Friend WithEvents Label14 As System.Windows.Forms.Label
+    Friend WithEvents Label13 As System.Windows.Forms.Label
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents DtpData As System.Windows.Forms.DateTimePicker
+    Friend WithEvents mskTelRep As System.Windows.Forms.MaskedTextBox
+    Friend WithEvents txtCusto As System.Windows.Forms.TextBox
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents txticm As System.Windows.Forms.TextBox
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents picFotFor As System.Windows.Forms.PictureBox
 End Class

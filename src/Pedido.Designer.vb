@@ -1731,4 +1731,66 @@ Partial Class Pedido
         Me.PerformLayout()
 
     End Sub
+
+    Friend WithEvents txtCodigo As System.Windows.Forms.TextBox
+    Friend WithEvents Label28 As System.Windows.Forms.Label
+    Friend WithEvents lblDescricao As System.Windows.Forms.Label
+    Friend WithEvents lblValUni As System.Windows.Forms.Label
+    Friend WithEvents Label32 As System.Windows.Forms.Label
+    Friend WithEvents mskCEPEntre As System.Windows.Forms.MaskedTextBox
+    Friend WithEvents Label31 As System.Windows.Forms.Label
+    Friend WithEvents txtBaiEntre As System.Windows.Forms.TextBox
+    Friend WithEvents txtEndEntre As System.Windows.Forms.TextBox
+    Friend WithEvents Label29 As System.Windows.Forms.Label
+    Friend WithEvents btnAlterar As System.Windows.Forms.Button
+    Friend WithEvents cmbCond_ped As System.Windows.Forms.ComboBox
+    Friend WithEvents cmbTipoPed As System.Windows.Forms.ComboBox
+    Friend WithEvents btnDesconto As System.Windows.Forms.Button
+    Friend WithEvents btnRetira As System.Windows.Forms.Button
+    Friend WithEvents txtObs As System.Windows.Forms.TextBox
+    Friend WithEvents Label38 As System.Windows.Forms.Label
+    Friend WithEvents btnAtualiza As System.Windows.Forms.Button
+    Friend WithEvents btnAjuste As System.Windows.Forms.Button
+    Friend WithEvents btnRetiraTot As System.Windows.Forms.Button
+    Friend WithEvents TabControl1 As System.Windows.Forms.TabControl
+    Friend WithEvents TabPage1 As System.Windows.Forms.TabPage
+    Friend WithEvents dgvItens As System.Windows.Forms.DataGridView
+    Friend WithEvents TabPage2 As System.Windows.Forms.TabPage
+    Friend WithEvents dgvEntrega As System.Windows.Forms.DataGridView
+    Friend WithEvents btnCanRetira As Button
+    Friend WithEvents btnCalc As Button
+    Friend WithEvents Label21 As Label
+    Friend WithEvents dtpDatEntrega As DateTimePicker
+    Friend WithEvents btnAguardaItem As Button
+    Friend WithEvents btnProgItem As Button
+    Friend WithEvents txtQtdItem As TextBox
+    Friend WithEvents Label39 As Label
+    Friend WithEvents dtpDatProg As DateTimePicker
+    Friend WithEvents Label2 As Label
+    Friend WithEvents lblPedEntre As Label
+    Friend WithEvents lblAtende As Label
+    Friend WithEvents lblCredito As Label
+    Friend WithEvents Label19 As Label
+    Friend WithEvents btnCred As Button
+    Friend WithEvents lblStatPed As Label
+    Friend WithEvents txtNumAlt As TextBox
+    Friend WithEvents TabPage3 As TabPage
+    Friend WithEvents dgvPagamentos As DataGridView
+    Friend WithEvents btnCEP As Button
+    Friend WithEvents btnImpVale As Button
+    Friend WithEvents lblDtRegPed As Label
+    Friend WithEvents Label20 As Label
+    Friend WithEvents Button1 As Button
+    Friend WithEvents cmbCPF As ComboBox
+    Friend WithEvents btnEnviaPed As Button
+    Friend WithEvents btnRota As Button
+    Friend WithEvents txtPontoDeRefer As TextBox
+    Friend WithEvents Label22 As Label
+    Friend WithEvents PicSTCLi As PictureBox
+    Friend WithEvents btnObs As Button
+    Friend WithEvents lblCarteira As Label
+    Friend WithEvents Label33 As Label
+    Friend WithEvents PicFoto As PictureBox
+    Friend WithEvents txtFrete As TextBox
+    Friend WithEvents Label30 As Label
 End Class
