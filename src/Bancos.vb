@@ -380,7 +380,7 @@ Public Class Bancos
     ''' <summary>
     ''' Both grids depend on both dates, so a change to either picker reloads both.
     ''' </summary>
-    Private Sub dtpData_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dtpData.ValueChanged
+    Private Sub dtpData_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dtpData.ValueChanged
 
         CarregaGrid2()
 
@@ -495,7 +495,7 @@ Public Class Bancos
 
     End Sub
 
-    Private Sub dtpData2_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dtpData2.ValueChanged
+    Private Sub dtpData2_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dtpData2.ValueChanged
 
         CarregaGrid2()
 

@@ -687,7 +687,7 @@ Public Class Caixa
     ''' <summary>
     ''' Changing the date re-queries the list for that day.
     ''' </summary>
-    Private Sub dtpCaixa_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles dtpCaixa.ValueChanged
+    Private Sub dtpCaixa_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles dtpCaixa.ValueChanged
 
         CarregaGrid()
 

@@ -517,7 +517,7 @@ Partial Public Class Clientes
         End If
     End Sub
 
-    Private Sub dtpDatIPesq_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dtpDatIPesq.ValueChanged
+    Private Sub dtpDatIPesq_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dtpDatIPesq.ValueChanged
         ' The grid reloads on every text change of the date picker.
         CarregaGrid7()
     End Sub

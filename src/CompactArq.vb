@@ -392,7 +392,7 @@ Public Class CompactArq
 
     End Sub
 
-    Private Sub cmbMes_TextChanged(sender As Object, e As System.EventArgs) Handles cmbMes.SelectedIndexChanged
+    Private Sub cmbMes_SelectedIndexChanged(sender As Object, e As System.EventArgs) Handles cmbMes.SelectedIndexChanged
         CarregaGrid()
 
         ' The label text is used as the accumulator. Each row's value is added to it, then the
@@ -407,7 +407,7 @@ Public Class CompactArq
         Me.lblTotNfe.Text = FormatCurrency(lblTotNfe.Text, 2)
     End Sub
 
-    Private Sub cmbAno_TextChanged(sender As Object, e As System.EventArgs) Handles cmbAno.SelectedIndexChanged
+    Private Sub cmbAno_SelectedIndexChanged(sender As Object, e As System.EventArgs) Handles cmbAno.SelectedIndexChanged
         CarregaGrid()
         CarregaGrid2()
         Me.lblTotNfe.Text = 0.0

@@ -114,7 +114,7 @@ Public Class ConsultaPed
     ''' <summary>
     ''' Each change of date re-queries the grid.
     ''' </summary>
-    Private Sub dtpData_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dtpData.ValueChanged
+    Private Sub dtpData_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dtpData.ValueChanged
 
         CarregaGrid()
 

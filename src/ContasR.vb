@@ -820,7 +820,7 @@ Public Class ContasR
     ''' <summary>
     ''' Any non-digit key jumps straight to the save button.
     ''' </summary>
-    Private Sub cmbForma_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles cmbBanco.KeyPress
+    Private Sub cmbBanco_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles cmbBanco.KeyPress
         If Not (Char.IsNumber(e.KeyChar)) Then
             e.Handled = True
             btnGravar.Focus()

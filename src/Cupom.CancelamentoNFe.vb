@@ -7,7 +7,7 @@ Partial Public Class Cupom
         Municipios.ShowDialog()
     End Sub
 
-    Private Sub dtpDataImpF_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dtpDataImpF.ValueChanged
+    Private Sub dtpDataImpF_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dtpDataImpF.ValueChanged
         CarregaGrid3()
     End Sub
 

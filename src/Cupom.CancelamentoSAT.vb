@@ -5,7 +5,7 @@ Imports System.Runtime.InteropServices
 Partial Public Class Cupom
     Inherits System.Windows.Forms.Form
 
-    Private Sub Button2_Click(sender As System.Object, e As System.EventArgs) Handles btnCanCupom.Click
+    Private Sub btnCanCupom_Click(sender As System.Object, e As System.EventArgs) Handles btnCanCupom.Click
 
 
         ' txtPedido.Text is read with Val, so an empty order number counts as 0.

@@ -143,7 +143,7 @@ Partial Public Class Cupom
     ''' <summary>
     ''' The grid reloads on every change of the date text.
     ''' </summary>
-    Private Sub dtpDataImp_TextChanged(sender As Object, e As EventArgs) Handles dtpDataImpI.ValueChanged
+    Private Sub dtpDataImpI_ValueChanged(sender As Object, e As EventArgs) Handles dtpDataImpI.ValueChanged
 
         CarregaGrid3()
 

@@ -666,7 +666,7 @@ Public Class DespFun
     ''' <summary>
     ''' Any change of date reloads both lists of the day's entries.
     ''' </summary>
-    Private Sub dtpData_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dtpData.ValueChanged
+    Private Sub dtpData_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dtpData.ValueChanged
         Call CarregaGrid2()
         Call CarregaGrid3()
     End Sub

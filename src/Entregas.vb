@@ -990,7 +990,7 @@ Public Class Entregas
     End Sub
 
 
-    Private Sub dtpData_TextChanged(sender As Object, e As System.EventArgs) Handles dtpData.ValueChanged
+    Private Sub dtpData_ValueChanged(sender As Object, e As System.EventArgs) Handles dtpData.ValueChanged
         ' The order list reloads first so that CarregaGrid2 reads the current row of the new
         ' date's list.
         CarregaGrid()
@@ -1003,7 +1003,7 @@ Public Class Entregas
 
     End Sub
 
-    Private Sub cmbMotorista_TextChanged(sender As Object, e As System.EventArgs) Handles cmbMotorista.SelectedIndexChanged
+    Private Sub cmbMotorista_SelectedIndexChanged(sender As Object, e As System.EventArgs) Handles cmbMotorista.SelectedIndexChanged
         CarregaGrid3()
     End Sub
 

@@ -276,10 +276,10 @@ Public Class Estatisticas
     End Sub
 
     ''' <summary>
-    ''' This repeats the Load sequence exactly, as does dtpData2_TextChanged. Keep the three in
+    ''' This repeats the Load sequence exactly, as does dtpData2_ValueChanged. Keep the three in
     ''' step.
     ''' </summary>
-    Private Sub dtpData_TextChanged(sender As Object, e As System.EventArgs) Handles dtpData.ValueChanged
+    Private Sub dtpData_ValueChanged(sender As Object, e As System.EventArgs) Handles dtpData.ValueChanged
         CarregaGrid()
         CarregaGrid2()
         CarregaGrid3()
@@ -308,7 +308,7 @@ Public Class Estatisticas
         Loop
     End Sub
 
-    Private Sub dtpData2_TextChanged(sender As Object, e As System.EventArgs) Handles dtpData2.ValueChanged
+    Private Sub dtpData2_ValueChanged(sender As Object, e As System.EventArgs) Handles dtpData2.ValueChanged
         CarregaGrid()
         CarregaGrid2()
         CarregaGrid3()

@@ -373,7 +373,7 @@ Public Class FecCaixa
     ''' <summary>
     ''' Every change of either date reloads all nine grids and recomputes the three totals.
     ''' </summary>
-    Private Sub dtpIni_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles dtpIni.ValueChanged
+    Private Sub dtpIni_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles dtpIni.ValueChanged
         CarregaGrid()
         CarregaGrid1()
         CarregaGrid2()
@@ -466,7 +466,7 @@ Public Class FecCaixa
         End If
     End Sub
 
-    Private Sub dtpData2_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles dtpData2.ValueChanged
+    Private Sub dtpData2_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles dtpData2.ValueChanged
         CarregaGrid()
         CarregaGrid1()
         CarregaGrid2()

@@ -139,7 +139,7 @@ Partial Public Class Funcionarios
                     Dim rep As ClnFiliais = New ClnFiliais
                     Dim Rus As SqlDataReader = rep.ListarUsuario(Ruse("empresa"))
                     If Rus.Read Then
-                        ' The code and company name are joined with three spaces. Button1_Click
+                        ' The code and company name are joined with three spaces. btnContra_Click
                         ' later reads the first three characters back as the branch code, so a
                         ' code such as "001" gives "001". A shorter code such as "12" gives "12 ",
                         ' trailing space included.
@@ -193,7 +193,7 @@ Partial Public Class Funcionarios
         End If
     End Sub
 
-    Private Sub Button1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnContra.Click
+    Private Sub btnContra_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnContra.Click
         Try
             Dim mEmpresa As String
             Dim MCNPJ As String

@@ -378,11 +378,11 @@ Partial Public Class Funcionarios
     ''' <summary>
     ''' Any change to either end of the date range reloads the grid.
     ''' </summary>
-    Private Sub dtpFinal_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dtpFinal.ValueChanged
+    Private Sub dtpFinal_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dtpFinal.ValueChanged
         CarregaGrid3()
     End Sub
 
-    Private Sub dtpInicio_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dtpInicio.ValueChanged
+    Private Sub dtpInicio_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dtpInicio.ValueChanged
         CarregaGrid3()
     End Sub
 

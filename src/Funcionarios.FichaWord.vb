@@ -57,7 +57,7 @@ Partial Public Class Funcionarios
     ''' Chamado em: botao Ficha
     ''' Chama em: SubstituiVariavel
     ''' </summary>
-    Private Sub btnDecla_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnFicha.Click
+    Private Sub btnFicha_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnFicha.Click
 
         Try
 

@@ -94,12 +94,12 @@ Public Class LancCreditos
     ''' <summary>
     ''' Each date change reloads both grids, so btnGerar always checks the range currently shown.
     ''' </summary>
-    Private Sub dtpFinal_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles dtpFinal.ValueChanged
+    Private Sub dtpFinal_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles dtpFinal.ValueChanged
         Call CarregaGrid()
         Call CarregaGrid2()
     End Sub
 
-    Private Sub dtpInicio_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles dtpInicio.ValueChanged
+    Private Sub dtpInicio_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles dtpInicio.ValueChanged
         Call CarregaGrid()
         Call CarregaGrid2()
     End Sub

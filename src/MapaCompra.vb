@@ -183,7 +183,7 @@ Public Class MapaCompra
 
     End Sub
 
-    Private Sub dtpIni_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dtpIni.ValueChanged
+    Private Sub dtpIni_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dtpIni.ValueChanged
         CarregaGrid()
         CarregaGrid2()
         wDados = 0
@@ -199,7 +199,7 @@ Public Class MapaCompra
         Loop
     End Sub
 
-    Private Sub dtpFin_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dtpFin.ValueChanged
+    Private Sub dtpFin_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dtpFin.ValueChanged
         CarregaGrid()
         CarregaGrid2()
         wDados = 0
@@ -223,7 +223,7 @@ Public Class MapaCompra
     ''' This range appears only in the printed header. CarregaGrid still runs so the grid and totals
     ''' are rebuilt.
     ''' </summary>
-    Private Sub dtpData1_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dtpData1.ValueChanged
+    Private Sub dtpData1_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dtpData1.ValueChanged
         CarregaGrid()
         wDados = 0
         lblEst.Text = 0
@@ -238,7 +238,7 @@ Public Class MapaCompra
         Loop
     End Sub
 
-    Private Sub dtpData2_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dtpData2.ValueChanged
+    Private Sub dtpData2_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dtpData2.ValueChanged
         CarregaGrid()
         wDados = 0
         lblEst.Text = 0
@@ -432,7 +432,7 @@ Public Class MapaCompra
         CarregaGrid4()
     End Sub
 
-    Private Sub dtpData_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dtpData.ValueChanged
+    Private Sub dtpData_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dtpData.ValueChanged
         CarregaGrid4()
     End Sub
 End Class

@@ -125,7 +125,7 @@ Public Class MapaVendas
     ''' Each change of the start date reloads from the data source and recomputes the totals and
     ''' column 9.
     ''' </summary>
-    Private Sub dtpIni_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dtpIni.ValueChanged
+    Private Sub dtpIni_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dtpIni.ValueChanged
         CarregaGrid()
         wDados = 0
         wvVenda = 0
@@ -149,7 +149,7 @@ Public Class MapaVendas
     ''' <summary>
     ''' This runs the same reload and totals as a start-date change, for the end date.
     ''' </summary>
-    Private Sub dtpFin_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dtpFin.ValueChanged
+    Private Sub dtpFin_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dtpFin.ValueChanged
         CarregaGrid()
         wDados = 0
         wvVenda = 0

@@ -231,12 +231,12 @@ Public Class MovAvulsa
     ''' <summary>
     ''' Changing either end of the period reloads the movement list at once.
     ''' </summary>
-    Private Sub dtpInicio_TextChanged(sender As Object, e As EventArgs) Handles dtpInicio.ValueChanged
+    Private Sub dtpInicio_ValueChanged(sender As Object, e As EventArgs) Handles dtpInicio.ValueChanged
         CarregaGrid2()
 
     End Sub
 
-    Private Sub dtpFinal_TextChanged(sender As Object, e As EventArgs) Handles dtpFinal.ValueChanged
+    Private Sub dtpFinal_ValueChanged(sender As Object, e As EventArgs) Handles dtpFinal.ValueChanged
         CarregaGrid2()
     End Sub
 

@@ -67,7 +67,7 @@ Public Class NFCeStatus
     ''' Changing the day disables email, so the table cannot be mailed until Verificar has
     ''' recomputed that day's statuses.
     ''' </summary>
-    Private Sub dtpData_TextChanged(sender As Object, e As EventArgs) Handles dtpData.ValueChanged
+    Private Sub dtpData_ValueChanged(sender As Object, e As EventArgs) Handles dtpData.ValueChanged
         btnEmail.Enabled = False
         Me.CarregaGrid()
     End Sub

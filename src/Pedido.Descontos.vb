@@ -402,7 +402,7 @@ Partial Public Class Pedido
     ''' Applies a percentage discount to the whole order: at most 10%, or 20% when Login.wAcesso is
     ''' 5 or more.
     ''' </summary>
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDesconto.Click
+    Private Sub btnDesconto_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDesconto.Click
         Dim walt As Object
         Dim Message As String
         Dim Title As String

@@ -489,7 +489,7 @@ Partial Public Class Pedido
 
     End Sub
 
-    Private Sub dtpDatEntrega_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dtpDatEntrega.ValueChanged
+    Private Sub dtpDatEntrega_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dtpDatEntrega.ValueChanged
         Dim OCLNENTREGAS As New ClnVendas
         Dim DR As SqlDataReader
         DR = OCLNENTREGAS.TotalPEntr(Trim(Format(dtpDatEntrega.Value, "dd/MM/yyyy")))

@@ -187,7 +187,7 @@ Public Class PrevFinanceira
     ''' This also fires when Load sets SelectedIndex to 0. That is when all three grids first load
     ''' with a real payment code.
     ''' </summary>
-    Private Sub cmbForma_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbForma.SelectedIndexChanged
+    Private Sub cmbForma_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbForma.SelectedIndexChanged
         'pesquisar forma
         Dim cod As New ClnFormaPgt
         Dim leitor As SqlClient.SqlDataReader

@@ -302,7 +302,7 @@ Partial Public Class Princi
     ''' <summary>
     ''' A date change reloads the same three grids as the 40-tick refresh.
     ''' </summary>
-    Private Sub dtpData_TextChanged(sender As Object, e As EventArgs) Handles dtpData.ValueChanged
+    Private Sub dtpData_ValueChanged(sender As Object, e As EventArgs) Handles dtpData.ValueChanged
         CarregaGrid()
         CarregaGrid2()
         CarregaGrid4()
@@ -468,7 +468,7 @@ Partial Public Class Princi
         Pedido.Activate()
     End Sub
 
-    Private Sub PicOrca_Click(sender As Object, e As EventArgs) Handles PicFecha.Click
+    Private Sub PicFecha_Click(sender As Object, e As EventArgs) Handles PicFecha.Click
         FecCaixa.ShowDialog()
     End Sub
 
@@ -586,7 +586,7 @@ Partial Public Class Princi
         Rota.ShowDialog()
     End Sub
 
-    Private Sub PicNFe_MouseHover(sender As Object, e As EventArgs) Handles PicMaps.MouseHover
+    Private Sub PicMaps_MouseHover(sender As Object, e As EventArgs) Handles PicMaps.MouseHover
         lblLegenda.Text = "Abrir Maps"
     End Sub
 

@@ -281,7 +281,7 @@ Partial Public Class Produto
         End If
     End Sub
 
-Private Sub dtpFinal_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dtpFinal.ValueChanged
+Private Sub dtpFinal_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dtpFinal.ValueChanged
         'X Entra
         'X Sai
         'Diferença de Datas
@@ -313,7 +313,7 @@ Private Sub dtpFinal_TextChanged(ByVal sender As System.Object, ByVal e As Syste
 
     End Sub
 
-    Private Sub dtpInicio_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dtpInicio.ValueChanged
+    Private Sub dtpInicio_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dtpInicio.ValueChanged
         'X Entra
         'X Sai
         'Diferença de Datas

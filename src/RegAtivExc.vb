@@ -35,11 +35,11 @@ Public Class RegAtivExc
         CarregaGrid()
     End Sub
 
-    Private Sub dtpDataFin_TextChanged(sender As Object, e As System.EventArgs) Handles dtpDataFin.ValueChanged
+    Private Sub dtpDataFin_ValueChanged(sender As Object, e As System.EventArgs) Handles dtpDataFin.ValueChanged
         CarregaGrid()
     End Sub
 
-    Private Sub dtpDataIni_TextChanged(sender As Object, e As System.EventArgs) Handles dtpDataIni.ValueChanged
+    Private Sub dtpDataIni_ValueChanged(sender As Object, e As System.EventArgs) Handles dtpDataIni.ValueChanged
         CarregaGrid()
     End Sub
 End Class

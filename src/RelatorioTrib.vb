@@ -78,12 +78,12 @@ Public Class RelatorioTrib
     ''' Changing either date disables printing and e-mail until the next search. This keeps output
     ''' matched to the range shown in the grid.
     ''' </summary>
-    Private Sub dtpInicio_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dtpInicio.ValueChanged
+    Private Sub dtpInicio_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dtpInicio.ValueChanged
         btnEnviar.Enabled = False
         btnImprimir.Enabled = False
     End Sub
 
-    Private Sub dtpFinal_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dtpFinal.ValueChanged
+    Private Sub dtpFinal_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dtpFinal.ValueChanged
         btnEnviar.Enabled = False
         btnImprimir.Enabled = False
     End Sub
