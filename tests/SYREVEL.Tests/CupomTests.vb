@@ -56,7 +56,7 @@ Public Class CupomTests
     End Sub
 
     ' The cash-withdrawal slip (two copies) goes to the PDF queue with its amount beside "Valor": the amount is
-    ' drawn into a RectangleF, which libgdiplus lost while it printed text 100/72 too large (issue #14).
+    ' drawn into a RectangleF, which libgdiplus lost while it printed text 100/72 too large.
     <Fact>
     Public Sub SangriaImprimeOValorNoPdf()
         Dim inicio = Now.AddSeconds(-1)
