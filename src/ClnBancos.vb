@@ -434,7 +434,7 @@ Public Class ClnBancos
         strSql = "select banco,codigo from bancos order by codigo desc"
 
         objConexao = New ClConBanco
-        Return objConexao.RetornaDataReader(strSql.ToString)
+        Return objConexao.RetornaDataReader(strSql)
     End Function
 
     Public Function ListarBanco(ByVal nome As String) As SqlDataReader
@@ -443,7 +443,7 @@ Public Class ClnBancos
 
         strSql = "select * from bancos "
         objConexao = New ClConBanco
-        Return objConexao.RetornaDataReader(strSql.ToString)
+        Return objConexao.RetornaDataReader(strSql)
     End Function
 
 
@@ -453,7 +453,7 @@ Public Class ClnBancos
 
         strSql = "select * from bancos where codigo = '" & Esc(Trim(nome)) & "'"
         objConexao = New ClConBanco
-        Return objConexao.RetornaDataReader(strSql.ToString)
+        Return objConexao.RetornaDataReader(strSql)
     End Function
 
     Public Function PesqCred(ByVal nome As String) As SqlDataReader
@@ -462,7 +462,7 @@ Public Class ClnBancos
 
         strSql = "select * from Folhacaixa where sequencia = '" & Esc(Trim(nome)) & "'"
         objConexao = New ClConBanco
-        Return objConexao.RetornaDataReader(strSql.ToString)
+        Return objConexao.RetornaDataReader(strSql)
     End Function
 
     Public Function SomaCreditosCartao(ByVal nome As String) As SqlDataReader
@@ -478,7 +478,7 @@ Public Class ClnBancos
         End If
 
         objConexao = New ClConBanco
-        Return objConexao.RetornaDataReader(strSql.ToString)
+        Return objConexao.RetornaDataReader(strSql)
     End Function
 
     Public Function SomaCreditos(ByVal nome As String) As SqlDataReader
@@ -488,7 +488,7 @@ Public Class ClnBancos
         ' Only ContasR rows with controle 'A' on the date in Registro are summed.
         strSql = "select isnull(SUM(Valor),0) as VCred from ContasR where  data = '" & Esc(_Registro) & "' and controle = 'A'"
         objConexao = New ClConBanco
-        Return objConexao.RetornaDataReader(strSql.ToString)
+        Return objConexao.RetornaDataReader(strSql)
     End Function
 
     Public Function SomaCaixa(ByVal nome As String) As SqlDataReader
@@ -498,7 +498,7 @@ Public Class ClnBancos
         ' Only payment forms marked somafec = 'S' count toward the cash total.
         strSql = "select isnull(SUM(caixa.Valor),0) as VCred from caixa, formapgto where caixa.dataoper = '" & Esc(_Registro) & "' and caixa.formapgt = formapgto.codigo and formapgto.somafec = 'S'"
         objConexao = New ClConBanco
-        Return objConexao.RetornaDataReader(strSql.ToString)
+        Return objConexao.RetornaDataReader(strSql)
     End Function
 
     Public Function SomaDebitos(ByVal nome As String) As SqlDataReader
@@ -507,7 +507,7 @@ Public Class ClnBancos
 
         strSql = "select isnull(SUM(Valor),0) as VDeb from ContasP where  data = '" & Esc(_Registro) & "' and controle = 'A'"
         objConexao = New ClConBanco
-        Return objConexao.RetornaDataReader(strSql.ToString)
+        Return objConexao.RetornaDataReader(strSql)
     End Function
     ''' <summary>
     ''' Sums credit minus debit from the first of the month up to the date in nome, across all
@@ -521,7 +521,7 @@ Public Class ClnBancos
         ' session's date format settings.
         strSql = "select sum(credito-debito) as Tot from FolhaCaixa where Registro >= '01/" & Esc(_Mes) & "/" & Esc(_Ano) & "' and Registro <= '" & Esc(nome) & "'"
         objConexao = New ClConBanco
-        Return objConexao.RetornaDataReader(strSql.ToString)
+        Return objConexao.RetornaDataReader(strSql)
     End Function
 
     Public Function SomaCreDiaC(ByVal nome As String) As SqlDataReader
@@ -534,7 +534,7 @@ Public Class ClnBancos
         strSql = "select isnull(SUM(Creditos.Valor),0) as VCred from Creditos, FormaPgto where Creditos.formapgt = FormaPgto.codigo and datacred >= '01/" & Esc(_Mes) & "/" & Esc(_Ano) & "' and datacred <= '" & Esc(nome) & "' and datacred <= (dataoper + 4)"
 
         objConexao = New ClConBanco
-        Return objConexao.RetornaDataReader(strSql.ToString)
+        Return objConexao.RetornaDataReader(strSql)
     End Function
 
 End Class

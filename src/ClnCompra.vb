@@ -874,7 +874,7 @@ Public Class ClnCompra
         st = "select numpedido from Compra order by numpedido desc"
 
         Dim cls As New ClConBanco
-        Return cls.RetornaDataReader(st.ToString)
+        Return cls.RetornaDataReader(st)
     End Function
 
     Public Function PesquisaVenda(ByVal nome As String) As SqlDataReader
@@ -882,7 +882,7 @@ Public Class ClnCompra
         st = "select * from Compra where numpedido = '" & SqlTexto(Trim(nome)) & "'"
 
         Dim cls As New ClConBanco
-        Return cls.RetornaDataReader(st.ToString)
+        Return cls.RetornaDataReader(st)
     End Function
 
     ''' <summary>
@@ -893,7 +893,7 @@ Public Class ClnCompra
         st = "select * from det_compra where sequencia = '" & SqlTexto(Trim(nome)) & "' and numpedido = " & _NumPedido
 
         Dim cls As New ClConBanco
-        Return cls.RetornaDataReader(st.ToString)
+        Return cls.RetornaDataReader(st)
     End Function
 
     ''' <summary>
@@ -906,7 +906,7 @@ Public Class ClnCompra
         st = "select sum((qtd+qtdloc) * ((valor+ipi) - descontov)) as wTotP from det_compra where numpedido = '" & SqlTexto(Trim(nome)) & "'"
 
         Dim cls As New ClConBanco
-        Return cls.RetornaDataReader(st.ToString)
+        Return cls.RetornaDataReader(st)
     End Function
 
     ''' <summary>
@@ -918,7 +918,7 @@ Public Class ClnCompra
         st = "select sum((qtd+qtdloc) * ipi) as wTotiPi from det_compra where numpedido = '" & SqlTexto(Trim(nome)) & "'"
 
         Dim cls As New ClConBanco
-        Return cls.RetornaDataReader(st.ToString)
+        Return cls.RetornaDataReader(st)
     End Function
     ''' <summary>
     ''' Unloading for the whole order, taken as iss times the full quantity. For example, 5 units at
@@ -929,7 +929,7 @@ Public Class ClnCompra
         st = "select sum((qtd+qtdloc) * iss) as wTotiss from det_compra where numpedido = '" & SqlTexto(Trim(nome)) & "'"
 
         Dim cls As New ClConBanco
-        Return cls.RetornaDataReader(st.ToString)
+        Return cls.RetornaDataReader(st)
     End Function
 
     ''' <summary>
@@ -941,7 +941,7 @@ Public Class ClnCompra
         st = "delete from caixa where documento = '" & SqlTexto(Trim(nome)) & "' and valorsaida > 0"
 
         Dim cls As New ClConBanco
-        Return cls.RetornaDataReader(st.ToString)
+        Return cls.RetornaDataReader(st)
     End Function
 
 
@@ -954,7 +954,7 @@ Public Class ClnCompra
         st = "update compra set estatus = 'P' where numpedido = '" & SqlTexto(Trim(nome)) & "' and valor > 0"
 
         Dim cls As New ClConBanco
-        Return cls.RetornaDataReader(st.ToString)
+        Return cls.RetornaDataReader(st)
     End Function
     ''' <summary>
     ''' Sets the order back to 'O' whatever its value.
@@ -964,7 +964,7 @@ Public Class ClnCompra
         st = "update compra set estatus = 'O' where numpedido = '" & SqlTexto(Trim(nome)) & "'"
 
         Dim cls As New ClConBanco
-        Return cls.RetornaDataReader(st.ToString)
+        Return cls.RetornaDataReader(st)
     End Function
     ''' <summary>
     ''' Shifts both due dates of the ContasP rows whose documento equals Sequencia by Dias days. For

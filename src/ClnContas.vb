@@ -251,21 +251,21 @@ Public Class ClnContas
     Public Function Valor1Par(ByVal nome As String) As Data.SqlClient.SqlDataReader
         Dim strsql As String = "select sum(valorpgto) as Valor from contasfun where descricao = '1A PARCELA 13O SAL' and codigo = '" & Trim(nome) & "' and data >= '" & _dataini & "' and data < '" & _datafin & "'"
         Dim objCon As New ClConBanco
-        Return objCon.RetornaDataReader(strsql.ToString)
+        Return objCon.RetornaDataReader(strsql)
 
     End Function
 
     Public Function Calc13S(ByVal nome As String) As Data.SqlClient.SqlDataReader
         Dim strsql As String = "select sum(valor) as Valor from contasfun where descricao = 'SALÁRIO' and codigo = '" & Trim(nome) & "' and data >= '" & _dataini & "' and data <= '" & _datafin & "'"
         Dim objCon As New ClConBanco
-        Return objCon.RetornaDataReader(strsql.ToString)
+        Return objCon.RetornaDataReader(strsql)
 
     End Function
 
     Public Function Calc13V(ByVal nome As String) As Data.SqlClient.SqlDataReader
         Dim strsql As String = "select sum(valor) as valor from contasfun where descricao = 'VENDAS' and codigo = '" & Trim(nome) & "' and data >= '" & _dataini & "' and data <= '" & _datafin & "'"
         Dim objCon As New ClConBanco
-        Return objCon.RetornaDataReader(strsql.ToString)
+        Return objCon.RetornaDataReader(strsql)
 
     End Function
 
@@ -437,13 +437,13 @@ Public Class ClnContas
         End If
 
         Dim objCon As New ClConBanco
-        Return objCon.RetornaDataReader(strsql.ToString)
+        Return objCon.RetornaDataReader(strsql)
     End Function
 
     Public Function SomaSalario(ByVal nome As String) As Data.SqlClient.SqlDataReader
         Dim strsql As String = "select sum(valor) as valor from contasfun where descricao = 'SALÁRIO' and codigo = '" & Trim(nome) & "' and data >= '" & _dataini & "' and data < '" & _datafin & "'"
         Dim objCon As New ClConBanco
-        Return objCon.RetornaDataReader(strsql.ToString)
+        Return objCon.RetornaDataReader(strsql)
     End Function
 
 
@@ -849,32 +849,32 @@ Public Class ClnContas
     Public Function UltimoRegistro(ByVal nome As String) As Data.SqlClient.SqlDataReader
         Dim strsql As String = "select banco,codigo from bancos order by codigo desc"
         Dim objCon As New ClConBanco
-        Return objCon.RetornaDataReader(strsql.ToString)
+        Return objCon.RetornaDataReader(strsql)
     End Function
 
     Public Function ListarBanco(ByVal nome As String) As Data.SqlClient.SqlDataReader
         Dim strsql As String = "select * from bancos "
         Dim objCon As New ClConBanco
-        Return objCon.RetornaDataReader(strsql.ToString)
+        Return objCon.RetornaDataReader(strsql)
     End Function
 
     Public Function PesqContasP(ByVal nome As String) As SqlDataReader
         Dim strsql As String = "select * from contasp where sequencia = '" & Trim(nome) & "'"
         Dim objCon As New ClConBanco
-        Return objCon.RetornaDataReader(strsql.ToString)
+        Return objCon.RetornaDataReader(strsql)
     End Function
 
     Public Function PesqContasR(ByVal nome As String) As SqlDataReader
         Dim strsql As String = "select * from contasr where sequencia = '" & Trim(nome) & "'"
         Dim objCon As New ClConBanco
-        Return objCon.RetornaDataReader(strsql.ToString)
+        Return objCon.RetornaDataReader(strsql)
     End Function
 
 
     Public Function PesqContasF(ByVal nome As String) As SqlDataReader
         Dim strsql As String = "select * from contasfun where sequencia = '" & Trim(nome) & "'"
         Dim objCon As New ClConBanco
-        Return objCon.RetornaDataReader(strsql.ToString)
+        Return objCon.RetornaDataReader(strsql)
     End Function
 
     Private Function Aspas(ByVal valor As String) As String

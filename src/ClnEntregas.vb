@@ -233,7 +233,7 @@ Public Class ClnEntregas
         Dim strLista As String = "select * from entregas where sequencia = '" & Esc(Trim(nome)) & "'"
 
         Dim obj As New ClConBanco
-        Return obj.RetornaDataReader(strLista.ToString)
+        Return obj.RetornaDataReader(strLista)
 
     End Function
 
@@ -450,7 +450,7 @@ Public Class ClnEntregas
         Dim strLista As String = "select * from entregas where numpedido = '" & Esc(Trim(nome)) & "'"
 
         Dim obj As New ClConBanco
-        Return obj.RetornaDataReader(strLista.ToString)
+        Return obj.RetornaDataReader(strLista)
 
     End Function
 

@@ -426,7 +426,7 @@ Public Class ClnFiliais
         Dim strLista As String = "select * from filiais "
 
         Dim obj As New ClConBanco
-        Return obj.RetornaDataReader(strLista.ToString)
+        Return obj.RetornaDataReader(strLista)
 
     End Function
 
@@ -434,14 +434,14 @@ Public Class ClnFiliais
         Dim strLista As String = "select * from filiais where cod_fil = '" & Trim(nome) & "'"
 
         Dim obj As New ClConBanco
-        Return obj.RetornaDataReader(strLista.ToString)
+        Return obj.RetornaDataReader(strLista)
 
     End Function
     Public Function UltimoRegistro(ByVal nome As String) As SqlClient.SqlDataReader
         Dim strLista As String = "select cod_fil,razao from filiais order by cod_fil desc"
 
         Dim obj As New ClConBanco
-        Return obj.RetornaDataReader(strLista.ToString)
+        Return obj.RetornaDataReader(strLista)
 
     End Function
 
@@ -450,7 +450,7 @@ Public Class ClnFiliais
         Dim strLista As String = "select * from filiais where cnpj = '" & Trim(nome) & "'"
 
         Dim obj As New ClConBanco
-        Return obj.RetornaDataReader(strLista.ToString)
+        Return obj.RetornaDataReader(strLista)
 
     End Function
 End Class

@@ -384,7 +384,7 @@ Public Class ClnFormaPgt
         Dim SQL As String
         SQL = "select forma,codigo from formapgto order by codigo desc"
         Dim cndb As New ClConBanco
-        Return cndb.RetornaDataReader((SQL.ToString))
+        Return cndb.RetornaDataReader(SQL)
 
     End Function
     ''' <summary>
@@ -394,7 +394,7 @@ Public Class ClnFormaPgt
         Dim SQL As String
         SQL = "select * from formapgto "
         Dim cndb As New ClConBanco
-        Return cndb.RetornaDataReader((SQL.ToString))
+        Return cndb.RetornaDataReader(SQL)
 
     End Function
     ''' <summary>
@@ -404,7 +404,7 @@ Public Class ClnFormaPgt
         Dim SQL As String
         SQL = "select * from formapgto where codigo = '" & Aspas(Trim(nome)) & "'"
         Dim cndb As New ClConBanco
-        Return cndb.RetornaDataReader((SQL.ToString))
+        Return cndb.RetornaDataReader(SQL)
 
     End Function
     ''' <summary>
@@ -414,7 +414,7 @@ Public Class ClnFormaPgt
         Dim SQL As String
         SQL = "select * from formapgto where codadm = '" & Aspas(Trim(nome)) & "'"
         Dim cndb As New ClConBanco
-        Return cndb.RetornaDataReader((SQL.ToString))
+        Return cndb.RetornaDataReader(SQL)
 
     End Function
 

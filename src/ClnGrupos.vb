@@ -87,26 +87,20 @@ Public Class ClnGrupos
     End Sub
 
     Public Function UltimoRegistro(ByVal nome As String) As SqlClient.SqlDataReader
-        Dim sqldr As SqlClient.SqlDataReader
         Dim Strsql As String = "select grupo,cod_gru from grupopro order by cod_gru desc"
         Dim PesqGrupo As New ClConBanco
-        sqldr = PesqGrupo.RetornaDataReader(Strsql.ToString)
-        Return sqldr
+        Return PesqGrupo.RetornaDataReader(Strsql)
     End Function
 
     Public Function ListarGrupo(ByVal nome As String) As SqlClient.SqlDataReader
-        Dim sqldr As SqlClient.SqlDataReader
         Dim Strsql As String = "select * from grupopro "
         Dim PesqGrupo As New ClConBanco
-        sqldr = PesqGrupo.RetornaDataReader(Strsql.ToString)
-        Return sqldr
+        Return PesqGrupo.RetornaDataReader(Strsql)
     End Function
 
     Public Function PesqGrupo(ByVal nome As String) As SqlClient.SqlDataReader
-        Dim sqldr As SqlClient.SqlDataReader
         Dim Strsql As String = "select * from GrupoPro where cod_gru = '" & Aspas(Trim(nome)) & "'"
         Dim conPesquisa As New ClConBanco
-        sqldr = conPesquisa.RetornaDataReader(Strsql.ToString)
-        Return sqldr
+        Return conPesquisa.RetornaDataReader(Strsql)
     End Function
 End Class

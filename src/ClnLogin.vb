@@ -77,11 +77,9 @@ Public Class ClnLogin
     End Function
 
     Public Function PesquisaUsuario(ByVal nome As String) As SqlClient.SqlDataReader
-        Dim sqldr As SqlClient.SqlDataReader
         Dim Strsql As String = "select * from Usuarios where login = '" & Aspas(Trim(nome)) & "' "
         Dim Pesqtecnico As New ClConBanco
-        sqldr = Pesqtecnico.RetornaDataReader(Strsql.ToString)
-        Return sqldr
+        Return Pesqtecnico.RetornaDataReader(Strsql)
     End Function
 
     Public Sub Excluir(ByVal Nome As String)
@@ -194,11 +192,9 @@ Public Class ClnLogin
     End Sub
 
     Public Function ListarUsuario(ByVal nome As String) As SqlClient.SqlDataReader
-        Dim sqldr As SqlClient.SqlDataReader
         Dim Strsql As String = "select * from usuarios where cod_usu = '" & Aspas(Trim(nome)) & "'"
         Dim PesqGrupo As New ClConBanco
-        sqldr = PesqGrupo.RetornaDataReader(Strsql.ToString)
-        Return sqldr
+        Return PesqGrupo.RetornaDataReader(Strsql)
     End Function
 
     Public Sub GravOcorrencia()

@@ -272,11 +272,9 @@ Public Class ClnNFe
 
     End Sub
     Public Function UltimoRegistro(ByVal nome As String) As SqlClient.SqlDataReader
-        Dim sqldr As SqlClient.SqlDataReader
         Dim Strsql As String = "select Sequencia from TabNFE order by Sequencia desc"
         Dim PesqGrupo As New ClConBanco
-        sqldr = PesqGrupo.RetornaDataReader(Strsql.ToString)
-        Return sqldr
+        Return PesqGrupo.RetornaDataReader(Strsql)
     End Function
 
 

@@ -1014,61 +1014,61 @@ Public Class ClnProduto
     Public Function UltimoRegistro(ByVal nome As String) As SqlDataReader
         Dim strSQL As String = "select Descricao,codigo from Produtos order by codigo desc"
         Dim conBanco As New ClConBanco
-        Return conBanco.RetornaDataReader(strSQL.ToString())
+        Return conBanco.RetornaDataReader(strSQL)
     End Function
 
     Public Function PesqProd(ByVal nome As String) As SqlDataReader
         Dim strSQL As String = "select * from Produtos where codigo = '" & Aspas(Trim(nome)) + "' and estatus = 'A'"
         Dim conBanco As New ClConBanco
-        Return conBanco.RetornaDataReader(strSQL.ToString())
+        Return conBanco.RetornaDataReader(strSQL)
     End Function
 
     Public Function PesqProdTodos(ByVal nome As String) As SqlDataReader
         Dim strSQL As String = "select * from Produtos where codigo = '" & Aspas(Trim(nome)) + "'"
         Dim conBanco As New ClConBanco
-        Return conBanco.RetornaDataReader(strSQL.ToString())
+        Return conBanco.RetornaDataReader(strSQL)
     End Function
     Public Function PesqProdCAux(ByVal nome As String) As SqlDataReader
         Dim strSQL As String = "select * from Produtos where cod_aux = '" & Aspas(Trim(nome)) + "'"
         Dim conBanco As New ClConBanco
-        Return conBanco.RetornaDataReader(strSQL.ToString())
+        Return conBanco.RetornaDataReader(strSQL)
     End Function
 
     Public Function PesqProdBarras(ByVal nome As String) As SqlDataReader
         Dim strSQL As String = "select * from Produtos where codBarras = '" & Aspas(Trim(nome)) + "'"
         Dim conBanco As New ClConBanco
-        Return conBanco.RetornaDataReader(strSQL.ToString())
+        Return conBanco.RetornaDataReader(strSQL)
     End Function
 
 
     Public Function PesqNCM(ByVal nome As String) As SqlDataReader
         Dim strSQL As String = "select * from TabNcm where codigo = '" & Aspas(Trim(nome)) + "'"
         Dim conBanco As New ClConBanco
-        Return conBanco.RetornaDataReader(strSQL.ToString())
+        Return conBanco.RetornaDataReader(strSQL)
     End Function
 
     Public Function PesqCEST(ByVal nome As String) As SqlDataReader
         Dim strSQL As String = "select * from TabCEST where ncm = '" & Aspas(Trim(nome)) + "'"
         Dim conBanco As New ClConBanco
-        Return conBanco.RetornaDataReader(strSQL.ToString())
+        Return conBanco.RetornaDataReader(strSQL)
     End Function
 
     '--------acerta locacao negativa
     Public Function AcertaLocacao(ByVal nome As String) As SqlDataReader
         Dim strSQL As String = "update Produtos set qtd = qtd + locacao, locacao = 0 where locacao < 0"
         Dim conBanco As New ClConBanco
-        Return conBanco.RetornaDataReader(strSQL.ToString())
+        Return conBanco.RetornaDataReader(strSQL)
     End Function
     Public Function AcertaVNCM(ByVal nome As String) As SqlDataReader
         Dim strSQL As String = "update TabNCM set impost1 = '" & Aspas(Trim(nome)) & "' where sequencia = '" & Aspas(Trim(_Sequencia)) & "'"
         Dim conBanco As New ClConBanco
-        Return conBanco.RetornaDataReader(strSQL.ToString())
+        Return conBanco.RetornaDataReader(strSQL)
     End Function
     '-------------- acerta locacao negativa produto
     Public Function AcertaLocProduto(ByVal nome As String) As SqlDataReader
         Dim strSQL As String = "update Produtos set qtd = qtd + locacao, locacao = 0 where locacao < 0 and cod_aux = '" & Aspas(Trim(nome)) & "'"
         Dim conBanco As New ClConBanco
-        Return conBanco.RetornaDataReader(strSQL.ToString())
+        Return conBanco.RetornaDataReader(strSQL)
     End Function
 
     Private Shared Function Aspas(ByVal valor As String) As String

@@ -935,7 +935,7 @@ Public Class ClnVendas
 
         Dim obj As New ClConBanco
 
-        Return obj.RetornaDataReader(sql.ToString)
+        Return obj.RetornaDataReader(sql)
     End Function
 
     Public Function ListaMunicipios(ByRef strDescricao As String) As DataSet
@@ -1398,7 +1398,7 @@ Public Class ClnVendas
 
         Dim obj As New ClConBanco
 
-        Return obj.RetornaDataReader(sql.ToString)
+        Return obj.RetornaDataReader(sql)
     End Function
 
     Public Function ListaSomaCredito(ByRef strDescricao As String) As DataSet
@@ -2302,7 +2302,7 @@ Public Class ClnVendas
 
         Dim obj As New ClConBanco
 
-        Return obj.RetornaDataReader(sql.ToString)
+        Return obj.RetornaDataReader(sql)
 
     End Function
 
@@ -2327,7 +2327,7 @@ Public Class ClnVendas
 
         Dim obj As New ClConBanco
 
-        Return obj.RetornaDataReader(sql.ToString)
+        Return obj.RetornaDataReader(sql)
     End Function
 
     Public Function PesqLanCaixa(ByVal nome As String) As SqlDataReader
@@ -2336,7 +2336,7 @@ Public Class ClnVendas
 
         Dim obj As New ClConBanco
 
-        Return obj.RetornaDataReader(sql.ToString)
+        Return obj.RetornaDataReader(sql)
     End Function
 
     Public Function UltimoRegistro(ByVal nome As String) As SqlDataReader
@@ -2345,7 +2345,7 @@ Public Class ClnVendas
 
         Dim obj As New ClConBanco
 
-        Return obj.RetornaDataReader(sql.ToString)
+        Return obj.RetornaDataReader(sql)
     End Function
 
     Public Function PesquisaVenda(ByVal nome As String) As SqlDataReader
@@ -2354,7 +2354,7 @@ Public Class ClnVendas
 
         Dim obj As New ClConBanco
 
-        Return obj.RetornaDataReader(sql.ToString)
+        Return obj.RetornaDataReader(sql)
     End Function
 
     Public Function VerifiEmp(ByVal nome As String) As SqlDataReader
@@ -2363,7 +2363,7 @@ Public Class ClnVendas
 
         Dim obj As New ClConBanco
 
-        Return obj.RetornaDataReader(sql.ToString)
+        Return obj.RetornaDataReader(sql)
     End Function
 
     Public Function PesquisaCredito(ByVal nome As String) As SqlDataReader
@@ -2372,7 +2372,7 @@ Public Class ClnVendas
 
         Dim obj As New ClConBanco
 
-        Return obj.RetornaDataReader(sql.ToString)
+        Return obj.RetornaDataReader(sql)
     End Function
 
     Public Function PesquisaItemPed(ByVal nome As String) As SqlDataReader
@@ -2381,7 +2381,7 @@ Public Class ClnVendas
 
         Dim obj As New ClConBanco
 
-        Return obj.RetornaDataReader(sql.ToString)
+        Return obj.RetornaDataReader(sql)
     End Function
 
     Public Function PesqSaldoItem(ByVal nome As String) As SqlDataReader
@@ -2390,7 +2390,7 @@ Public Class ClnVendas
 
         Dim obj As New ClConBanco
 
-        Return obj.RetornaDataReader(sql.ToString)
+        Return obj.RetornaDataReader(sql)
     End Function
     Public Function TotalPEntr(ByVal nome As String) As SqlDataReader
         Dim sql As String
@@ -2398,7 +2398,7 @@ Public Class ClnVendas
 
         Dim obj As New ClConBanco
 
-        Return obj.RetornaDataReader(sql.ToString)
+        Return obj.RetornaDataReader(sql)
     End Function
 
     Public Function TotalPago(ByVal nome As String) As SqlDataReader
@@ -2407,7 +2407,7 @@ Public Class ClnVendas
 
         Dim obj As New ClConBanco
 
-        Return obj.RetornaDataReader(sql.ToString)
+        Return obj.RetornaDataReader(sql)
     End Function
 
     Public Function TotalPagoCompra(ByVal nome As String) As SqlDataReader
@@ -2416,7 +2416,7 @@ Public Class ClnVendas
 
         Dim obj As New ClConBanco
 
-        Return obj.RetornaDataReader(sql.ToString)
+        Return obj.RetornaDataReader(sql)
     End Function
 
     Public Function TotalPedido(ByVal nome As String) As SqlDataReader
@@ -2425,7 +2425,7 @@ Public Class ClnVendas
 
         Dim obj As New ClConBanco
 
-        Return obj.RetornaDataReader(sql.ToString)
+        Return obj.RetornaDataReader(sql)
     End Function
 
     Public Function TotalIPedido(ByVal nome As String) As SqlDataReader
@@ -2434,7 +2434,7 @@ Public Class ClnVendas
 
         Dim obj As New ClConBanco
 
-        Return obj.RetornaDataReader(sql.ToString)
+        Return obj.RetornaDataReader(sql)
     End Function
     Public Function TotalIProg(ByVal nome As String) As SqlDataReader
         Dim sql As String
@@ -2442,7 +2442,7 @@ Public Class ClnVendas
 
         Dim obj As New ClConBanco
 
-        Return obj.RetornaDataReader(sql.ToString)
+        Return obj.RetornaDataReader(sql)
     End Function
 
     Public Function CancePedido(ByVal nome As String) As SqlDataReader
@@ -2451,7 +2451,7 @@ Public Class ClnVendas
 
         Dim obj As New ClConBanco
 
-        Return obj.RetornaDataReader(sql.ToString)
+        Return obj.RetornaDataReader(sql)
 
     End Function
 
@@ -2461,7 +2461,7 @@ Public Class ClnVendas
 
         Dim obj As New ClConBanco
 
-        Return obj.RetornaDataReader(sql.ToString)
+        Return obj.RetornaDataReader(sql)
 
     End Function
 
@@ -2471,7 +2471,7 @@ Public Class ClnVendas
 
         Dim obj As New ClConBanco
 
-        Return obj.RetornaDataReader(sql.ToString)
+        Return obj.RetornaDataReader(sql)
 
     End Function
 
@@ -2482,7 +2482,7 @@ Public Class ClnVendas
 
         Dim obj As New ClConBanco
 
-        Return obj.RetornaDataReader(sql.ToString)
+        Return obj.RetornaDataReader(sql)
 
     End Function
 
@@ -2492,7 +2492,7 @@ Public Class ClnVendas
 
         Dim obj As New ClConBanco
 
-        Return obj.RetornaDataReader(sql.ToString)
+        Return obj.RetornaDataReader(sql)
 
     End Function
 
@@ -2502,7 +2502,7 @@ Public Class ClnVendas
 
         Dim obj As New ClConBanco
 
-        Return obj.RetornaDataReader(sql.ToString)
+        Return obj.RetornaDataReader(sql)
 
     End Function
 
@@ -2513,7 +2513,7 @@ Public Class ClnVendas
 
         Dim obj As New ClConBanco
 
-        Return obj.RetornaDataReader(sql.ToString)
+        Return obj.RetornaDataReader(sql)
     End Function
 
     Public Function SomaCompra(ByVal nome As String) As SqlDataReader
@@ -2522,7 +2522,7 @@ Public Class ClnVendas
 
         Dim obj As New ClConBanco
 
-        Return obj.RetornaDataReader(sql.ToString)
+        Return obj.RetornaDataReader(sql)
     End Function
 
     Public Function SomaCtaAb(ByVal nome As String) As SqlDataReader
@@ -2531,7 +2531,7 @@ Public Class ClnVendas
 
         Dim obj As New ClConBanco
 
-        Return obj.RetornaDataReader(sql.ToString)
+        Return obj.RetornaDataReader(sql)
     End Function
 
     Public Function SomaVendas(ByVal nome As String) As SqlDataReader
@@ -2540,7 +2540,7 @@ Public Class ClnVendas
 
         Dim obj As New ClConBanco
 
-        Return obj.RetornaDataReader(sql.ToString)
+        Return obj.RetornaDataReader(sql)
     End Function
 
     Public Function ListaFCxRes(ByRef strDescricao As String) As DataSet
@@ -2642,7 +2642,7 @@ Public Class ClnVendas
 
         Dim obj As New ClConBanco
 
-        Return obj.RetornaDataReader(sql.ToString)
+        Return obj.RetornaDataReader(sql)
     End Function
 
     Public Function ListaValeFun(ByRef strDescricao As String) As DataSet
@@ -2677,7 +2677,7 @@ Public Class ClnVendas
 
         Dim obj As New ClConBanco
 
-        Return obj.RetornaDataReader(sql.ToString)
+        Return obj.RetornaDataReader(sql)
     End Function
 
     Public Function SomaContasP(ByVal nome As String) As SqlDataReader
@@ -2692,7 +2692,7 @@ Public Class ClnVendas
 
         Dim obj As New ClConBanco
 
-        Return obj.RetornaDataReader(sql.ToString)
+        Return obj.RetornaDataReader(sql)
     End Function
 
     Public Function SomaCupomImp(ByVal nome As String) As SqlDataReader
@@ -2701,7 +2701,7 @@ Public Class ClnVendas
 
         Dim obj As New ClConBanco
 
-        Return obj.RetornaDataReader(sql.ToString)
+        Return obj.RetornaDataReader(sql)
     End Function
 
     Public Function CompactaItemEn(ByVal nome As String) As SqlDataReader
@@ -2710,7 +2710,7 @@ Public Class ClnVendas
 
         Dim obj As New ClConBanco
 
-        Return obj.RetornaDataReader(sql.ToString)
+        Return obj.RetornaDataReader(sql)
     End Function
 
     Public Function CompactaItem(ByVal nome As String) As SqlDataReader
@@ -2719,7 +2719,7 @@ Public Class ClnVendas
 
         Dim obj As New ClConBanco
 
-        Return obj.RetornaDataReader(sql.ToString)
+        Return obj.RetornaDataReader(sql)
     End Function
 
     Public Function CompactaPed(ByVal nome As String) As SqlDataReader
@@ -2728,7 +2728,7 @@ Public Class ClnVendas
 
         Dim obj As New ClConBanco
 
-        Return obj.RetornaDataReader(sql.ToString)
+        Return obj.RetornaDataReader(sql)
     End Function
 
     Public Function BuscaEndereco(ByVal nome As String) As SqlDataReader
@@ -2737,7 +2737,7 @@ Public Class ClnVendas
 
         Dim obj As New ClConBanco
 
-        Return obj.RetornaDataReader(sql.ToString)
+        Return obj.RetornaDataReader(sql)
     End Function
 
     Public Function AjustaDataCrDom(ByVal nome As String) As SqlDataReader
@@ -2746,7 +2746,7 @@ Public Class ClnVendas
 
         Dim obj As New ClConBanco
 
-        Return obj.RetornaDataReader(sql.ToString)
+        Return obj.RetornaDataReader(sql)
     End Function
 
     Public Function AjustaDataCrSab(ByVal nome As String) As SqlDataReader
@@ -2755,7 +2755,7 @@ Public Class ClnVendas
 
         Dim obj As New ClConBanco
 
-        Return obj.RetornaDataReader(sql.ToString)
+        Return obj.RetornaDataReader(sql)
     End Function
 
     Public Function TrPedidoXOracamento(ByVal nome As String) As SqlDataReader
@@ -2764,7 +2764,7 @@ Public Class ClnVendas
 
         Dim obj As New ClConBanco
 
-        Return obj.RetornaDataReader(sql.ToString)
+        Return obj.RetornaDataReader(sql)
     End Function
 
     Public Function AtuUENFePedido(ByVal nome As String) As SqlDataReader
@@ -2773,7 +2773,7 @@ Public Class ClnVendas
 
         Dim obj As New ClConBanco
 
-        Return obj.RetornaDataReader(sql.ToString)
+        Return obj.RetornaDataReader(sql)
     End Function
 
     Public Function AtunNFePedido(ByVal nome As String) As SqlDataReader
@@ -2782,7 +2782,7 @@ Public Class ClnVendas
 
         Dim obj As New ClConBanco
 
-        Return obj.RetornaDataReader(sql.ToString)
+        Return obj.RetornaDataReader(sql)
     End Function
 
     Public Function AtunNFePedCanc(ByVal nome As String) As SqlDataReader
@@ -2791,7 +2791,7 @@ Public Class ClnVendas
 
         Dim obj As New ClConBanco
 
-        Return obj.RetornaDataReader(sql.ToString)
+        Return obj.RetornaDataReader(sql)
     End Function
 
     Public Function AtunCFePedido(ByVal nome As String) As SqlDataReader
@@ -2800,7 +2800,7 @@ Public Class ClnVendas
 
         Dim obj As New ClConBanco
 
-        Return obj.RetornaDataReader(sql.ToString)
+        Return obj.RetornaDataReader(sql)
     End Function
 
     Public Function AtunContrato(ByVal nome As String) As SqlDataReader
@@ -2809,7 +2809,7 @@ Public Class ClnVendas
 
         Dim obj As New ClConBanco
 
-        Return obj.RetornaDataReader(sql.ToString)
+        Return obj.RetornaDataReader(sql)
     End Function
 
     Public Function AtuNumeracaoNfe(ByVal nome As String) As SqlDataReader
@@ -2818,7 +2818,7 @@ Public Class ClnVendas
 
         Dim obj As New ClConBanco
 
-        Return obj.RetornaDataReader(sql.ToString)
+        Return obj.RetornaDataReader(sql)
     End Function
 
     Public Function AtuNumeracaoNFCe(ByVal nome As String) As SqlDataReader
@@ -2827,7 +2827,7 @@ Public Class ClnVendas
 
         Dim obj As New ClConBanco
 
-        Return obj.RetornaDataReader(sql.ToString)
+        Return obj.RetornaDataReader(sql)
     End Function
 
     Public Function ConsEmpre(ByVal nome As String) As SqlDataReader
@@ -2836,7 +2836,7 @@ Public Class ClnVendas
 
         Dim obj As New ClConBanco
 
-        Return obj.RetornaDataReader(sql.ToString)
+        Return obj.RetornaDataReader(sql)
     End Function
 
     Public Sub AtuDadosEmpresa()
@@ -2888,7 +2888,7 @@ Public Class ClnVendas
 
         Dim obj As New ClConBanco
 
-        Return obj.RetornaDataReader(sql.ToString)
+        Return obj.RetornaDataReader(sql)
     End Function
 
     Public Function SomaCupomSAT(ByVal nome As String) As SqlDataReader
@@ -2897,7 +2897,7 @@ Public Class ClnVendas
 
         Dim obj As New ClConBanco
 
-        Return obj.RetornaDataReader(sql.ToString)
+        Return obj.RetornaDataReader(sql)
     End Function
 
     Public Function ExiteConexaoInternet(ByVal url As String) As Boolean

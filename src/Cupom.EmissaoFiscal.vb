@@ -547,7 +547,7 @@ Partial Public Class Cupom
 
                             Dim seq, sqlGerOBs As String
 
-                            seq = CStr(0)
+                            seq = "0"
                             Dim tempEnvia As New ClnVendas
                             wTotTrib = 0
 
@@ -1114,7 +1114,7 @@ Partial Public Class Cupom
                                 With vendasS
                                     .NCFe = "NFe" + digito("35" + Format(Date.Now, "yy") + Format(Date.Now, "MM") + Login.wEmpreCnpj.Replace(".", "").Replace("/", "").Replace("-", "").Replace(" ", "") + "65578" + "000000000".Substring(0, 9 - (seq.Length)) + seq + If(Login.wContinNFe = "N", "1", "9") + "00000000".Substring(0, 8 - (txtPedido.Text.Length)) + txtPedido.Text)
                                     .TipoPedido = "V"
-                                    .Sequencia = CStr(seq)
+                                    .Sequencia = seq
 
                                 End With
 

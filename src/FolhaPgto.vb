@@ -155,7 +155,7 @@ Public Class FolhaPgto
                 wdados = wdados + 1
             End While
 
-            lblReceber.Text = Format(CDbl(wvalor1), "c2")
+            lblReceber.Text = Format(wvalor1, "c2")
         Catch ex As Exception
 
         End Try
@@ -1108,12 +1108,12 @@ Public Class FolhaPgto
                                     Qlinha1 = Qlinha1 + 1
                                     YPos = YPos + 10
                                     Qlinha4 = Qlinha4 + 1
-                                    e.Graphics.DrawString(Format(CDbl(wValor1), "c2").PadLeft(16), textfont, Brushes.Black, leftMargin + 220, YPos, New StringFormat)
+                                    e.Graphics.DrawString(Format(wValor1, "c2").PadLeft(16), textfont, Brushes.Black, leftMargin + 220, YPos, New StringFormat)
                                     wLComplementa = "*"
                                     YPos = YPos + 20
                                     Qlinha4 = Qlinha4 + 1
 
-                                    wValorBrutoFolha = CDbl(wValorBrutoFolha) + CDbl(wValor1)
+                                    wValorBrutoFolha = CDbl(wValorBrutoFolha) + wValor1
                                 End If
 
 
@@ -1134,11 +1134,11 @@ Public Class FolhaPgto
                                     Qlinha1 = Qlinha1 + 1
                                     YPos = YPos + 10
                                     Qlinha4 = Qlinha4 + 1
-                                    e.Graphics.DrawString(Format(CDbl(wValor1), "c2").PadLeft(20), textfont, Brushes.Black, leftMargin + 600, YPos, New StringFormat)
+                                    e.Graphics.DrawString(Format(wValor1, "c2").PadLeft(20), textfont, Brushes.Black, leftMargin + 600, YPos, New StringFormat)
                                     wRComplementa = "*"
                                     YPos = YPos + 20
                                     Qlinha4 = Qlinha4 + 1
-                                    wValorBrutoFolha = CDbl(wValorBrutoFolha) + CDbl(wValor1)
+                                    wValorBrutoFolha = CDbl(wValorBrutoFolha) + wValor1
                                 End If
 
                                 If vWBase = "D" Then
@@ -1183,11 +1183,11 @@ Public Class FolhaPgto
                                 Qlinha1 = Qlinha1 + 1
                                 YPos = YPos + 10
                                 Qlinha4 = Qlinha4 + 1
-                                e.Graphics.DrawString(Format(CDbl(wValor1), "c2").PadLeft(16), textfont, Brushes.Black, leftMargin + 220, YPos, New StringFormat)
+                                e.Graphics.DrawString(Format(wValor1, "c2").PadLeft(16), textfont, Brushes.Black, leftMargin + 220, YPos, New StringFormat)
                                 wLComplementa = "*"
                                 YPos = YPos + 20
                                 Qlinha4 = Qlinha4 + 1
-                                wValorBrutoFolha = CDbl(wValorBrutoFolha) + CDbl(wValor1)
+                                wValorBrutoFolha = CDbl(wValorBrutoFolha) + wValor1
                             End If
 
                             If vWBase = "D" Then
@@ -1206,11 +1206,11 @@ Public Class FolhaPgto
                                 Qlinha1 = Qlinha1 + 1
                                 YPos = YPos + 10
                                 Qlinha4 = Qlinha4 + 1
-                                e.Graphics.DrawString(Format(CDbl(wValor1), "c2").PadLeft(20), textfont, Brushes.Black, leftMargin + 600, YPos, New StringFormat)
+                                e.Graphics.DrawString(Format(wValor1, "c2").PadLeft(20), textfont, Brushes.Black, leftMargin + 600, YPos, New StringFormat)
                                 wRComplementa = "*"
                                 YPos = YPos + 20
                                 Qlinha4 = Qlinha4 + 1
-                                wValorBrutoFolha = CDbl(wValorBrutoFolha) + CDbl(wValor1)
+                                wValorBrutoFolha = CDbl(wValorBrutoFolha) + wValor1
                             End If
 
                             If vWBase = "D" Then
@@ -1264,18 +1264,18 @@ Public Class FolhaPgto
 
             YPos = YPos + 10
             If wTcod = "A" Then
-                e.Graphics.DrawString("Total de Débitos: " + Format(CDbl(wTDesco), "c2"), textfontTit4, Brushes.Black, leftMargin, YPos, New StringFormat)
+                e.Graphics.DrawString("Total de Débitos: " + Format(wTDesco, "c2"), textfontTit4, Brushes.Black, leftMargin, YPos, New StringFormat)
                 e.Graphics.DrawString("Valor a Receber: ", textfontTit4, Brushes.Black, leftMargin, YPos + 20, New StringFormat)
-                e.Graphics.DrawString(Format(CDbl(wValor1), "c2").PadLeft(16), textfont, Brushes.Black, leftMargin + 220, YPos + 20, New StringFormat)
+                e.Graphics.DrawString(Format(wValor1, "c2").PadLeft(16), textfont, Brushes.Black, leftMargin + 220, YPos + 20, New StringFormat)
                 ' Each employee's net is added here and printed as TOTAL LIQUIDO on the last page.
-                wValorLiquidoFolha = CDbl(wValorLiquidoFolha) + CDbl(wValor1)
-                If wLComplementa = " " Then wValorBrutoFolha = CDbl(wValorBrutoFolha) + CDbl(wValor1)
+                wValorLiquidoFolha = CDbl(wValorLiquidoFolha) + wValor1
+                If wLComplementa = " " Then wValorBrutoFolha = CDbl(wValorBrutoFolha) + wValor1
             Else
-                e.Graphics.DrawString("Total de Débitos: " + Format(CDbl(wValor2), "c2"), textfontTit4, Brushes.Black, leftMargin + 370, YPos, New StringFormat)
+                e.Graphics.DrawString("Total de Débitos: " + Format(wValor2, "c2"), textfontTit4, Brushes.Black, leftMargin + 370, YPos, New StringFormat)
                 e.Graphics.DrawString("Valor a Receber: ", textfontTit4, Brushes.Black, leftMargin + 370, YPos + 20, New StringFormat)
-                e.Graphics.DrawString(Format(CDbl(wValor1), "c2").PadLeft(16), textfont, Brushes.Black, leftMargin + 600, YPos + 20, New StringFormat)
-                wValorLiquidoFolha = CDbl(wValorLiquidoFolha) + CDbl(wValor1)
-                If wRComplementa = " " Then wValorBrutoFolha = CDbl(wValorBrutoFolha) + CDbl(wValor1)
+                e.Graphics.DrawString(Format(wValor1, "c2").PadLeft(16), textfont, Brushes.Black, leftMargin + 600, YPos + 20, New StringFormat)
+                wValorLiquidoFolha = CDbl(wValorLiquidoFolha) + wValor1
+                If wRComplementa = " " Then wValorBrutoFolha = CDbl(wValorBrutoFolha) + wValor1
             End If
 
             YPos = YPos + 20

@@ -454,18 +454,18 @@ Partial Public Class Pedido
 
             If File.Exists(Application.StartupPath & "\logo.jpg") = True Then
                 Using imgLogo As Image = Image.FromFile(Application.StartupPath & "\logo.jpg")
-                    e.Graphics.DrawImage(imgLogo, (CInt(110)), (CInt(0)), (CInt(80)), (CInt(50)))
+                    e.Graphics.DrawImage(imgLogo, 110, 0, 80, 50)
                 End Using
 
             ElseIf File.Exists(Application.StartupPath & "\logo.jpeg") = True Then
                 Using imgLogo As Image = Image.FromFile(Application.StartupPath & "\logo.jpeg")
-                    e.Graphics.DrawImage(imgLogo, (CInt(110)), (CInt(0)), (CInt(80)), (CInt(50)))
+                    e.Graphics.DrawImage(imgLogo, 110, 0, 80, 50)
                 End Using
             End If
 
         Catch ex As Exception
 
-            e.Graphics.DrawImage(My.Resources.SU_Logo, (CInt(110)), (CInt(0)), (CInt(80)), (CInt(50)))
+            e.Graphics.DrawImage(My.Resources.SU_Logo, 110, 0, 80, 50)
 
         End Try
 

@@ -432,8 +432,8 @@ Public Class PrevFinanceira
         y += 20
         ' This is the total of dgv column 2, printed on the last page under the value column at x_start + 400.
         If wdados > dgv.RowCount - 1 Then
-            e.Graphics.DrawString(Format(CDbl(wvalor), "c2"), FontArial8, Brushes.Black, x_start + 400, y, New StringFormat)
-            e.Graphics.DrawString(Format(CDbl(wvalorA), "c2"), FontArial8, Brushes.Black, x_start + 600, y, New StringFormat)
+            e.Graphics.DrawString(Format(wvalor, "c2"), FontArial8, Brushes.Black, x_start + 400, y, New StringFormat)
+            e.Graphics.DrawString(Format(wvalorA, "c2"), FontArial8, Brushes.Black, x_start + 600, y, New StringFormat)
         End If
 
         '______________________________________________________________________________________
@@ -556,7 +556,7 @@ Public Class PrevFinanceira
         e.Graphics.DrawLine(Caneta, x_start + 350, 70, x_start + 350, y)
         contador += 1
         y += 20
-        e.Graphics.DrawString(Format(CDbl(wvalorA), "c2"), FontArial8, Brushes.Black, x_start + 200, y, New StringFormat)
+        e.Graphics.DrawString(Format(wvalorA, "c2"), FontArial8, Brushes.Black, x_start + 200, y, New StringFormat)
 
         '______________________________________________________________________________________
         ' Monta Rodapé
@@ -675,7 +675,7 @@ Public Class PrevFinanceira
         e.Graphics.DrawLine(Caneta, x_start + 350, 70, x_start + 350, y)
         contador += 1
         y += 20
-        e.Graphics.DrawString(Format(CDbl(wvalorA), "c2"), FontArial8, Brushes.Black, x_start + 200, y, New StringFormat)
+        e.Graphics.DrawString(Format(wvalorA, "c2"), FontArial8, Brushes.Black, x_start + 200, y, New StringFormat)
 
         '______________________________________________________________________________________
         ' Monta Rodapé

@@ -610,7 +610,7 @@ Private Sub dtpFinal_ValueChanged(ByVal sender As System.Object, ByVal e As Syst
 
         ' The whole file is read into memory in one call, so its length must fit in an Integer.
         Dim fs As New FileStream(caminhoArquivoFoto, System.IO.FileMode.Open, System.IO.FileAccess.Read)
-        Dim br As New BinaryReader(DirectCast(fs, Stream))
+        Dim br As New BinaryReader(fs)
         imagemRetorno = br.ReadBytes(CInt(fs.Length))
         br.Close()
         fs.Close()

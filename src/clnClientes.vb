@@ -730,7 +730,7 @@ Public Class clnClientes
         Dim stbSQL As String
         stbSQL = "select * from Cliente order by nome"
         ClConBanco = New ClConBanco()
-        Return ClConBanco.RetornaDataReader(stbSQL.ToString)
+        Return ClConBanco.RetornaDataReader(stbSQL)
     End Function
 
     Public Function ListarUsuario(ByVal nome As String) As SqlClient.SqlDataReader
@@ -739,7 +739,7 @@ Public Class clnClientes
         stbSQL = "select * from Cliente where cod_cli = '" & Aspas(Trim(nome)) & "'"
 
         ClConBanco = New ClConBanco()
-        Return ClConBanco.RetornaDataReader(stbSQL.ToString)
+        Return ClConBanco.RetornaDataReader(stbSQL)
     End Function
 
     Public Function UltimoRegistro(ByVal nome As String) As SqlClient.SqlDataReader
@@ -749,7 +749,7 @@ Public Class clnClientes
         stbSQL = "select cod_cli,nome from cliente order by cod_cli desc"
 
         ClConBanco = New ClConBanco()
-        Return ClConBanco.RetornaDataReader(stbSQL.ToString)
+        Return ClConBanco.RetornaDataReader(stbSQL)
     End Function
 
     Public Function TotalCredito(ByVal nome As String) As SqlClient.SqlDataReader
@@ -760,7 +760,7 @@ Public Class clnClientes
         stbSQL = "select credito,nome,cod_cli,endereco,bairro,cep,telefone, cabecalho, ApresentaOco, tipocli from cliente where cpf_cnpj = '" & Aspas(Trim(nome)) & "'"
 
         ClConBanco = New ClConBanco()
-        Return ClConBanco.RetornaDataReader(stbSQL.ToString)
+        Return ClConBanco.RetornaDataReader(stbSQL)
     End Function
 
     Public Function TotalCarteira(ByVal nome As String) As SqlClient.SqlDataReader
@@ -770,7 +770,7 @@ Public Class clnClientes
         stbSQL = "Select Valor From vwCarteira Where codigo = '" & Aspas(Trim(nome)) & "'"
 
         ClConBanco = New ClConBanco()
-        Return ClConBanco.RetornaDataReader(stbSQL.ToString)
+        Return ClConBanco.RetornaDataReader(stbSQL)
     End Function
 
     Public Function PesqCliente(ByVal nome As String) As SqlClient.SqlDataReader
@@ -782,7 +782,7 @@ Public Class clnClientes
         stbSQL = "select * from cliente where replace(replace(replace(cpf_cnpj,'.',''),'/',''),'-','') = '" & Aspas(Trim(nome)) & "'"
 
         ClConBanco = New ClConBanco()
-        Return ClConBanco.RetornaDataReader(stbSQL.ToString)
+        Return ClConBanco.RetornaDataReader(stbSQL)
     End Function
 
 

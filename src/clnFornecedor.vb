@@ -319,21 +319,21 @@ Public Class clnFornecedor
         Dim SQL As String
         SQL = "select * from fornecedor where cod_for = '" & Aspas(Trim(nome)) & "'"
         Dim cndb As New ClConBanco
-        Return cndb.RetornaDataReader((SQL.ToString))
+        Return cndb.RetornaDataReader(SQL)
 
     End Function
     Public Function PesquisaFornec(ByVal nome As String) As System.Data.SqlClient.SqlDataReader
         Dim SQL As String
         SQL = "select * from fornecedor where cod_for = '" & Aspas(Trim(nome)) & "' "
         Dim cndb As New ClConBanco
-        Return cndb.RetornaDataReader((SQL.ToString))
+        Return cndb.RetornaDataReader(SQL)
 
     End Function
     Public Function ListarFornecedor(ByVal nome As String) As System.Data.SqlClient.SqlDataReader
         Dim SQL As String
         SQL = "select * from Fornecedor order by razao "
         Dim cndb As New ClConBanco
-        Return cndb.RetornaDataReader((SQL.ToString))
+        Return cndb.RetornaDataReader(SQL)
 
     End Function
 End Class

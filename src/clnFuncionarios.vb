@@ -903,12 +903,12 @@ Public Class clnFuncionarios
     Public Function ListarVale(ByVal nome As String) As SqlDataReader
         Dim sql As String = "select * from valetransp where cod_vt = '" & Aspas(Trim(nome)) & "'"
         Dim dao As New ClConBanco
-        Return dao.RetornaDataReader(sql.ToString)
+        Return dao.RetornaDataReader(sql)
     End Function
     Public Function ListarVt(ByVal nome As String) As SqlDataReader
         Dim sql As String = "select * from ValeTransp "
         Dim dao As New ClConBanco
-        Return dao.RetornaDataReader(sql.ToString)
+        Return dao.RetornaDataReader(sql)
     End Function
     ''' <summary>
     ''' Prefix search over voucher names. cod_vt is returned as codigo.
@@ -1265,7 +1265,7 @@ Public Class clnFuncionarios
     Public Function ListarFuncionarios(ByVal nome As String) As SqlDataReader
         Dim sql As String = "select * from Funcionario "
         Dim dao As New ClConBanco
-        Return dao.RetornaDataReader(sql.ToString)
+        Return dao.RetornaDataReader(sql)
     End Function
     ''' <summary>
     ''' Returns the full row for one cod_fun. An empty result means no employee has that code.
@@ -1273,7 +1273,7 @@ Public Class clnFuncionarios
     Public Function ListarUsuario(ByVal nome As String) As SqlDataReader
         Dim sql As String = "select * from Funcionario where cod_fun = '" & Aspas(Trim(nome)) & "'"
         Dim dao As New ClConBanco
-        Return dao.RetornaDataReader(sql.ToString)
+        Return dao.RetornaDataReader(sql)
     End Function
     ''' <summary>
     ''' Looks the employee up by exact cpf. The text must be formatted the same way as when it was
@@ -1282,7 +1282,7 @@ Public Class clnFuncionarios
     Public Function ListaCompra(ByVal nome As String) As SqlDataReader
         Dim sql As String = "select nome,cod_fun,endereco,bairro,cep,telefone from funcionario where cpf = '" & Aspas(Trim(nome)) & "'"
         Dim dao As New ClConBanco
-        Return dao.RetornaDataReader(sql.ToString)
+        Return dao.RetornaDataReader(sql)
     End Function
     ''' <summary>
     ''' Matches on the Nome property, not on the parameter, so Nome must be set first. It is an
@@ -1291,7 +1291,7 @@ Public Class clnFuncionarios
     Public Function EditaRegistro(ByVal nome As String) As SqlDataReader
         Dim sql As String = "select * from Funcionario where nome = '" & Aspas(Trim(_nome)) & "'"
         Dim dao As New ClConBanco
-        Return dao.RetornaDataReader(sql.ToString)
+        Return dao.RetornaDataReader(sql)
     End Function
     ''' <summary>
     ''' Returns the entries for one employee in the date range, except the four descriptions
