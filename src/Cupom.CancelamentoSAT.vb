@@ -241,9 +241,7 @@ Partial Public Class Cupom
 
         Dim bytesUtf8() As Byte = System.Text.Encoding.Convert(System.Text.Encoding.Unicode, System.Text.Encoding.UTF8, bytesUnicode)
 
-        Dim utf8 As String = System.Text.Encoding.Default.GetString(bytesUtf8)
-
-        Return utf8
+        Return System.Text.Encoding.Default.GetString(bytesUtf8)
 
     End Function
 
@@ -264,8 +262,7 @@ Partial Public Class Cupom
     ''' posicao is zero-based. An index past the last field throws IndexOutOfRangeException.
     ''' </summary>
     Private Function Sep_Delimitador(ByVal sep As Char, ByVal posicao As Integer, ByVal dados As String) As String
-        Dim split As String() = dados.Split(New Char() {sep})
-        Return split(posicao)
+        Return dados.Split(New Char() {sep})(posicao)
     End Function
 
     ''' <summary>
@@ -274,8 +271,7 @@ Partial Public Class Cupom
     Private Function Base64ToString(ByVal base64 As String) As String
         Dim decbuff As Byte() = System.Convert.FromBase64String(base64)
         Dim encoder As New System.Text.ASCIIEncoding
-        base64 = encoder.GetString(decbuff)
-        Return base64
+        Return encoder.GetString(decbuff)
     End Function
 
     Private Function PegarPathArq() As String

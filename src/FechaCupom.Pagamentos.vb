@@ -586,8 +586,7 @@ Partial Public Class FechaCupom
     Private Function Base64ToString(ByVal base64 As String) As String
         Dim ASCIIEnc As System.Text.ASCIIEncoding = New System.Text.ASCIIEncoding
         Dim vetorBytes() As Byte = System.Convert.FromBase64String(base64)
-        base64 = ASCIIEnc.GetString(vetorBytes)
-        Return base64
+        Return ASCIIEnc.GetString(vetorBytes)
     End Function
 
     Private Function PegarPathArq() As String

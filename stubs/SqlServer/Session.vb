@@ -155,8 +155,7 @@ Public Class Session
 
     ' Runs one batch; emit gets (columns, rows, count) for each result: columns Nothing for a count only.
     Public Sub Run(sql As String, pars As Dictionary(Of String, Object), emit As Action(Of List(Of OutCol), List(Of Object()), Long))
-        Dim toks = Translator.Tokenize(sql, pars)
-        For Each part In Translator.Split(toks)
+        For Each part In Translator.Split(Translator.Tokenize(sql, pars))
             If Info.Stale Then Info.Load(Conn)
             Dim st = Translator.Translate(part, Info)
             If Trace Then Console.WriteLine("T-SQL: " & Translator.Emit(part).Trim & vbLf & "   PG: " & st.Sql)
