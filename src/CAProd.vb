@@ -66,13 +66,11 @@ Public Class CAProd
         paginaAtual = 1
         wdados = 0
         Dim qr As Integer
-        ' MessageBox.Show returns a DialogResult, and CStr turns it into its numeric text, so 6
-        ' here means DialogResult.Yes. Answering No skips printing entirely and goes to page setup
-        ' and preview.
+        ' Answering No skips printing entirely and goes to page setup and preview.
         qr = (CInt(CStr(MessageBox.Show("Deseja Imprimir? ", "Relação de Pedidos", MessageBoxButtons.YesNo))))
-        If qr = 6 Then
+        If qr = DialogResult.Yes Then
             qr = (CInt(CStr(MessageBox.Show("Emitir em Impressora Matricial? ", "Impressora", MessageBoxButtons.YesNo))))
-            If qr = 6 Then
+            If qr = DialogResult.Yes Then
                 Dim saveFileDialog1 As New SaveFileDialog()
                 Dim texto As String = ""
                 Dim objStreamWriter As StreamWriter

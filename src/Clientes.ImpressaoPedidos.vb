@@ -185,7 +185,7 @@ Partial Public Class Clientes
             Dim resp As Integer = Nothing
             ' The CEP text is also used as the dialog caption.
             resp = MessageBox.Show("Deseja localizar o Endereço pelo CEP? ", mskCEP.Text, MessageBoxButtons.YesNo)
-            If resp = 6 Then
+            If resp = DialogResult.Yes Then
 
 
                 Dim wcep As String = ""
@@ -235,11 +235,10 @@ Partial Public Class Clientes
         Dim resp As Integer = Nothing
         resp = MessageBox.Show("Deseja Imprimir? ", "Relatório de Pedidos em Aberto(Geral)", MessageBoxButtons.YesNo)
 
-        ' 6 is the numeric value of DialogResult.Yes.
-        If resp = 6 Then
+        If resp = DialogResult.Yes Then
             Dim resp2 As Integer = Nothing
             resp2 = MessageBox.Show("Deseja Imprimir na Matricial? ", "Relatório de Pedidos em Aberto", MessageBoxButtons.YesNo)
-            If resp2 = 6 Then
+            If resp2 = DialogResult.Yes Then
                 Dim SaveFileDialog As New SaveFileDialog
                 Dim wtexto As String = ""
                 Dim wlinha As String

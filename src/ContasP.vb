@@ -98,7 +98,7 @@ Public Class ContasP
         Dim ObjLogin As ClnLogin
         Try
             wResp = MessageBox.Show("Deseja excluir o registro? " & CStr(dgvCp.CurrentRow.Cells(0).Value) & " " & CStr(dgvCp.CurrentRow.Cells(1).Value), dgvCp.CurrentRow.Cells(3).Value, MessageBoxButtons.YesNo)
-            If wResp = 6 Then
+            If wResp = DialogResult.Yes Then
                 ObjCp = New ClnContas()
                 ' Cell 7 is the bill's sequence.
                 ObjCp.ExcluirPg(dgvCp.CurrentRow.Cells(7).Value)
@@ -213,7 +213,7 @@ Public Class ContasP
                         Dim ObjCp4 As ClnContas
                         Try
                             wResp = MessageBox.Show("A Diferença ficará em aberto? " & txtDescricao.Text, txtValPago.Text, MessageBoxButtons.YesNo)
-                            If wResp = 6 Then
+                            If wResp = DialogResult.Yes Then
                                 wVal = (CDec(Val(txtValor.Text)) - CDec(Val(txtValPago.Text))).ToString("0.00", Globalization.CultureInfo.InvariantCulture)
                                 ObjCp4 = New ClnContas()
                                 With ObjCp4

@@ -131,8 +131,7 @@ Public Class ContasR
             ' The dialog text and caption are taken from grid cells 0, 1 and 3 of the current row.
             ' With no current row this throws, and the catch below shows the message.
             wResp = MessageBox.Show("Deseja excluir o registro? " & CStr(dgvCr.CurrentRow.Cells(0).Value) & " " & CStr(dgvCr.CurrentRow.Cells(1).Value), dgvCr.CurrentRow.Cells(3).Value, MessageBoxButtons.YesNo)
-            ' 6 is DialogResult.Yes.
-            If wResp = 6 Then
+            If wResp = DialogResult.Yes Then
                 ObjCr = New ClnContas()
                 ' Cell 7 is the key passed to ExcluirCr. dgvCr_DoubleClick passes the same cell to
                 ' PesqContasR.
@@ -274,7 +273,7 @@ Public Class ContasR
                         Dim ObjCr4 As ClnContas
                         Try
                             wResp = MessageBox.Show("A Diferença ficará em aberto? " & CStr(dgvCr.CurrentRow.Cells(2).Value), txtValRec.Text, MessageBoxButtons.YesNo)
-                            If wResp = 6 Then
+                            If wResp = DialogResult.Yes Then
                                 ' wVal is a String, so the Double difference is formatted with the
                                 ' current culture. Under pt-BR, 40.5 becomes "40,5", and the two
                                 ' replaces then turn it into "40.5", the same form used for Valor

@@ -136,8 +136,7 @@ Partial Public Class Cupom
         If Me.txtChavNFe.Text.Length > 2 Then
             Dim Sn As Integer = Trim(MessageBox.Show("Deseja Realmente Baixar a Correção desta NF-e? ", "Baixa de Correção de NF-e", MessageBoxButtons.YesNo))
             Select Case Sn
-                ' 6 is the numeric value of DialogResult.Yes.
-                Case 6
+                Case DialogResult.Yes
                     Dim srcFile As String = "ftp://ftp.nfe-review.example/NFe/" & Login.wChaveCli & "\" & Me.txtChavNFe.Text & "-nfe.xml"
                     If srcFile = "" Then
                         MsgBox("Informe a URL completa e o nome do arquivo para download via FTP...")

@@ -16,8 +16,7 @@ Partial Public Class Cupom
 
         resposta1 = MessageBox.Show("Deseja Imprimir? ", "Pedidos", MessageBoxButtons.YesNo)
 
-        ' 6 is the value of DialogResult.Yes.
-        If resposta1 = 6 Then
+        If resposta1 = DialogResult.Yes Then
 
             ' Type "P" prints a page document. Every other type builds the plain-text slip.
             If Trim(Login.wTipoPedido) <> "P" Then

@@ -356,12 +356,12 @@ Public Class Estatisticas
         ' Reset before every run, because PrintPage continues from these values across pages.
         wdados = 0
         paginaAtual = 1
-        ' MessageBox.Show returns DialogResult, and 6 is Yes. Answering No to the first question
-        ' does not cancel: it goes to page setup and preview instead.
+        ' Answering No to the first question does not cancel: it goes to page setup and preview
+        ' instead.
         wIm = CStr(MessageBox.Show("Deseja Imprimir? ", "Relatório de Clientes", MessageBoxButtons.YesNo))
-        If wIm = 6 Then
+        If wIm = DialogResult.Yes Then
             wIm = CStr(MessageBox.Show("Emitir em Impressora Matricial? ", "Impressora", MessageBoxButtons.YesNo))
-            If wIm = 6 Then
+            If wIm = DialogResult.Yes Then
                 Dim Sfile As New SaveFileDialog   'Proposital
                 Dim CMD1, Titulo, wespaco As String
                 Dim wcol, twenty1 As Integer

@@ -190,8 +190,7 @@ Public Class Estoque
         Dim x As Integer
 
         x = MessageBox.Show("Confirma Transportar Dados Copiados do Excel? ", "Dados do Excel", MessageBoxButtons.YesNo)
-        ' 6 is DialogResult.Yes, the same value tested by the print prompts.
-        If x = 6 Then
+        If x = DialogResult.Yes Then
             Dim a As String
             Dim strMultiLine() As String
             Dim strLine As String
@@ -417,11 +416,11 @@ Public Class Estoque
         Dim x As Integer
 
         x = MessageBox.Show("Deseja Imprimir? ", "Folha de Estoque", MessageBoxButtons.YesNo)
-        If x = 6 Then
+        If x = DialogResult.Yes Then
             Dim y As Integer
 
             y = MessageBox.Show("Emitir em Impressora Matricial? ", "Impressora", MessageBoxButtons.YesNo)
-            If y = 6 Then
+            If y = DialogResult.Yes Then
 
                 Dim emitir As New SaveFileDialog
                 Dim texto As String = ""

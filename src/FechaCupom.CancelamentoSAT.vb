@@ -28,8 +28,7 @@ Partial Public Class FechaCupom
             ' cancelled.
             If Val(Login.wModeloImpressora) > 1 And txtCupom.Text.Length > 30 Then
                 i = MessageBox.Show("Deseja Cancelar Fiscalmente este Cupom? " & txtPedido.Text, txtCupom.Text, MessageBoxButtons.YesNo)
-                ' 6 is DialogResult.Yes.
-                If i = 6 Then
+                If i = DialogResult.Yes Then
                     wtxtGerar = ""
                     ImpCanc = New StreamWriter(Application.StartupPath & "\SUCFeCan.xml")
                     wtxtGerar = wtxtGerar & "<CFeCanc>" & vbNewLine
@@ -78,7 +77,7 @@ Partial Public Class FechaCupom
                         retCS = Sep_Delimitador("|", 8, ret)
                     Else
                         i = MessageBox.Show("Deseja enviar para Peltebex Up ", "Cupom de Cancelamento Fiscal Não Gerado", MessageBoxButtons.YesNo)
-                        If i = 6 Then
+                        If i = DialogResult.Yes Then
                             Dim wtxtEmail, wtxtsubject As String
                             Dim textFile As Attachment
                             wtxtsubject = "Falha de Arquivos SAT (Cancelamento) : " & Login.wEmpreNome
@@ -164,7 +163,7 @@ Partial Public Class FechaCupom
                 End If
             Else
                 i = MessageBox.Show("Confirma o Cancelamento do Último Cupom? ", "Cancelamento de Cupom", MessageBoxButtons.YesNo)
-                If i = 6 Then
+                If i = DialogResult.Yes Then
                     Bematech.FiscalPrinter.Bematech_FI_CancelaCupom()
                 End If
             End If

@@ -119,8 +119,7 @@ Public Class FormaPgto
         Try
             Dim wcodigo As String = txtCodigo.Text
             Dim wconf As Integer = MessageBox.Show("Deseja excluir o registro? " & txtCodigo.Text, txtForma.Text, MessageBoxButtons.YesNo)
-            ' 6 is the value of DialogResult.Yes.
-            If wconf = 6 Then
+            If wconf = DialogResult.Yes Then
                 Dim cln As New ClnFormaPgt
                 cln.Excluir(wcodigo)
                 MessageBox.Show("Registro excluído com sucesso", wcodigo, MessageBoxButtons.OK, MessageBoxIcon.Information)

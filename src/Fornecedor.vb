@@ -162,9 +162,8 @@ Public Class Fornecedor
             Dim Extra As Integer
 
             Extra = MessageBox.Show("Deseja excluir o registro? " & txtNome.Text, TextBox3.Text, MessageBoxButtons.YesNo)
-            ' 6 is DialogResult.Yes. The grids are reloaded whether or not the deletion was
-            ' confirmed.
-            If Extra = 6 Then
+            ' The grids are reloaded whether or not the deletion was confirmed.
+            If Extra = DialogResult.Yes Then
                 Dim Fornecedor As New clnFornecedor
 
                 Fornecedor.Excluir(TextBox3.Text)
@@ -532,13 +531,13 @@ Public Class Fornecedor
 
             End If
             ' A partial payment leaves VVal above vValPg, and only then is the user offered a new
-            ' open bill for the difference. Result 6 is DialogResult.Yes.
+            ' open bill for the difference.
             If Val(vValPg) > 0 And Val(VVal) > Val(vValPg) Then
                 Dim sMnsg As Integer
                 Dim sValRes As String
                 Try
                     sMnsg = MessageBox.Show("A Diferença ficará em aberto? " & dgvContasP.CurrentRow.Cells(2).Value, txtValPgto.Text, MessageBoxButtons.YesNo)
-                    If sMnsg = 6 Then
+                    If sMnsg = DialogResult.Yes Then
                         ' The remainder is computed as a Double and turned back into text, so the
                         ' swaps below assume a comma decimal separator: 1234.56 - 1000 gives
                         ' "234,56", stored as "234.56".

@@ -119,7 +119,7 @@ Public Class Login
             Dim dr As Integer
             Try
                 dr = MessageBox.Show("Confirma Eliminar Registros do BD? ", "Procedimento para Zerar Dados Parcialmente", MessageBoxButtons.YesNo)
-                If dr = 6 Then 'yes
+                If dr = DialogResult.Yes Then 'yes
                     Dim sql As New ClnVendas()
                     sql.MataCaixa("")
                     sql.MataCompra1("")

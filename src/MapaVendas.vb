@@ -177,9 +177,8 @@ Public Class MapaVendas
         Resp = MessageBox.Show("Emitir Mapa de Estoque", "* Atenção *", MessageBoxButtons.YesNo)
 
 
-        ' The value 6 is the Yes result. Yes prints straight to the printer, while No opens the
-        ' preview.
-        If Resp = 6 Then
+        ' Yes prints straight to the printer, while No opens the preview.
+        If Resp = DialogResult.Yes Then
             ' Assigning a new document to the WithEvents field moves the PrintPage handler onto
             ' it, so each run starts with fresh page state.
             m_PrintDocument = New Printing.PrintDocument()

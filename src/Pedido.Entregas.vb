@@ -94,7 +94,7 @@ Partial Public Class Pedido
         End If
         Dim resposta As Integer
         resposta = CStr(MessageBox.Show("Confirma a Programação de Entrega Total para: " & dtpDatEntrega.Text, txtNome.Text, MessageBoxButtons.YesNo))
-        If resposta <> 6 Then
+        If resposta <> DialogResult.Yes Then
             Exit Sub
         End If
 
@@ -187,7 +187,7 @@ Partial Public Class Pedido
         If dgvPgto.RowCount > 0 Then
             Dim resposta As Integer
             resposta = CStr(MessageBox.Show("Confirma a Retirada Total ?", txtNome.Text, MessageBoxButtons.YesNo))
-            If resposta <> 6 Then
+            If resposta <> DialogResult.Yes Then
                 Exit Sub
             End If
 
@@ -285,7 +285,7 @@ Partial Public Class Pedido
 
                 resposta = CStr(MessageBox.Show("Deseja excluir o Item de Entrega? " & dgvEntrega.CurrentRow.Cells(7).Value, dgvEntrega.CurrentRow.Cells(2).Value, MessageBoxButtons.YesNo))
 
-                If resposta = 6 Then
+                If resposta = DialogResult.Yes Then
 
                     Dim WQTD As String = dgvEntrega.CurrentRow.Cells(3).Value
                     Dim WSEQ As String = dgvEntrega.CurrentRow.Cells(9).Value
@@ -463,7 +463,7 @@ Partial Public Class Pedido
                     resposta = CStr(MessageBox.Show("Deseja colocar o Item em Espera? " & dgvItens.CurrentRow.Cells(1).Value, WSEQPED, MessageBoxButtons.YesNo))
                     wstat = "E"
                 End If
-                If resposta = 6 Then
+                If resposta = DialogResult.Yes Then
                     Dim OCLNVENDAS As New ClnVendas
                     With OCLNVENDAS
                         .NumPedido = txtPedido.Text

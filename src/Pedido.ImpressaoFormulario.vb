@@ -262,8 +262,7 @@ Partial Public Class Pedido
         lLoc = dgvItens.CurrentRow.Cells(3).Value
         Try
             W_RESP = (MessageBox.Show("Deseja excluir o Item? " & dgvItens.CurrentRow.Cells(1).Value, SeqPed, MessageBoxButtons.YesNo))
-            ' 6 is DialogResult.Yes.
-            If W_RESP = 6 Then
+            If W_RESP = DialogResult.Yes Then
 
                 Dim add As New ClnVendas
 

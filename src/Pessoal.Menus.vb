@@ -218,9 +218,8 @@ Partial Public Class Pessoal
             ' The cutoff is 150 days before today, formatted dd/MM/yyyy; the same expression is
             ' rebuilt for each call below.
             wpergunta = MessageBox.Show("Confirma Compactação de Dados? ", "* Compactação de Dados Até : " & Trim(Format(DateAndTime.Now.AddDays(-150), "dd/MM/yyyy")), MessageBoxButtons.YesNo)
-            ' The value 6 is DialogResult.Yes, so anything other than Yes leaves the data
-            ' untouched.
-            If wpergunta = 6 Then
+            ' Anything other than Yes leaves the data untouched.
+            If wpergunta = DialogResult.Yes Then
                 Dim wBanc As New ClnVendas
                 ' Entry items, sale items and then orders are compacted in this order, all with
                 ' the same cutoff date.

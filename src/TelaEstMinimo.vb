@@ -93,10 +93,9 @@ Public Class TelaEstMinimo
         wdados = 0
         Dim wOpt As Integer
         wOpt = MessageBox.Show("Deseja Imprimir? ", "Folha Caixa", MessageBoxButtons.YesNo)
-        ' 6 is DialogResult.Yes.
-        If wOpt = 6 Then
+        If wOpt = DialogResult.Yes Then
             wOpt = MessageBox.Show("Emitir em Impressora Matricial? ", "Impressora", MessageBoxButtons.YesNo)
-            If wOpt = 6 Then
+            If wOpt = DialogResult.Yes Then
                 Dim SaveFileBox As New SaveFileDialog
                 Dim wtexto As String = ""
                 ' The file is overwritten on each print, and it is written in both printer

@@ -187,7 +187,7 @@ Public Class Usuarios
     Private Sub btnExcluir_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnExcluir.Click
         Try
             Dim wconf As Integer = MessageBox.Show("Deseja excluir o usuário? " & txtUsuario.Text, txtCodigo.Text, MessageBoxButtons.YesNo)
-            If wconf = 6 Then
+            If wconf = DialogResult.Yes Then
                 Dim cln As New ClnLogin
                 cln.Excluir(txtCodigo.Text)
                 MessageBox.Show("Registro excluído com sucesso", txtUsuario.Text, MessageBoxButtons.OK, MessageBoxIcon.Information)
