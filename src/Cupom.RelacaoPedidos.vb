@@ -36,15 +36,15 @@ Partial Public Class Cupom
 
                 wValor = 0
 
-                ImpBruta = ImpBruta & "------------------------------------------" + Chr(13) + Chr(10)
-                ImpBruta = ImpBruta + Login.wEmpreNome + Chr(13) + Chr(10)
-                ImpBruta = ImpBruta + Login.wEmpEnder + Chr(13) + Chr(10)
-                ImpBruta = ImpBruta + "   " + Login.wEmpTel + " / " + Login.wEmpCel + Chr(13) + Chr(10)
+                ImpBruta = ImpBruta & "------------------------------------------" + vbCrLf
+                ImpBruta = ImpBruta + Login.wEmpreNome + vbCrLf
+                ImpBruta = ImpBruta + Login.wEmpEnder + vbCrLf
+                ImpBruta = ImpBruta + "   " + Login.wEmpTel + " / " + Login.wEmpCel + vbCrLf
 
-                ImpBruta = ImpBruta & "------------------------------------------" + Chr(13) + Chr(10)
-                ImpBruta = ImpBruta & "----------  Relação de Pedidos   ---------" + Chr(13) + Chr(10)
-                ImpBruta = ImpBruta + "         : " + dtpData.Text & "  :       " + Chr(13) + Chr(10)
-                ImpBruta = ImpBruta & "------------------------------------------" + Chr(13) + Chr(10)
+                ImpBruta = ImpBruta & "------------------------------------------" + vbCrLf
+                ImpBruta = ImpBruta & "----------  Relação de Pedidos   ---------" + vbCrLf
+                ImpBruta = ImpBruta + "         : " + dtpData.Text & "  :       " + vbCrLf
+                ImpBruta = ImpBruta & "------------------------------------------" + vbCrLf
 
                 While wdados <= dgvPedidos.RowCount - 1
 
@@ -60,7 +60,7 @@ Partial Public Class Cupom
                         wvlsangria = dgvPedidos.Rows(wdados).Cells(2).Value
 
 
-                        ImpBruta = ImpBruta + wItem & " " & Ws & " " & FormatCurrency(CDbl(wvlsangria), 2) + Chr(13) + Chr(10)
+                        ImpBruta = ImpBruta + wItem & " " & Ws & " " & FormatCurrency(CDbl(wvlsangria), 2) + vbCrLf
                         wValor = wValor + wvlsangria
 
                     End If
@@ -69,25 +69,25 @@ Partial Public Class Cupom
                     wdados = wdados + 1
                 End While
 
-                ImpBruta = ImpBruta & "------------------------------------------" & Chr(13) & Chr(10)
-                ImpBruta = ImpBruta + "TOTAL..(I)." & FormatCurrency(wValor, 2) + Chr(13) + Chr(10)
-                ImpBruta = ImpBruta & "------------------------------------------" + Chr(13) + Chr(10)
-                ImpBruta = ImpBruta & "------------------------------------------" + Chr(13) + Chr(10)
+                ImpBruta = ImpBruta & "------------------------------------------" & vbCrLf
+                ImpBruta = ImpBruta + "TOTAL..(I)." & FormatCurrency(wValor, 2) + vbCrLf
+                ImpBruta = ImpBruta & "------------------------------------------" + vbCrLf
+                ImpBruta = ImpBruta & "------------------------------------------" + vbCrLf
 
-                ImpBruta = ImpBruta + " " + Chr(13) + Chr(10)
-                ImpBruta = ImpBruta + " " + Chr(13) + Chr(10)
-                ImpBruta = ImpBruta + "        " + Date.Now.ToString + Chr(13) + Chr(10)
-                ImpBruta = ImpBruta + "Impresso por: " + Trim(Login.UsernameTextBox.Text) + Chr(13) + Chr(10)
-                ImpBruta = ImpBruta + "Empresa Exemplo Sistemas Ltda." + Chr(13) + Chr(10)
-                ImpBruta = ImpBruta + " " + Chr(13) + Chr(10)
-                ImpBruta = ImpBruta + " " + Chr(13) + Chr(10)
-                ImpBruta = ImpBruta + " " + Chr(13) + Chr(10)
-                ImpBruta = ImpBruta + " " + Chr(13) + Chr(10)
-                ImpBruta = ImpBruta + " " + Chr(13) + Chr(10)
-                ImpBruta = ImpBruta + " " + Chr(13) + Chr(10)
-                ImpBruta = ImpBruta + " " + Chr(13) + Chr(10)
-                ImpBruta = ImpBruta + " " + Chr(13) + Chr(10)
-                ImpBruta = ImpBruta & "------------------------------------------" & Chr(13) & Chr(10)
+                ImpBruta = ImpBruta + " " + vbCrLf
+                ImpBruta = ImpBruta + " " + vbCrLf
+                ImpBruta = ImpBruta + "        " + Date.Now.ToString + vbCrLf
+                ImpBruta = ImpBruta + "Impresso por: " + Trim(Login.UsernameTextBox.Text) + vbCrLf
+                ImpBruta = ImpBruta + "Empresa Exemplo Sistemas Ltda." + vbCrLf
+                ImpBruta = ImpBruta + " " + vbCrLf
+                ImpBruta = ImpBruta + " " + vbCrLf
+                ImpBruta = ImpBruta + " " + vbCrLf
+                ImpBruta = ImpBruta + " " + vbCrLf
+                ImpBruta = ImpBruta + " " + vbCrLf
+                ImpBruta = ImpBruta + " " + vbCrLf
+                ImpBruta = ImpBruta + " " + vbCrLf
+                ImpBruta = ImpBruta + " " + vbCrLf
+                ImpBruta = ImpBruta & "------------------------------------------" & vbCrLf
 
                 ' Uppercasing first turns lowercase accented letters into the capitals replaced
                 ' here. Only these six letters are mapped.
@@ -100,9 +100,9 @@ Partial Public Class Cupom
 
                 ' The control line that ends the slip depends on the printer model.
                 If Val(Login.wModeloImpressora) = 7 Then
-                    ImpBruta = ImpBruta & Chr(27) & "i" & Chr(13) & Chr(10)
+                    ImpBruta = ImpBruta & Chr(27) & "i" & vbCrLf
                 Else
-                    ImpBruta = ImpBruta & "w" & Chr(13) & Chr(10)
+                    ImpBruta = ImpBruta & "w" & vbCrLf
 
                 End If
                 WriteText.Write(ImpBruta)

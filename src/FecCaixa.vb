@@ -756,17 +756,17 @@ Public Class FecCaixa
                 Dim s As String = ""
                 Dim wJst As String = " "
                 Dim wCont As Integer = 0
-                s = s + "------------------------------------------" + Chr(13) + Chr(10)
-                s = s + Login.wEmpreNome + Chr(13) + Chr(10)
-                s = s + Login.wEmpEnder + Chr(13) + Chr(10)
-                s = s + "   " + Login.wEmpTel + Chr(13) + Chr(10)
-                s = s + "------------------------------------------" + Chr(13) + Chr(10)
-                s = s + "----------  Fechamento de Caixa  ---------" + Chr(13) + Chr(10)
-                s = s + "  Ref. a: " + (Me.dtpIni.Text) + " a " + (Me.dtpData2.Text) + Chr(13) + Chr(10)
+                s = s + "------------------------------------------" + vbCrLf
+                s = s + Login.wEmpreNome + vbCrLf
+                s = s + Login.wEmpEnder + vbCrLf
+                s = s + "   " + Login.wEmpTel + vbCrLf
+                s = s + "------------------------------------------" + vbCrLf
+                s = s + "----------  Fechamento de Caixa  ---------" + vbCrLf
+                s = s + "  Ref. a: " + (Me.dtpIni.Text) + " a " + (Me.dtpData2.Text) + vbCrLf
 
-                s = s + "------------------------------------------" + Chr(13) + Chr(10)
-                s = s + " Resumo" + Chr(13) + Chr(10)
-                s = s + "-------" + Chr(13) + Chr(10)
+                s = s + "------------------------------------------" + vbCrLf
+                s = s + " Resumo" + vbCrLf
+                s = s + "-------" + vbCrLf
 
                 Do While wdados <= dgv.RowCount - 1
                     Dim wCod As String = CStr(dgv.Rows(wdados).Cells(0).Value)
@@ -777,60 +777,60 @@ Public Class FecCaixa
                     If wCodigo.Length > 15 Then
                         wCodigo = wCodigo.Substring(0, 15)
                     End If
-                    s = s + wCodigo + " " + FormatCurrency(CDbl(wValor), 2) + " " + wTotal + Chr(13) + Chr(10)
+                    s = s + wCodigo + " " + FormatCurrency(CDbl(wValor), 2) + " " + wTotal + vbCrLf
                     wdados = wdados + 1
                 Loop
 
-                s = s + "------------------------------------------" + Chr(13) + Chr(10)
-                s = s + "TOTAL.." + FormatCurrency(CDbl(Me.lblTotCx.Text), 2) + Chr(13) + Chr(10)
-                s = s + "------------------------------------------" + Chr(13) + Chr(10)
+                s = s + "------------------------------------------" + vbCrLf
+                s = s + "TOTAL.." + FormatCurrency(CDbl(Me.lblTotCx.Text), 2) + vbCrLf
+                s = s + "------------------------------------------" + vbCrLf
                 wdados = 0
-                s = s + " " + Chr(13) + Chr(10)
-                s = s + "------------------------------------------" + Chr(13) + Chr(10)
-                s = s + "Despesas com Funcionários:" + Chr(13) + Chr(10)
-                s = s + "--------------------------" + Chr(13) + Chr(10)
-                s = s + " " + Chr(13) + Chr(10)
+                s = s + " " + vbCrLf
+                s = s + "------------------------------------------" + vbCrLf
+                s = s + "Despesas com Funcionários:" + vbCrLf
+                s = s + "--------------------------" + vbCrLf
+                s = s + " " + vbCrLf
                 Do While wdados <= dgv2.RowCount - 1
                     Dim wCod As String = CStr(dgv2.Rows(wdados).Cells(3).Value)
                     Dim wValor As String = CStr(dgv2.Rows(wdados).Cells(2).Value)
                     Dim wTotal As String = CStr(dgv2.Rows(wdados).Cells(1).Value)
-                    s = s + wCod + Chr(13) + Chr(10)
-                    s = s + wTotal + "  " + FormatCurrency(CDbl(wValor), 2) + Chr(13) + Chr(10)
+                    s = s + wCod + vbCrLf
+                    s = s + wTotal + "  " + FormatCurrency(CDbl(wValor), 2) + vbCrLf
 
 
                     wdados = wdados + 1
                 Loop
-                s = s + "------------------------------------------" + Chr(13) + Chr(10)
+                s = s + "------------------------------------------" + vbCrLf
                 wdados = 0
-                s = s + " " + Chr(13) + Chr(10)
-                s = s + "------------------------------------------" + Chr(13) + Chr(10)
-                s = s + "Outros Lançamentos:" + Chr(13) + Chr(10)
-                s = s + "-------------------" + Chr(13) + Chr(10)
-                s = s + " " + Chr(13) + Chr(10)
+                s = s + " " + vbCrLf
+                s = s + "------------------------------------------" + vbCrLf
+                s = s + "Outros Lançamentos:" + vbCrLf
+                s = s + "-------------------" + vbCrLf
+                s = s + " " + vbCrLf
                 Do While wdados <= dgv5.RowCount - 1
                     Dim wCod As String = CStr(dgv5.Rows(wdados).Cells(1).Value)
-                    s = s + "-> " + wCod + Chr(13) + Chr(10)
+                    s = s + "-> " + wCod + vbCrLf
                     ' A column 2 above zero prints as received. Otherwise column 3 prints as paid,
                     ' even when it is zero.
                     If dgv5.Rows(wdados).Cells(2).Value > 0 Then
                         Dim wvValor As String = CStr(dgv5.Rows(wdados).Cells(2).Value)
-                        s = s + "Valor Recebido..  " + FormatCurrency(CDbl(wvValor), 2) + Chr(13) + Chr(10)
+                        s = s + "Valor Recebido..  " + FormatCurrency(CDbl(wvValor), 2) + vbCrLf
                     Else
                         Dim wValorPago As String = CStr(dgv5.Rows(wdados).Cells(3).Value)
-                        s = s + "Valor Pago..  " + FormatCurrency(CDbl(wValorPago), 2) + Chr(13) + Chr(10)
+                        s = s + "Valor Pago..  " + FormatCurrency(CDbl(wValorPago), 2) + vbCrLf
                     End If
 
                     wdados = wdados + 1
                 Loop
-                s = s + "------------------------------------------" + Chr(13) + Chr(10)
-                s = s + " " + Chr(13) + Chr(10)
+                s = s + "------------------------------------------" + vbCrLf
+                s = s + " " + vbCrLf
                 If chkRel.Checked = False Then
-                    s = s + "------------------------------------------" + Chr(13) + Chr(10)
-                    s = s + "* * *  Registro detalhado do Caixa   * * *" + Chr(13) + Chr(10)
-                    s = s + "------------------------------------------" + Chr(13) + Chr(10)
+                    s = s + "------------------------------------------" + vbCrLf
+                    s = s + "* * *  Registro detalhado do Caixa   * * *" + vbCrLf
+                    s = s + "------------------------------------------" + vbCrLf
 
                     wdados = 0
-                    s = s + " " + Chr(13) + Chr(10)
+                    s = s + " " + vbCrLf
                     Do While wdados <= dgv6.RowCount - 1
                         ' Detail rows with a zero value are left out of the receipt, though the
                         ' page print keeps them.
@@ -841,28 +841,28 @@ Public Class FecCaixa
                             Dim wNotaF As String = CStr(dgv6.Rows(wdados).Cells(5).Value)
                             Dim wHrs As String = CStr(dgv6.Rows(wdados).Cells(6).Value)
 
-                            s = s + "- Doc.: " + wNotaF + " Usuário: " + wUsua + " Hr: " + wHrs + Chr(13) + Chr(10)
-                            s = s + wDoc + "  " + FormatCurrency(CDbl(wValor), 2) + Chr(13) + Chr(10)
+                            s = s + "- Doc.: " + wNotaF + " Usuário: " + wUsua + " Hr: " + wHrs + vbCrLf
+                            s = s + wDoc + "  " + FormatCurrency(CDbl(wValor), 2) + vbCrLf
                         End If
                         wdados = wdados + 1
                     Loop
-                    s = s + "------------------------------------------" + Chr(13) + Chr(10)
+                    s = s + "------------------------------------------" + vbCrLf
                 End If
-                s = s + " " + Chr(13) + Chr(10)
-                s = s + " " + Chr(13) + Chr(10)
+                s = s + " " + vbCrLf
+                s = s + " " + vbCrLf
 
-                s = s + "        " + DateTime.Now.ToString + Chr(13) + Chr(10)
-                s = s + "Impresso por: " + Trim(Login.UsernameTextBox.Text) + Chr(13) + Chr(10)
-                s = s + "Exemplo Sistemas Ltda." + Chr(13) + Chr(10)
-                s = s + " " + Chr(13) + Chr(10)
-                s = s + " " + Chr(13) + Chr(10)
-                s = s + " " + Chr(13) + Chr(10)
-                s = s + " " + Chr(13) + Chr(10)
-                s = s + " " + Chr(13) + Chr(10)
-                s = s + " " + Chr(13) + Chr(10)
-                s = s + " " + Chr(13) + Chr(10)
-                s = s + " " + Chr(13) + Chr(10)
-                s = s + "------------------------------------------" + Chr(13) + Chr(10)
+                s = s + "        " + DateTime.Now.ToString + vbCrLf
+                s = s + "Impresso por: " + Trim(Login.UsernameTextBox.Text) + vbCrLf
+                s = s + "Exemplo Sistemas Ltda." + vbCrLf
+                s = s + " " + vbCrLf
+                s = s + " " + vbCrLf
+                s = s + " " + vbCrLf
+                s = s + " " + vbCrLf
+                s = s + " " + vbCrLf
+                s = s + " " + vbCrLf
+                s = s + " " + vbCrLf
+                s = s + " " + vbCrLf
+                s = s + "------------------------------------------" + vbCrLf
                 ' The text is uppercased, and only these six accented capitals are replaced. Other
                 ' accented letters reach the printer unchanged.
                 s = Replace(s.ToUpper, "Ç", "C")
@@ -873,9 +873,9 @@ Public Class FecCaixa
                 s = Replace(s.ToUpper, "Í", "I")
                 ' Model 7 gets one trailer sequence, and every other model gets the other.
                 If Val(Login.wModeloImpressora) = 7 Then
-                    s = s + Chr(27) + "i" + Chr(13) + Chr(10)
+                    s = s + Chr(27) + "i" + vbCrLf
                 Else
-                    s = s + Chr(119) + Chr(13) + Chr(10)
+                    s = s + Chr(119) + vbCrLf
                 End If
 
                 ' The file is overwritten on each print, and it must be closed before impre.bat

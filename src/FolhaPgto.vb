@@ -725,20 +725,20 @@ Public Class FolhaPgto
             Dim SaveFileDialog1 As New SaveFileDialog()
             Texto = ""
             Dim arquivo As New System.IO.StreamWriter(Login.wLocalImp & "\Texto.txt")
-            Texto = Texto & "*----------------------------------------*" & Chr(13) & Chr(10)
-            Texto = Texto & Login.wEmpreNome & Chr(13) & Chr(10)
-            Texto = Texto & Login.wEmpEnder & Chr(13) & Chr(10)
-            Texto = Texto & "   " & Login.wEmpTel & Chr(13) & Chr(10)
-            Texto = Texto & "------------------------------------------" & Chr(13) & Chr(10)
-            Texto = Texto & "|           < < Holeritt > >             |" & Chr(13) & Chr(10)
-            Texto = Texto & "------------------------------------------" & Chr(13) & Chr(10)
-            Texto = Texto & " --> " & Me.dtpInicio.Text & " a " & Me.dtpFinal.Text & Chr(13) & Chr(10)
-            Texto = Texto & "------------------------------------------" & Chr(13) & Chr(10)
-            Texto = Texto & CStr(dgv.CurrentRow.Cells(0).Value) & Chr(13) & Chr(10)
-            Texto = Texto & CStr(dgv.CurrentRow.Cells(1).Value) & Chr(13) & Chr(10)
-            Texto = Texto & "------------------------------------------" & Chr(13) & Chr(10)
-            Texto = Texto & " Descrição                         Valor" & Chr(13) & Chr(10)
-            Texto = Texto & "------------------------------------------" & Chr(13) & Chr(10)
+            Texto = Texto & "*----------------------------------------*" & vbCrLf
+            Texto = Texto & Login.wEmpreNome & vbCrLf
+            Texto = Texto & Login.wEmpEnder & vbCrLf
+            Texto = Texto & "   " & Login.wEmpTel & vbCrLf
+            Texto = Texto & "------------------------------------------" & vbCrLf
+            Texto = Texto & "|           < < Holeritt > >             |" & vbCrLf
+            Texto = Texto & "------------------------------------------" & vbCrLf
+            Texto = Texto & " --> " & Me.dtpInicio.Text & " a " & Me.dtpFinal.Text & vbCrLf
+            Texto = Texto & "------------------------------------------" & vbCrLf
+            Texto = Texto & CStr(dgv.CurrentRow.Cells(0).Value) & vbCrLf
+            Texto = Texto & CStr(dgv.CurrentRow.Cells(1).Value) & vbCrLf
+            Texto = Texto & "------------------------------------------" & vbCrLf
+            Texto = Texto & " Descrição                         Valor" & vbCrLf
+            Texto = Texto & "------------------------------------------" & vbCrLf
 
             While wdados <= dgvCalculos.RowCount - 1
 
@@ -751,29 +751,29 @@ Public Class FolhaPgto
                 WTexto = CStr(dgvCalculos.Rows(wdados).Cells(0).Value) & ".............................."
                 Wcolunas1 = WTexto.Substring(0, 20) & CStr(dgvCalculos.Rows(wdados).Cells(2).Value) & "            "
                 compl = Wcolunas1.Substring(0, 30) & FormatCurrency(CDbl(CStr(dgvCalculos.Rows(wdados).Cells(3).Value)), 2)
-                Texto = Texto & compl & Chr(13) & Chr(10)
+                Texto = Texto & compl & vbCrLf
 
                 wdados = wdados + 1
             End While
-            Texto = Texto & "------------------------------------------" & Chr(13) & Chr(10)
-            Texto = Texto & "TOTAL.." & FormatCurrency(CDbl(Me.lblReceber.Text), 2) & Chr(13) & Chr(10)
-            Texto = Texto & "------------------------------------------" & Chr(13) & Chr(10)
-            Texto = Texto & " " & Chr(13) & Chr(10)
-            Texto = Texto & " " & Chr(13) & Chr(10)
-            Texto = Texto & " " & Chr(13) & Chr(10)
-            Texto = Texto & " " & Chr(13) & Chr(10)
-            Texto = Texto & "__________________________________________" & Chr(13) & Chr(10)
-            Texto = Texto & "    Visto do Funcionário" & Chr(13) & Chr(10)
-            Texto = Texto & " " & Chr(13) & Chr(10)
-            Texto = Texto & " " & Chr(13) & Chr(10)
-            Texto = Texto & " " & Chr(13) & Chr(10)
-            Texto = Texto & " " & Chr(13) & Chr(10)
-            Texto = Texto & " " & Chr(13) & Chr(10)
-            Texto = Texto & " " & Chr(13) & Chr(10)
-            Texto = Texto & " " & Chr(13) & Chr(10)
-            Texto = Texto & " " & Chr(13) & Chr(10)
-            Texto = Texto & " " & Chr(13) & Chr(10)
-            Texto = Texto & "------------------------------------------" & Chr(13) & Chr(10)
+            Texto = Texto & "------------------------------------------" & vbCrLf
+            Texto = Texto & "TOTAL.." & FormatCurrency(CDbl(Me.lblReceber.Text), 2) & vbCrLf
+            Texto = Texto & "------------------------------------------" & vbCrLf
+            Texto = Texto & " " & vbCrLf
+            Texto = Texto & " " & vbCrLf
+            Texto = Texto & " " & vbCrLf
+            Texto = Texto & " " & vbCrLf
+            Texto = Texto & "__________________________________________" & vbCrLf
+            Texto = Texto & "    Visto do Funcionário" & vbCrLf
+            Texto = Texto & " " & vbCrLf
+            Texto = Texto & " " & vbCrLf
+            Texto = Texto & " " & vbCrLf
+            Texto = Texto & " " & vbCrLf
+            Texto = Texto & " " & vbCrLf
+            Texto = Texto & " " & vbCrLf
+            Texto = Texto & " " & vbCrLf
+            Texto = Texto & " " & vbCrLf
+            Texto = Texto & " " & vbCrLf
+            Texto = Texto & "------------------------------------------" & vbCrLf
 
             ' The text is uppercased, and only Ç, Ã, Õ, É and Í are replaced. Other accented
             ' letters, such as Á, pass through.
@@ -785,9 +785,9 @@ Public Class FolhaPgto
 
             ' Printer model 7 gets its own closing sequence; every other model gets a "w" line.
             If Val(Login.wModeloImpressora) = 7 Then
-                Texto = Texto & Chr(27) & "i" & Chr(13) & Chr(10)
+                Texto = Texto & Chr(27) & "i" & vbCrLf
             Else
-                Texto = Texto & "w" & Chr(13) & Chr(10)
+                Texto = Texto & "w" & vbCrLf
             End If
 
             arquivo.Write(Texto)

@@ -348,8 +348,8 @@ Public Class LerNFe
             Dim arq As New StreamWriter(Login.wLocalImp & "\Texto.txt")
 
             str = str & "------------------------------------------" & Chr(10) & Chr(13)
-            str = str & txtFornecedor.Text & Chr(13) & Chr(10)
-            str = str & " Numero da NF: " & txtNumNF.Text & Chr(13) & Chr(10)
+            str = str & txtFornecedor.Text & vbCrLf
+            str = str & " Numero da NF: " & txtNumNF.Text & vbCrLf
             str = str & "------------------------------------------" & Chr(10) & Chr(13)
             str = str & "    * * *    Relacao de Itens     * * *   " & Chr(10) & Chr(13)
             str = str & "------------------------------------------" & Chr(10) & Chr(13)
@@ -412,7 +412,7 @@ Public Class LerNFe
             str = str + " " + Chr(10) + Chr(13)
             str = str & "Emitido por : " + Login.UsernameTextBox.Text + Chr(10) + Chr(13)
 
-            str = str + " " + Chr(13) + Chr(10)
+            str = str + " " + vbCrLf
 
             str = str & " " & Date.Now & Chr(10) & Chr(13)
 
@@ -433,9 +433,9 @@ Public Class LerNFe
             ' The final control line depends on the printer model. Model 7 gets ESC followed by
             ' "i".
             If Val(Login.wModeloImpressora) = 7 Then
-                str = str & Chr(27) & "i" & Chr(13) & Chr(10)
+                str = str & Chr(27) & "i" & vbCrLf
             Else
-                str = str & "w" & Chr(13) & Chr(10)
+                str = str & "w" & vbCrLf
             End If
 
             arq.Write(str)

@@ -464,7 +464,7 @@ Public Class Login
         If Not File.Exists(Application.StartupPath & "\ArqFiscal.Txt") Then
             Dim objWriter As New System.IO.StreamWriter(Application.StartupPath & "\ArqFiscal.Txt", False)
             objWriter.WriteLine(Application.StartupPath & _
-                                Chr(13) & Chr(10) & "suportesoutoup@hotmail.com" & Chr(13) & Chr(10) & "BEE")
+                                vbCrLf & "suportesoutoup@hotmail.com" & vbCrLf & "BEE")
             objWriter.Close()
             MsgBox("Arquivo criado com sucesso", MsgBoxStyle.Information, "Arquivo Fiscal")
             Close()

@@ -356,66 +356,66 @@ Partial Public Class Pedido
             Nome = ""
 
             ' '' //Inicio dos dados do relatório
-            pegada = pegada & Login.wEmpreNome & Chr(13) + Chr(10)
-            pegada = pegada & Login.wEmpEnder & Chr(13) + Chr(10)
-            pegada = pegada & "   " & Login.wEmpTel & " / " & Login.wEmpCel & Chr(13) + Chr(10)
-            pegada = pegada & "----------------------------------------------" & Chr(13) + Chr(10)
+            pegada = pegada & Login.wEmpreNome & vbCrLf
+            pegada = pegada & Login.wEmpEnder & vbCrLf
+            pegada = pegada & "   " & Login.wEmpTel & " / " & Login.wEmpCel & vbCrLf
+            pegada = pegada & "----------------------------------------------" & vbCrLf
 
-            pegada = pegada & " " & Chr(13) + Chr(10)
-            pegada = pegada & "            * VALE MERCADORIA *" & Chr(13) + Chr(10)
-            pegada = pegada & " " & Chr(13) + Chr(10)
+            pegada = pegada & " " & vbCrLf
+            pegada = pegada & "            * VALE MERCADORIA *" & vbCrLf
+            pegada = pegada & " " & vbCrLf
 
-            pegada = pegada & "----------------------------------------------" & Chr(13) + Chr(10)
-            pegada = pegada & " PEDIDO Num.: " & Label18.Text & Chr(13) + Chr(10)
-            pegada = pegada & "  " & DtpData.Text & Chr(13) + Chr(10)
+            pegada = pegada & "----------------------------------------------" & vbCrLf
+            pegada = pegada & " PEDIDO Num.: " & Label18.Text & vbCrLf
+            pegada = pegada & "  " & DtpData.Text & vbCrLf
 
-            pegada = pegada & "----------------------------------------------" & Chr(13) + Chr(10)
-            pegada = pegada & " " & Chr(13) + Chr(10)
+            pegada = pegada & "----------------------------------------------" & vbCrLf
+            pegada = pegada & " " & vbCrLf
 
             ' If no delivery row is selected, the catch drops these detail lines and the voucher
             ' is still produced.
             Try
-                pegada = pegada & " Qtd:" & Chr(13) + Chr(10)
-                pegada = pegada & " " & dgvEntrega.CurrentRow.Cells(3).Value & Chr(13) + Chr(10)
-                pegada = pegada & " Mercadoria:" & Chr(13) + Chr(10)
-                pegada = pegada & " " & dgvEntrega.CurrentRow.Cells(2).Value & Chr(13) + Chr(10)
-                pegada = pegada & " Observações: " & Chr(13) + Chr(10)
-                pegada = pegada & " " & dgvEntrega.CurrentRow.Cells(4).Value & Chr(13) + Chr(10)
+                pegada = pegada & " Qtd:" & vbCrLf
+                pegada = pegada & " " & dgvEntrega.CurrentRow.Cells(3).Value & vbCrLf
+                pegada = pegada & " Mercadoria:" & vbCrLf
+                pegada = pegada & " " & dgvEntrega.CurrentRow.Cells(2).Value & vbCrLf
+                pegada = pegada & " Observações: " & vbCrLf
+                pegada = pegada & " " & dgvEntrega.CurrentRow.Cells(4).Value & vbCrLf
             Catch ex As Exception
             End Try
 
-            pegada = pegada & " " & Chr(13) + Chr(10)
-            pegada = pegada & "**********************************************" & Chr(13) + Chr(10)
-            pegada = pegada & "* ESTE VALE DEVE ESTAR RUBRICADO PARA ATESTAR*" & Chr(13) + Chr(10)
-            pegada = pegada & "*                  SUA VALIDADE              *" & Chr(13) + Chr(10)
-            pegada = pegada & "*                                            *" & Chr(13) + Chr(10)
-            pegada = pegada & "* O ITEM INFORMADO FOI PROGRAMADO PARA SER   *" & Chr(13) + Chr(10)
-            pegada = pegada & "* ENTREGUE PARA O CLIENTE EM:                *" & Chr(13) + Chr(10)
-            pegada = pegada & "*                                            *" & Chr(13) + Chr(10)
+            pegada = pegada & " " & vbCrLf
+            pegada = pegada & "**********************************************" & vbCrLf
+            pegada = pegada & "* ESTE VALE DEVE ESTAR RUBRICADO PARA ATESTAR*" & vbCrLf
+            pegada = pegada & "*                  SUA VALIDADE              *" & vbCrLf
+            pegada = pegada & "*                                            *" & vbCrLf
+            pegada = pegada & "* O ITEM INFORMADO FOI PROGRAMADO PARA SER   *" & vbCrLf
+            pegada = pegada & "* ENTREGUE PARA O CLIENTE EM:                *" & vbCrLf
+            pegada = pegada & "*                                            *" & vbCrLf
             ' The scheduled delivery date comes from the first cell of the selected delivery row;
             ' without a selection the line is left out.
             Try
-                pegada = pegada & "* " & dgvEntrega.CurrentRow.Cells(0).Value & Chr(13) + Chr(10)
+                pegada = pegada & "* " & dgvEntrega.CurrentRow.Cells(0).Value & vbCrLf
             Catch ex As Exception
             End Try
-            pegada = pegada & "**********************************************" & Chr(13) + Chr(10)
-            pegada = pegada & " " & Chr(13) + Chr(10)
-            pegada = pegada & " " & Chr(13) + Chr(10)
-            pegada = pegada & " " & Chr(13) + Chr(10)
-            pegada = pegada & " " & Chr(13) + Chr(10)
+            pegada = pegada & "**********************************************" & vbCrLf
+            pegada = pegada & " " & vbCrLf
+            pegada = pegada & " " & vbCrLf
+            pegada = pegada & " " & vbCrLf
+            pegada = pegada & " " & vbCrLf
 
-            pegada = pegada & "Emitido por : " & Login.UsernameTextBox.Text & Chr(13) + Chr(10)
-            pegada = pegada & " " & Date.Now.ToString & Chr(13) + Chr(10)
-            pegada = pegada & " " & Chr(13) + Chr(10)
+            pegada = pegada & "Emitido por : " & Login.UsernameTextBox.Text & vbCrLf
+            pegada = pegada & " " & Date.Now.ToString & vbCrLf
+            pegada = pegada & " " & vbCrLf
 
-            pegada = pegada & " " & Dns.GetHostName & Chr(13) + Chr(10)
-            pegada = pegada & " " & Chr(13) + Chr(10)
-            pegada = pegada & " " & Chr(13) + Chr(10)
-            pegada = pegada & " " & Chr(13) + Chr(10)
-            pegada = pegada & " " & Chr(13) + Chr(10)
-            pegada = pegada & " " & Chr(13) + Chr(10)
+            pegada = pegada & " " & Dns.GetHostName & vbCrLf
+            pegada = pegada & " " & vbCrLf
+            pegada = pegada & " " & vbCrLf
+            pegada = pegada & " " & vbCrLf
+            pegada = pegada & " " & vbCrLf
+            pegada = pegada & " " & vbCrLf
 
-            pegada = pegada & "----------------------------------------------" & Chr(13) + Chr(10)
+            pegada = pegada & "----------------------------------------------" & vbCrLf
 
             ' The text is upper-cased and only Ç, Ã and Õ are replaced with plain letters; other
             ' accented letters pass through unchanged.
@@ -427,10 +427,10 @@ Partial Public Class Pedido
             ' "07" select this trailer.
             If Val(Login.wModeloImpressora) = 7 Then
                 '' Parametros para impressora FTP Espaço de 6 LPP
-                pegada = pegada & ChrW(27) & "i" & Chr(13) + Chr(10)
+                pegada = pegada & ChrW(27) & "i" & vbCrLf
             Else
                 '' Parametros para impressora Bematech Espaço de 0,3333LPP
-                pegada = pegada & "w" & Chr(13) + Chr(10)
+                pegada = pegada & "w" & vbCrLf
             End If
 
             arquivo.Write(pegada)

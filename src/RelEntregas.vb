@@ -101,9 +101,9 @@ Public Class RelEntregas
         Dim SaveFileDialog1 As New SaveFileDialog
         Dim wret As Integer
         texto += "------------------------------------------" & Chr(10) & Chr(13)
-        texto = texto & Login.wEmpreNome & Chr(13) & Chr(10)
-        texto = texto & Login.wEmpEnder & Chr(13) & Chr(10)
-        texto = texto & "   " & Login.wEmpTel & Chr(13) & Chr(10)
+        texto = texto & Login.wEmpreNome & vbCrLf
+        texto = texto & Login.wEmpEnder & vbCrLf
+        texto = texto & "   " & Login.wEmpTel & vbCrLf
         texto += "------------------------------------------" & Chr(10) & Chr(13)
         texto += "     Relacao de Pedidos Entregues" & Chr(10) & Chr(13)
         texto += "     ----------------------------" & Chr(10) & Chr(13)
@@ -134,8 +134,8 @@ Public Class RelEntregas
         texto += " " & Chr(10) & Chr(13)
 
         texto += "Emitido por : " & Login.UsernameTextBox.Text & Chr(10) & Chr(13)
-        texto += " " & Chr(13) & Chr(10)
-        texto += " Terminal.." & System.Net.Dns.GetHostName() & Chr(13) & Chr(10)
+        texto += " " & vbCrLf
+        texto += " Terminal.." & System.Net.Dns.GetHostName() & vbCrLf
         texto += " " & Chr(10) & Chr(13)
         texto += " " & Chr(10) & Chr(13)
         texto += " " & Chr(10) & Chr(13)
