@@ -19,8 +19,8 @@ Public Class CAProd
 
     Private Sub CarregaGrid()
         Try
-            Dim OHectar As New ClnProduto
-            dgvUn01.DataSource = OHectar.ListaCAProd(Trim(txtReferencia.Text)).Tables(0)
+            Dim clnProd As New ClnProduto
+            dgvUn01.DataSource = clnProd.ListaCAProd(Trim(txtReferencia.Text)).Tables(0)
             With dgvUn01
                 'linhas cinza
                 Me.dgvUn01.AlternatingRowsDefaultCellStyle.BackColor = Color.LightGray

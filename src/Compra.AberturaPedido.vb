@@ -507,21 +507,21 @@ Partial Public Class Compra
                     lblValUni.Text = Format(Convert.ToDouble(lblValUni.Text), "##,##0.00")
 
                     Dim ObjVendas As New ClnVendas
-                    Dim FOFO As Boolean
+                    Dim fotoExiste As Boolean
                     ' The photo is Foto\<code>.jpg under the startup folder, with Deposito.jpg as
                     ' fallback. If neither exists, the previous picture stays. Image.FromFile
                     ' keeps the file open while the image is shown.
-                    FOFO = System.IO.File.Exists(Application.StartupPath & "\Foto\" & Trim(wcdPro) & ".jpg")
+                    fotoExiste = System.IO.File.Exists(Application.StartupPath & "\Foto\" & Trim(wcdPro) & ".jpg")
                     Dim wImgAnt As Image = picFotPro.Image
 
-                    If FOFO = True Then
+                    If fotoExiste = True Then
                         picFotPro.Visible = True
                         picFotPro.Image = Image.FromFile(Application.StartupPath & "\Foto\" & Trim(wcdPro) & ".jpg")
                         If wImgAnt IsNot Nothing Then wImgAnt.Dispose()
                         picFotPro.SizeMode = (PictureBoxSizeMode.StretchImage)
                     Else
-                        FOFO = System.IO.File.Exists(Application.StartupPath & "\Foto\" & "Deposito.jpg")
-                        If FOFO = True Then
+                        fotoExiste = System.IO.File.Exists(Application.StartupPath & "\Foto\" & "Deposito.jpg")
+                        If fotoExiste = True Then
                             picFotPro.Visible = True
                             picFotPro.Image = Image.FromFile(Application.StartupPath & "\Foto\" & "Deposito.jpg")
                             If wImgAnt IsNot Nothing Then wImgAnt.Dispose()

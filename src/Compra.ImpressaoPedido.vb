@@ -204,29 +204,29 @@ Partial Public Class Compra
         xCenter = e.PageBounds.Width / 2
         '----------------------------------------------------------------------
         Dim stringSize As SizeF = e.Graphics.MeasureString(Login.wEmpreNome, bold)
-        Dim GoodX As Single = Convert.ToSingle(xCenter - stringSize.Width / 2)
-        e.Graphics.DrawString(Login.wEmpreNome, bold, Brushes.Black, GoodX, 60, New StringFormat())
+        Dim xCentrado As Single = Convert.ToSingle(xCenter - stringSize.Width / 2)
+        e.Graphics.DrawString(Login.wEmpreNome, bold, Brushes.Black, xCentrado, 60, New StringFormat())
 
         '----------------------------------------------------------------------
         xCenter = e.PageBounds.Width / 2
         '----------------------------------------------------------------------
         stringSize = e.Graphics.MeasureString(Login.wEmpEnder, bold3)
-        GoodX = Convert.ToSingle(xCenter - stringSize.Width / 2)
-        e.Graphics.DrawString(Login.wEmpEnder, bold3, Brushes.Black, GoodX, 80, New StringFormat())
+        xCentrado = Convert.ToSingle(xCenter - stringSize.Width / 2)
+        e.Graphics.DrawString(Login.wEmpEnder, bold3, Brushes.Black, xCentrado, 80, New StringFormat())
 
         '----------------------------------------------------------------------
         xCenter = e.PageBounds.Width / 2
         '----------------------------------------------------------------------
         stringSize = e.Graphics.MeasureString("CNPJ: " & Login.wEmpreCnpj & " / IE: " & Login.wEmpreIE, bold3)
-        GoodX = Convert.ToSingle(xCenter - stringSize.Width / 2)
-        e.Graphics.DrawString("CNPJ: " & Login.wEmpreCnpj & " / IE: " & Login.wEmpreIE, bold3, Brushes.Black, GoodX, 100, New StringFormat())
+        xCentrado = Convert.ToSingle(xCenter - stringSize.Width / 2)
+        e.Graphics.DrawString("CNPJ: " & Login.wEmpreCnpj & " / IE: " & Login.wEmpreIE, bold3, Brushes.Black, xCentrado, 100, New StringFormat())
 
         '----------------------------------------------------------------------
         xCenter = e.PageBounds.Width / 2
         '----------------------------------------------------------------------
         stringSize = e.Graphics.MeasureString(Login.wEmpTel & " / " & Login.wEmpCel, bold3)
-        GoodX = Convert.ToSingle(xCenter - stringSize.Width / 2)
-        e.Graphics.DrawString(Login.wEmpTel & " / " & Login.wEmpCel, bold3, Brushes.Black, GoodX, 120, New StringFormat())
+        xCentrado = Convert.ToSingle(xCenter - stringSize.Width / 2)
+        e.Graphics.DrawString(Login.wEmpTel & " / " & Login.wEmpCel, bold3, Brushes.Black, xCentrado, 120, New StringFormat())
 
         e.Graphics.DrawString(DtpData.Text, bold3, Brushes.Black, MarginLeft + 10, 140, New StringFormat())
         e.Graphics.DrawString("Nº: " & txtPedido.Text, regular, Brushes.Red, MarginLeft + 190, 140, New StringFormat())
@@ -235,8 +235,8 @@ Partial Public Class Compra
         xCenter = e.PageBounds.Width / 2
         '----------------------------------------------------------------------
         stringSize = e.Graphics.MeasureString("PEDIDO DE COMPRA", bold3)
-        GoodX = Convert.ToSingle(xCenter - stringSize.Width / 2)
-        e.Graphics.DrawString("PEDIDO DE COMPRA", bold3, Brushes.Black, GoodX, 160, New StringFormat())
+        xCentrado = Convert.ToSingle(xCenter - stringSize.Width / 2)
+        e.Graphics.DrawString("PEDIDO DE COMPRA", bold3, Brushes.Black, xCentrado, 160, New StringFormat())
 
 
         e.Graphics.DrawString(txtNome.Text, bold3, Brushes.Black, MarginLeft + 10, 170, New StringFormat())

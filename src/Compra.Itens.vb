@@ -30,10 +30,10 @@ Partial Public Class Compra
                     wcusto = Replace(wcusto, ",", ".")
                     wvalproc = "V"
                     Dim wFCalc As String = "F"
-                    Dim wprod As String
-                    wprod = DRBusProd.Item("custo")
+                    Dim wCustoCadastro As String
+                    wCustoCadastro = DRBusProd.Item("custo")
 
-                    lblValUni.Text = wprod
+                    lblValUni.Text = wCustoCadastro
                     wDescProd = DRBusProd.Item("descricao")
 
                     lblDescricao.Text = wDescProd

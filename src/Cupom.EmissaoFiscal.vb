@@ -318,7 +318,7 @@ Partial Public Class Cupom
 
                             Dim CodRet As String
 
-                            Dim Arq1FICMS As String
+                            Dim xmlVendaSAT As String
 
                             Princi.ToolStripStatusLabel4.Text = "Validando SAT"
                             Princi.StatusStrip1.Refresh()
@@ -326,14 +326,14 @@ Partial Public Class Cupom
                             CodRet = ""
 
                             ' The device receives the text read back from the saved file.
-                            Arq1FICMS = LerArqTxt(Application.StartupPath + "\SUCFe.xml")
+                            xmlVendaSAT = LerArqTxt(Application.StartupPath + "\SUCFe.xml")
 
                             Try
 
                                 ' The device receives the order number, the activation code from
                                 ' Login.wEmpreCASAT converted to UTF-8, and the XML as read back
                                 ' from disk. The returned pointer is read as an ANSI string.
-                                Ret = Marshal.PtrToStringAnsi(EnviarDadosVenda(txtPedido.Text, ConverterToUTF8(Login.wEmpreCASAT), Arq1FICMS))
+                                Ret = Marshal.PtrToStringAnsi(EnviarDadosVenda(txtPedido.Text, ConverterToUTF8(Login.wEmpreCASAT), xmlVendaSAT))
 
                             Catch ex As Exception
                                 MessageBox.Show("Verifique se a porta USB esta em ordem..", "Falha de comunicação com o SAT!")
@@ -377,25 +377,25 @@ Partial Public Class Cupom
                                     mMsg.Subject = "Falha no Arq. SAT: " + Login.wEmpreNome
                                     mMsg.Body = BOD
 
-                                    Dim mImap As SmtpClient = New SmtpClient(Login.wwwSerSMTP)
+                                    Dim smtp As SmtpClient = New SmtpClient(Login.wwwSerSMTP)
 
-                                    mImap.Credentials = New NetworkCredential(Login.wwwtxtEmail, Login.Crypt(Login.wwwSenhaEmail))
+                                    smtp.Credentials = New NetworkCredential(Login.wwwtxtEmail, Login.Crypt(Login.wwwSenhaEmail))
 
-                                    mImap.EnableSsl = True ' Segurança Encriptar
-                                    mImap.Port = Login.wwwtxtPorta
+                                    smtp.EnableSsl = True ' Segurança Encriptar
+                                    smtp.Port = Login.wwwtxtPorta
 
                                     ' Timeout is in milliseconds, so Send gets 250 seconds before
                                     ' it throws.
-                                    mImap.Timeout = 250000
+                                    smtp.Timeout = 250000
 
                                     Try
-                                        mImap.Send(mMsg)
+                                        smtp.Send(mMsg)
                                         MessageBox.Show("Arquivo Enviado com sucesso")
                                     Catch ex As Exception
                                         MessageBox.Show("Falha ao enviar o arquivo: " & ex.Message, "ERRO", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                     Finally
                                         mMsg.Dispose()
-                                        mImap.Dispose()
+                                        smtp.Dispose()
                                     End Try
 
                                 End If
@@ -416,10 +416,10 @@ Partial Public Class Cupom
                                 ' configured folder. A print command for the saved CFe is written
                                 ' to ENT.Txt there, replacing any earlier command.
                                 If Login.wLocalACBr.Length > 5 Then
-                                    Dim Arq3FICMS As StreamWriter
-                                    Arq3FICMS = New StreamWriter(Login.wLocalACBr + "\ENT.Txt", False)
-                                    Arq3FICMS.WriteLine("SAT.ImprimirExtratoVenda(" + Application.StartupPath + "\CFes\" + CodRet + ".xml" + ")")
-                                    Arq3FICMS.Close()
+                                    Dim arqComandoACBr As StreamWriter
+                                    arqComandoACBr = New StreamWriter(Login.wLocalACBr + "\ENT.Txt", False)
+                                    arqComandoACBr.WriteLine("SAT.ImprimirExtratoVenda(" + Application.StartupPath + "\CFes\" + CodRet + ".xml" + ")")
+                                    arqComandoACBr.Close()
                                 Else
 
                                     ' Without that folder, wModeloImpressora picks the print
@@ -436,10 +436,10 @@ Partial Public Class Cupom
                                     ElseIf Login.wModeloImpressora = 3 Then 'Intergação Epson NFC-e e SAT
 
                                     ElseIf Login.wLocalACBr.Length > 5 Then
-                                        Dim Arq3FICMS As StreamWriter
-                                        Arq3FICMS = New StreamWriter(Login.wLocalACBr + "\ENT.Txt", False)
-                                        Arq3FICMS.WriteLine("SAT.ImprimirExtratoVenda(" + Application.StartupPath + "\CFes\" + CodRet + ".xml" + ")")
-                                        Arq3FICMS.Close()
+                                        Dim arqComandoACBr As StreamWriter
+                                        arqComandoACBr = New StreamWriter(Login.wLocalACBr + "\ENT.Txt", False)
+                                        arqComandoACBr.WriteLine("SAT.ImprimirExtratoVenda(" + Application.StartupPath + "\CFes\" + CodRet + ".xml" + ")")
+                                        arqComandoACBr.Close()
 
                                     ElseIf Login.wModeloImpressora = 5 Then 'Intergação Epson PDF
 

@@ -206,14 +206,14 @@ Partial Public Class Cupom
                 ' meet the minimum lengths, with mskCPF longer than 12 characters including its
                 ' mask.
                 Dim wsoma As Integer = 1
-                Dim wCnpj As New valida_CNPJ_CPF
                 Dim wcpf As New valida_CNPJ_CPF
-                wCnpj.cpf = mskCPF.Text
-                wcpf.cnpj = mskCPF.Text
-                ' The same text is checked both as a CPF (through wCnpj) and as a CNPJ (through
-                ' wcpf); either one passing is enough, whatever cmbCPF_CNPJ says.
-                If wCnpj.isCpfValido = True Or mskCPF.Text = "   .   .   -" Or mskCPF.Text = "   ,   ,   -" Or wcpf.isCnpjValido = True Then
-                    Dim wkcStat As String = 0
+                Dim wCnpj As New valida_CNPJ_CPF
+                wcpf.cpf = mskCPF.Text
+                wCnpj.cnpj = mskCPF.Text
+                ' The same text is checked both as a CPF (through wcpf) and as a CNPJ (through
+                ' wCnpj); either one passing is enough, whatever cmbCPF_CNPJ says.
+                If wcpf.isCpfValido = True Or mskCPF.Text = "   .   .   -" Or mskCPF.Text = "   ,   ,   -" Or wCnpj.isCnpjValido = True Then
+                    Dim wVTribItem As String = 0
                     ' wTotTrib is the running approximate tax total, reset here and added to per
                     ' row at 304.
                     wTotTrib = 0
@@ -362,16 +362,16 @@ Partial Public Class Cupom
                             Try
                                 ' Approximate tax for a row is its value times impost1 percent.
                                 ' For example, 200 × 12.5 / 100 = 25.00. A row with no NCM match
-                                ' keeps the previous row's wkcStat.
-                                wkcStat = Format(CDbl(dgvItens.Rows(wdados).Cells(6).Value) * CDbl(DRProd("impost1") / 100), "##,##0.00")
+                                ' keeps the previous row's wVTribItem.
+                                wVTribItem = Format(CDbl(dgvItens.Rows(wdados).Cells(6).Value) * CDbl(DRProd("impost1") / 100), "##,##0.00")
                                 wTotTrib = wTotTrib + (dgvItens.Rows(wdados).Cells(6).Value * (CDbl(DRProd("impost1") / 100)))
                             Catch ex As Exception
-                                wkcStat = "0.00"
+                                wVTribItem = "0.00"
                             End Try
                         End If
                         DRProd.Close()
-                        If CDbl(wkcStat) = 0 Then
-                            wkcStat = "0.00"
+                        If CDbl(wVTribItem) = 0 Then
+                            wVTribItem = "0.00"
                         End If
                         ' Rows with quantity of zero or less are left out of the XML and of
                         ' wvTotProd. nItem still uses the grid position, so numbering can skip

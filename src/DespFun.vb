@@ -182,19 +182,19 @@ Public Class DespFun
         End If
 
         'PESQUISA FORMA DE PGTO, PARA SABER EM QUE BANCO FOI O RECIBO
-        Dim forma As String
-        Dim Banco As SqlDataReader
+        Dim wBanco As String
+        Dim drForma As SqlDataReader
         Dim cln As New ClnFormaPgt
-        forma = "0"
+        wBanco = "0"
         ' The first two characters of the item "codigo  forma" are used as the lookup key. A
         ' missing payment form is rejected at the start of this method.
-        Banco = cln.PesqForma(Trim(cmbFormaPgto.Text.Substring(0, 2)))
-        ' If no payment form matches, forma stays "0" and the bank movement is posted with that
+        drForma = cln.PesqForma(Trim(cmbFormaPgto.Text.Substring(0, 2)))
+        ' If no payment form matches, wBanco stays "0" and the bank movement is posted with that
         ' code.
-        If Banco.Read Then
-            forma = Banco("banco")
+        If drForma.Read Then
+            wBanco = drForma("banco")
         End If
-        Banco.Close()
+        drForma.Close()
 
         'grava lancamento na movimentação bancaria
         Dim clnb As New ClnBancos
@@ -209,7 +209,7 @@ Public Class DespFun
             .Usuario = Login.UsernameTextBox.Text
             .Mes = Month(Trim(Format(dtpData.Value, "dd/MM/yyyy")))
             .Ano = Year(Trim(Format(dtpData.Value, "dd/MM/yyyy")))
-            .Banco = forma
+            .Banco = wBanco
             .Tipo = "$"
         End With
         ' A failure posting the bank movement is reported and ends the save, so the ledger entry
@@ -288,24 +288,24 @@ Public Class DespFun
         End If
 
         'pesquisa codigo banco p/ acrescentar ou diminuir valor no saldo
-        Dim valor As String
-        Dim Banco2 As SqlDataReader
-        valor = ""
+        Dim wBanco2 As String
+        Dim drForma2 As SqlDataReader
+        wBanco2 = ""
         Dim cln3 As New ClnFormaPgt
         ' This lookup uses three characters of the payment form text, where the lookup above used
         ' two.
-        Banco2 = cln3.PesqForma(cmbFormaPgto.Text.Substring(0, 3))
-        If Banco2.Read Then
-            valor = Banco2("banco")
+        drForma2 = cln3.PesqForma(cmbFormaPgto.Text.Substring(0, 3))
+        If drForma2.Read Then
+            wBanco2 = drForma2("banco")
         End If
-        Banco2.Close()
+        drForma2.Close()
 
         'acrescenta ou retira valor no saldo da conta
         Dim clnB3 As New ClnBancos
         With clnB3
             ' Saldo receives the dot-decimal text built above.
             .Saldo = txtValor.Text
-            .Codigo = valor
+            .Codigo = wBanco2
         End With
 
         ' A credit adds to the balance of the form's bank and anything else subtracts from it, so
@@ -422,9 +422,9 @@ Public Class DespFun
     ''' </summary>
     Private Sub btnExcluir_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnExcluir.Click
         Try
-            Dim valor As Integer
-            valor = MessageBox.Show("Deseja excluir o Lançamento? " & dgv2.CurrentRow.Cells(1).Value, dgv2.CurrentRow.Cells(3).Value, MessageBoxButtons.YesNo)
-            If valor = vbYes Then
+            Dim resposta As Integer
+            resposta = MessageBox.Show("Deseja excluir o Lançamento? " & dgv2.CurrentRow.Cells(1).Value, dgv2.CurrentRow.Cells(3).Value, MessageBoxButtons.YesNo)
+            If resposta = vbYes Then
                 Dim cln As New ClnContas
                 cln.ExcluirFu(dgv2.CurrentRow.Cells(4).Value)
                 MessageBox.Show("Registro excluído com sucesso", "Ok.", MessageBoxButtons.OK, MessageBoxIcon.Information)

@@ -298,7 +298,7 @@ Public Class Entregas
                     Dim Arquivo As StreamWriter
                     Dim rsVenda, rsItens As SqlDataReader
 
-                    Dim wNomeFant As String = ""
+                    Dim wObjetivo As String = ""
                     Texto = Texto & Login.wEmpreNome & vbCrLf 'Imprime o Nome da Empresa
                     Texto = Texto & Login.wEmpEnder & vbCrLf
                     Texto = Texto & "   " & Login.wEmpTel & " / " & Login.wEmpCel & vbCrLf
@@ -311,20 +311,20 @@ Public Class Entregas
                     Dim cNome As String = "."
                     Dim cEndereco As String = "."
                     Dim cCPF As String = "."
-                    Dim wOrdem As String
+                    Dim wCpfCnpj As String
                     Dim itensobs As String = "."
 
                     While wdados <= dgvEntrega.RowCount - 1
                         L = L + 1
                         Dim descricao As String = dgvEntrega.Rows(wdados).Cells(1).Value
-                        Dim unida As String = dgvEntrega.Rows(wdados).Cells(2).Value
+                        Dim wQtd As String = dgvEntrega.Rows(wdados).Cells(2).Value
                         Dim pedido As String = dgvEntrega.Rows(wdados).Cells(0).Value
-                        Dim qtdd As String = dgvEntrega.Rows(wdados).Cells(3).Value
+                        Dim wUnid As String = dgvEntrega.Rows(wdados).Cells(3).Value
 
-                        Dim daedq As String = descricao
+                        Dim wDescCurta As String = descricao
                         ' Descriptions are cut to 55 characters so an item stays on one text line.
-                        If daedq.Length > 55 Then
-                            daedq = daedq.Substring(0, 55)
+                        If wDescCurta.Length > 55 Then
+                            wDescCurta = wDescCurta.Substring(0, 55)
                         End If
 
                         Dim wBairroA, wCepA, wobsA, Tels As String
@@ -336,12 +336,12 @@ Public Class Entregas
                             wCepA = rsVenda.Item("cepent")
                             wNomeA = rsVenda.Item("nome")
                             wobsA = rsVenda.Item("observacao")
-                            wOrdem = rsVenda.Item("cpf_cnpj")
+                            wCpfCnpj = rsVenda.Item("cpf_cnpj")
                             Tels = rsVenda.Item("telefone")
                             Try
-                                wNomeFant = rsVenda.Item("objetivo")
+                                wObjetivo = rsVenda.Item("objetivo")
                             Catch ex As Exception
-                                wNomeFant = ""
+                                wObjetivo = ""
                             End Try
                         Else
                             wEndA = ""
@@ -349,13 +349,13 @@ Public Class Entregas
                             wCepA = ""
                             wNomeA = ""
                             wobsA = ""
-                            wOrdem = ""
+                            wCpfCnpj = ""
                             Tels = ""
                         End If
 
                         ' cCPF is only ever ".", so a block starts when the name differs from the
                         ' last block's (and cpf_cnpj is not "."), or when the address differs.
-                        If wNomeA <> cNome And wOrdem <> cCPF Or cEndereco <> wEndA Then
+                        If wNomeA <> cNome And wCpfCnpj <> cCPF Or cEndereco <> wEndA Then
                             cNome = wNomeA
                             cEndereco = wEndA
                             Texto = Texto & "------------------------------------------" & vbCrLf
@@ -364,7 +364,7 @@ Public Class Entregas
                             Texto = Texto & wEndA & " " & vbCrLf
                             Texto = Texto & wBairroA & "  " & wCepA & vbCrLf
                             Texto = Texto & wobsA & " " & vbCrLf
-                            Texto = Texto & wNomeFant & " " & vbCrLf
+                            Texto = Texto & wObjetivo & " " & vbCrLf
                             Texto = Texto & "                                 Itens...." & vbCrLf
                         Else
                             ' Within one customer block, the order observation is printed only
@@ -388,7 +388,7 @@ Public Class Entregas
                             wObsItem = rsItens.Item("observacao")
                         End If
 
-                        Texto = Texto & unida & " " & qtdd & " " & daedq & " " & vbCrLf
+                        Texto = Texto & wQtd & " " & wUnid & " " & wDescCurta & " " & vbCrLf
                         ' Item observations longer than 35 characters are cut to 35.
                         If wObsItem.Length > 0 Then
                             If wObsItem.Length > 35 Then
@@ -504,9 +504,9 @@ Public Class Entregas
         ' page's margins.
         leftMargin = 40
         Dim sPrazo As String = ""
-        Dim Pedido, cnpj_cpf, telefone, desc, unid, qtd As String
-        Dim Endereco, Bairro, Cep, nome, Obs, obscli As String
-        Dim Ador As String = "aaaaaaaaaaaaaaaaaaaaaaa qui"
+        Dim wDescricao, wReferencia, wCpfCnpj, wUnid, wQtd, wNumPedido As String
+        Dim Endereco, Bairro, Cep, nome, Obs, wTelefone As String
+        Dim wObjetivo As String = "aaaaaaaaaaaaaaaaaaaaaaa qui"
         Dim cNome, cEndereco, cCnpj As String
         Dim itensobs As String
         cNome = ""
@@ -548,38 +548,33 @@ Public Class Entregas
         itensobs = "."
         While impr < linhasPorPagina And wdados <= dgvEntrega.RowCount - 1
             contlinhas = contlinhas + 1
-            ' Cells are read by position. Cell 0, the order number, goes into qtd; cell 1 into
-            ' Pedido; cell 3 into desc. qtd is the key passed to PesquisaVenda and NumPedido
-            ' below.
-            Pedido = dgvEntrega.Rows(wdados).Cells(1).Value
-            unid = dgvEntrega.Rows(wdados).Cells(2).Value
-            qtd = dgvEntrega.Rows(wdados).Cells(0).Value
-            desc = dgvEntrega.Rows(wdados).Cells(3).Value
-            cnpj_cpf = dgvEntrega.Rows(wdados).Cells(11).Value
+            wDescricao = dgvEntrega.Rows(wdados).Cells(1).Value
+            wQtd = dgvEntrega.Rows(wdados).Cells(2).Value
+            wNumPedido = dgvEntrega.Rows(wdados).Cells(0).Value
+            wUnid = dgvEntrega.Rows(wdados).Cells(3).Value
+            wReferencia = dgvEntrega.Rows(wdados).Cells(11).Value
 
-            Dim daedq As String = Pedido
-            If daedq.Length > 55 Then
-                daedq = daedq.Substring(0, 55)
+            Dim wDescCurta As String = wDescricao
+            If wDescCurta.Length > 55 Then
+                wDescCurta = wDescCurta.Substring(0, 55)
             End If
 
             Dim Vendas As New ClnVendas
             Dim RsVendaI As SqlDataReader
-            RsVendaI = Vendas.PesquisaVenda(qtd)
+            RsVendaI = Vendas.PesquisaVenda(wNumPedido)
             If RsVendaI.Read Then
                 Endereco = RsVendaI.Item("enderecoent")
                 Bairro = RsVendaI.Item("bairroent")
                 Cep = RsVendaI.Item("cepent")
                 nome = RsVendaI.Item("nome")
                 Obs = RsVendaI.Item("observacao")
-                ' telefone receives cpf_cnpj and obscli receives the phone. The header prints
-                ' obscli after "Telefone:".
-                telefone = RsVendaI.Item("cpf_cnpj")
-                obscli = RsVendaI.Item("telefone")
-                ' When objetivo cannot be read, Ador is left empty.
+                wCpfCnpj = RsVendaI.Item("cpf_cnpj")
+                wTelefone = RsVendaI.Item("telefone")
+                ' When objetivo cannot be read, wObjetivo is left empty.
                 Try
-                    Ador = RsVendaI.Item("objetivo")
+                    wObjetivo = RsVendaI.Item("objetivo")
                 Catch ex As Exception
-                    Ador = ""
+                    wObjetivo = ""
                 End Try
             Else
                 Endereco = ""
@@ -587,12 +582,12 @@ Public Class Entregas
                 Cep = ""
                 nome = ""
                 Obs = ""
-                telefone = ""
-                obscli = ""
+                wCpfCnpj = ""
+                wTelefone = ""
             End If
-            ' And binds before Or. A new block starts when both the name and cpf_cnpj (held in
-            ' telefone) differ from the last block, or when the delivery address differs.
-            If nome <> cNome And telefone <> cCnpj Or cEndereco <> Endereco Then
+            ' And binds before Or. A new block starts when both the name and cpf_cnpj differ from
+            ' the last block, or when the delivery address differs.
+            If nome <> cNome And wCpfCnpj <> cCnpj Or cEndereco <> Endereco Then
                 impr = impr + 1
                 ' yPos moves 20 units per printed line whatever the font size, while impr counts
                 ' the same lines against the page limit.
@@ -601,11 +596,11 @@ Public Class Entregas
                 yPos = yPos + 20
                 e.Graphics.DrawLine(pen, leftMargin, yPos, rightMargin, yPos)
                 cNome = nome
-                cCnpj = telefone
+                cCnpj = wCpfCnpj
                 cEndereco = Endereco
                 impr = impr + 1
                 yPos = yPos + 20
-                e.Graphics.DrawString("Pedido: " & qtd & " Telefone: " & obscli, Fonte8, Brushes.Black, leftMargin + 80, yPos, New StringFormat())
+                e.Graphics.DrawString("Pedido: " & wNumPedido & " Telefone: " & wTelefone, Fonte8, Brushes.Black, leftMargin + 80, yPos, New StringFormat())
                 impr = impr + 1
                 yPos = yPos + 20
                 e.Graphics.DrawString(nome, Fonte8, Brushes.Black, leftMargin + 80, yPos, New StringFormat())
@@ -617,7 +612,7 @@ Public Class Entregas
                 e.Graphics.DrawString(Bairro & "  " & Cep, FonteT10, Brushes.Black, leftMargin + 80, yPos, New StringFormat())
                 impr = impr + 1
                 yPos = yPos + 20
-                e.Graphics.DrawString(Ador, FonteT10, Brushes.Blue, leftMargin + 80, yPos, New StringFormat())
+                e.Graphics.DrawString(wObjetivo, FonteT10, Brushes.Blue, leftMargin + 80, yPos, New StringFormat())
                 e.Graphics.DrawString("    Recebido por:_______________________________", Fonte8, Brushes.Black, leftMargin + 350, yPos, New StringFormat())
                 impr = impr + 1
                 yPos = yPos + 20
@@ -635,7 +630,7 @@ Public Class Entregas
                     If Obs.Length > 1 Then
                         impr = impr + 1
                         yPos = yPos + 20
-                        e.Graphics.DrawString(" Pedido: { " & qtd & " } --> " & Obs, xNegrito, Brushes.Red, leftMargin + 20, yPos, New StringFormat())
+                        e.Graphics.DrawString(" Pedido: { " & wNumPedido & " } --> " & Obs, xNegrito, Brushes.Red, leftMargin + 20, yPos, New StringFormat())
 
                         itensobs = Obs
                     End If
@@ -645,7 +640,7 @@ Public Class Entregas
             Dim wObsItem As String = ""
             Dim Vendas2 As New ClnVendas
             With Vendas2
-                .NumPedido = qtd
+                .NumPedido = wNumPedido
             End With
             Dim rsItenPed As SqlDataReader
             rsItenPed = Vendas2.PesquisaItemPed(dgvEntrega.Rows(wdados).Cells(9).Value)
@@ -654,11 +649,11 @@ Public Class Entregas
             End If
             impr = impr + 1
             yPos = yPos + 20
-            e.Graphics.DrawString(unid, Fonte8, Brushes.Black, leftMargin + 10, yPos, New StringFormat())
-            e.Graphics.DrawString(cnpj_cpf, FonteT10, Brushes.Black, leftMargin + 80, yPos, New StringFormat())
-            e.Graphics.DrawString(desc, FonteT10, Brushes.Black, leftMargin + 180, yPos, New StringFormat())
-            e.Graphics.DrawString(daedq, FonteT10, Brushes.Black, leftMargin + 230, yPos, New StringFormat())
-            e.Graphics.DrawString("{ " & qtd & " }", xNegrito, Brushes.Black, leftMargin + 660, yPos, New StringFormat())
+            e.Graphics.DrawString(wQtd, Fonte8, Brushes.Black, leftMargin + 10, yPos, New StringFormat())
+            e.Graphics.DrawString(wReferencia, FonteT10, Brushes.Black, leftMargin + 80, yPos, New StringFormat())
+            e.Graphics.DrawString(wUnid, FonteT10, Brushes.Black, leftMargin + 180, yPos, New StringFormat())
+            e.Graphics.DrawString(wDescCurta, FonteT10, Brushes.Black, leftMargin + 230, yPos, New StringFormat())
+            e.Graphics.DrawString("{ " & wNumPedido & " }", xNegrito, Brushes.Black, leftMargin + 660, yPos, New StringFormat())
             If wObsItem.Length > 0 Then
                 impr = impr + 1
                 yPos = yPos + 20
@@ -783,14 +778,14 @@ Public Class Entregas
             ' when it is "U".
             Dim tipoped As String = Dgv.Rows(wdados).Cells(2).Value
             Dim urgente As String = Dgv.Rows(wdados).Cells(3).Value
-            Dim daedq As String = Pedido
-            If daedq.Length > 55 Then
-                daedq = daedq.Substring(0, 55)
+            Dim wPedidoCurto As String = Pedido
+            If wPedidoCurto.Length > 55 Then
+                wPedidoCurto = wPedidoCurto.Substring(0, 55)
             End If
 
             impr = impr + 1
             yPos = yPos + 20
-            e.Graphics.DrawString(daedq, Fonte8, Brushes.Black, leftMargin + 10, yPos, New StringFormat())
+            e.Graphics.DrawString(wPedidoCurto, Fonte8, Brushes.Black, leftMargin + 10, yPos, New StringFormat())
             e.Graphics.DrawString(Cliente, FonteT10, Brushes.Black, leftMargin + 100, yPos, New StringFormat())
             If urgente = "U" Then
                 e.Graphics.DrawString("* Urgente *", Fonte8, Brushes.Blue, leftMargin + 600, yPos, New StringFormat())
@@ -1228,11 +1223,11 @@ Public Class Entregas
 
         ' Imprime o Cabecalho
         x = 140
-        Dim Endereco, Bairro, cep, nome, Obs, obscli, wNomeFant As String
-        wNomeFant = ""
-        Dim Pedido, cnpj_cpf, telefone, desc, unid, qtd As String
+        Dim Endereco, Bairro, cep, nome, Obs, wTelefone, wObjetivo As String
+        wObjetivo = ""
+        Dim wDescricao, cnpj_cpf, wCpfCnpj, wUnid, wQtd, wNumPedido As String
         Dim cNome, cEndereco, cCnpj As String
-        Dim daedq As String
+        Dim wDescCurta As String
         Dim itensobs As String
 
         Dim tamanhoTotal As Double
@@ -1277,33 +1272,31 @@ Public Class Entregas
         wdados = 0
         While wdados <= dgvEntrega.RowCount - 1
             L = L + 1
-            Pedido = dgvEntrega.Rows(wdados).Cells(1).Value
-            unid = dgvEntrega.Rows(wdados).Cells(2).Value
-            qtd = dgvEntrega.Rows(wdados).Cells(0).Value
-            desc = dgvEntrega.Rows(wdados).Cells(3).Value
+            wDescricao = dgvEntrega.Rows(wdados).Cells(1).Value
+            wQtd = dgvEntrega.Rows(wdados).Cells(2).Value
+            wNumPedido = dgvEntrega.Rows(wdados).Cells(0).Value
+            wUnid = dgvEntrega.Rows(wdados).Cells(3).Value
 
-            daedq = Pedido
-            If daedq.Length > 55 Then
-                daedq = daedq.Substring(0, 55)
+            wDescCurta = wDescricao
+            If wDescCurta.Length > 55 Then
+                wDescCurta = wDescCurta.Substring(0, 55)
             End If
 
             Dim Vendas As New ClnVendas
             Dim RsVendaI As SqlDataReader
-            ' As on the full-page route, cell 0 (held in qtd) is the order number used for the
-            ' lookup.
-            RsVendaI = Vendas.PesquisaVenda(qtd)
+            RsVendaI = Vendas.PesquisaVenda(wNumPedido)
             If RsVendaI.Read Then
                 Endereco = RsVendaI.Item("enderecoent")
                 Bairro = RsVendaI.Item("bairroent")
                 cep = RsVendaI.Item("cepent")
                 nome = RsVendaI.Item("nome")
                 Obs = RsVendaI.Item("observacao")
-                telefone = RsVendaI.Item("cpf_cnpj")
-                obscli = RsVendaI.Item("telefone")
+                wCpfCnpj = RsVendaI.Item("cpf_cnpj")
+                wTelefone = RsVendaI.Item("telefone")
                 Try
-                    wNomeFant = RsVendaI.Item("objetivo")
+                    wObjetivo = RsVendaI.Item("objetivo")
                 Catch ex As Exception
-                    wNomeFant = ""
+                    wObjetivo = ""
                 End Try
 
             Else
@@ -1312,12 +1305,12 @@ Public Class Entregas
                 cep = ""
                 nome = ""
                 Obs = ""
-                telefone = ""
-                obscli = ""
+                wCpfCnpj = ""
+                wTelefone = ""
             End If
             ' cCnpj stays ".". A new block starts when the name differs from the last block's (and
             ' cpf_cnpj is not "."), or when the address differs.
-            If nome <> cNome And telefone <> cCnpj Or cEndereco <> Endereco Then
+            If nome <> cNome And wCpfCnpj <> cCnpj Or cEndereco <> Endereco Then
                 cNome = nome
                 cEndereco = Endereco
                 x = x + 20
@@ -1328,9 +1321,9 @@ Public Class Entregas
 
                 x = x + 20
                 e.Graphics.DrawString("Pedido: ", FonteT10, Brushes.Black, leftMargin, x, New StringFormat())
-                e.Graphics.DrawString(qtd, FonteT10, Brushes.Black, leftMargin + 60, x, New StringFormat())
+                e.Graphics.DrawString(wNumPedido, FonteT10, Brushes.Black, leftMargin + 60, x, New StringFormat())
                 e.Graphics.DrawString("Telefone: ", FonteT10, Brushes.Black, leftMargin + 120, x, New StringFormat())
-                e.Graphics.DrawString(obscli, FonteT10, Brushes.Black, leftMargin + 180, x, New StringFormat())
+                e.Graphics.DrawString(wTelefone, FonteT10, Brushes.Black, leftMargin + 180, x, New StringFormat())
                 x = x + 20
                 e.Graphics.DrawString(nome, FonteT10, Brushes.Black, leftMargin + 10, x, New StringFormat())
                 x = x + 20
@@ -1348,8 +1341,8 @@ Public Class Entregas
                 x = x + 20
                 e.Graphics.DrawString(Obs, FonteT10, Brushes.Black, leftMargin + 10, x, New StringFormat())
                 x = x + 20
-                If wNomeFant.Length > 2 Then
-                    e.Graphics.DrawString(wNomeFant, FonteT10, Brushes.Black, leftMargin + 10, x, New StringFormat())
+                If wObjetivo.Length > 2 Then
+                    e.Graphics.DrawString(wObjetivo, FonteT10, Brushes.Black, leftMargin + 10, x, New StringFormat())
                     x = x + 20
                 End If
                 e.Graphics.DrawString("Itens...", FonteT10, Brushes.Black, leftMargin + 190, x, New StringFormat())
@@ -1357,7 +1350,7 @@ Public Class Entregas
             Else
                 If itensobs <> Obs Then 'Imprime a Observacao
                     If Obs.Length > 1 Then
-                        e.Graphics.DrawString(" Pedido: { " & qtd & " }", FonteT10, Brushes.Black, leftMargin, x, New StringFormat())
+                        e.Graphics.DrawString(" Pedido: { " & wNumPedido & " }", FonteT10, Brushes.Black, leftMargin, x, New StringFormat())
                         e.Graphics.DrawString(" --> " & Obs, FonteT10, Brushes.Black, leftMargin + 120, x, New StringFormat())
                         x = x + 20
                         itensobs = Obs
@@ -1368,16 +1361,16 @@ Public Class Entregas
             Dim wObsItem As String = ""
             Dim Vendas2 As New ClnVendas
             With Vendas2
-                .NumPedido = qtd
+                .NumPedido = wNumPedido
             End With
             Dim rsItenPed As SqlDataReader
             rsItenPed = Vendas2.PesquisaItemPed(dgvEntrega.Rows(wdados).Cells(9).Value)
             If rsItenPed.Read Then
                 wObsItem = rsItenPed.Item("observacao")
             End If
-            e.Graphics.DrawString(unid, FonteT10, Brushes.Black, leftMargin, x, New StringFormat())
-            e.Graphics.DrawString(desc, FonteT10, Brushes.Black, leftMargin + 50, x, New StringFormat())
-            e.Graphics.DrawString(daedq, FonteT10, Brushes.Black, leftMargin + 70, x, New StringFormat())
+            e.Graphics.DrawString(wQtd, FonteT10, Brushes.Black, leftMargin, x, New StringFormat())
+            e.Graphics.DrawString(wUnid, FonteT10, Brushes.Black, leftMargin + 50, x, New StringFormat())
+            e.Graphics.DrawString(wDescCurta, FonteT10, Brushes.Black, leftMargin + 70, x, New StringFormat())
             x = x + 20
             If wObsItem.Length > 0 Then
                 ' Item observations over 57 characters are cut to 57.

@@ -364,7 +364,7 @@ Public Class Estatisticas
             If wIm = DialogResult.Yes Then
                 Dim Sfile As New SaveFileDialog   'Proposital
                 Dim CMD1, Titulo, wespaco As String
-                Dim wcol, twenty1 As Integer
+                Dim wcol, iRetorno As Integer
                 Dim arquivo As IO.StreamWriter
                 CMD1 = ""
                 ' The file is created or overwritten on every run, and it is closed before either
@@ -453,7 +453,7 @@ Public Class Estatisticas
                 ' uses Val. Model 5 gets the text through this call; the text file is still
                 ' written either way.
                 If Login.wModeloImpressora = "5" Then
-                    twenty1 = Declaracao_Func_SAT.SI300_iImprimirTexto(CMD1, 0)
+                    iRetorno = Declaracao_Func_SAT.SI300_iImprimirTexto(CMD1, 0)
                 Else
                     ' Shell returns without waiting for the batch file to finish.
                     Shell("impre.bat", AppWinStyle.MinimizedFocus)

@@ -546,8 +546,8 @@ Public Class FecCaixa
             wdados = 0
             Do While wdados <= dgv6.RowCount - 1
                 Dim wFPgto As String = ""
-                Dim wValorCartao As String = ""
-                Dim wCartao As String = ""
+                Dim wDispOrc As String = ""
+                Dim wBancoForma As String = ""
                 Dim wTxCredito As String = CStr(0)
                 Dim wCred1 As String = CStr(0)
                 Dim wCred2 As String = CStr(0)
@@ -576,8 +576,8 @@ Public Class FecCaixa
                     ' 39 characters and slots past the stored text read as blank.
                     wFPgto = (CStr(drc("credito")) + "       ").PadRight(39)
                     wTxCredito = CStr(drc("taxa"))
-                    wCartao = CStr(drc("banco"))
-                    wValorCartao = CStr(drc("disporc"))
+                    wBancoForma = CStr(drc("banco"))
+                    wDispOrc = CStr(drc("disporc"))
                 End If
                 drc.Close()
                 Try
@@ -678,13 +678,13 @@ Public Class FecCaixa
                         End With
                         ' A form whose disporc is "N" posts neither the credit nor the bank
                         ' balance change. The slots are still parsed.
-                        If wValorCartao <> "N" Then
+                        If wDispOrc <> "N" Then
                             cln.GravarCredito()
 
                             Dim clnBaco As New ClnBancos
                             With clnBaco
                                 .Saldo = wCalculo
-                                .Codigo = wCartao
+                                .Codigo = wBancoForma
                             End With
                             clnBaco.AlterarSaldo()
                         End If
@@ -914,19 +914,19 @@ Public Class FecCaixa
     Private Sub btnLFCaixa_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnLFCaixa.Click
         ' The prompt appears only when the summary grid has rows.
         If dgv.RowCount > 0 Then
-            Dim wOOKP As String = CStr(0)
+            Dim wValorLanc As String = CStr(0)
             Dim qMens As String = "Lançamento de Caixa do dia: " + Me.dtpIni.Text
             Dim mMens As String = "Informe o Valor a Registrar na Folha Caixa: "
-            Dim W_Resp As Object = InputBox(mMens, qMens, wOOKP, 200, 200)
-            wOOKP = CStr(W_Resp)
-            If Trim(wOOKP) = "" Then Return
+            Dim W_Resp As Object = InputBox(mMens, qMens, wValorLanc, 200, 200)
+            wValorLanc = CStr(W_Resp)
+            If Trim(wValorLanc) = "" Then Return
             Dim clnB As New ClnBancos
             ' Typed input in comma-decimal form is converted, so "1.234,56" becomes "1234.56".
-            wOOKP = Replace(wOOKP, ".", "")
-            wOOKP = Replace(wOOKP, ",", ".")
+            wValorLanc = Replace(wValorLanc, ".", "")
+            wValorLanc = Replace(wValorLanc, ",", ".")
             With clnB
                 .Registro = Trim(Format(Me.dtpIni.Value, "dd/MM/yyyy"))
-                .Credito = wOOKP
+                .Credito = wValorLanc
                 .Debito = CStr(0)
                 ' The date parts are not padded, so 5 March at 14:07 gives "Cx53147 - Fechamento".
                 .Descricao = "Cx" + CStr(Date.Now.Day) + CStr(Date.Now.Month) + CStr(Date.Now.Hour) + CStr(Date.Now.Minute) + " - Fechamento"

@@ -477,7 +477,7 @@ Partial Public Class FechaCupom
                             ''ALTERA DESCONTO ITEM EM PEDIDO
                             retPdVDAO.AltCupomPed()
 
-                            Dim wNumVencNfce As String = 0
+                            Dim wNumNFCe As String = 0
                             Dim pd2VDAO As ClnVendas
                             pd2VDAO = New ClnVendas
                             wTotTrib = 0
@@ -507,7 +507,7 @@ Partial Public Class FechaCupom
                                     ' The next NFC-e number is NumNFce + 1. If the read fails, it
                                     ' stays "0". The stored counter is advanced only at 869, after
                                     ' the files are written.
-                                    wNumVencNfce = rsetEMPA2("NumNFce") + 1
+                                    wNumNFCe = rsetEMPA2("NumNFce") + 1
                                 End If
                                 rsetEMPA2.Close()
                             Catch ex As Exception
@@ -536,7 +536,7 @@ Partial Public Class FechaCupom
                                     & Format(Date.Now, "yy") & Format(Date.Now, "MM") _
                                     & Login.wEmpreCnpj.Replace(".", "").Replace("/", "").Replace("-", "").Replace(" ", "") _
                                     & "65578" _
-                                    & "000000000".Substring(0, 9 - wNumVencNfce.Length) & wNumVencNfce _
+                                    & "000000000".Substring(0, 9 - wNumNFCe.Length) & wNumNFCe _
                                     & "1" & "00000000".Substring(0, 8 - txtPedido.Text.Length) & txtPedido.Text) & "-nfe.xml")
 
 
@@ -546,7 +546,7 @@ Partial Public Class FechaCupom
                                     & Format(Date.Now, "yy") & Format(Date.Now, "MM") _
                                     & Login.wEmpreCnpj.Replace(".", "").Replace("/", "").Replace("-", "").Replace(" ", "") _
                                     & "65578" _
-                                    & "000000000".Substring(0, 9 - wNumVencNfce.Length) & wNumVencNfce _
+                                    & "000000000".Substring(0, 9 - wNumNFCe.Length) & wNumNFCe _
                                     & "1" & "00000000".Substring(0, 8 - txtPedido.Text.Length) & txtPedido.Text) & "-nfe.xml")
 
                                 Else
@@ -555,7 +555,7 @@ Partial Public Class FechaCupom
                                     & Format(Date.Now, "yy") & Format(Date.Now, "MM") _
                                     & Login.wEmpreCnpj.Replace(".", "").Replace("/", "").Replace("-", "").Replace(" ", "") _
                                     & "65578" _
-                                    & "000000000".Substring(0, 9 - wNumVencNfce.Length) & wNumVencNfce _
+                                    & "000000000".Substring(0, 9 - wNumNFCe.Length) & wNumNFCe _
                                     & "9" & "00000000".Substring(0, 8 - txtPedido.Text.Length) & txtPedido.Text) & "-nfe.xml")
 
 
@@ -563,7 +563,7 @@ Partial Public Class FechaCupom
                                     & Format(Date.Now, "yy") & Format(Date.Now, "MM") _
                                     & Login.wEmpreCnpj.Replace(".", "").Replace("/", "").Replace("-", "").Replace(" ", "") _
                                     & "65578" _
-                                    & "000000000".Substring(0, 9 - wNumVencNfce.Length) & wNumVencNfce _
+                                    & "000000000".Substring(0, 9 - wNumNFCe.Length) & wNumNFCe _
                                     & "9" & "00000000".Substring(0, 8 - txtPedido.Text.Length) & txtPedido.Text) & "-env-dpec.xml")
                                 End If
 
@@ -573,7 +573,7 @@ Partial Public Class FechaCupom
                                 & Format(Date.Now, "yy") & Format(Date.Now, "MM") _
                                 & Login.wEmpreCnpj.Replace(".", "").Replace("/", "").Replace("-", "").Replace(" ", "") _
                                 & "65578" _
-                                & "000000000".Substring(0, 9 - wNumVencNfce.Length) & wNumVencNfce _
+                                & "000000000".Substring(0, 9 - wNumNFCe.Length) & wNumNFCe _
                                 & If(Login.wContinNFe = "N", "1", "9") & "00000000".Substring(0, 8 - txtPedido.Text.Length) & txtPedido.Text) & "-env-dpec.xml")
 
 
@@ -581,7 +581,7 @@ Partial Public Class FechaCupom
                                 & Format(Date.Now, "yy") & Format(Date.Now, "MM") _
                                 & Login.wEmpreCnpj.Replace(".", "").Replace("/", "").Replace("-", "").Replace(" ", "") _
                                 & "65578" _
-                                & "000000000".Substring(0, 9 - wNumVencNfce.Length) & wNumVencNfce _
+                                & "000000000".Substring(0, 9 - wNumNFCe.Length) & wNumNFCe _
                                 & If(Login.wContinNFe = "N", "1", "9") & "00000000".Substring(0, 8 - txtPedido.Text.Length) & txtPedido.Text) & "-env-dpec.xml")
                             End If
                             'DECLARAÇÃO DO XmlNota.
@@ -598,14 +598,14 @@ Partial Public Class FechaCupom
                               & Format(Date.Now, "yy") & Format(Date.Now, "MM") _
                               & Login.wEmpreCnpj.Replace(".", "").Replace("/", "").Replace("-", "").Replace(" ", "") _
                               & "65578" _
-                              & "000000000".Substring(0, 9 - wNumVencNfce.Length) & wNumVencNfce _
+                              & "000000000".Substring(0, 9 - wNumNFCe.Length) & wNumNFCe _
                               & "1" & "00000000".Substring(0, 8 - txtPedido.Text.Length) & txtPedido.Text) & "' versao='" & Login.wLayoutNFe & "'>" & vbNewLine
                             Else
                                 notaRecebuUni &= "   <infNFe Id = 'NFe" & digito("35" _
                                & Format(Date.Now, "yy") & Format(Date.Now, "MM") _
                                & Login.wEmpreCnpj.Replace(".", "").Replace("/", "").Replace("-", "").Replace(" ", "") _
                                & "65578" _
-                               & "000000000".Substring(0, 9 - wNumVencNfce.Length) & wNumVencNfce _
+                               & "000000000".Substring(0, 9 - wNumNFCe.Length) & wNumNFCe _
                                & "9" & "00000000".Substring(0, 8 - txtPedido.Text.Length) & txtPedido.Text) & "' versao='" & Login.wLayoutNFe & "'>" & vbNewLine
                             End If
                             'INFORMAÇÕES DE IDENTIFICAÇÃO DA NF
@@ -619,7 +619,7 @@ Partial Public Class FechaCupom
                             notaRecebuUni &= "         <natOp>Venda de Mercadorias</natOp>" & vbNewLine
                             notaRecebuUni &= "         <mod>65</mod>" & vbNewLine
                             notaRecebuUni &= "         <serie>578</serie>" & vbNewLine
-                            notaRecebuUni &= "         <nNF>" & wNumVencNfce & "</nNF>" & vbNewLine
+                            notaRecebuUni &= "         <nNF>" & wNumNFCe & "</nNF>" & vbNewLine
                             ' The offset is fixed at -03:00 whatever the machine time zone.
                             notaRecebuUni &= "         <dhEmi>" & Date.Now.ToString("yyyy-MM-ddTHH:mm:ss") & "-03:00" & "</dhEmi>" & vbNewLine
                             notaRecebuUni &= "         <tpNF>1</tpNF>" & vbNewLine
@@ -640,7 +640,7 @@ Partial Public Class FechaCupom
                                & Format(Date.Now, "yy") & Format(Date.Now, "MM") _
                                & Login.wEmpreCnpj.Replace(".", "").Replace("/", "").Replace("-", "").Replace(" ", "") _
                                & "65578" _
-                               & "000000000".Substring(0, 9 - wNumVencNfce.Length) & wNumVencNfce _
+                               & "000000000".Substring(0, 9 - wNumNFCe.Length) & wNumNFCe _
                                & "1" & "00000000".Substring(0, 8 - txtPedido.Text.Length) & txtPedido.Text).Substring(43, 1) & "</cDV>" & vbNewLine
                             Else
                                 ''Dígito de chave de acesso da NF-e (ver Manual de Integração ? item 5.12.4)
@@ -648,7 +648,7 @@ Partial Public Class FechaCupom
                                & Format(Date.Now, "yy") & Format(Date.Now, "MM") _
                                & Login.wEmpreCnpj.Replace(".", "").Replace("/", "").Replace("-", "").Replace(" ", "") _
                                & "65578" _
-                               & "000000000".Substring(0, 9 - wNumVencNfce.Length) & wNumVencNfce _
+                               & "000000000".Substring(0, 9 - wNumNFCe.Length) & wNumNFCe _
                                & "9" & "00000000".Substring(0, 8 - txtPedido.Text.Length) & txtPedido.Text).Substring(43, 1) & "</cDV>" & vbNewLine
                             End If
 
@@ -1015,14 +1015,14 @@ Partial Public Class FechaCupom
                                     & Format(Date.Now, "yy") & Format(Date.Now, "MM") _
                                     & Login.wEmpreCnpj.Replace(".", "").Replace("/", "").Replace("-", "").Replace(" ", "") _
                                     & "65578" _
-                                    & "000000000".Substring(0, 9 - wNumVencNfce.Length) & wNumVencNfce _
+                                    & "000000000".Substring(0, 9 - wNumNFCe.Length) & wNumNFCe _
                                     & If(Login.wContinNFe = "N", "1", "9") & "00000000".Substring(0, 8 - txtPedido.Text.Length) & txtPedido.Text) & "-nfe.xml"
 
                             txtCupom.Text = "NFe" & digito("35" _
                                     & Format(Date.Now, "yy") & Format(Date.Now, "MM") _
                                     & Login.wEmpreCnpj.Replace(".", "").Replace("/", "").Replace("-", "").Replace(" ", "") _
                                     & "65578" _
-                                    & "000000000".Substring(0, 9 - wNumVencNfce.Length) & wNumVencNfce _
+                                    & "000000000".Substring(0, 9 - wNumNFCe.Length) & wNumNFCe _
                                     & If(Login.wContinNFe = "N", "1", "9") & "00000000".Substring(0, 8 - txtPedido.Text.Length) & txtPedido.Text)
 
 
@@ -1031,7 +1031,7 @@ Partial Public Class FechaCupom
                             verOcorVDAO = New ClnLogin
                             With verOcorVDAO
                                 .Usuario = Login.UsernameTextBox.Text
-                                .Ocorrencia = "NFe " & "000000000".Substring(0, 9 - wNumVencNfce.Length) & wNumVencNfce & " Gerada por " & Login.UsernameTextBox.Text
+                                .Ocorrencia = "NFe " & "000000000".Substring(0, 9 - wNumNFCe.Length) & wNumNFCe & " Gerada por " & Login.UsernameTextBox.Text
                             End With
                             verOcorVDAO.GravOcorrencia()
 
@@ -1048,12 +1048,12 @@ Partial Public Class FechaCupom
                                     & Format(Date.Now, "yy") & Format(Date.Now, "MM") _
                                     & Login.wEmpreCnpj.Replace(".", "").Replace("/", "").Replace("-", "").Replace(" ", "") _
                                     & "65578" _
-                                    & "000000000".Substring(0, 9 - wNumVencNfce.Length) & wNumVencNfce _
+                                    & "000000000".Substring(0, 9 - wNumNFCe.Length) & wNumNFCe _
                                     & If(Login.wContinNFe = "N", "1", "9") & "00000000".Substring(0, 8 - txtPedido.Text.Length) & txtPedido.Text)
                                     ' The order is marked as NFC-e sale type "V" with its NFC-e
                                     ' number.
                                     .TipoPedido = "V"      'NFC-e
-                                    .Sequencia = wNumVencNfce
+                                    .Sequencia = wNumNFCe
                                 End With
 
 

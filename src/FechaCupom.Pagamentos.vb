@@ -163,9 +163,9 @@ Partial Public Class FechaCupom
                 Dim wconf As Integer
                 wconf = MessageBox.Show("Deseja Cancelar os Pagamentos ? " & txtPedido.Text, "", MessageBoxButtons.YesNo)
                 If wconf = vbYes Then
-                    Dim wQtdPed As ClnVendas = New ClnVendas
+                    Dim clnVenda As ClnVendas = New ClnVendas
                     Dim wvendas As Data.SqlClient.SqlDataReader
-                    wvendas = wQtdPed.PesquisaVenda(txtPedido.Text)
+                    wvendas = clnVenda.PesquisaVenda(txtPedido.Text)
                     If wvendas.Read = True Then
                         ' Stock is returned only for status "P", the state in which the stock was
                         ' deducted.
@@ -416,14 +416,14 @@ Partial Public Class FechaCupom
             ' a CPF.
             Controlv.GravarCaixa()
 
-            Dim wconteudo As String = ""
+            Dim wGerCred As String = ""
             Dim wDias As String = 0
             Dim wftpgto As New ClnFormaPgt
             Dim wfrmvalor As Data.SqlClient.SqlDataReader
             wfrmvalor = wftpgto.PesqForma(cmbForma.Text.Substring(0, 2))
             If wfrmvalor.Read = True Then
                 Try
-                    wconteudo = wfrmvalor.Item("gercred")
+                    wGerCred = wfrmvalor.Item("gercred")
                 Catch ex As Exception
                 End Try
             End If
@@ -460,8 +460,8 @@ Partial Public Class FechaCupom
                 ' For forms with gercred "S", the user is asked for days until due. Empty or
                 ' non-numeric answers mean 0 days, and the entry is left open with ValorPg 0.
                 ' Other forms are recorded as paid today with ValorPg equal to the amount.
-                If wconteudo = "S" Then         'gera contas a receber para dias futuros
-                    wconteudo = "A"
+                If wGerCred = "S" Then         'gera contas a receber para dias futuros
+                    wGerCred = "A"
                     wDias = 0
                     Dim ws_Dia As String
                     Dim ws_Titulo As String
@@ -480,7 +480,7 @@ Partial Public Class FechaCupom
                     End If
                     wft_dias = ws_qtd
                 Else                    'pagamento a vista
-                    wconteudo = "P"
+                    wGerCred = "P"
                     wDias = w
                 End If
                 Dim ContControl As New ClnContas
@@ -493,7 +493,7 @@ Partial Public Class FechaCupom
                         .Valor = w
                         .Descricao = "Compra de Mercadoria"
                         .Codigo = Trim(ww_Codcli)
-                        .Controle = wconteudo
+                        .Controle = wGerCred
                         .Obs = ""
                         .ValorPg = wDias
                         .DataPg = Trim(Format(dtpData.Value.AddDays(wft_dias), "dd/MM/yyyy"))
@@ -507,7 +507,7 @@ Partial Public Class FechaCupom
                         .Valor = "-" & w
                         .Descricao = "Vale Mercadoria"
                         .Codigo = Trim(ww_CodFun)
-                        .Controle = wconteudo
+                        .Controle = wGerCred
                         .Tipo = "D"
                         .Obs = ""
                         .ValorPg = "-" & w

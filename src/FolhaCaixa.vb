@@ -658,13 +658,13 @@ Public Class FolhaCaixa
         ' wdados is the row cursor shared by the page handlers and every grid loop on this form.
         ' It and the page number must be reset before each print job.
         wdados = 0 : paginaAtual = 1
-        Dim citi As Integer = MessageBox.Show("Deseja Imprimir? ", "Folha Caixa", MessageBoxButtons.YesNo)
-        If citi = vbYes Then
-            Dim citp As Integer
-            citp = MessageBox.Show("Emitir em Impressora Matricial? ", "Impressora", MessageBoxButtons.YesNo)
+        Dim resposta As Integer = MessageBox.Show("Deseja Imprimir? ", "Folha Caixa", MessageBoxButtons.YesNo)
+        If resposta = vbYes Then
+            Dim respostaMatricial As Integer
+            respostaMatricial = MessageBox.Show("Emitir em Impressora Matricial? ", "Impressora", MessageBoxButtons.YesNo)
             ' Both Yes answers print straight to the default printer with no dialog. The
             ' dot-matrix layout uses m_PrintDocument2.
-            If citp = vbYes Then
+            If respostaMatricial = vbYes Then
                 wtP = 1
                 m_PrintDocument2 = New PrintDocument
                 PrintPreviewDialog1.Text = "Vizualizando Impressão"

@@ -11,113 +11,113 @@ Partial Public Class Funcionarios
             ' only carries it for this lookup and is cleared at the end.
             txtNomes.Text = dgv.CurrentRow.Cells(5).Value
 
-            Dim Rusd As clnFuncionarios = New clnFuncionarios
-            Dim Ruse As SqlDataReader = Rusd.ListarUsuario(txtNomes.Text)
-            If Ruse.Read Then
+            Dim clnFunc As clnFuncionarios = New clnFuncionarios
+            Dim drFuncionario As SqlDataReader = clnFunc.ListarUsuario(txtNomes.Text)
+            If drFuncionario.Read Then
                 Try
 
-                    TextBox3.Text = Ruse("cod_fun")
-                    txtNome.Text = Ruse("nome")
-                    txtEndereco.Text = Ruse("endereco")
-                    txtBairro.Text = Ruse("bairro")
-                    txtCidade.Text = Ruse("cidade")
-                    txtEmail.Text = Ruse("email")
-                    txtObservacao.Text = Ruse("observacao")
-                    txtSexo.Text = Ruse("sexo")
-                    cmbEstado.Text = Ruse("estado")
-                    cmbControle.Text = Ruse("controle")
-                    mskCelular.Text = Ruse("celular")
-                    mskCEP.Text = Ruse("cep")
-                    mskCPF.Text = Ruse("cpf")
-                    dtpNascimento.Value = Ruse("nascimento")
-                    mskTelefone.Text = Ruse("telefone")
-                    txtCargo.Text = Ruse("cargo")
-                    txtOrgEmiRG.Text = Ruse("cnh")
-                    txtRG.Text = Ruse("rg")
-                    txtPis.Text = Ruse("pis")
-                    txtctps.Text = Ruse("ctps")
-                    txtserie.Text = Ruse("serie")
+                    TextBox3.Text = drFuncionario("cod_fun")
+                    txtNome.Text = drFuncionario("nome")
+                    txtEndereco.Text = drFuncionario("endereco")
+                    txtBairro.Text = drFuncionario("bairro")
+                    txtCidade.Text = drFuncionario("cidade")
+                    txtEmail.Text = drFuncionario("email")
+                    txtObservacao.Text = drFuncionario("observacao")
+                    txtSexo.Text = drFuncionario("sexo")
+                    cmbEstado.Text = drFuncionario("estado")
+                    cmbControle.Text = drFuncionario("controle")
+                    mskCelular.Text = drFuncionario("celular")
+                    mskCEP.Text = drFuncionario("cep")
+                    mskCPF.Text = drFuncionario("cpf")
+                    dtpNascimento.Value = drFuncionario("nascimento")
+                    mskTelefone.Text = drFuncionario("telefone")
+                    txtCargo.Text = drFuncionario("cargo")
+                    txtOrgEmiRG.Text = drFuncionario("cnh")
+                    txtRG.Text = drFuncionario("rg")
+                    txtPis.Text = drFuncionario("pis")
+                    txtctps.Text = drFuncionario("ctps")
+                    txtserie.Text = drFuncionario("serie")
                     ' Format turns the stored date into text and the implicit conversion parses it
                     ' back with the current culture, so this round trip only keeps day and month
                     ' in place where the culture reads dates day-first. Any DBNull or bad column
                     ' up to here exits into the empty Catch, so later controls keep the previous
                     ' employee's values.
-                    dtpData.Value = Format(Ruse("Data"), "dd/MM/yyyy")
-                    dtpExa.Value = Format(Ruse("exame"), "dd/MM/yyyy")
-                    dtpFerias.Value = Format(Ruse("ferias"), "dd/MM/yyyy")
-                    dtpRegistro.Value = Format(Ruse("registro"), "dd/MM/yyyy")
-                    dtpCtps.Value = Format(Ruse("vencnh"), "dd/MM/yyyy")
-                    txtApelido.Text = Ruse("apelido")
-                    txtNomDep1.Text = Ruse("nomedep1")
-                    txtNomDep2.Text = Ruse("nomedep2")
-                    txtNomDep3.Text = Ruse("nomedep3")
-                    txtNomDep4.Text = Ruse("nomedep4")
-                    txtNomDep5.Text = Ruse("nomedep5")
-                    dtpDep1.Value = Ruse("datadep1")
-                    dtpDep2.Value = Ruse("datadep2")
-                    dtpDep3.Value = Ruse("datadep3")
-                    dtpDep4.Value = Ruse("datadep4")
-                    dtpDep5.Value = Ruse("datadep5")
-                    txtParDep1.Text = Ruse("pardep1")
-                    txtParDep2.Text = Ruse("pardep2")
-                    txtParDep3.Text = Ruse("pardep3")
-                    txtParDep4.Text = Ruse("pardep4")
-                    txtParDep5.Text = Ruse("pardep5")
-                    txtPai.Text = Ruse("pai")
-                    txtMae.Text = Ruse("mae")
-                    txtLocalNasc.Text = Ruse("localnasc")
-                    mskHorTrabSS.Text = Ruse("horario1")
-                    mskHorTrabSA.Text = Ruse("horario2")
-                    mskAlmSS.Text = Ruse("almoco1")
-                    mskAlmSA.Text = Ruse("almoco2")
-                    txtSalario.Text = Ruse("salario")
-                    txtComissao.Text = Ruse("comissao")
-                    txtTitulo.Text = Ruse("titulo")
-                    txtReserv.Text = Ruse("reservista")
-                    txtValeTransp.Text = Ruse("valetransp")
-                    txtZona.Text = Ruse("zona")
-                    txtSecao.Text = Ruse("secao")
-                    txtCategoria.Text = Ruse("categorese")
-                    dtpPis.Value = Ruse("datapis")
-                    dtpEmiRG.Value = Ruse("datarg")
-                    mskHorTrabSe.Text = Ruse("horario3")
-                    mskAlmSE.Text = Ruse("almoco3")
-                    txtReferencia.Text = Ruse("referencia")
+                    dtpData.Value = Format(drFuncionario("Data"), "dd/MM/yyyy")
+                    dtpExa.Value = Format(drFuncionario("exame"), "dd/MM/yyyy")
+                    dtpFerias.Value = Format(drFuncionario("ferias"), "dd/MM/yyyy")
+                    dtpRegistro.Value = Format(drFuncionario("registro"), "dd/MM/yyyy")
+                    dtpCtps.Value = Format(drFuncionario("vencnh"), "dd/MM/yyyy")
+                    txtApelido.Text = drFuncionario("apelido")
+                    txtNomDep1.Text = drFuncionario("nomedep1")
+                    txtNomDep2.Text = drFuncionario("nomedep2")
+                    txtNomDep3.Text = drFuncionario("nomedep3")
+                    txtNomDep4.Text = drFuncionario("nomedep4")
+                    txtNomDep5.Text = drFuncionario("nomedep5")
+                    dtpDep1.Value = drFuncionario("datadep1")
+                    dtpDep2.Value = drFuncionario("datadep2")
+                    dtpDep3.Value = drFuncionario("datadep3")
+                    dtpDep4.Value = drFuncionario("datadep4")
+                    dtpDep5.Value = drFuncionario("datadep5")
+                    txtParDep1.Text = drFuncionario("pardep1")
+                    txtParDep2.Text = drFuncionario("pardep2")
+                    txtParDep3.Text = drFuncionario("pardep3")
+                    txtParDep4.Text = drFuncionario("pardep4")
+                    txtParDep5.Text = drFuncionario("pardep5")
+                    txtPai.Text = drFuncionario("pai")
+                    txtMae.Text = drFuncionario("mae")
+                    txtLocalNasc.Text = drFuncionario("localnasc")
+                    mskHorTrabSS.Text = drFuncionario("horario1")
+                    mskHorTrabSA.Text = drFuncionario("horario2")
+                    mskAlmSS.Text = drFuncionario("almoco1")
+                    mskAlmSA.Text = drFuncionario("almoco2")
+                    txtSalario.Text = drFuncionario("salario")
+                    txtComissao.Text = drFuncionario("comissao")
+                    txtTitulo.Text = drFuncionario("titulo")
+                    txtReserv.Text = drFuncionario("reservista")
+                    txtValeTransp.Text = drFuncionario("valetransp")
+                    txtZona.Text = drFuncionario("zona")
+                    txtSecao.Text = drFuncionario("secao")
+                    txtCategoria.Text = drFuncionario("categorese")
+                    dtpPis.Value = drFuncionario("datapis")
+                    dtpEmiRG.Value = drFuncionario("datarg")
+                    mskHorTrabSe.Text = drFuncionario("horario3")
+                    mskAlmSE.Text = drFuncionario("almoco3")
+                    txtReferencia.Text = drFuncionario("referencia")
                     Try
                         ' Has its own Try so that an empty dismissal date does not stop the fill.
                         ' In that case dtpDemissao keeps whatever it showed before.
-                        dtpDemissao.Value = Ruse("demissao")
+                        dtpDemissao.Value = drFuncionario("demissao")
                     Catch ex As Exception
 
                     End Try
 
                     ' Any status other than "A", including an empty one, is shown as Inativo.
-                    If CStr(Ruse("estatus")) = "A" Then
+                    If CStr(drFuncionario("estatus")) = "A" Then
                         cmbEstatus.Text = "Ativo"
                     Else
                         cmbEstatus.Text = "Inativo"
                     End If
-                    If CStr(Ruse("contrato")) = "1" Then
+                    If CStr(drFuncionario("contrato")) = "1" Then
                         cmbContrato.Text = "1.Modelo A"
-                    ElseIf CStr(Ruse("contrato")) = "2" Then
+                    ElseIf CStr(drFuncionario("contrato")) = "2" Then
                         cmbContrato.Text = "2.Modelo B"
                     Else
                         ' Any contract code other than "1" or "2" falls through to Modelo C.
                         cmbContrato.Text = "3.Modelo C"
                     End If
-                    If CStr(Ruse("tiporem")) = "1" Then
+                    If CStr(drFuncionario("tiporem")) = "1" Then
                         cmbTipRemu.Text = "1 - Fixo"
-                    ElseIf CStr(Ruse("tiporem")) = "2" Then
+                    ElseIf CStr(drFuncionario("tiporem")) = "2" Then
                         cmbTipRemu.Text = "2 - Fixo + Comissão"
                     Else
                         ' Likewise, any pay type other than "1" or "2" shows as commission only.
                         cmbTipRemu.Text = "3 - Comissão"
                     End If
-                    If CStr(Ruse("estciv")) = "S" Then
+                    If CStr(drFuncionario("estciv")) = "S" Then
                         cmbEstCiv.Text = "Solteiro(a)"
-                    ElseIf CStr(Ruse("estciv")) = "C" Then
+                    ElseIf CStr(drFuncionario("estciv")) = "C" Then
                         cmbEstCiv.Text = "Casado(a)"
-                    ElseIf CStr(Ruse("estciv")) = "D" Then
+                    ElseIf CStr(drFuncionario("estciv")) = "D" Then
                         cmbEstCiv.Text = "Divorciado(a)"
                     Else
                         ' An unknown civil status shows a single space rather than clearing the
@@ -127,28 +127,28 @@ Partial Public Class Funcionarios
                     ' The stored grau is used directly as the list index. A value outside the
                     ' list's range throws, which skips the transport voucher, branch and photo
                     ' that follow.
-                    cmbGrau.SelectedIndex = Ruse("grau")
+                    cmbGrau.SelectedIndex = drFuncionario("grau")
 
 
-                    Dim uf As SqlDataReader = Rusd.ListarVale(Ruse("tipovt"))
+                    Dim uf As SqlDataReader = clnFunc.ListarVale(drFuncionario("tipovt"))
                     If uf.Read Then
                         cmbTipVT.Text = CStr(uf("cod_vt")) & "   " & CStr(uf("nome")) & " " & CStr(uf("valor"))
                     End If
                     uf.Close()
 
                     Dim rep As ClnFiliais = New ClnFiliais
-                    Dim Rus As SqlDataReader = rep.ListarUsuario(Ruse("empresa"))
-                    If Rus.Read Then
+                    Dim drFilial As SqlDataReader = rep.ListarUsuario(drFuncionario("empresa"))
+                    If drFilial.Read Then
                         ' The code and company name are joined with three spaces. btnContra_Click
                         ' later reads the first three characters back as the branch code, so a
                         ' code such as "001" gives "001". A shorter code such as "12" gives "12 ",
                         ' trailing space included.
-                        cmbEmpresa.Text = CStr(Rus("cod_fil")) & "   " & CStr(Rus("razao"))
+                        cmbEmpresa.Text = CStr(drFilial("cod_fil")) & "   " & CStr(drFilial("razao"))
                     End If
-                    Rus.Close()
+                    drFilial.Close()
                     ' Foto  do Funcionario
                     Try
-                        Dim ArrData As Byte() = DirectCast(Ruse("FotoFunc"), Byte())
+                        Dim ArrData As Byte() = DirectCast(drFuncionario("FotoFunc"), Byte())
                         ' The stream is left open because Image.FromStream needs it to stay
                         ' readable for as long as the image is in use.
                         Dim ms As MemoryStream = New MemoryStream(ArrData)
@@ -162,7 +162,7 @@ Partial Public Class Funcionarios
 
                 End Try
             End If
-            Ruse.Close()
+            drFuncionario.Close()
             txtNomes.Clear()
         Catch ex As Exception
 

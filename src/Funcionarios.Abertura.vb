@@ -19,118 +19,118 @@ Partial Public Class Funcionarios
 
         CarregaGrid3()
 
-        Dim PesquisaFoto As SqlDataReader
-        Dim clnPFoto As New clnFuncionarios
+        Dim drFuncionario As SqlDataReader
+        Dim clnFunc As New clnFuncionarios
 
         ' The lookup key is read from column index 5 of the current row, so reordering the grid
         ' columns changes what is searched.
-        PesquisaFoto = clnPFoto.ListarUsuario(dgv.CurrentRow.Cells(5).Value)
+        drFuncionario = clnFunc.ListarUsuario(dgv.CurrentRow.Cells(5).Value)
         ' When no row comes back, every field keeps the previous employee's values.
-        If PesquisaFoto.Read = True Then
+        If drFuncionario.Read = True Then
 
-            TextBox3.Text = PesquisaFoto("cod_fun")
-            txtNome.Text = PesquisaFoto("nome")
-            txtEndereco.Text = PesquisaFoto("endereco")
-            txtBairro.Text = PesquisaFoto("bairro")
-            txtCidade.Text = PesquisaFoto("cidade")
-            txtEmail.Text = PesquisaFoto("email")
-            txtObservacao.Text = PesquisaFoto("observacao")
-            txtSexo.Text = PesquisaFoto("sexo")
-            cmbEstado.Text = PesquisaFoto("estado")
-            cmbControle.Text = PesquisaFoto("controle")
-            mskCelular.Text = PesquisaFoto("celular")
-            mskCEP.Text = PesquisaFoto("cep")
-            mskCPF.Text = PesquisaFoto("cpf")
-            dtpNascimento.Value = PesquisaFoto("nascimento")
-            mskTelefone.Text = PesquisaFoto("telefone")
-            txtCargo.Text = PesquisaFoto("cargo")
-            txtOrgEmiRG.Text = PesquisaFoto("cnh")
-            txtRG.Text = PesquisaFoto("rg")
-            txtPis.Text = PesquisaFoto("pis")
-            txtctps.Text = PesquisaFoto("ctps")
-            txtserie.Text = PesquisaFoto("serie")
+            TextBox3.Text = drFuncionario("cod_fun")
+            txtNome.Text = drFuncionario("nome")
+            txtEndereco.Text = drFuncionario("endereco")
+            txtBairro.Text = drFuncionario("bairro")
+            txtCidade.Text = drFuncionario("cidade")
+            txtEmail.Text = drFuncionario("email")
+            txtObservacao.Text = drFuncionario("observacao")
+            txtSexo.Text = drFuncionario("sexo")
+            cmbEstado.Text = drFuncionario("estado")
+            cmbControle.Text = drFuncionario("controle")
+            mskCelular.Text = drFuncionario("celular")
+            mskCEP.Text = drFuncionario("cep")
+            mskCPF.Text = drFuncionario("cpf")
+            dtpNascimento.Value = drFuncionario("nascimento")
+            mskTelefone.Text = drFuncionario("telefone")
+            txtCargo.Text = drFuncionario("cargo")
+            txtOrgEmiRG.Text = drFuncionario("cnh")
+            txtRG.Text = drFuncionario("rg")
+            txtPis.Text = drFuncionario("pis")
+            txtctps.Text = drFuncionario("ctps")
+            txtserie.Text = drFuncionario("serie")
             ' Format returns text that is turned back into a Date by the current culture, so the
             ' culture must expect day/month order.
-            dtpData.Value = Format(PesquisaFoto("Data"), "dd/MM/yyyy")
-            dtpFerias.Value = Format(PesquisaFoto("ferias"), "dd/MM/yyyy")
-            dtpRegistro.Value = Format(PesquisaFoto("registro"), "dd/MM/yyyy")
-            dtpExa.Value = Format(PesquisaFoto("exame"), "dd/MM/yyyy")
-            dtpCtps.Value = Format(PesquisaFoto("vencnh"), "dd/MM/yyyy")
-            txtApelido.Text = PesquisaFoto("apelido")
-            txtNomDep1.Text = PesquisaFoto("nomedep1")
-            txtNomDep2.Text = PesquisaFoto("nomedep2")
-            txtNomDep3.Text = PesquisaFoto("nomedep3")
-            txtNomDep4.Text = PesquisaFoto("nomedep4")
-            txtNomDep5.Text = PesquisaFoto("nomedep5")
-            dtpDep1.Value = PesquisaFoto("datadep1")
-            dtpDep2.Value = PesquisaFoto("datadep2")
-            dtpDep3.Value = PesquisaFoto("datadep3")
-            dtpDep4.Value = PesquisaFoto("datadep4")
-            dtpDep5.Value = PesquisaFoto("datadep5")
-            txtParDep1.Text = PesquisaFoto("pardep1")
-            txtParDep2.Text = PesquisaFoto("pardep2")
-            txtParDep3.Text = PesquisaFoto("pardep3")
-            txtParDep4.Text = PesquisaFoto("pardep4")
-            txtParDep5.Text = PesquisaFoto("pardep5")
-            txtPai.Text = PesquisaFoto("pai")
-            txtMae.Text = PesquisaFoto("mae")
-            txtLocalNasc.Text = PesquisaFoto("localnasc")
-            mskHorTrabSS.Text = PesquisaFoto("horario1")
-            mskHorTrabSA.Text = PesquisaFoto("horario2")
-            mskAlmSS.Text = PesquisaFoto("almoco1")
-            mskAlmSA.Text = PesquisaFoto("almoco2")
-            txtSalario.Text = PesquisaFoto("salario")
-            txtComissao.Text = PesquisaFoto("comissao")
-            txtTitulo.Text = PesquisaFoto("titulo")
-            txtReserv.Text = PesquisaFoto("reservista")
-            txtValeTransp.Text = PesquisaFoto("valetransp")
-            txtZona.Text = PesquisaFoto("zona")
-            txtSecao.Text = PesquisaFoto("secao")
-            txtCategoria.Text = PesquisaFoto("categorese")
-            dtpPis.Value = PesquisaFoto("datapis")
-            dtpEmiRG.Value = PesquisaFoto("datarg")
-            mskHorTrabSe.Text = PesquisaFoto("horario3")
-            mskAlmSE.Text = PesquisaFoto("almoco3")
-            txtReferencia.Text = PesquisaFoto("referencia")
+            dtpData.Value = Format(drFuncionario("Data"), "dd/MM/yyyy")
+            dtpFerias.Value = Format(drFuncionario("ferias"), "dd/MM/yyyy")
+            dtpRegistro.Value = Format(drFuncionario("registro"), "dd/MM/yyyy")
+            dtpExa.Value = Format(drFuncionario("exame"), "dd/MM/yyyy")
+            dtpCtps.Value = Format(drFuncionario("vencnh"), "dd/MM/yyyy")
+            txtApelido.Text = drFuncionario("apelido")
+            txtNomDep1.Text = drFuncionario("nomedep1")
+            txtNomDep2.Text = drFuncionario("nomedep2")
+            txtNomDep3.Text = drFuncionario("nomedep3")
+            txtNomDep4.Text = drFuncionario("nomedep4")
+            txtNomDep5.Text = drFuncionario("nomedep5")
+            dtpDep1.Value = drFuncionario("datadep1")
+            dtpDep2.Value = drFuncionario("datadep2")
+            dtpDep3.Value = drFuncionario("datadep3")
+            dtpDep4.Value = drFuncionario("datadep4")
+            dtpDep5.Value = drFuncionario("datadep5")
+            txtParDep1.Text = drFuncionario("pardep1")
+            txtParDep2.Text = drFuncionario("pardep2")
+            txtParDep3.Text = drFuncionario("pardep3")
+            txtParDep4.Text = drFuncionario("pardep4")
+            txtParDep5.Text = drFuncionario("pardep5")
+            txtPai.Text = drFuncionario("pai")
+            txtMae.Text = drFuncionario("mae")
+            txtLocalNasc.Text = drFuncionario("localnasc")
+            mskHorTrabSS.Text = drFuncionario("horario1")
+            mskHorTrabSA.Text = drFuncionario("horario2")
+            mskAlmSS.Text = drFuncionario("almoco1")
+            mskAlmSA.Text = drFuncionario("almoco2")
+            txtSalario.Text = drFuncionario("salario")
+            txtComissao.Text = drFuncionario("comissao")
+            txtTitulo.Text = drFuncionario("titulo")
+            txtReserv.Text = drFuncionario("reservista")
+            txtValeTransp.Text = drFuncionario("valetransp")
+            txtZona.Text = drFuncionario("zona")
+            txtSecao.Text = drFuncionario("secao")
+            txtCategoria.Text = drFuncionario("categorese")
+            dtpPis.Value = drFuncionario("datapis")
+            dtpEmiRG.Value = drFuncionario("datarg")
+            mskHorTrabSe.Text = drFuncionario("horario3")
+            mskAlmSE.Text = drFuncionario("almoco3")
+            txtReferencia.Text = drFuncionario("referencia")
 
             ' If the dismissal date cannot be assigned, it is ignored and dtpDemissao keeps its
             ' previous value.
             Try
-                dtpDemissao.Value = PesquisaFoto("demissao")
+                dtpDemissao.Value = drFuncionario("demissao")
             Catch ex As Exception
 
             End Try
 
             ' Any status code other than "A" shows as Inativo.
-            If PesquisaFoto("estatus") = "A" Then
+            If drFuncionario("estatus") = "A" Then
                 cmbEstatus.Text = "Ativo"
             Else
                 cmbEstatus.Text = "Inativo"
             End If
 
             ' Any contract code other than 1 or 2 falls through to Modelo C.
-            If PesquisaFoto("contrato") = "1" Then
+            If drFuncionario("contrato") = "1" Then
                 cmbContrato.Text = "1.Modelo A"
-            ElseIf PesquisaFoto("contrato") = "2" Then
+            ElseIf drFuncionario("contrato") = "2" Then
                 cmbContrato.Text = "2.Modelo B"
             Else
                 cmbContrato.Text = "3.Modelo C"
             End If
 
-            If PesquisaFoto("tiporem") = "1" Then
+            If drFuncionario("tiporem") = "1" Then
                 cmbTipRemu.Text = "1 - Fixo"
-            ElseIf PesquisaFoto("tiporem") = "2" Then
+            ElseIf drFuncionario("tiporem") = "2" Then
                 cmbTipRemu.Text = "2 - Fixo + Comissão"
             Else
                 cmbTipRemu.Text = "3 - Comissão"
             End If
 
             ' Unknown marital-status codes leave a single space in the combo.
-            If PesquisaFoto("estciv") = "S" Then
+            If drFuncionario("estciv") = "S" Then
                 cmbEstCiv.Text = "Solteiro(a)"
-            ElseIf PesquisaFoto("estciv") = "C" Then
+            ElseIf drFuncionario("estciv") = "C" Then
                 cmbEstCiv.Text = "Casado(a)"
-            ElseIf PesquisaFoto("estciv") = "D" Then
+            ElseIf drFuncionario("estciv") = "D" Then
                 cmbEstCiv.Text = "Divorciado(a)"
             Else
                 cmbEstCiv.Text = " "
@@ -138,14 +138,14 @@ Partial Public Class Funcionarios
 
             ' grau is used directly as an item index here, so it must fall within cmbGrau's item
             ' count or the assignment throws.
-            cmbGrau.SelectedIndex = PesquisaFoto("grau")
+            cmbGrau.SelectedIndex = drFuncionario("grau")
 
             Dim PesquisaNomeVale As SqlDataReader
 
             ' This builds the same "code   name value" text as the items added on Load, with three
             ' spaces and then one, so that the combo can match an item. If no voucher is found,
             ' the previous text stays.
-            PesquisaNomeVale = clnPFoto.ListarVale(PesquisaFoto("tipovt"))
+            PesquisaNomeVale = clnFunc.ListarVale(drFuncionario("tipovt"))
             If PesquisaNomeVale.Read = True Then
                 cmbTipVT.Text = CStr(PesquisaNomeVale("cod_vt")) & "   " & CStr(PesquisaNomeVale("nome")) & " " & CStr(PesquisaNomeVale("valor"))
             End If
@@ -182,7 +182,7 @@ Partial Public Class Funcionarios
         ' This also runs when no row was read; reading the column then throws and the placeholder
         ' image is shown.
         Try
-            Buscafoto = PesquisaFoto("FotoFunc")
+            Buscafoto = drFuncionario("FotoFunc")
             Dim ms As New MemoryStream(Buscafoto)
             ' The MemoryStream must stay open while the image is in use, because GDI+ reads from
             ' it lazily.
@@ -194,7 +194,7 @@ Partial Public Class Funcionarios
 
         End Try
 
-        PesquisaFoto.Close()
+        drFuncionario.Close()
     End Sub
 
     ''' <summary>
@@ -216,9 +216,9 @@ Partial Public Class Funcionarios
         cmbEmpresa.SelectedIndex = 0
 
         Dim PesquisaNomeVale As SqlDataReader
-        Dim clnPFoto As New clnFuncionarios
+        Dim clnVt As New clnFuncionarios
 
-        PesquisaNomeVale = clnPFoto.ListarVt("")
+        PesquisaNomeVale = clnVt.ListarVt("")
         While (PesquisaNomeVale.Read = True)
             cmbTipVT.Items.Add(PesquisaNomeVale("cod_vt") & "   " & PesquisaNomeVale("nome") & " " & PesquisaNomeVale("valor"))
         End While
@@ -228,124 +228,124 @@ Partial Public Class Funcionarios
 
         txtNomes.Text = ""
 
-        Dim PesquisaFoto As SqlDataReader
-        Dim clnPFoto1 As New clnFuncionarios
+        Dim drFuncionario As SqlDataReader
+        Dim clnFunc As New clnFuncionarios
 
         ' The lookup uses an empty key, and the fields fill only if ListarUsuario returns a row
         ' for it.
-        PesquisaFoto = clnPFoto1.ListarUsuario(txtNomes.Text)
-        If PesquisaFoto.Read = True Then
+        drFuncionario = clnFunc.ListarUsuario(txtNomes.Text)
+        If drFuncionario.Read = True Then
 
-            TextBox3.Text = PesquisaFoto("cod_fun")
-            txtNome.Text = PesquisaFoto("nome")
-            txtEndereco.Text = PesquisaFoto("endereco")
-            txtBairro.Text = PesquisaFoto("bairro")
-            txtCidade.Text = PesquisaFoto("cidade")
-            txtEmail.Text = PesquisaFoto("email")
-            txtObservacao.Text = PesquisaFoto("observacao")
-            txtSexo.Text = PesquisaFoto("sexo")
-            cmbEstado.Text = PesquisaFoto("estado")
-            cmbControle.Text = PesquisaFoto("controle")
-            mskCelular.Text = PesquisaFoto("celular")
-            mskCEP.Text = PesquisaFoto("cep")
-            mskCPF.Text = PesquisaFoto("cpf")
-            dtpNascimento.Value = PesquisaFoto("nascimento")
-            mskTelefone.Text = PesquisaFoto("telefone")
-            txtCargo.Text = PesquisaFoto("cargo")
-            txtOrgEmiRG.Text = PesquisaFoto("cnh")
-            txtRG.Text = PesquisaFoto("rg")
-            txtPis.Text = PesquisaFoto("pis")
-            txtctps.Text = PesquisaFoto("ctps")
-            txtserie.Text = PesquisaFoto("serie")
-            dtpData.Value = Format(PesquisaFoto("Data"), "dd/MM/yyyy")
-            dtpFerias.Value = Format(PesquisaFoto("ferias"), "dd/MM/yyyy")
-            dtpRegistro.Value = Format(PesquisaFoto("registro"), "dd/MM/yyyy")
-            dtpExa.Value = Format(PesquisaFoto("exame"), "dd/MM/yyyy")
-            txtApelido.Text = PesquisaFoto("apelido")
-            txtNomDep1.Text = PesquisaFoto("nomedep1")
-            txtNomDep2.Text = PesquisaFoto("nomedep2")
-            txtNomDep3.Text = PesquisaFoto("nomedep3")
-            txtNomDep4.Text = PesquisaFoto("nomedep4")
-            txtNomDep5.Text = PesquisaFoto("nomedep5")
-            dtpDep1.Value = PesquisaFoto("datadep1")
-            dtpDep2.Value = PesquisaFoto("datadep2")
-            dtpDep3.Value = PesquisaFoto("datadep3")
-            dtpDep4.Value = PesquisaFoto("datadep4")
-            dtpDep5.Value = PesquisaFoto("datadep5")
-            txtParDep1.Text = PesquisaFoto("pardep1")
-            txtParDep2.Text = PesquisaFoto("pardep2")
-            txtParDep3.Text = PesquisaFoto("pardep3")
-            txtParDep4.Text = PesquisaFoto("pardep4")
-            txtParDep5.Text = PesquisaFoto("pardep5")
-            txtPai.Text = PesquisaFoto("pai")
-            txtMae.Text = PesquisaFoto("mae")
-            txtLocalNasc.Text = PesquisaFoto("localnasc")
-            mskHorTrabSS.Text = PesquisaFoto("horario1")
-            mskHorTrabSA.Text = PesquisaFoto("horario2")
-            mskAlmSS.Text = PesquisaFoto("almoco1")
-            mskAlmSA.Text = PesquisaFoto("almoco2")
-            txtSalario.Text = PesquisaFoto("salario")
-            txtComissao.Text = PesquisaFoto("comissao")
-            txtTitulo.Text = PesquisaFoto("titulo")
-            txtReserv.Text = PesquisaFoto("reservista")
-            txtValeTransp.Text = PesquisaFoto("valetransp")
-            txtZona.Text = PesquisaFoto("zona")
-            txtSecao.Text = PesquisaFoto("secao")
-            txtCategoria.Text = PesquisaFoto("categorese")
-            dtpPis.Value = PesquisaFoto("datapis")
-            dtpEmiRG.Value = PesquisaFoto("datarg")
-            mskHorTrabSe.Text = PesquisaFoto("horario3")
-            mskAlmSE.Text = PesquisaFoto("almoco3")
-            txtReferencia.Text = PesquisaFoto("referencia")
+            TextBox3.Text = drFuncionario("cod_fun")
+            txtNome.Text = drFuncionario("nome")
+            txtEndereco.Text = drFuncionario("endereco")
+            txtBairro.Text = drFuncionario("bairro")
+            txtCidade.Text = drFuncionario("cidade")
+            txtEmail.Text = drFuncionario("email")
+            txtObservacao.Text = drFuncionario("observacao")
+            txtSexo.Text = drFuncionario("sexo")
+            cmbEstado.Text = drFuncionario("estado")
+            cmbControle.Text = drFuncionario("controle")
+            mskCelular.Text = drFuncionario("celular")
+            mskCEP.Text = drFuncionario("cep")
+            mskCPF.Text = drFuncionario("cpf")
+            dtpNascimento.Value = drFuncionario("nascimento")
+            mskTelefone.Text = drFuncionario("telefone")
+            txtCargo.Text = drFuncionario("cargo")
+            txtOrgEmiRG.Text = drFuncionario("cnh")
+            txtRG.Text = drFuncionario("rg")
+            txtPis.Text = drFuncionario("pis")
+            txtctps.Text = drFuncionario("ctps")
+            txtserie.Text = drFuncionario("serie")
+            dtpData.Value = Format(drFuncionario("Data"), "dd/MM/yyyy")
+            dtpFerias.Value = Format(drFuncionario("ferias"), "dd/MM/yyyy")
+            dtpRegistro.Value = Format(drFuncionario("registro"), "dd/MM/yyyy")
+            dtpExa.Value = Format(drFuncionario("exame"), "dd/MM/yyyy")
+            txtApelido.Text = drFuncionario("apelido")
+            txtNomDep1.Text = drFuncionario("nomedep1")
+            txtNomDep2.Text = drFuncionario("nomedep2")
+            txtNomDep3.Text = drFuncionario("nomedep3")
+            txtNomDep4.Text = drFuncionario("nomedep4")
+            txtNomDep5.Text = drFuncionario("nomedep5")
+            dtpDep1.Value = drFuncionario("datadep1")
+            dtpDep2.Value = drFuncionario("datadep2")
+            dtpDep3.Value = drFuncionario("datadep3")
+            dtpDep4.Value = drFuncionario("datadep4")
+            dtpDep5.Value = drFuncionario("datadep5")
+            txtParDep1.Text = drFuncionario("pardep1")
+            txtParDep2.Text = drFuncionario("pardep2")
+            txtParDep3.Text = drFuncionario("pardep3")
+            txtParDep4.Text = drFuncionario("pardep4")
+            txtParDep5.Text = drFuncionario("pardep5")
+            txtPai.Text = drFuncionario("pai")
+            txtMae.Text = drFuncionario("mae")
+            txtLocalNasc.Text = drFuncionario("localnasc")
+            mskHorTrabSS.Text = drFuncionario("horario1")
+            mskHorTrabSA.Text = drFuncionario("horario2")
+            mskAlmSS.Text = drFuncionario("almoco1")
+            mskAlmSA.Text = drFuncionario("almoco2")
+            txtSalario.Text = drFuncionario("salario")
+            txtComissao.Text = drFuncionario("comissao")
+            txtTitulo.Text = drFuncionario("titulo")
+            txtReserv.Text = drFuncionario("reservista")
+            txtValeTransp.Text = drFuncionario("valetransp")
+            txtZona.Text = drFuncionario("zona")
+            txtSecao.Text = drFuncionario("secao")
+            txtCategoria.Text = drFuncionario("categorese")
+            dtpPis.Value = drFuncionario("datapis")
+            dtpEmiRG.Value = drFuncionario("datarg")
+            mskHorTrabSe.Text = drFuncionario("horario3")
+            mskAlmSE.Text = drFuncionario("almoco3")
+            txtReferencia.Text = drFuncionario("referencia")
 
             Try
-                dtpDemissao.Value = PesquisaFoto("demissao")
+                dtpDemissao.Value = drFuncionario("demissao")
             Catch ex As Exception
 
             End Try
 
-            If PesquisaFoto("estatus") = "A" Then
+            If drFuncionario("estatus") = "A" Then
                 cmbEstatus.Text = "Ativo"
             Else
                 cmbEstatus.Text = "Inativo"
             End If
 
-            If PesquisaFoto("contrato") = "1" Then
+            If drFuncionario("contrato") = "1" Then
                 cmbContrato.Text = "1.Modelo A"
-            ElseIf PesquisaFoto("contrato") = "2" Then
+            ElseIf drFuncionario("contrato") = "2" Then
                 cmbContrato.Text = "2.Modelo B"
             Else
                 cmbContrato.Text = "3.Modelo C"
             End If
 
-            If PesquisaFoto("tiporem") = "1" Then
+            If drFuncionario("tiporem") = "1" Then
                 cmbTipRemu.Text = "1 - Fixo"
-            ElseIf PesquisaFoto("tiporem") = "2" Then
+            ElseIf drFuncionario("tiporem") = "2" Then
                 cmbTipRemu.Text = "2 - Fixo + Comissão"
             Else
                 cmbTipRemu.Text = "3 - Comissão"
             End If
 
-            If PesquisaFoto("estciv") = "S" Then
+            If drFuncionario("estciv") = "S" Then
                 cmbEstCiv.Text = "Solteiro(a)"
-            ElseIf PesquisaFoto("estciv") = "C" Then
+            ElseIf drFuncionario("estciv") = "C" Then
                 cmbEstCiv.Text = "Casado(a)"
-            ElseIf PesquisaFoto("estciv") = "D" Then
+            ElseIf drFuncionario("estciv") = "D" Then
                 cmbEstCiv.Text = "Divorciado(a)"
             Else
                 cmbEstCiv.Text = " "
             End If
 
             ' Codes 1 to 5 map to their labels, and any other value shows Superior(Completo).
-            If PesquisaFoto("grau") = "1" Then
+            If drFuncionario("grau") = "1" Then
                 cmbGrau.Text = "1 - 1o Grau Incompleto"
-            ElseIf PesquisaFoto("grau") = "2" Then
+            ElseIf drFuncionario("grau") = "2" Then
                 cmbGrau.Text = "2 - 1o Grau Completo"
-            ElseIf PesquisaFoto("grau") = "3" Then
+            ElseIf drFuncionario("grau") = "3" Then
                 cmbGrau.Text = "3 - 2o Grau Incompleto"
-            ElseIf PesquisaFoto("grau") = "4" Then
+            ElseIf drFuncionario("grau") = "4" Then
                 cmbGrau.Text = "4 - 2o Grau Completo"
-            ElseIf PesquisaFoto("grau") = "5" Then
+            ElseIf drFuncionario("grau") = "5" Then
                 cmbGrau.Text = "5 - Superior(Incompleto)"
             Else
                 cmbGrau.Text = "6 - Superior(Completo)"
@@ -353,7 +353,7 @@ Partial Public Class Funcionarios
 
             Dim PesquisaNomeVale1 As SqlDataReader
 
-            PesquisaNomeVale1 = clnPFoto1.ListarVale(PesquisaFoto("tipovt"))
+            PesquisaNomeVale1 = clnFunc.ListarVale(drFuncionario("tipovt"))
             If PesquisaNomeVale1.Read = True Then
                 cmbTipVT.Text = CStr(PesquisaNomeVale1("cod_vt")) & "   " & CStr(PesquisaNomeVale1("nome")) & " " & CStr(PesquisaNomeVale1("valor"))
             End If
@@ -362,7 +362,7 @@ Partial Public Class Funcionarios
             Dim Buscafoto As Byte()
 
             Try
-                Buscafoto = PesquisaFoto("FotoFunc")
+                Buscafoto = drFuncionario("FotoFunc")
                 Dim ms As New MemoryStream(Buscafoto)
                 Me.PicFoto.Image = Image.FromStream(ms)
 
@@ -372,7 +372,7 @@ Partial Public Class Funcionarios
             End Try
 
         End If
-        PesquisaFoto.Close()
+        drFuncionario.Close()
     End Sub
 
     ''' <summary>

@@ -11,14 +11,14 @@ Partial Public Class Funcionarios
     ''' throws on an empty string.
     ''' </summary>
     Private Sub CarregaGrid()
-        Dim win_ra As New clnFuncionarios
-        With win_ra
+        Dim clnFunc As New clnFuncionarios
+        With clnFunc
             .Empresa = cmbPesEmp.Text
             .Estatus = cmbEst.Text.Substring(0, 1)
         End With
         ' The column formatting below looks up "nome", "cod_fun" and "salario" by name, so the
         ' table returned by Lista must contain them or the lookup fails.
-        dgv.DataSource = win_ra.Lista(txtNomes.Text).Tables(0)
+        dgv.DataSource = clnFunc.Lista(txtNomes.Text).Tables(0)
         '
         If cmbEst.Text.Substring(0, 1) = "A" Then '//// Azul c/ Branco
             dgv.AlternatingRowsDefaultCellStyle.BackColor = Color.PowderBlue
@@ -338,8 +338,8 @@ Partial Public Class Funcionarios
         txtComissao.Text = Replace(txtComissao.Text, ",", ".")
         '
         '
-        Dim win_ra As New clnFuncionarios
-        With win_ra
+        Dim clnFunc As New clnFuncionarios
+        With clnFunc
             .Nome = Trim(txtNome.Text)
             .Telefone = Trim(mskTelefone.Text)
             .Endereco = Trim(txtEndereco.Text)
@@ -424,9 +424,9 @@ Partial Public Class Funcionarios
         End With
         ' Any value other than 1 is treated as an edit.
         If V_TipoGravacao = 1 Then
-            win_ra.Gravar()
+            clnFunc.Gravar()
         Else
-            win_ra.Alterar()
+            clnFunc.Alterar()
         End If
         ' Resetting to 1 means a later save counts as an insert unless btnAlterar is clicked
         ' again.

@@ -89,8 +89,8 @@ Public Class ImpOrcamento
 
         ' MessageBox.Show returns a DialogResult. Its Yes value equals vbYes, so the integer
         ' comparison below holds.
-        Dim Deslig2 As Integer = (CStr(MessageBox.Show("Deseja Imprimir o Orçamento? " & Pedido.txtPedido.Text, Pedido.txtNome.Text, MessageBoxButtons.YesNo)))
-        If Deslig2 = vbYes Then
+        Dim resposta As Integer = (CStr(MessageBox.Show("Deseja Imprimir o Orçamento? " & Pedido.txtPedido.Text, Pedido.txtNome.Text, MessageBoxButtons.YesNo)))
+        If resposta = vbYes Then
             If Login.wTipoPedido <> "P" Then
                 Dim SaveFileDialog1 As New SaveFileDialog
                 Dim TextBuf4 As String = ""

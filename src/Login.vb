@@ -116,22 +116,22 @@ Public Class Login
         wSenha1 = "fim"
         wSenhaE = PasswordTextBox.Text 'Senha de Entrada do Login
         If wSenhaE = wSenha1 & Trim(Month(Date.Now).ToString) & "del" And UsernameTextBox.Text = "fim" Then
-            Dim dr As Integer
+            Dim resposta As Integer
             Try
-                dr = MessageBox.Show("Confirma Eliminar Registros do BD? ", "Procedimento para Zerar Dados Parcialmente", MessageBoxButtons.YesNo)
-                If dr = DialogResult.Yes Then 'yes
-                    Dim sql As New ClnVendas()
-                    sql.MataCaixa("")
-                    sql.MataCompra1("")
-                    sql.MataCompra2("")
-                    sql.MataCp("")
-                    sql.MataCr("")
-                    sql.MataCreditos("")
-                    sql.MataEntrega("")
-                    sql.ZeraEstoque("")
-                    sql.MudaPedido("")
-                    sql.ApagaPedido("")
-                    sql.ApagaFolhaCaixa("")
+                resposta = MessageBox.Show("Confirma Eliminar Registros do BD? ", "Procedimento para Zerar Dados Parcialmente", MessageBoxButtons.YesNo)
+                If resposta = DialogResult.Yes Then 'yes
+                    Dim clnLimpeza As New ClnVendas()
+                    clnLimpeza.MataCaixa("")
+                    clnLimpeza.MataCompra1("")
+                    clnLimpeza.MataCompra2("")
+                    clnLimpeza.MataCp("")
+                    clnLimpeza.MataCr("")
+                    clnLimpeza.MataCreditos("")
+                    clnLimpeza.MataEntrega("")
+                    clnLimpeza.ZeraEstoque("")
+                    clnLimpeza.MudaPedido("")
+                    clnLimpeza.ApagaPedido("")
+                    clnLimpeza.ApagaFolhaCaixa("")
                     MessageBox.Show("Registro excluído com sucesso", "Caixa, Compras, Cr, Cp, Creditos e Entregas", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 End If
             Catch ex As Exception

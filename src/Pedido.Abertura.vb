@@ -8,7 +8,7 @@ Partial Public Class Pedido
 
     Private Sub txtPedido_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles txtPedido.KeyPress
         If Char.IsNumber(e.KeyChar) = False Then e.Handled = True
-        Dim Dt_Periodo As String
+        Dim wSaldoEstoque As String
         Dim Sql As String
         Dim lrp As SqlDataReader
         If e.KeyChar = Convert.ToChar(Keys.Enter) Then
@@ -206,12 +206,12 @@ Partial Public Class Pedido
                             If rlp.Read = True Then
 
                                 wmin = rlp("qtdminima")
-                                Dt_Periodo = rlp("qtd") + rlp("locacao")
-                                Dt_Periodo = Replace(Dt_Periodo, ",", ".")
+                                wSaldoEstoque = rlp("qtd") + rlp("locacao")
+                                wSaldoEstoque = Replace(wSaldoEstoque, ",", ".")
                                 wmin = Replace(wmin, ",", ".")
                                 If Val(txtQtd.Text) >= Val(wmin) Then wdesconto = 0
-                                If Val(Dt_Periodo) <= Val(wmin) And Val(Dt_Periodo) > 0 Then MessageBox.Show("Estoque abaixo do Mínimo..", dgvItens.Rows(wdados).Cells(1).Value)
-                                If Val(Dt_Periodo) <= 0 Then MessageBox.Show("Estoque Zerado..", dgvItens.Rows(wdados).Cells(1).Value)
+                                If Val(wSaldoEstoque) <= Val(wmin) And Val(wSaldoEstoque) > 0 Then MessageBox.Show("Estoque abaixo do Mínimo..", dgvItens.Rows(wdados).Cells(1).Value)
+                                If Val(wSaldoEstoque) <= 0 Then MessageBox.Show("Estoque Zerado..", dgvItens.Rows(wdados).Cells(1).Value)
 
                             End If
 

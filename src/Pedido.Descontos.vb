@@ -505,7 +505,7 @@ Partial Public Class Pedido
             Dim gcodpro As String
             Dim gsaldoatu As String
             Dim gSaldoTotal As String
-            Dim weor As ClnEntregas
+            Dim clnEntrega As ClnEntregas
             Dim wtotImpRequerida As String
             MessageBody = "Informe a quantida a ser Retirada: "
             wseq = dgvItens.CurrentRow.Cells(0).Value
@@ -559,8 +559,8 @@ Partial Public Class Pedido
                         ' made only for the stored value.
                         walt1 = Replace(walt1, ".", "")
                         walt1 = Replace(walt1, ",", ".")
-                        weor = New ClnEntregas
-                        With weor
+                        clnEntrega = New ClnEntregas
+                        With clnEntrega
                             .Estatus = "/"
                             ' The date is stored as "dd/MM/yyyy" text.
                             .Data = Trim(Format(Date.Now, "dd/MM/yyyy"))
@@ -577,9 +577,9 @@ Partial Public Class Pedido
                         End With
                         ' The delivery record with status "/" and driver "Retirado" is written
                         ' first, then BxPedido runs on the same object.
-                        weor.Gravar()
+                        clnEntrega.Gravar()
 
-                        weor.BxPedido()
+                        clnEntrega.BxPedido()
                     Else
                         ' A zero or negative quantity is dropped without a message.
                         If CDbl(walt1) > 0 Then

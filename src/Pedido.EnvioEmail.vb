@@ -25,7 +25,7 @@ Partial Public Class Pedido
 
             Dim wPedido As String = ""
             Dim oData As StreamWriter
-            Dim cudData As StreamWriter
+            Dim arqComandoACBr As StreamWriter
             Dim msg As Net.Mail.MailMessage
             Dim mensagem As String
             Dim Conta As String
@@ -254,52 +254,52 @@ Partial Public Class Pedido
             Princi.ToolStripStatusLabel4.Text = "Arquivo preparado"
 
             'Apresentacao do cabecalho do E-mail
-            cudData = New StreamWriter(Login.wLocalACBr & "\ENT.Txt", False)
+            arqComandoACBr = New StreamWriter(Login.wLocalACBr & "\ENT.Txt", False)
             ' Each gateway command overwrites ENT.Txt (append is False), so the one-second pauses
             ' give the gateway time to take one command before the next replaces it. The order
             ' matters: Novo starts the message, the HTML flag, recipient, subject and attachment
             ' are added, and Enviar must come last.
-            cudData.WriteLine("EMAIL.Novo()")
-            cudData.Close()
+            arqComandoACBr.WriteLine("EMAIL.Novo()")
+            arqComandoACBr.Close()
             Princi.ToolStripStatusLabel4.Text = "Gerando E-Mail"
             Princi.StatusStrip1.Refresh()
             Thread.Sleep(1000)
 
-            cudData = New StreamWriter(Login.wLocalACBr & "\ENT.Txt", False)
-            cudData.WriteLine("EMAIL.USARHTML(TRUE)")
-            cudData.Close()
+            arqComandoACBr = New StreamWriter(Login.wLocalACBr & "\ENT.Txt", False)
+            arqComandoACBr.WriteLine("EMAIL.USARHTML(TRUE)")
+            arqComandoACBr.Close()
             Thread.Sleep(1000)
 
-            cudData = New StreamWriter(Login.wLocalACBr & "\ENT.Txt", False)
-            cudData.WriteLine("EMAIL.AdicionaPara(" & Email & "," & txtNome.Text & ")")
-            cudData.Close()
+            arqComandoACBr = New StreamWriter(Login.wLocalACBr & "\ENT.Txt", False)
+            arqComandoACBr.WriteLine("EMAIL.AdicionaPara(" & Email & "," & txtNome.Text & ")")
+            arqComandoACBr.Close()
             Thread.Sleep(1000)
 
-            cudData = New StreamWriter(Login.wLocalACBr & "\ENT.Txt", False)
+            arqComandoACBr = New StreamWriter(Login.wLocalACBr & "\ENT.Txt", False)
             ' Unlike the header test, only "Pedido em Aberto" gives the "Orçamento" subject here;
             ' any other status, including "*", gives "Pedido".
             If lblEstatus.Text = "Pedido em Aberto" Then
-                cudData.WriteLine("EMAIL.Assunto(Orçamento " & txtPedido.Text & ")")
+                arqComandoACBr.WriteLine("EMAIL.Assunto(Orçamento " & txtPedido.Text & ")")
             Else
-                cudData.WriteLine("EMAIL.Assunto(Pedido " & txtPedido.Text & ")")
+                arqComandoACBr.WriteLine("EMAIL.Assunto(Pedido " & txtPedido.Text & ")")
 
             End If
-            cudData.Close()
+            arqComandoACBr.Close()
 
             Princi.ToolStripStatusLabel4.Text = "Anexando Arquivo(s)"
             Princi.StatusStrip1.Refresh()
             Thread.Sleep(1000)
 
-            cudData = New StreamWriter(Login.wLocalACBr & "\ENT.Txt", False)
+            arqComandoACBr = New StreamWriter(Login.wLocalACBr & "\ENT.Txt", False)
             ' This path must match the file written at the top of this routine, which is closed
             ' before the gateway is told to attach it.
-            cudData.WriteLine("EMAIL.AdicionaAnexo(" & Application.StartupPath & "\" & txtPedido.Text & "-Orc" & ".html)")
-            cudData.Close()
+            arqComandoACBr.WriteLine("EMAIL.AdicionaAnexo(" & Application.StartupPath & "\" & txtPedido.Text & "-Orc" & ".html)")
+            arqComandoACBr.Close()
             Thread.Sleep(1000)
 
-            cudData = New StreamWriter(Login.wLocalACBr & "\ENT.Txt", False)
-            cudData.WriteLine("EMAIL.Enviar()")
-            cudData.Close()
+            arqComandoACBr = New StreamWriter(Login.wLocalACBr & "\ENT.Txt", False)
+            arqComandoACBr.WriteLine("EMAIL.Enviar()")
+            arqComandoACBr.Close()
             Princi.ToolStripStatusLabel4.Text = "Pedido/Orçamento Enviado"
 
             MessageBox.Show("Mensagem Enviada")
@@ -341,7 +341,7 @@ Partial Public Class Pedido
 
         Dim setTexto As String
         Dim arquivo As StreamWriter
-        Dim pegada As String
+        Dim wTextoVale As String
         Dim Nome As String
         Dim RetornoSAT As Integer
 
@@ -349,97 +349,97 @@ Partial Public Class Pedido
         ' prints through a PrintDocument.
         If Login.wTipoPedido <> "P" Then
             Dim timpVale As New SaveFileDialog
-            ''limpo a string pegada
-            pegada = ""
+            ''limpo a string wTextoVale
+            wTextoVale = ""
             '' crio o arquivo texto
             arquivo = New StreamWriter(Login.wLocalImp & "\Texto.txt")
             Nome = ""
 
             ' '' //Inicio dos dados do relatório
-            pegada = pegada & Login.wEmpreNome & vbCrLf
-            pegada = pegada & Login.wEmpEnder & vbCrLf
-            pegada = pegada & "   " & Login.wEmpTel & " / " & Login.wEmpCel & vbCrLf
-            pegada = pegada & "----------------------------------------------" & vbCrLf
+            wTextoVale = wTextoVale & Login.wEmpreNome & vbCrLf
+            wTextoVale = wTextoVale & Login.wEmpEnder & vbCrLf
+            wTextoVale = wTextoVale & "   " & Login.wEmpTel & " / " & Login.wEmpCel & vbCrLf
+            wTextoVale = wTextoVale & "----------------------------------------------" & vbCrLf
 
-            pegada = pegada & " " & vbCrLf
-            pegada = pegada & "            * VALE MERCADORIA *" & vbCrLf
-            pegada = pegada & " " & vbCrLf
+            wTextoVale = wTextoVale & " " & vbCrLf
+            wTextoVale = wTextoVale & "            * VALE MERCADORIA *" & vbCrLf
+            wTextoVale = wTextoVale & " " & vbCrLf
 
-            pegada = pegada & "----------------------------------------------" & vbCrLf
-            pegada = pegada & " PEDIDO Num.: " & Label18.Text & vbCrLf
-            pegada = pegada & "  " & DtpData.Text & vbCrLf
+            wTextoVale = wTextoVale & "----------------------------------------------" & vbCrLf
+            wTextoVale = wTextoVale & " PEDIDO Num.: " & Label18.Text & vbCrLf
+            wTextoVale = wTextoVale & "  " & DtpData.Text & vbCrLf
 
-            pegada = pegada & "----------------------------------------------" & vbCrLf
-            pegada = pegada & " " & vbCrLf
+            wTextoVale = wTextoVale & "----------------------------------------------" & vbCrLf
+            wTextoVale = wTextoVale & " " & vbCrLf
 
             ' If no delivery row is selected, the catch drops these detail lines and the voucher
             ' is still produced.
             Try
-                pegada = pegada & " Qtd:" & vbCrLf
-                pegada = pegada & " " & dgvEntrega.CurrentRow.Cells(3).Value & vbCrLf
-                pegada = pegada & " Mercadoria:" & vbCrLf
-                pegada = pegada & " " & dgvEntrega.CurrentRow.Cells(2).Value & vbCrLf
-                pegada = pegada & " Observações: " & vbCrLf
-                pegada = pegada & " " & dgvEntrega.CurrentRow.Cells(4).Value & vbCrLf
+                wTextoVale = wTextoVale & " Qtd:" & vbCrLf
+                wTextoVale = wTextoVale & " " & dgvEntrega.CurrentRow.Cells(3).Value & vbCrLf
+                wTextoVale = wTextoVale & " Mercadoria:" & vbCrLf
+                wTextoVale = wTextoVale & " " & dgvEntrega.CurrentRow.Cells(2).Value & vbCrLf
+                wTextoVale = wTextoVale & " Observações: " & vbCrLf
+                wTextoVale = wTextoVale & " " & dgvEntrega.CurrentRow.Cells(4).Value & vbCrLf
             Catch ex As Exception
             End Try
 
-            pegada = pegada & " " & vbCrLf
-            pegada = pegada & "**********************************************" & vbCrLf
-            pegada = pegada & "* ESTE VALE DEVE ESTAR RUBRICADO PARA ATESTAR*" & vbCrLf
-            pegada = pegada & "*                  SUA VALIDADE              *" & vbCrLf
-            pegada = pegada & "*                                            *" & vbCrLf
-            pegada = pegada & "* O ITEM INFORMADO FOI PROGRAMADO PARA SER   *" & vbCrLf
-            pegada = pegada & "* ENTREGUE PARA O CLIENTE EM:                *" & vbCrLf
-            pegada = pegada & "*                                            *" & vbCrLf
+            wTextoVale = wTextoVale & " " & vbCrLf
+            wTextoVale = wTextoVale & "**********************************************" & vbCrLf
+            wTextoVale = wTextoVale & "* ESTE VALE DEVE ESTAR RUBRICADO PARA ATESTAR*" & vbCrLf
+            wTextoVale = wTextoVale & "*                  SUA VALIDADE              *" & vbCrLf
+            wTextoVale = wTextoVale & "*                                            *" & vbCrLf
+            wTextoVale = wTextoVale & "* O ITEM INFORMADO FOI PROGRAMADO PARA SER   *" & vbCrLf
+            wTextoVale = wTextoVale & "* ENTREGUE PARA O CLIENTE EM:                *" & vbCrLf
+            wTextoVale = wTextoVale & "*                                            *" & vbCrLf
             ' The scheduled delivery date comes from the first cell of the selected delivery row;
             ' without a selection the line is left out.
             Try
-                pegada = pegada & "* " & dgvEntrega.CurrentRow.Cells(0).Value & vbCrLf
+                wTextoVale = wTextoVale & "* " & dgvEntrega.CurrentRow.Cells(0).Value & vbCrLf
             Catch ex As Exception
             End Try
-            pegada = pegada & "**********************************************" & vbCrLf
-            pegada = pegada & " " & vbCrLf
-            pegada = pegada & " " & vbCrLf
-            pegada = pegada & " " & vbCrLf
-            pegada = pegada & " " & vbCrLf
+            wTextoVale = wTextoVale & "**********************************************" & vbCrLf
+            wTextoVale = wTextoVale & " " & vbCrLf
+            wTextoVale = wTextoVale & " " & vbCrLf
+            wTextoVale = wTextoVale & " " & vbCrLf
+            wTextoVale = wTextoVale & " " & vbCrLf
 
-            pegada = pegada & "Emitido por : " & Login.UsernameTextBox.Text & vbCrLf
-            pegada = pegada & " " & Date.Now.ToString & vbCrLf
-            pegada = pegada & " " & vbCrLf
+            wTextoVale = wTextoVale & "Emitido por : " & Login.UsernameTextBox.Text & vbCrLf
+            wTextoVale = wTextoVale & " " & Date.Now.ToString & vbCrLf
+            wTextoVale = wTextoVale & " " & vbCrLf
 
-            pegada = pegada & " " & Dns.GetHostName & vbCrLf
-            pegada = pegada & " " & vbCrLf
-            pegada = pegada & " " & vbCrLf
-            pegada = pegada & " " & vbCrLf
-            pegada = pegada & " " & vbCrLf
-            pegada = pegada & " " & vbCrLf
+            wTextoVale = wTextoVale & " " & Dns.GetHostName & vbCrLf
+            wTextoVale = wTextoVale & " " & vbCrLf
+            wTextoVale = wTextoVale & " " & vbCrLf
+            wTextoVale = wTextoVale & " " & vbCrLf
+            wTextoVale = wTextoVale & " " & vbCrLf
+            wTextoVale = wTextoVale & " " & vbCrLf
 
-            pegada = pegada & "----------------------------------------------" & vbCrLf
+            wTextoVale = wTextoVale & "----------------------------------------------" & vbCrLf
 
             ' The text is upper-cased and only Ç, Ã and Õ are replaced with plain letters; other
             ' accented letters pass through unchanged.
-            pegada = Replace(pegada.ToUpper, "Ç", "C")
-            pegada = Replace(pegada.ToUpper, "Ã", "A")
-            pegada = Replace(pegada.ToUpper, "Õ", "O")
+            wTextoVale = Replace(wTextoVale.ToUpper, "Ç", "C")
+            wTextoVale = Replace(wTextoVale.ToUpper, "Ã", "A")
+            wTextoVale = Replace(wTextoVale.ToUpper, "Õ", "O")
 
             ' The model number is read with Val here but compared as text below, so both "7" and
             ' "07" select this trailer.
             If Val(Login.wModeloImpressora) = 7 Then
                 '' Parametros para impressora FTP Espaço de 6 LPP
-                pegada = pegada & ChrW(27) & "i" & vbCrLf
+                wTextoVale = wTextoVale & ChrW(27) & "i" & vbCrLf
             Else
                 '' Parametros para impressora Bematech Espaço de 0,3333LPP
-                pegada = pegada & "w" & vbCrLf
+                wTextoVale = wTextoVale & "w" & vbCrLf
             End If
 
-            arquivo.Write(pegada)
+            arquivo.Write(wTextoVale)
             arquivo.Close()
 
             ' Model "5" sends the text straight through the SI300 call and keeps its return code.
             ' Every other model runs impre.bat. The text is saved to Texto.txt in both cases.
             If Login.wModeloImpressora = "5" Then
-                RetornoSAT = Declaracao_Func_SAT.SI300_iImprimirTexto(pegada, 0)
+                RetornoSAT = Declaracao_Func_SAT.SI300_iImprimirTexto(wTextoVale, 0)
             Else
                 Shell("impre.bat", AppWinStyle.MinimizedFocus)
             End If

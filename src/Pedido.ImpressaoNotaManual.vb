@@ -307,8 +307,8 @@ Partial Public Class Pedido
         ' Converting them through CDbl fails if either label is not numeric.
         Dim wtotal As String = Label16.Text
         wtotal = CDbl(wtotal)
-        Dim SoForPedida As String = Label10.Text
-        SoForPedida = CDbl(SoForPedida)
+        Dim wDescPedido As String = Label10.Text
+        wDescPedido = CDbl(wDescPedido)
         e.Graphics.DrawLine(penLinha, 0, large, 150, large)
         large = large + 15
 
@@ -321,12 +321,12 @@ Partial Public Class Pedido
 
         ' When there is an order discount, the subtotal, discount and discounted total are
         ' printed. Otherwise only the total from lblTotalNota is printed.
-        If CDbl(SoForPedida) > 0 Then
+        If CDbl(wDescPedido) > 0 Then
             e.Graphics.DrawString("Total... " & FormatCurrency(CDbl(wtotal), 2), rfont,
                                           Brushes.Black, New RectangleF(leftMargin + 20, large, 260, rfont.Height), oStringFormatR)
             large = large + 15
 
-            e.Graphics.DrawString("Desc. S/Pedido. " & FormatCurrency(CDbl(SoForPedida), 2), bFontIt,
+            e.Graphics.DrawString("Desc. S/Pedido. " & FormatCurrency(CDbl(wDescPedido), 2), bFontIt,
                                           Brushes.Black, New RectangleF(leftMargin + 20, large, 260, rfont.Height), oStringFormatR)
             large = large + 15
             e.Graphics.DrawString("TOTAL c/Desc.. " & FormatCurrency(CDbl(lblTotalNota.Text), 2), bFont,
