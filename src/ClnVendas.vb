@@ -2758,7 +2758,7 @@ Public Class ClnVendas
         Return obj.RetornaDataReader(sql)
     End Function
 
-    Public Function TrPedidoXOracamento(ByVal nome As String) As SqlDataReader
+    Public Function TrPedidoXOrcamento(ByVal nome As String) As SqlDataReader
         Dim sql As String
         sql = "update Pedido set estatus = 'O' where numPedido = '" & Trim(nome) & "'"
 
@@ -2900,7 +2900,7 @@ Public Class ClnVendas
         Return obj.RetornaDataReader(sql)
     End Function
 
-    Public Function ExiteConexaoInternet(ByVal url As String) As Boolean
+    Public Function ExisteConexaoInternet(ByVal url As String) As Boolean
 
         Dim u As Uri = New Uri(url)
         Dim wr As System.Net.WebRequest = System.Net.WebRequest.Create(u)

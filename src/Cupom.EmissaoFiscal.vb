@@ -600,7 +600,7 @@ Partial Public Class Cupom
                             ' copies. Online in contingency uses digit 9, with "-nfe.xml" in the
                             ' startup folder and "-env-dpec.xml" in wLocalNFe. Offline uses the
                             ' same digit as the Id and "-env-dpec.xml" for both.
-                            If tempEnvia.ExiteConexaoInternet("http://www.google.com") = True Then
+                            If tempEnvia.ExisteConexaoInternet("http://www.google.com") = True Then
 
                                 If Login.wContinNFe = "N" Then
 

@@ -195,7 +195,7 @@ Partial Public Class Cupom
                 ' The second copy's name depends on the connectivity check. When the check
                 ' succeeds the suffix is "-nfe.xml", and otherwise it is "-env-dpec.xml". tpEmis
                 ' is written as 1 in both cases.
-                If Vendas.ExiteConexaoInternet("http://www.google.com") Then
+                If Vendas.ExisteConexaoInternet("http://www.google.com") Then
                     archive2 = New System.IO.StreamWriter(Login.wLocalNFe & "\NFe" & digito("35" & Format(DateTime.Now, "yy") & Format(DateTime.Now, "MM") & Login.wEmpreCnpj.Replace(".", "").Replace("/", "").Replace("-", "").Replace(" ", "") & "55001" & "000000000".Substring(0, 9 - txtNumNota.Text.Length) & txtNumNota.Text & "1" & "00000000".Substring(0, 8 - txtPedido.Text.Length) & txtPedido.Text) & "-nfe.xml")
                 Else
                     archive2 = New System.IO.StreamWriter(Login.wLocalNFe & "\NFe" & digito("35" & Format(DateTime.Now, "yy") & Format(DateTime.Now, "MM") & Login.wEmpreCnpj.Replace(".", "").Replace("/", "").Replace("-", "").Replace(" ", "") & "55001" & "000000000".Substring(0, 9 - txtNumNota.Text.Length) & txtNumNota.Text & "1" & "00000000".Substring(0, 8 - txtPedido.Text.Length) & txtPedido.Text) & "-env-dpec.xml")

@@ -522,7 +522,7 @@ Partial Public Class FechaCupom
                             ' Online and not in contingency uses digit 1 and -nfe.xml. Online in
                             ' contingency uses digit 9, with the transmitter copy named
                             ' -env-dpec.xml. Offline gives -env-dpec.xml with the same digit as the Id.
-                            If pd2VDAO.ExiteConexaoInternet("http://www.google.com") = True Then
+                            If pd2VDAO.ExisteConexaoInternet("http://www.google.com") = True Then
                                 If Login.wContinNFe = "N" Then
 
                                     ' Builds the 44-digit access key. The 43-digit body is "35" +

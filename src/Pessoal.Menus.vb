@@ -358,7 +358,7 @@ Partial Public Class Pessoal
                 End With
                 ' A failed conversion is caught here, so the occurrence below still records the
                 ' order number that was typed.
-                wbanc.TrPedidoXOracamento(wvalor)
+                wbanc.TrPedidoXOrcamento(wvalor)
             Catch ex As Exception
             End Try
             ' The log entry names the logged-in user from the login screen and is written whether

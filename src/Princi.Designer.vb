@@ -66,7 +66,7 @@ Partial Class Princi
         Me.CadastrosToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ClientesToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.FornecedoresToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.PordutosToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ProdutosToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.FuncionáriosToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.NCMsToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.SobreToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
@@ -685,7 +685,7 @@ Partial Class Princi
         '
         'CadastrosToolStripMenuItem
         '
-        Me.CadastrosToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ClientesToolStripMenuItem, Me.FornecedoresToolStripMenuItem, Me.PordutosToolStripMenuItem, Me.FuncionáriosToolStripMenuItem, Me.NCMsToolStripMenuItem})
+        Me.CadastrosToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ClientesToolStripMenuItem, Me.FornecedoresToolStripMenuItem, Me.ProdutosToolStripMenuItem, Me.FuncionáriosToolStripMenuItem, Me.NCMsToolStripMenuItem})
         Me.CadastrosToolStripMenuItem.Font = New System.Drawing.Font("Tahoma", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.CadastrosToolStripMenuItem.ForeColor = System.Drawing.Color.Black
         Me.CadastrosToolStripMenuItem.Image = My.Resources.Resources.folder_users_icon
@@ -706,11 +706,11 @@ Partial Class Princi
         Me.FornecedoresToolStripMenuItem.Size = New System.Drawing.Size(164, 22)
         Me.FornecedoresToolStripMenuItem.Text = "&Fornecedores"
         '
-        'PordutosToolStripMenuItem
+        'ProdutosToolStripMenuItem
         '
-        Me.PordutosToolStripMenuItem.Name = "PordutosToolStripMenuItem"
-        Me.PordutosToolStripMenuItem.Size = New System.Drawing.Size(164, 22)
-        Me.PordutosToolStripMenuItem.Text = "&Produtos"
+        Me.ProdutosToolStripMenuItem.Name = "ProdutosToolStripMenuItem"
+        Me.ProdutosToolStripMenuItem.Size = New System.Drawing.Size(164, 22)
+        Me.ProdutosToolStripMenuItem.Text = "&Produtos"
         '
         'FuncionáriosToolStripMenuItem
         '
@@ -1127,7 +1127,7 @@ Partial Class Princi
     Friend WithEvents CadastrosToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ClientesToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents FornecedoresToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents PordutosToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ProdutosToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents SairToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents Timer1 As System.Windows.Forms.Timer
     Friend WithEvents dgv As System.Windows.Forms.DataGridView

@@ -276,7 +276,7 @@ Partial Public Class Princi
         Clientes.Activate()
     End Sub
 
-    Private Sub PordutosToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PordutosToolStripMenuItem.Click
+    Private Sub ProdutosToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ProdutosToolStripMenuItem.Click
         Produto.Show()
         Produto.Activate()
     End Sub
