@@ -1,4 +1,4 @@
-' Compra (C1), MapaCompra (C3), MapaVendas (C4) and Estatisticas (C5), through the forms' own handlers.
+' Compra, MapaCompra, MapaVendas and Estatisticas, through the forms' own handlers.
 Public Class ComprasTests
     Private marca As String = "COMPRA TESTE " & Now.Ticks
 
@@ -207,7 +207,7 @@ Public Class ComprasTests
         End Try
     End Sub
 
-    ' C2: a supplier as Fornecedor writes it (its name in razao only) is found by name in the pending orders.
+    ' A supplier as Fornecedor writes it (its name in razao only) is found by name in the pending orders.
     <Fact>
     Public Sub ConsultaDePedidosAchaFornecedorPelaRazao()
         Ambiente.Prepara()

@@ -1,4 +1,4 @@
-' Entregas (C6), GerArqEntrega (C7), LerArqEntrega (C8) and RelEntregas (C9), through the forms' own handlers.
+' Entregas, GerArqEntrega, LerArqEntrega and RelEntregas, through the forms' own handlers.
 Public Class EntregasTests
     Private marca As String = "ENTREGA TESTE " & Now.Ticks
     Private ped, seq, cod As Integer

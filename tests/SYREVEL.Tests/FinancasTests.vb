@@ -1,4 +1,4 @@
-' Finance screens (M1-M13): cash entries, cash closing, cash sheet, receivables, banks, payment forms,
+' Finance screens: cash entries, cash closing, cash sheet, receivables, banks, payment forms,
 ' future card credits and the audit log, each through the form's own handlers.
 Public Class FinancasTests
     Private marca As String = "FIN" & (Now.Ticks Mod 100000000)
@@ -176,7 +176,7 @@ Public Class FinancasTests
         End Try
     End Sub
 
-    ' M12: picking a payment form shows its brand's credits of the month and their total.
+    ' Picking a payment form shows its brand's credits of the month and their total.
     <Fact>
     Public Sub PrevFinanceiraMostraOsCreditosDaFormaEscolhida()
         Dim forma As Integer, banco = NovoBancoEForma(forma)

@@ -41,7 +41,7 @@ Public Class FuncionariosTests
     End Sub
 End Class
 
-' FolhaPgto (M10): the month's entries of an employee give the payslip's net; the sheet of all employees sums
+' FolhaPgto: the month's entries of an employee give the payslip's net; the sheet of all employees sums
 ' their credits as TOTAL BRUTO and their nets as TOTAL LIQUIDO.
 Public Class FolhaPgtoTests
     <Fact>
@@ -94,7 +94,7 @@ Public Class FolhaPgtoTests
     End Sub
 End Class
 
-' Ferias (M11): the vacation of the employee viewed in Funcionarios, from the last months' salary entries.
+' Ferias: the vacation of the employee viewed in Funcionarios, from the last months' salary entries.
 Public Class FeriasTests
     <Fact>
     Public Sub CalculaAsFeriasDeUmSalarioAcimaDeMil()

@@ -58,7 +58,7 @@ Public Class MenusTests
         Return lidos
     End Function
 
-    ' S1: Login_Load takes the database and folders from the run folder's settings files.
+    ' Login_Load takes the database and folders from the run folder's settings files.
     <Fact>
     Public Sub LoginLeOsArquivosDaPastaDoPrograma()
         Ambiente.Prepara()
@@ -70,7 +70,7 @@ Public Class MenusTests
         Assert.Equal(File.ReadAllText(pasta & "SGDepositoCFG.txt").Trim(), Ambiente.Login.wLinha4)
     End Sub
 
-    ' S2: a level-7 user with the Vendas choice reaches Princi; the user's row is read into Login.
+    ' A level-7 user with the Vendas choice reaches Princi; the user's row is read into Login.
     <Fact>
     Public Sub EntrarComNivel7AbreOPrincipal()
         MostraLogin()
@@ -89,7 +89,7 @@ Public Class MenusTests
         End Try
     End Sub
 
-    ' S2 checks: an unknown user and a wrong password are refused and open nothing.
+    ' An unknown user and a wrong password are refused and open nothing.
     <Fact>
     Public Sub EntrarRecusaUsuarioDesconhecidoESenhaErrada()
         MostraLogin()
@@ -107,7 +107,7 @@ Public Class MenusTests
         End Try
     End Sub
 
-    ' S3: "suporte" with this month's password reaches Pessoal at level 10 without a Usuarios row.
+    ' "suporte" with this month's password reaches Pessoal at level 10 without a Usuarios row.
     <Fact>
     Public Sub SuporteEntraNoAdministrativoComNivel10()
         MostraLogin()
@@ -123,7 +123,7 @@ Public Class MenusTests
         End Try
     End Sub
 
-    ' S4: "fim" with this month's password empties the movements after a Yes. It runs in a catalog of its
+    ' "fim" with this month's password empties the movements after a Yes. It runs in a catalog of its
     ' own (the stand-in creates it on first use), so no other data is lost.
     <Fact>
     Public Sub FimApagaOsMovimentosDepoisDoSim()
@@ -148,7 +148,7 @@ Public Class MenusTests
         End Try
     End Sub
 
-    ' S6: change user closes the menu and brings Login back.
+    ' Change user closes the menu and brings Login back.
     <Fact>
     Public Sub TrocaDeUsuarioFechaOMenuEVoltaAoLogin()
         MostraLogin()
@@ -161,7 +161,7 @@ Public Class MenusTests
         Ambiente.Login.Hide()
     End Sub
 
-    ' S6 check: Sair is refused while an order is open, and the menu stays.
+    ' Sair is refused while an order is open, and the menu stays.
     <Fact>
     Public Sub SairRecusadoComPedidoAberto()
         Ambiente.Prepara()
@@ -177,7 +177,7 @@ Public Class MenusTests
         End Try
     End Sub
 
-    ' P1: the quote and order grids follow the field, the text and the date.
+    ' The quote and order grids follow the field, the text and the date.
     <Fact>
     Public Sub GradesDePedidosFiltramPorCampoTextoEData()
         Ambiente.Prepara()
@@ -199,7 +199,7 @@ Public Class MenusTests
         End Try
     End Sub
 
-    ' P1: by number or by value, each grid keeps the orders whose number or value begins with the text typed.
+    ' By number or by value, each grid keeps the orders whose number or value begins with the text typed.
     <Fact>
     Public Sub GradesDePedidosFiltramPorNumeroEValor()
         Ambiente.Prepara()
@@ -224,7 +224,7 @@ Public Class MenusTests
         End Try
     End Sub
 
-    ' P2: typing a product name shows its price and photo.
+    ' Typing a product name shows its price and photo.
     <Fact>
     Public Sub PesquisaDeProdutoMostraPrecoEFoto()
         Ambiente.Prepara()
@@ -249,7 +249,7 @@ Public Class MenusTests
         End Try
     End Sub
 
-    ' P3: the dashboards show today's programmed deliveries, pending deliveries and the month's ranking.
+    ' The dashboards show today's programmed deliveries, pending deliveries and the month's ranking.
     <Fact>
     Public Sub PaineisMostramEntregasERanking()
         Ambiente.Prepara()
@@ -285,7 +285,7 @@ Public Class MenusTests
         Assert.True(p.IsDisposed)
     End Sub
 
-    ' P4: backup of the database to the drive the user types.
+    ' Backup of the database to the drive the user types.
     <Fact>
     Public Sub BackupDoPrincipalNaUnidadeEscolhida()
         Ambiente.Prepara()
@@ -298,7 +298,7 @@ Public Class MenusTests
         End Try
     End Sub
 
-    ' P5: the chosen cancelled CF-e goes to the ACBr monitor for its cancellation extract.
+    ' The chosen cancelled CF-e goes to the ACBr monitor for its cancellation extract.
     <Fact>
     Public Sub ReimprimeCupomSATCancelado()
         Ambiente.Prepara()
@@ -317,7 +317,7 @@ Public Class MenusTests
         End Try
     End Sub
 
-    ' P6: without the manual the help item says so; at load Princi asks UniNFe for the service status.
+    ' Without the manual the help item says so; at load Princi asks UniNFe for the service status.
     <Fact>
     Public Sub AjudaSemManualAvisaEStatusDaNFeNaCarga()
         Ambiente.Prepara()
@@ -374,7 +374,7 @@ Public Class MenusTests
 
 
 
-    ' B1: payables and receivables due show in Pessoal's dashboards.
+    ' Payables and receivables due show in Pessoal's dashboards.
     <Fact>
     Public Sub PaineisDoAdministrativoMostramContasAVencer()
         Ambiente.Prepara()
@@ -400,14 +400,14 @@ Public Class MenusTests
         End Try
     End Sub
 
-    ' B2: Pessoal's backup to the drive the user types.
+    ' Pessoal's backup to the drive the user types.
     <Fact>
     Public Sub BackupDoAdministrativoNaUnidadeEscolhida()
         Ambiente.Prepara()
         Assert.Equal({"BackUp realizado."}, ApoioTelas.Atende("T", DialogResult.OK, Sub() SYREVEL.My.MyProject.Forms.Pessoal.BackUpToolStripMenuItem.PerformClick()))
     End Sub
 
-    ' B3: quotes older than 150 days go with their items and deliveries; newer ones stay.
+    ' Quotes older than 150 days go with their items and deliveries; newer ones stay.
     <Fact>
     Public Sub CompactacaoApagaOrcamentosAntigos()
         Ambiente.Prepara()
@@ -425,7 +425,7 @@ Public Class MenusTests
         End Try
     End Sub
 
-    ' B4: a negative reservation goes back into the stock.
+    ' A negative reservation goes back into the stock.
     <Fact>
     Public Sub AcertoDeEstoqueDesfazReservaNegativa()
         Ambiente.Prepara()
@@ -439,7 +439,7 @@ Public Class MenusTests
         End Try
     End Sub
 
-    ' B5: unlocking an order clears its open mark.
+    ' Unlocking an order clears its open mark.
     <Fact>
     Public Sub DesbloqueioLiberaOPedido()
         Ambiente.Prepara()
@@ -452,7 +452,7 @@ Public Class MenusTests
         End Try
     End Sub
 
-    ' B6: the typed order becomes a quote, and the change is logged under the signed-in user.
+    ' The typed order becomes a quote, and the change is logged under the signed-in user.
     <Fact>
     Public Sub PedidoViraOrcamento()
         Ambiente.Prepara()
@@ -490,7 +490,7 @@ Public Class MenusTests
         End Try
     End Function
 
-    ' U1: the signed-in user changes the password; Login reads it back through Crypt.
+    ' The signed-in user changes the password; Login reads it back through Crypt.
     <Fact>
     Public Sub SenhaTrocaAPropriaSenha()
         Dim r = TrocaSenha("nova9")
@@ -498,7 +498,7 @@ Public Class MenusTests
         Assert.Equal("nova9", r.Item2)
     End Sub
 
-    ' U1 check: two equal entries shorter than 3 characters are refused.
+    ' Two equal entries shorter than 3 characters are refused.
     <Fact>
     Public Sub SenhaCurtaERecusada()
         Dim r = TrocaSenha("ab")
@@ -506,7 +506,7 @@ Public Class MenusTests
         Assert.Equal("abc12", r.Item2)
     End Sub
 
-    ' U2: the support message goes to the ACBr monitor as one e-mail, command by command.
+    ' The support message goes to the ACBr monitor as one e-mail, command by command.
     <Fact>
     Public Sub SuporteEnviaEmailPeloMonitor()
         Ambiente.Prepara()
@@ -520,7 +520,7 @@ Public Class MenusTests
         End Using
     End Sub
 
-    ' U3: level 7 edits the mail and fiscal settings only; the saved values are read back by Conf.
+    ' Level 7 edits the mail and fiscal settings only; the saved values are read back by Conf.
     <Fact>
     Public Sub ConfGravaOQueONivelPermite()
         Ambiente.Prepara()
@@ -544,7 +544,7 @@ Public Class MenusTests
     End Sub
 
 
-    ' U4: a command longer than 10 characters runs; a shorter one does nothing.
+    ' A command longer than 10 characters runs; a shorter one does nothing.
     <Fact>
     Public Sub ComandoSqlExecutaSoComandoLongo()
         Ambiente.Prepara()
@@ -563,7 +563,7 @@ Public Class MenusTests
         End Try
     End Sub
 
-    ' U5: the month's NF-e list, then the month's CF-e files and the NF-e UniNFe authorised that month, zipped
+    ' The month's NF-e list, then the month's CF-e files and the NF-e UniNFe authorised that month, zipped
     ' and sent by e-mail with the report.
     <Fact>
     Public Sub CompactArqListaEEnviaOsArquivosDoMes()

@@ -1,4 +1,4 @@
-' Pedido: the sales order (V1-V14). Each test works on the default Pedido instance, as the program and
+' Pedido: the sales order. Each test works on the default Pedido instance, as the program and
 ' ImpOrcamento/ApresentaOco/Rota use it, and closes it at the end.
 Public Class PedidoTests
     Private Shared Sub Tecla(ByVal f As Form, ByVal nome As String, ByVal c As Char)
@@ -48,7 +48,7 @@ Public Class PedidoTests
         Return (10000000000L + (Now.Ticks Mod 89999999999L)).ToString
     End Function
 
-    ' V3 by CPF: a registered customer for the order.
+    ' By CPF: a registered customer for the order.
     Private Shared Sub DoCliente(ByVal f As SYREVEL.Pedido)
         Dim cpf = NovoCpf()
         Cliente("CLIENTE PED " & cpf, cpf)
@@ -56,7 +56,7 @@ Public Class PedidoTests
         Tecla(f, "mskCPF_KeyPress", ChrW(13))
     End Sub
 
-    ' V1: Enter on txtPedido holding 0 creates the order (a quote until it is paid).
+    ' Enter on txtPedido holding 0 creates the order (a quote until it is paid).
     Private Shared Function NovoPedido() As SYREVEL.Pedido
         Forma("DINHEIRO PED") : Forma("A PRAZO PED") : Forma("CONTA FUNC PED")
         Dim f = SYREVEL.My.MyProject.Forms.Pedido
@@ -66,7 +66,7 @@ Public Class PedidoTests
         Return f
     End Function
 
-    ' V4 as typed: product text (description or barcode), quantity, Enter on the note.
+    ' As typed: product text (description or barcode), quantity, Enter on the note.
     Private Shared Sub Item(ByVal f As SYREVEL.Pedido, ByVal texto As String, ByVal qtd As String)
         Tecla(f, "txtProduto_KeyPress", texto(0))
         f.txtProduto.Text = texto
@@ -79,7 +79,7 @@ Public Class PedidoTests
         Return CInt(f.txtPedido.Text)
     End Function
 
-    ' V8 as typed: pick the form, Enter, type the amount, Enter (which leaves the field).
+    ' As typed: pick the form, Enter, type the amount, Enter (which leaves the field).
     Private Shared Function Paga(ByVal f As SYREVEL.Pedido, ByVal forma As String, ByVal valor As String, ByVal ParamArray respostas() As Object) As List(Of String)
         f.cmbForma.SelectedItem = forma
         Tecla(f, "cmbForma_KeyPress", ChrW(13))
@@ -99,7 +99,7 @@ Public Class PedidoTests
     End Sub
 
     <Fact>
-    Public Sub V01_NovoPedidoGravaOrcamentoDoConsumidor()
+    Public Sub NovoPedidoGravaOrcamentoDoConsumidor()
         Ambiente.Prepara()
         Dim f = NovoPedido()
         Try
@@ -112,7 +112,7 @@ Public Class PedidoTests
     End Sub
 
     <Fact>
-    Public Sub V02_AbrePedidoERecusaOPedidoAbertoPorOutro()
+    Public Sub AbrePedidoERecusaOPedidoAbertoPorOutro()
         Ambiente.Prepara()
         Dim f = NovoPedido()
         Dim n = Num(f)
@@ -139,7 +139,7 @@ Public Class PedidoTests
     End Sub
 
     <Fact>
-    Public Sub V03_ClientePorCpfPorNomeEEnderecoPeloCep()
+    Public Sub ClientePorCpfPorNomeEEnderecoPeloCep()
         Ambiente.Prepara()
         Dim cpf = NovoCpf(), nome = "CLIENTE PED " & Now.Ticks
         Cliente(nome, cpf)
@@ -169,7 +169,7 @@ Public Class PedidoTests
     End Sub
 
     <Fact>
-    Public Sub V04_ItemPorCodigoComDescontoDeQuantidadeEPorBarrasComCalculadora()
+    Public Sub ItemPorCodigoComDescontoDeQuantidadeEPorBarrasComCalculadora()
         Ambiente.Prepara()
         Dim t = Now.Ticks
         Dim tijolo = Produto("TIJOLO PED " & t, 12.5D)
@@ -199,7 +199,7 @@ Public Class PedidoTests
     End Sub
 
     <Fact>
-    Public Sub V05_AlteraQuantidadeDescontoObservacaoEExcluiItem()
+    Public Sub AlteraQuantidadeDescontoObservacaoEExcluiItem()
         Ambiente.Prepara()
         Dim t = Now.Ticks
         Dim cod = Produto("AREIA PED " & t, 10D)
@@ -223,7 +223,7 @@ Public Class PedidoTests
     End Sub
 
     <Fact>
-    Public Sub V06_DescontoDoPedidoNoLimiteDoNivel()
+    Public Sub DescontoDoPedidoNoLimiteDoNivel()
         Ambiente.Prepara("teste", "3")
         Dim t = Now.Ticks
         Produto("CIMENTO PED " & t, 50D)
@@ -242,7 +242,7 @@ Public Class PedidoTests
     End Sub
 
     <Fact>
-    Public Sub V06_UsaCreditoDoCliente()
+    Public Sub UsaCreditoDoCliente()
         Ambiente.Prepara()
         Dim t = Now.Ticks, cpf = NovoCpf()
         Produto("CAL PED " & t, 50D)
@@ -263,7 +263,7 @@ Public Class PedidoTests
     End Sub
 
     <Fact>
-    Public Sub V07_AtualizaDadosDoPedidoECadastraOCliente()
+    Public Sub AtualizaDadosDoPedidoECadastraOCliente()
         Ambiente.Prepara()
         Dim cpf = NovoCpf(), nome = "NOVO CLIENTE " & Now.Ticks
         Dim f = NovoPedido()
@@ -285,7 +285,7 @@ Public Class PedidoTests
     End Sub
 
     <Fact>
-    Public Sub V08_FechaERecebeEmDinheiroAPrazoEContaDeFuncionario()
+    Public Sub FechaERecebeEmDinheiroAPrazoEContaDeFuncionario()
         Ambiente.Prepara()
         Dim t = Now.Ticks, cpf = NovoCpf()
         Dim cod = Produto("TELHA PED " & t, 10D)
@@ -313,7 +313,7 @@ Public Class PedidoTests
     End Sub
 
     <Fact>
-    Public Sub V09_CancelaPagamentosEPedidoSoSemPagamentos()
+    Public Sub CancelaPagamentosEPedidoSoSemPagamentos()
         Ambiente.Prepara()
         Dim t = Now.Ticks
         Dim cod = Produto("BLOCO PED " & t, 5D)
@@ -339,7 +339,7 @@ Public Class PedidoTests
     End Sub
 
     <Fact>
-    Public Sub V10_AguardaRetiraDesfazEProgramaEntregas()
+    Public Sub AguardaRetiraDesfazEProgramaEntregas()
         Ambiente.Prepara()
         Dim t = Now.Ticks
         Produto("PORTA PED " & t, 100D)
@@ -390,7 +390,7 @@ Public Class PedidoTests
     End Sub
 
     <Fact>
-    Public Sub V11_ImprimeReduzidoEpsonFolhaValeEEnviaPorEmail()
+    Public Sub ImprimeReduzidoEpsonFolhaValeEEnviaPorEmail()
         Ambiente.Prepara()
         Dim t = Now.Ticks
         Produto("VIGA PED " & t, 30D)
@@ -440,7 +440,7 @@ Public Class PedidoTests
     End Sub
 
     <Fact>
-    Public Sub V12_ImpOrcamentoMostraAVistaECartaoEImprime()
+    Public Sub ImpOrcamentoMostraAVistaECartaoEImprime()
         Ambiente.Prepara()
         Dim t = Now.Ticks
         Produto("TUBO PED " & t, 40D)
@@ -467,7 +467,7 @@ Public Class PedidoTests
     End Sub
 
     <Fact>
-    Public Sub V13_ApresentaOcoMostraAsOcorrenciasDoCliente()
+    Public Sub ApresentaOcoMostraAsOcorrenciasDoCliente()
         Ambiente.Prepara()
         Dim cpf = NovoCpf()
         Cliente("CLIENTE OCO " & Now.Ticks, cpf, 0, "Cheque devolvido em 03/2024")
@@ -485,7 +485,7 @@ Public Class PedidoTests
     End Sub
 
     <Fact>
-    Public Sub V14_RotaAbreComOrigemEDestinoEConfereOsCampos()
+    Public Sub RotaAbreComOrigemEDestinoEConfereOsCampos()
         Ambiente.Prepara()
         Dim endereco = Ambiente.Login.wEmpEnder
         Ambiente.Login.wEmpEnder = "Praca da Se 1"

@@ -87,7 +87,7 @@ Public Class WordTests
         Assert.DoesNotContain("#", contrato)
     End Sub
 
-    ' R6: the contract and the record sheet, once filled in, go by mail as attachments.
+    ' The contract and the record sheet, once filled in, go by mail as attachments.
     <Fact>
     Public Sub ContratoEFichaVaoPorEmail()
         Dim inicio = Now.AddSeconds(-1), contrato = ""
