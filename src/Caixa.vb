@@ -395,14 +395,14 @@ Public Class Caixa
         ' Blocks a second comma: typing "," after "12,5" leaves "12,5".
         If e.KeyChar = ","c And InStr(txtValor.Text, ",") <> 0 Then
 
-            e.KeyChar = Chr(0)
+            e.KeyChar = ControlChars.NullChar
             Exit Sub
         End If
         ' Only digits, backspace and one comma get through. Pasted text does not pass through
         ' KeyPress.
-        If (e.KeyChar < "0"c Or e.KeyChar > "9"c) And e.KeyChar <> Chr(8) And e.KeyChar <> ","c Then
+        If (e.KeyChar < "0"c Or e.KeyChar > "9"c) And e.KeyChar <> ControlChars.Back And e.KeyChar <> ","c Then
 
-            e.KeyChar = Chr(0)
+            e.KeyChar = ControlChars.NullChar
             Exit Sub
         End If
     End Sub

@@ -39,7 +39,7 @@ Public Class CancNFe
                 xPrinter += "</inutNFe>" & vbCrLf
                 ' Every single quote becomes a double quote, including the ones around the xJust
                 ' text and any apostrophe in the inserted values.
-                xPrinter = Replace(xPrinter, "'", Chr(34))
+                xPrinter = Replace(xPrinter, "'", ControlChars.Quote)
 
                 objGravarXML.Write(xPrinter)
                 objGravarXML.Close()

@@ -510,8 +510,8 @@ Partial Public Class Clientes
     Private Sub txtInsc_Est_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtInsc_Est.KeyPress
         ' Only 0–9, backspace (Chr(8)) and comma are let through. Setting KeyChar to Chr(0)
         ' discards any other key before it reaches the box.
-        If (e.KeyChar() < Chr(48) Or e.KeyChar() > Chr(57)) And e.KeyChar() <> Chr(8) And e.KeyChar() <> ","c Then    'só número e , e backspace
-            e.KeyChar = Chr(0)
+        If (e.KeyChar() < Chr(48) Or e.KeyChar() > Chr(57)) And e.KeyChar() <> ControlChars.Back And e.KeyChar() <> ","c Then    'só número e , e backspace
+            e.KeyChar = ControlChars.NullChar
 
         End If
     End Sub

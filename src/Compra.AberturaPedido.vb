@@ -421,11 +421,11 @@ Partial Public Class Compra
             e.KeyChar = ","c
         End If
         If e.KeyChar = ","c And InStr(txtPedido.Text, ",") <> 0 Then
-            e.KeyChar = Chr(0)
+            e.KeyChar = ControlChars.NullChar
             Exit Sub
         End If
-        If (e.KeyChar < "0"c Or e.KeyChar > "9"c) And e.KeyChar <> Chr(8) And e.KeyChar <> ","c Then
-            e.KeyChar = Chr(0)
+        If (e.KeyChar < "0"c Or e.KeyChar > "9"c) And e.KeyChar <> ControlChars.Back And e.KeyChar <> ","c Then
+            e.KeyChar = ControlChars.NullChar
         End If
 
     End Sub

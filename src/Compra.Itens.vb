@@ -221,7 +221,7 @@ Partial Public Class Compra
 
         'Permite apenas um ponto no campo
         If (e.KeyChar = ","c And (InStr(txtLoc.Text, ",") <> 0)) Then
-            e.KeyChar = Chr(0)
+            e.KeyChar = ControlChars.NullChar
         End If
     End Sub
 
@@ -238,7 +238,7 @@ Partial Public Class Compra
 
         'Permite apenas um ponto no campo
         If (e.KeyChar = ","c And (InStr(txtCusto.Text, ",") <> 0)) Then
-            e.KeyChar = Chr(0)
+            e.KeyChar = ControlChars.NullChar
         End If
     End Sub
 
@@ -283,7 +283,7 @@ Partial Public Class Compra
 
         'Permite apenas um ponto no campo
         If (e.KeyChar = ","c And (InStr(txticm.Text, ",") <> 0)) Then
-            e.KeyChar = Chr(0)
+            e.KeyChar = ControlChars.NullChar
         End If
     End Sub
 
@@ -368,13 +368,13 @@ Partial Public Class Compra
 
         'Permite apenas um ponto no campo
         If e.KeyChar = ","c And InStr(txtValPago.Text, ",") <> 0 Then
-            e.KeyChar = Chr(0)
+            e.KeyChar = ControlChars.NullChar
         Else
             'valida se o campo recebeu valor numerico. Se não estiver dentro de 0 a 9 e a "," ele não pega, e mantem o campo vazio
             If (e.KeyChar < "0"c Or e.KeyChar > "9"c) And _
-                e.KeyChar <> Chr(8) And e.KeyChar <> ","c Then
+                e.KeyChar <> ControlChars.Back And e.KeyChar <> ","c Then
 
-                e.KeyChar = Chr(0)
+                e.KeyChar = ControlChars.NullChar
             End If
         End If
 
@@ -564,7 +564,7 @@ Partial Public Class Compra
 
         'Permite apenas um ponto no campo
         If (e.KeyChar = ","c And (InStr(txtFrete.Text, ",") <> 0)) Then
-            e.KeyChar = Chr(0)
+            e.KeyChar = ControlChars.NullChar
         End If
     End Sub
 
@@ -582,7 +582,7 @@ Partial Public Class Compra
 
         'Permite apenas um ponto no campo
         If (e.KeyChar = ","c And (InStr(txtDescarga.Text, ",") <> 0)) Then
-            e.KeyChar = Chr(0)
+            e.KeyChar = ControlChars.NullChar
         End If
     End Sub
 

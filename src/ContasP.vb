@@ -263,9 +263,9 @@ Public Class ContasP
             e.KeyChar = ","
         End If
         If e.KeyChar = "," And InStr(sender.Text, ",") <> 0 Then
-            e.KeyChar = Chr(0)
+            e.KeyChar = ControlChars.NullChar
         ElseIf (e.KeyChar < "0" Or e.KeyChar > "9") And Not e.KeyChar = Convert.ToChar(Keys.Back) And Not e.KeyChar = "," Then
-            e.KeyChar = Chr(0)
+            e.KeyChar = ControlChars.NullChar
         End If
     End Sub
 

@@ -55,7 +55,7 @@ Partial Public Class Cupom
                 Cmd = Cmd & "xJust|" & Trim(Me.txtMotCancelamento.Text).Replace("Ã", "A").Replace("Ç", "C") & vbNewLine
                 ' This runs over the whole file text, so any single quote typed in the reason is
                 ' written as a double quote.
-                Cmd = Replace(Cmd, "'", Chr(34))
+                Cmd = Replace(Cmd, "'", ControlChars.Quote)
                 arq.Write(Cmd)
                 arq.Close()
                 arqUsuDados.Write(Cmd)

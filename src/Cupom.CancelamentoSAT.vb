@@ -53,7 +53,7 @@ Partial Public Class Cupom
                     ' The template uses single quotes so it can be written without doubled quotes,
                     ' and this turns them into double quotes. Any apostrophe in the CPF/CNPJ text
                     ' or the combo text also becomes a double quote.
-                    cpfdest = Replace(cpfdest, "'", Chr(34))
+                    cpfdest = Replace(cpfdest, "'", ControlChars.Quote)
 
                     arq.Write(cpfdest)
                     arq.Close()

@@ -342,10 +342,10 @@ Partial Public Class Cupom
         End If
 
         If e.KeyChar = "," And InStr(txtPedido.Text, ",") <> 0 Then
-            e.KeyChar = Chr(0)
+            e.KeyChar = ControlChars.NullChar
 
         ElseIf (e.KeyChar < "0" Or e.KeyChar > "9") And e.KeyChar <> vbBack And e.KeyChar <> "," Then
-            e.KeyChar = Chr(0)
+            e.KeyChar = ControlChars.NullChar
         End If
 
     End Sub

@@ -311,7 +311,7 @@ Partial Public Class Cupom
 
                             ' As in the NFC-e branch, all single quotes become double quotes,
                             ' turning the attribute delimiters into standard XML quotes.
-                            sP1 = Replace(sP1, "'", Chr(34))
+                            sP1 = Replace(sP1, "'", ControlChars.Quote)
 
                             Arq.Write(sP1)
                             Arq.Close()
@@ -1059,7 +1059,7 @@ Partial Public Class Cupom
                             ' including any inside inserted values. Attributes are therefore
                             ' written with single quotes above, and field text must not carry
                             ' quotes of either kind.
-                            sqlGerOBs = Replace(sqlGerOBs, "'", Chr(34))
+                            sqlGerOBs = Replace(sqlGerOBs, "'", ControlChars.Quote)
 
                             ' The same XML is written to the startup folder and to the folder in
                             ' Login.wLocalNFe.

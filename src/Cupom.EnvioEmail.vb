@@ -65,9 +65,9 @@ Partial Public Class Cupom
 
         ' Only one comma is allowed. Setting KeyChar to Chr(0) drops the key.
         If e.KeyChar = Chr(44) And (InStr(txtFrete.Text, ",") <> 0) Then
-            e.KeyChar = Chr(0)
-        ElseIf (e.KeyChar < Chr(48) Or e.KeyChar > Chr(57)) And e.KeyChar <> Chr(8) And e.KeyChar <> Chr(44) Then
-            e.KeyChar = Chr(0)
+            e.KeyChar = ControlChars.NullChar
+        ElseIf (e.KeyChar < Chr(48) Or e.KeyChar > Chr(57)) And e.KeyChar <> ControlChars.Back And e.KeyChar <> Chr(44) Then
+            e.KeyChar = ControlChars.NullChar
         End If
     End Sub
 
@@ -86,9 +86,9 @@ Partial Public Class Cupom
         End If
 
         If e.KeyChar = Chr(44) And (InStr(txtVolumeTransp.Text, ",") <> 0) Then
-            e.KeyChar = Chr(0)
-        ElseIf (e.KeyChar < Chr(48) Or e.KeyChar > Chr(57)) And e.KeyChar <> Chr(8) And e.KeyChar <> Chr(44) Then
-            e.KeyChar = Chr(0)
+            e.KeyChar = ControlChars.NullChar
+        ElseIf (e.KeyChar < Chr(48) Or e.KeyChar > Chr(57)) And e.KeyChar <> ControlChars.Back And e.KeyChar <> Chr(44) Then
+            e.KeyChar = ControlChars.NullChar
         End If
     End Sub
 
@@ -107,9 +107,9 @@ Partial Public Class Cupom
         End If
 
         If e.KeyChar = Chr(44) And (InStr(txtPesoTransp.Text, ",") <> 0) Then
-            e.KeyChar = Chr(0)
-        ElseIf (e.KeyChar < Chr(48) Or e.KeyChar > Chr(57)) And e.KeyChar <> Chr(8) And e.KeyChar <> Chr(44) Then
-            e.KeyChar = Chr(0)
+            e.KeyChar = ControlChars.NullChar
+        ElseIf (e.KeyChar < Chr(48) Or e.KeyChar > Chr(57)) And e.KeyChar <> ControlChars.Back And e.KeyChar <> Chr(44) Then
+            e.KeyChar = ControlChars.NullChar
         End If
     End Sub
 
@@ -129,9 +129,9 @@ Partial Public Class Cupom
         End If
 
         If e.KeyChar = Chr(44) And (InStr(txtDespAdic.Text, ",") <> 0) Then
-            e.KeyChar = Chr(0)
-        ElseIf (e.KeyChar < Chr(48) Or e.KeyChar > Chr(57)) And e.KeyChar <> Chr(8) And e.KeyChar <> Chr(44) Then
-            e.KeyChar = Chr(0)
+            e.KeyChar = ControlChars.NullChar
+        ElseIf (e.KeyChar < Chr(48) Or e.KeyChar > Chr(57)) And e.KeyChar <> ControlChars.Back And e.KeyChar <> Chr(44) Then
+            e.KeyChar = ControlChars.NullChar
         End If
     End Sub
 

@@ -146,7 +146,7 @@ Partial Public Class Cupom
                     primLinha = primLinha & "xCondUso|A Carta de Correcao e disciplinada pelo paragrafo 1o-A do art. 7o do Convenio S/N, de 15 de dezembro de 1970 e pode ser utilizada para regularizacao de erro ocorrido na emissao de documento fiscal, desde que o erro nao esteja relacionado com: I - as variaveis que determinam o valor do imposto tais como: base de calculo, aliquota, diferenca de preco, quantidade, valor da operacao ou da prestacao; II - a correcao de dados cadastrais que implique mudanca do remetente ou do destinatario; III - a data de emissao ou de saida." & vbNewLine
                     ' This runs over the whole text, so a single quote typed in the correction
                     ' reaches the file as a double quote.
-                    primLinha = Replace(primLinha, "'", Chr(34))
+                    primLinha = Replace(primLinha, "'", ControlChars.Quote)
                     log2.Write(primLinha)
                     log2.Close()
                     ' A failed write of the wLocalNFe copy is ignored. The message, the log entry,

@@ -594,7 +594,7 @@ Partial Public Class Cupom
                     ' attributes above are written with single quotes for that reason. This is why
                     ' apostrophes are stripped from user text in names and addresses: one left in
                     ' would turn into a stray double quote in the file.
-                    wxml = Replace(wxml, "'", Chr(34))
+                    wxml = Replace(wxml, "'", ControlChars.Quote)
                     ArquivoE = New StreamWriter(Login.wLocalNFeVali + "\NFe" + digito("35" + Format(Date.Now, "yy") + Format(Date.Now, "MM") + Login.wEmpreCnpj.Replace(".", "").Replace("/", "").Replace("-", "").Replace(" ", "") + "55001" + "000000000".Substring(0, 9 - txtNumNota.Text.Length) + txtNumNota.Text + "1" + "00000000".Substring(0, 8 - txtPedido.Text.Length) + txtPedido.Text) + "-" + "nfe.xml")
                     ArquivoE.Write(wxml)
                     ArquivoE.Close()

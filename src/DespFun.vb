@@ -404,11 +404,11 @@ Public Class DespFun
         End If
         If e.KeyChar = "," And InStr(txtValor.Text, ",") <> 0 Then
             ' Chr(0) discards the key.
-            e.KeyChar = Chr(0)
+            e.KeyChar = ControlChars.NullChar
         Else
             ' Backspace, Chr(8), is let through so the user can still edit the value.
-            If (e.KeyChar < "0" Or e.KeyChar > "9") And e.KeyChar <> Chr(8) And e.KeyChar <> "," Then
-                e.KeyChar = Chr(0)
+            If (e.KeyChar < "0" Or e.KeyChar > "9") And e.KeyChar <> ControlChars.Back And e.KeyChar <> "," Then
+                e.KeyChar = ControlChars.NullChar
             End If
         End If
     End Sub

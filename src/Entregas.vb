@@ -850,14 +850,14 @@ Public Class Entregas
                     ' This listing ends most lines with LF followed by CR, the reverse of the
                     ' vbCrLf used in the route and voucher texts. It also skips their upper-casing
                     ' and accent replacement.
-                    Texto = Texto & "----------------------------------------------" & Chr(10) & Chr(13)
+                    Texto = Texto & "----------------------------------------------" & ControlChars.Lf & ControlChars.Cr
                     Texto = Texto & Login.wEmpreNome & vbCrLf 'Imprime o Nome da Empresa
                     Texto = Texto & Login.wEmpEnder & vbCrLf
                     Texto = Texto & "   " & Login.wEmpTel & " / " & Login.wEmpCel & vbCrLf
-                    Texto = Texto & "----------------------------------------------" & Chr(10) & Chr(13)
-                    Texto = Texto & "     Relacao de Pedidos para Data" & Chr(10) & Chr(13)
-                    Texto = Texto & "  " & dtpData.Text & Chr(10) & Chr(13)
-                    Texto = Texto & "----------------------------------------------" & Chr(10) & Chr(13)
+                    Texto = Texto & "----------------------------------------------" & ControlChars.Lf & ControlChars.Cr
+                    Texto = Texto & "     Relacao de Pedidos para Data" & ControlChars.Lf & ControlChars.Cr
+                    Texto = Texto & "  " & dtpData.Text & ControlChars.Lf & ControlChars.Cr
+                    Texto = Texto & "----------------------------------------------" & ControlChars.Lf & ControlChars.Cr
                     While wdados <= Dgv.RowCount - 1
                         L = L + 1
                         Dim pedido As String = Dgv.Rows(wdados).Cells(0).Value
@@ -877,28 +877,28 @@ Public Class Entregas
                         If Endereco.Length > 30 Then
                             Endereco = Endereco.Substring(0, 30)
                         End If
-                        Texto = Texto & pedido & " - " & Endereco & " " & Chr(10) & Chr(13)
+                        Texto = Texto & pedido & " - " & Endereco & " " & ControlChars.Lf & ControlChars.Cr
 
-                        Texto = Texto & Bairro & "  " & cep & Chr(10) & Chr(13)
-                        Texto = Texto & "----------------------------------------------" & Chr(10) & Chr(13)
+                        Texto = Texto & Bairro & "  " & cep & ControlChars.Lf & ControlChars.Cr
+                        Texto = Texto & "----------------------------------------------" & ControlChars.Lf & ControlChars.Cr
                         wdados = wdados + 1
                     End While
-                    Texto = Texto & " " & Chr(10) & Chr(13)
-                    Texto = Texto & " " & Chr(10) & Chr(13)
-                    Texto = Texto & " " & Chr(10) & Chr(13)
-                    Texto = Texto & " " & Chr(10) & Chr(13)
-                    Texto = Texto & "Emitido por : " & Login.UsernameTextBox.Text & Chr(10) & Chr(13)
+                    Texto = Texto & " " & ControlChars.Lf & ControlChars.Cr
+                    Texto = Texto & " " & ControlChars.Lf & ControlChars.Cr
+                    Texto = Texto & " " & ControlChars.Lf & ControlChars.Cr
+                    Texto = Texto & " " & ControlChars.Lf & ControlChars.Cr
+                    Texto = Texto & "Emitido por : " & Login.UsernameTextBox.Text & ControlChars.Lf & ControlChars.Cr
                     Texto = Texto & " " & vbCrLf
                     Texto = Texto & " Terminal.." & System.Net.Dns.GetHostName() & vbCrLf
-                    Texto = Texto & " " & Chr(10) & Chr(13)
-                    Texto = Texto & " " & Chr(10) & Chr(13)
-                    Texto = Texto & " " & Chr(10) & Chr(13)
-                    Texto = Texto & " " & Chr(10) & Chr(13)
-                    Texto = Texto & " " & Chr(10) & Chr(13)
-                    Texto = Texto & " " & Chr(10) & Chr(13)
-                    Texto = Texto & " " & Chr(10) & Chr(13)
-                    Texto = Texto & " " & Chr(10) & Chr(13)
-                    Texto = Texto & "----------------------------------------------" & Chr(10) & Chr(13)
+                    Texto = Texto & " " & ControlChars.Lf & ControlChars.Cr
+                    Texto = Texto & " " & ControlChars.Lf & ControlChars.Cr
+                    Texto = Texto & " " & ControlChars.Lf & ControlChars.Cr
+                    Texto = Texto & " " & ControlChars.Lf & ControlChars.Cr
+                    Texto = Texto & " " & ControlChars.Lf & ControlChars.Cr
+                    Texto = Texto & " " & ControlChars.Lf & ControlChars.Cr
+                    Texto = Texto & " " & ControlChars.Lf & ControlChars.Cr
+                    Texto = Texto & " " & ControlChars.Lf & ControlChars.Cr
+                    Texto = Texto & "----------------------------------------------" & ControlChars.Lf & ControlChars.Cr
                     If Val(Login.wModeloImpressora) = 7 Then 'EPSON SP300
                         Texto = Texto & Chr(27) & Chr(105) & vbCrLf
                     Else 'Generica

@@ -197,7 +197,7 @@ Public Class Estoque
             wdados = 0
             Try
                 a = Clipboard.GetText
-                strMultiLine = a.Split(Chr(13))
+                strMultiLine = a.Split(ControlChars.Cr)
 
                 For Each strLine In strMultiLine
                     If wdados > 0 Then

@@ -55,7 +55,7 @@ Partial Public Class FechaCupom
                     ' Single quotes in the template become double quotes here, so the chCanc
                     ' attribute ends up double-quoted. Any apostrophe inside the receipt key or
                     ' Login.wEmpreCVSAT is turned into a double quote as well.
-                    wtxtGerar = Replace(wtxtGerar, "'", Chr(34))
+                    wtxtGerar = Replace(wtxtGerar, "'", ControlChars.Quote)
                     ImpCanc.Write(wtxtGerar)
                     ImpCanc.Close()
                     retCS = ""

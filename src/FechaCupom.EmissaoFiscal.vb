@@ -149,7 +149,7 @@ Partial Public Class FechaCupom
                                     notaReceb &= "      <det nItem='" & wdados + 1 & "'>" & vbNewLine
                                     notaReceb &= "         <prod>" & vbNewLine
                                     notaReceb &= "            <cProd>" & dgvItens.Rows(wdados).Cells(10).Value & "</cProd>" & vbNewLine
-                                    notaReceb &= "            <xProd>" & Trim(CStr(dgvItens.Rows(wdados).Cells(1).Value).Replace("&", "e").Replace("ê", "e").Replace("ç", "c").Replace("á", "a").Replace("ã", "a").Replace("'", "").Replace(Chr(34), "")) & "</xProd>" & vbNewLine
+                                    notaReceb &= "            <xProd>" & Trim(CStr(dgvItens.Rows(wdados).Cells(1).Value).Replace("&", "e").Replace("ê", "e").Replace("ç", "c").Replace("á", "a").Replace("ã", "a").Replace("'", "").Replace(ControlChars.Quote, "")) & "</xProd>" & vbNewLine
                                     ' An NCM shorter than eight characters is sent as eight zeros.
                                     If CStr(dgvItens.Rows(wdados).Cells(12).Value).Length < 8 Then
                                         notaReceb &= "            <NCM>00000000</NCM>" & vbNewLine
@@ -261,7 +261,7 @@ Partial Public Class FechaCupom
                             ' single-quoted attributes into double-quoted ones. This is why
                             ' product names have their apostrophes and quotes removed before being
                             ' added.
-                            notaReceb = Replace(notaReceb, "'", Chr(34))
+                            notaReceb = Replace(notaReceb, "'", ControlChars.Quote)
                             Dim val As String
                             'PASSA O DADO SUBSTITUIDO PARA A VARIÁVEL VAL
                             val = notaReceb.ToString
@@ -757,9 +757,9 @@ Partial Public Class FechaCupom
                                     ' without gaps.
                                     notaRecebuUni &= "      <det nItem='" & conts & "'>" & vbNewLine
                                     notaRecebuUni &= "         <prod>" & vbNewLine
-                                    notaRecebuUni &= "            <cProd>" & Trim(CStr(dgvItens.Rows(wdados).Cells(10).Value).Replace("&", "e").Replace("'", "").Replace(Chr(34), "")) & "</cProd>" & vbNewLine
+                                    notaRecebuUni &= "            <cProd>" & Trim(CStr(dgvItens.Rows(wdados).Cells(10).Value).Replace("&", "e").Replace("'", "").Replace(ControlChars.Quote, "")) & "</cProd>" & vbNewLine
                                     notaRecebuUni &= "            <cEAN>SEM GTIN</cEAN>" & vbNewLine
-                                    notaRecebuUni &= "            <xProd>" & CStr(dgvItens.Rows(wdados).Cells(1).Value).Replace("&", "e").Replace("ê", "e").Replace("ç", "c").Replace("á", "a").Replace("ã", "a").Replace(Chr(34), "") & "</xProd>" & vbNewLine
+                                    notaRecebuUni &= "            <xProd>" & CStr(dgvItens.Rows(wdados).Cells(1).Value).Replace("&", "e").Replace("ê", "e").Replace("ç", "c").Replace("á", "a").Replace("ã", "a").Replace(ControlChars.Quote, "") & "</xProd>" & vbNewLine
                                     notaRecebuUni &= "            <NCM>" & dgvItens.Rows(wdados).Cells(12).Value & "</NCM>" & vbNewLine
                                     notaRecebuUni &= "            <CFOP>5102</CFOP>" & vbNewLine
                                     notaRecebuUni &= "            <uCom>" & dgvItens.Rows(wdados).Cells(2).Value & "</uCom>" & vbNewLine
@@ -986,7 +986,7 @@ Partial Public Class FechaCupom
 
                             ' Same quote swap as in the receipt path. Text values added above with
                             ' an apostrophe would also have it turned into a double quote.
-                            notaRecebuUni = Replace(notaRecebuUni, "'", Chr(34))
+                            notaRecebuUni = Replace(notaRecebuUni, "'", ControlChars.Quote)
                             ' The same XML goes to both files.
                             streamWriter.Write(notaRecebuUni)
                             streamWriter.Close()

@@ -35,7 +35,7 @@ Partial Public Class FechaCupom
     Private Sub txtPedido_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtPedido.KeyPress
 
         ' Enter is not a digit, so it is swallowed here too. The Enter branch below still runs.
-        If Not Char.IsNumber(e.KeyChar) AndAlso e.KeyChar <> ChrW(8) Then
+        If Not Char.IsNumber(e.KeyChar) AndAlso e.KeyChar <> ControlChars.Back Then
             e.Handled = True
         End If
 
@@ -143,7 +143,7 @@ Partial Public Class FechaCupom
                 e.KeyChar = ""
                 Exit Sub
             End If
-            If (e.KeyChar < "0" Or e.KeyChar > "9") And (e.KeyChar <> ChrW(8)) And (e.KeyChar <> ",") Then
+            If (e.KeyChar < "0" Or e.KeyChar > "9") And (e.KeyChar <> ControlChars.Back) And (e.KeyChar <> ",") Then
                 e.KeyChar = ""
             Else
             End If

@@ -884,12 +884,12 @@ Public Class Ferias
         If e.KeyChar = "."c Then e.KeyChar = ","c
         'Só pode ter 1 vírgula
         If e.KeyChar = ","c And
-        (InStr(txtJan.Text, ",") <> 0) Then e.KeyChar = Chr(0)
+        (InStr(txtJan.Text, ",") <> 0) Then e.KeyChar = ControlChars.NullChar
         'Só aceita números, Backspace e Vírgula
         If ((e.KeyChar < "0"c) Or
         (e.KeyChar > "9"c)) And
-        (e.KeyChar <> Chr(8)) And
-        (e.KeyChar <> ","c) Then e.KeyChar = Chr(0)
+        (e.KeyChar <> ControlChars.Back) And
+        (e.KeyChar <> ","c) Then e.KeyChar = ControlChars.NullChar
     End Sub
 
     Private Sub txtFev_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtFev.KeyPress
@@ -902,12 +902,12 @@ Public Class Ferias
         If e.KeyChar = "."c Then e.KeyChar = ","c
         'Só pode ter 1 vírgula
         If e.KeyChar = ","c And
-        (InStr(txtFev.Text, ",") <> 0) Then e.KeyChar = Chr(0)
+        (InStr(txtFev.Text, ",") <> 0) Then e.KeyChar = ControlChars.NullChar
         'Só aceita números, Backspace e Vírgula
         If ((e.KeyChar < "0"c) Or
         (e.KeyChar > "9"c)) And
-        (e.KeyChar <> Chr(8)) And
-        (e.KeyChar <> ","c) Then e.KeyChar = Chr(0)
+        (e.KeyChar <> ControlChars.Back) And
+        (e.KeyChar <> ","c) Then e.KeyChar = ControlChars.NullChar
     End Sub
     Private Sub txtMar_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtMar.KeyPress
         If e.KeyChar = Convert.ToChar(13) Then
@@ -919,12 +919,12 @@ Public Class Ferias
         If e.KeyChar = "."c Then e.KeyChar = ","c
         'Só pode ter 1 vírgula
         If e.KeyChar = ","c And
-        (InStr(txtMar.Text, ",") <> 0) Then e.KeyChar = Chr(0)
+        (InStr(txtMar.Text, ",") <> 0) Then e.KeyChar = ControlChars.NullChar
         'Só aceita números, Backspace e Vírgula
         If ((e.KeyChar < "0"c) Or
         (e.KeyChar > "9"c)) And
-        (e.KeyChar <> Chr(8)) And
-        (e.KeyChar <> ","c) Then e.KeyChar = Chr(0)
+        (e.KeyChar <> ControlChars.Back) And
+        (e.KeyChar <> ","c) Then e.KeyChar = ControlChars.NullChar
     End Sub
     Private Sub txtAbr_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtAbr.KeyPress
         If e.KeyChar = Convert.ToChar(13) Then
@@ -936,12 +936,12 @@ Public Class Ferias
         If e.KeyChar = "."c Then e.KeyChar = ","c
         'Só pode ter 1 vírgula
         If e.KeyChar = ","c And
-        (InStr(txtAbr.Text, ",") <> 0) Then e.KeyChar = Chr(0)
+        (InStr(txtAbr.Text, ",") <> 0) Then e.KeyChar = ControlChars.NullChar
         'Só aceita números, Backspace e Vírgula
         If ((e.KeyChar < "0"c) Or
         (e.KeyChar > "9"c)) And
-        (e.KeyChar <> Chr(8)) And
-        (e.KeyChar <> ","c) Then e.KeyChar = Chr(0)
+        (e.KeyChar <> ControlChars.Back) And
+        (e.KeyChar <> ","c) Then e.KeyChar = ControlChars.NullChar
     End Sub
     Private Sub txtMai_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtMai.KeyPress
         If e.KeyChar = Convert.ToChar(13) Then
@@ -953,12 +953,12 @@ Public Class Ferias
         If e.KeyChar = "."c Then e.KeyChar = ","c
         'Só pode ter 1 vírgula
         If e.KeyChar = ","c And
-        (InStr(txtMai.Text, ",") <> 0) Then e.KeyChar = Chr(0)
+        (InStr(txtMai.Text, ",") <> 0) Then e.KeyChar = ControlChars.NullChar
         'Só aceita números, Backspace e Vírgula
         If ((e.KeyChar < "0"c) Or
         (e.KeyChar > "9"c)) And
-        (e.KeyChar <> Chr(8)) And
-        (e.KeyChar <> ","c) Then e.KeyChar = Chr(0)
+        (e.KeyChar <> ControlChars.Back) And
+        (e.KeyChar <> ","c) Then e.KeyChar = ControlChars.NullChar
     End Sub
 
     Private Sub txtJun_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtJun.KeyPress
@@ -971,12 +971,12 @@ Public Class Ferias
         If e.KeyChar = "."c Then e.KeyChar = ","c
         'Só pode ter 1 vírgula
         If e.KeyChar = ","c And
-        (InStr(txtJun.Text, ",") <> 0) Then e.KeyChar = Chr(0)
+        (InStr(txtJun.Text, ",") <> 0) Then e.KeyChar = ControlChars.NullChar
         'Só aceita números, Backspace e Vírgula
         If ((e.KeyChar < "0"c) Or
         (e.KeyChar > "9"c)) And
-        (e.KeyChar <> Chr(8)) And
-        (e.KeyChar <> ","c) Then e.KeyChar = Chr(0)
+        (e.KeyChar <> ControlChars.Back) And
+        (e.KeyChar <> ","c) Then e.KeyChar = ControlChars.NullChar
     End Sub
     Private Sub txtJul_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtJul.KeyPress
         If e.KeyChar = Convert.ToChar(13) Then
@@ -988,12 +988,12 @@ Public Class Ferias
         If e.KeyChar = "."c Then e.KeyChar = ","c
         'Só pode ter 1 vírgula
         If e.KeyChar = ","c And
-        (InStr(txtJul.Text, ",") <> 0) Then e.KeyChar = Chr(0)
+        (InStr(txtJul.Text, ",") <> 0) Then e.KeyChar = ControlChars.NullChar
         'Só aceita números, Backspace e Vírgula
         If ((e.KeyChar < "0"c) Or
         (e.KeyChar > "9"c)) And
-        (e.KeyChar <> Chr(8)) And
-        (e.KeyChar <> ","c) Then e.KeyChar = Chr(0)
+        (e.KeyChar <> ControlChars.Back) And
+        (e.KeyChar <> ","c) Then e.KeyChar = ControlChars.NullChar
     End Sub
     Private Sub txtAgo_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtAgo.KeyPress
         If e.KeyChar = Convert.ToChar(13) Then
@@ -1005,12 +1005,12 @@ Public Class Ferias
         If e.KeyChar = "."c Then e.KeyChar = ","c
         'Só pode ter 1 vírgula
         If e.KeyChar = ","c And
-        (InStr(txtAgo.Text, ",") <> 0) Then e.KeyChar = Chr(0)
+        (InStr(txtAgo.Text, ",") <> 0) Then e.KeyChar = ControlChars.NullChar
         'Só aceita números, Backspace e Vírgula
         If ((e.KeyChar < "0"c) Or
         (e.KeyChar > "9"c)) And
-        (e.KeyChar <> Chr(8)) And
-        (e.KeyChar <> ","c) Then e.KeyChar = Chr(0)
+        (e.KeyChar <> ControlChars.Back) And
+        (e.KeyChar <> ","c) Then e.KeyChar = ControlChars.NullChar
     End Sub
     Private Sub txtSet_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtSet.KeyPress
         If e.KeyChar = Convert.ToChar(13) Then
@@ -1022,12 +1022,12 @@ Public Class Ferias
         If e.KeyChar = "."c Then e.KeyChar = ","c
         'Só pode ter 1 vírgula
         If e.KeyChar = ","c And
-        (InStr(txtSet.Text, ",") <> 0) Then e.KeyChar = Chr(0)
+        (InStr(txtSet.Text, ",") <> 0) Then e.KeyChar = ControlChars.NullChar
         'Só aceita números, Backspace e Vírgula
         If ((e.KeyChar < "0"c) Or
         (e.KeyChar > "9"c)) And
-        (e.KeyChar <> Chr(8)) And
-        (e.KeyChar <> ","c) Then e.KeyChar = Chr(0)
+        (e.KeyChar <> ControlChars.Back) And
+        (e.KeyChar <> ","c) Then e.KeyChar = ControlChars.NullChar
     End Sub
     Private Sub txtOut_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtOut.KeyPress
         If e.KeyChar = Convert.ToChar(13) Then
@@ -1039,12 +1039,12 @@ Public Class Ferias
         If e.KeyChar = "."c Then e.KeyChar = ","c
         'Só pode ter 1 vírgula
         If e.KeyChar = ","c And
-        (InStr(txtOut.Text, ",") <> 0) Then e.KeyChar = Chr(0)
+        (InStr(txtOut.Text, ",") <> 0) Then e.KeyChar = ControlChars.NullChar
         'Só aceita números, Backspace e Vírgula
         If ((e.KeyChar < "0"c) Or
         (e.KeyChar > "9"c)) And
-        (e.KeyChar <> Chr(8)) And
-        (e.KeyChar <> ","c) Then e.KeyChar = Chr(0)
+        (e.KeyChar <> ControlChars.Back) And
+        (e.KeyChar <> ","c) Then e.KeyChar = ControlChars.NullChar
     End Sub
     Private Sub txtNov_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtNov.KeyPress
         If e.KeyChar = Convert.ToChar(13) Then
@@ -1056,12 +1056,12 @@ Public Class Ferias
         If e.KeyChar = "."c Then e.KeyChar = ","c
         'Só pode ter 1 vírgula
         If e.KeyChar = ","c And
-        (InStr(txtNov.Text, ",") <> 0) Then e.KeyChar = Chr(0)
+        (InStr(txtNov.Text, ",") <> 0) Then e.KeyChar = ControlChars.NullChar
         'Só aceita números, Backspace e Vírgula
         If ((e.KeyChar < "0"c) Or
         (e.KeyChar > "9"c)) And
-        (e.KeyChar <> Chr(8)) And
-        (e.KeyChar <> ","c) Then e.KeyChar = Chr(0)
+        (e.KeyChar <> ControlChars.Back) And
+        (e.KeyChar <> ","c) Then e.KeyChar = ControlChars.NullChar
     End Sub
     Private Sub txtDez_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtDez.KeyPress
         If e.KeyChar = Convert.ToChar(13) Then
@@ -1073,11 +1073,11 @@ Public Class Ferias
         If e.KeyChar = "."c Then e.KeyChar = ","c
         'Só pode ter 1 vírgula
         If e.KeyChar = ","c And
-        (InStr(txtDez.Text, ",") <> 0) Then e.KeyChar = Chr(0)
+        (InStr(txtDez.Text, ",") <> 0) Then e.KeyChar = ControlChars.NullChar
         'Só aceita números, Backspace e Vírgula
         If ((e.KeyChar < "0"c) Or
         (e.KeyChar > "9"c)) And
-        (e.KeyChar <> Chr(8)) And
-        (e.KeyChar <> ","c) Then e.KeyChar = Chr(0)
+        (e.KeyChar <> ControlChars.Back) And
+        (e.KeyChar <> ","c) Then e.KeyChar = ControlChars.NullChar
     End Sub
 End Class

@@ -665,7 +665,7 @@ Public Class FolhaPgto
         End If
         If e.KeyChar = "," And InStr(txtValor.Text, ",") <> 0 Then
             e.KeyChar = ""
-        ElseIf (e.KeyChar < "0" Or e.KeyChar > "9") And e.KeyChar <> Chr(8) And e.KeyChar <> "," Then
+        ElseIf (e.KeyChar < "0" Or e.KeyChar > "9") And e.KeyChar <> ControlChars.Back And e.KeyChar <> "," Then
             e.KeyChar = ""
         End If
     End Sub
@@ -691,7 +691,7 @@ Public Class FolhaPgto
         End If
         If e.KeyChar = "," And InStr(txtComissao.Text, ",") <> 0 Then
             e.KeyChar = ""
-        ElseIf (e.KeyChar < "0" Or e.KeyChar > "9") And e.KeyChar <> Chr(8) And e.KeyChar <> "," Then
+        ElseIf (e.KeyChar < "0" Or e.KeyChar > "9") And e.KeyChar <> ControlChars.Back And e.KeyChar <> "," Then
             e.KeyChar = ""
         End If
     End Sub

@@ -378,10 +378,10 @@ Public Class FormaPgto
             e.KeyChar = ","
         End If
         If e.KeyChar = "," And InStr(txtDesconto.Text, ",") <> 0 Then
-            e.KeyChar = Chr(0)
+            e.KeyChar = ControlChars.NullChar
         Else
-            If (e.KeyChar < "0" Or e.KeyChar > "9") And e.KeyChar <> Chr(8) And e.KeyChar <> "," Then
-                e.KeyChar = Chr(0)
+            If (e.KeyChar < "0" Or e.KeyChar > "9") And e.KeyChar <> ControlChars.Back And e.KeyChar <> "," Then
+                e.KeyChar = ControlChars.NullChar
             End If
         End If
     End Sub
@@ -391,10 +391,10 @@ Public Class FormaPgto
             e.KeyChar = ","
         End If
         If e.KeyChar = "," And InStr(txtAluguel.Text, ",") <> 0 Then
-            e.KeyChar = Chr(0)
+            e.KeyChar = ControlChars.NullChar
         Else
-            If (e.KeyChar < "0" Or e.KeyChar > "9") And e.KeyChar <> Chr(8) And e.KeyChar <> "," Then
-                e.KeyChar = Chr(0)
+            If (e.KeyChar < "0" Or e.KeyChar > "9") And e.KeyChar <> ControlChars.Back And e.KeyChar <> "," Then
+                e.KeyChar = ControlChars.NullChar
             End If
         End If
     End Sub
@@ -404,10 +404,10 @@ Public Class FormaPgto
             e.KeyChar = ","
         End If
         If e.KeyChar = "," And InStr(txtTaxa.Text, ",") <> 0 Then
-            e.KeyChar = Chr(0)
+            e.KeyChar = ControlChars.NullChar
         Else
-            If (e.KeyChar < "0" Or e.KeyChar > "9") And e.KeyChar <> Chr(8) And e.KeyChar <> "," Then
-                e.KeyChar = Chr(0)
+            If (e.KeyChar < "0" Or e.KeyChar > "9") And e.KeyChar <> ControlChars.Back And e.KeyChar <> "," Then
+                e.KeyChar = ControlChars.NullChar
             End If
         End If
     End Sub

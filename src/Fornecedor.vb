@@ -454,9 +454,9 @@ Public Class Fornecedor
         ' Allows only digits, backspace and a single comma. Setting KeyChar to Chr(0) discards the
         ' key.
         If (e.KeyChar = "," And InStr(txtValPgto.Text, ",") <> 0) Then
-            e.KeyChar = Chr(0)
+            e.KeyChar = ControlChars.NullChar
         ElseIf ((e.KeyChar < "0" Or e.KeyChar > "9") And e.KeyChar <> Chr(Keys.Back) And e.KeyChar <> ",") Then
-            e.KeyChar = Chr(0)
+            e.KeyChar = ControlChars.NullChar
         End If
     End Sub
 

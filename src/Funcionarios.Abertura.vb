@@ -403,7 +403,7 @@ Partial Public Class Funcionarios
         ' typed as a comma or a period.
         If e.KeyChar = ","c And InStr(txtSalario.Text, ",") <> 0 Then                'permite apenas um separador decimal
             e.KeyChar = ""
-        ElseIf (e.KeyChar < "0"c Or e.KeyChar > "9"c) And e.KeyChar <> Chr(8) And e.KeyChar <> ","c Then     'obriga apenas numero
+        ElseIf (e.KeyChar < "0"c Or e.KeyChar > "9"c) And e.KeyChar <> ControlChars.Back And e.KeyChar <> ","c Then     'obriga apenas numero
             e.KeyChar = ""
         End If
 

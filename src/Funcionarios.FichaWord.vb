@@ -380,9 +380,9 @@ Partial Public Class Funcionarios
         ' Only one comma is allowed. The check looks at the whole current text, including any
         ' selected part about to be replaced. Chr(0) makes the text box ignore the key.
         If e.KeyChar = ","c And InStr(txtComissao.Text, ",") <> 0 Then
-            e.KeyChar = Chr(0)
-        ElseIf (e.KeyChar < "0"c Or e.KeyChar > "9"c) And e.KeyChar <> ChrW(8) And e.KeyChar <> ","c Then
-            e.KeyChar = Chr(0)
+            e.KeyChar = ControlChars.NullChar
+        ElseIf (e.KeyChar < "0"c Or e.KeyChar > "9"c) And e.KeyChar <> ControlChars.Back And e.KeyChar <> ","c Then
+            e.KeyChar = ControlChars.NullChar
         End If
 
     End Sub

@@ -347,12 +347,12 @@ Public Class LerNFe
             ' The StreamWriter replaces any earlier Texto.txt in the printer folder.
             Dim arq As New StreamWriter(Login.wLocalImp & "\Texto.txt")
 
-            str = str & "------------------------------------------" & Chr(10) & Chr(13)
+            str = str & "------------------------------------------" & ControlChars.Lf & ControlChars.Cr
             str = str & txtFornecedor.Text & vbCrLf
             str = str & " Numero da NF: " & txtNumNF.Text & vbCrLf
-            str = str & "------------------------------------------" & Chr(10) & Chr(13)
-            str = str & "    * * *    Relacao de Itens     * * *   " & Chr(10) & Chr(13)
-            str = str & "------------------------------------------" & Chr(10) & Chr(13)
+            str = str & "------------------------------------------" & ControlChars.Lf & ControlChars.Cr
+            str = str & "    * * *    Relacao de Itens     * * *   " & ControlChars.Lf & ControlChars.Cr
+            str = str & "------------------------------------------" & ControlChars.Lf & ControlChars.Cr
             While wdados <= dgvItens.RowCount - 1
                 Dim xcodProd As String
                 Dim xcodEAN As String
@@ -376,59 +376,59 @@ Public Class LerNFe
 
                     End If
 
-                    str = str & "Cod.: " & xcodProd & " - Cod. EAN: " & xcodEAN & " " + Chr(10) + Chr(13)
+                    str = str & "Cod.: " & xcodProd & " - Cod. EAN: " & xcodEAN & " " + ControlChars.Lf + ControlChars.Cr
                     ' XML quantities use a dot for decimals. Swapping it for a comma makes CDbl
                     ' read it under a comma-decimal culture, so "12.5000" prints as "12,50".
-                    str = str & Format(CDbl(xquant.Replace(".", ",")), "#,##0.00") & " " & xdescr & Chr(10) & Chr(13)
+                    str = str & Format(CDbl(xquant.Replace(".", ",")), "#,##0.00") & " " & xdescr & ControlChars.Lf & ControlChars.Cr
                     Try
                         If xresult = "A" Then
-                            str = str & "Obs.: Estoque Atualizado " + Chr(10) + Chr(13)
+                            str = str & "Obs.: Estoque Atualizado " + ControlChars.Lf + ControlChars.Cr
 
                         ElseIf xresult = "N" Then
-                            str = str & "Obs.: Novo Cadastro" + Chr(10) + Chr(13)
+                            str = str & "Obs.: Novo Cadastro" + ControlChars.Lf + ControlChars.Cr
 
                         Else
-                            str = str & "Obs.: REGISTRO NÃO REALIZADO" + Chr(10) + Chr(13)
+                            str = str & "Obs.: REGISTRO NÃO REALIZADO" + ControlChars.Lf + ControlChars.Cr
 
                         End If
                     Catch ex As Exception
-                        str = str & "Obs.: REGISTRO NÃO REALIZADO" + Chr(10) + Chr(13)
+                        str = str & "Obs.: REGISTRO NÃO REALIZADO" + ControlChars.Lf + ControlChars.Cr
 
                     End Try
 
-                    str = str & "------------------------------------------" & Chr(10) & Chr(13)
+                    str = str & "------------------------------------------" & ControlChars.Lf & ControlChars.Cr
                 End If
 
                 wdados += 1
             End While
 
 
-            str = str + " " + Chr(10) + Chr(13)
+            str = str + " " + ControlChars.Lf + ControlChars.Cr
 
-            str = str + " " + Chr(10) + Chr(13)
+            str = str + " " + ControlChars.Lf + ControlChars.Cr
 
-            str = str + " " + Chr(10) + Chr(13)
+            str = str + " " + ControlChars.Lf + ControlChars.Cr
 
-            str = str + " " + Chr(10) + Chr(13)
-            str = str & "Emitido por : " + Login.UsernameTextBox.Text + Chr(10) + Chr(13)
+            str = str + " " + ControlChars.Lf + ControlChars.Cr
+            str = str & "Emitido por : " + Login.UsernameTextBox.Text + ControlChars.Lf + ControlChars.Cr
 
             str = str + " " + vbCrLf
 
-            str = str & " " & Date.Now & Chr(10) & Chr(13)
+            str = str & " " & Date.Now & ControlChars.Lf & ControlChars.Cr
 
-            str = str + " " + Chr(10) + Chr(13)
+            str = str + " " + ControlChars.Lf + ControlChars.Cr
 
-            str = str + " " + Chr(10) + Chr(13)
+            str = str + " " + ControlChars.Lf + ControlChars.Cr
 
-            str = str + " " + Chr(10) + Chr(13)
+            str = str + " " + ControlChars.Lf + ControlChars.Cr
 
-            str = str + " " + Chr(10) + Chr(13)
+            str = str + " " + ControlChars.Lf + ControlChars.Cr
 
-            str = str + " " + Chr(10) + Chr(13)
-            str = str + " " + Chr(10) + Chr(13)
-            str = str + " " + Chr(10) + Chr(13)
+            str = str + " " + ControlChars.Lf + ControlChars.Cr
+            str = str + " " + ControlChars.Lf + ControlChars.Cr
+            str = str + " " + ControlChars.Lf + ControlChars.Cr
 
-            str = str & "------------------------------------------" & Chr(10) & Chr(13)
+            str = str & "------------------------------------------" & ControlChars.Lf & ControlChars.Cr
 
             ' The final control line depends on the printer model. Model 7 gets ESC followed by
             ' "i".

@@ -188,7 +188,7 @@ Public Class MovAvulsa
         lblQConvertido.Text = Replace(lblQConvertido.Text, ",", ".")
         Dim Produto As New ClnProduto
         With Produto
-            .Descricao = Trim(txtDescricao.Text).Replace(Chr(34), "")
+            .Descricao = Trim(txtDescricao.Text).Replace(ControlChars.Quote, "")
             .Codigo = wCod
             .Descricao = lblDescricao.Text
             .Observacao = Trim(txtDescricao.Text)

@@ -407,10 +407,10 @@ Partial Public Class Pedido
 
             If e.KeyChar = "." Then e.KeyChar = ","
             If e.KeyChar = "," And InStr(txtPedido.Text, ",") <> 0 Then
-                e.KeyChar = (ChrW(0))
+                e.KeyChar = (ControlChars.NullChar)
             ElseIf ((e.KeyChar < "0" Or e.KeyChar > "9") _
                And e.KeyChar <> ControlChars.Back And e.KeyChar <> ",") Then
-                e.KeyChar = (ChrW(0))
+                e.KeyChar = (ControlChars.NullChar)
             End If
         End If
 

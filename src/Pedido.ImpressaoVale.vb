@@ -226,9 +226,9 @@ Partial Public Class Pedido
         ' A second comma is blocked. Backspace (Chr(8)) stays allowed so the text can still be
         ' edited. Setting Chr(0) discards any other non-digit key.
         If e.KeyChar = ","c And (InStr(txtFrete.Text, ",") <> 0) Then
-            e.KeyChar = Chr(0)
+            e.KeyChar = ControlChars.NullChar
         Else
-            If (e.KeyChar < "0"c Or e.KeyChar > "9"c) And e.KeyChar <> Chr(8) And e.KeyChar <> ","c Then e.KeyChar = Chr(0)
+            If (e.KeyChar < "0"c Or e.KeyChar > "9"c) And e.KeyChar <> ControlChars.Back And e.KeyChar <> ","c Then e.KeyChar = ControlChars.NullChar
         End If
     End Sub
 

@@ -254,14 +254,14 @@ Partial Public Class Pedido
                         .valor = wvenda
                         ' Doubled spaces become one, quotes and accent marks are removed and "&" becomes "e"
                         ' before saving.
-                        .Nome = txtNome.Text.Replace("  ", " ").Replace("&", "e").Replace("'", "").Replace(Chr(34), "").Replace("´", "").Replace("`", "")
-                        .Endereco = txtEndereco.Text.Replace("  ", " ").Replace("&", "e").Replace("'", "").Replace(Chr(34), "").Replace("´", "").Replace("`", "")
+                        .Nome = txtNome.Text.Replace("  ", " ").Replace("&", "e").Replace("'", "").Replace(ControlChars.Quote, "").Replace("´", "").Replace("`", "")
+                        .Endereco = txtEndereco.Text.Replace("  ", " ").Replace("&", "e").Replace("'", "").Replace(ControlChars.Quote, "").Replace("´", "").Replace("`", "")
                         .Bairro = txtBairro.Text
                         .Cidade = txtCidade.Text
                         .Telefone = mskTelefone.Text
                         .NumPedido = txtPedido.Text
                         .Cpf_cnpj = mskCPF.Text
-                        .EnderecoEnt = txtEndEntre.Text.Replace("  ", " ").Replace("&", "e").Replace("'", "").Replace(Chr(34), "").Replace("´", "").Replace("`", "")
+                        .EnderecoEnt = txtEndEntre.Text.Replace("  ", " ").Replace("&", "e").Replace("'", "").Replace(ControlChars.Quote, "").Replace("´", "").Replace("`", "")
                         .BairroEnt = txtBaiEntre.Text
                         .CEP = mskCEP.Text
                         .CEPEnt = mskCEPEntre.Text
@@ -271,7 +271,7 @@ Partial Public Class Pedido
                         ' empty string. Only its first character is stored.
                         .Cond_Ped = cmbCond_ped.Text.Substring(0, 1)
                         .TipoPedido = cmbTipoPed.Text.Substring(0, 1)
-                        .Observacao = txtObs.Text.Replace("  ", " ").Replace("&", "e").Replace("'", "").Replace(Chr(34), "").Replace("´", "").Replace("`", "")
+                        .Observacao = txtObs.Text.Replace("  ", " ").Replace("&", "e").Replace("'", "").Replace(ControlChars.Quote, "").Replace("´", "").Replace("`", "")
                         .Disponivel = Disp
                         .Frete = lblFrete.Text.Replace(",", ".")
                     End With

@@ -211,14 +211,14 @@ Partial Public Class Pedido
 
                     With n2
                         .valor = wTotal
-                        .Nome = txtNome.Text.Replace("  ", " ").Replace("&", "e").Replace("'", "").Replace(Chr(34), "").Replace("´", "").Replace("`", "")
-                        .Endereco = txtEndereco.Text.Replace("  ", " ").Replace("&", "e").Replace("'", "").Replace(Chr(34), "").Replace("´", "").Replace("`", "")
+                        .Nome = txtNome.Text.Replace("  ", " ").Replace("&", "e").Replace("'", "").Replace(ControlChars.Quote, "").Replace("´", "").Replace("`", "")
+                        .Endereco = txtEndereco.Text.Replace("  ", " ").Replace("&", "e").Replace("'", "").Replace(ControlChars.Quote, "").Replace("´", "").Replace("`", "")
                         .Bairro = txtBairro.Text
                         .Cidade = txtCidade.Text
                         .Telefone = mskTelefone.Text
                         .NumPedido = txtPedido.Text
                         .Cpf_cnpj = mskCPF.Text
-                        .EnderecoEnt = txtEndEntre.Text.Replace("  ", " ").Replace("&", "e").Replace("'", "").Replace(Chr(34), "").Replace("´", "").Replace("`", "")
+                        .EnderecoEnt = txtEndEntre.Text.Replace("  ", " ").Replace("&", "e").Replace("'", "").Replace(ControlChars.Quote, "").Replace("´", "").Replace("`", "")
                         .BairroEnt = txtBaiEntre.Text
                         .CEP = mskCEP.Text
                         .CEPEnt = mskCEPEntre.Text
@@ -226,24 +226,24 @@ Partial Public Class Pedido
                         .Data = DtpData.Text
                         .Cond_Ped = cmbCond_ped.Text.Substring(0, 1)
                         .TipoPedido = cmbTipoPed.Text.Substring(0, 1)
-                        .Observacao = txtObs.Text.Replace("  ", " ").Replace("&", "e").Replace("'", "").Replace(Chr(34), "").Replace("´", "").Replace("`", "")
+                        .Observacao = txtObs.Text.Replace("  ", " ").Replace("&", "e").Replace("'", "").Replace(ControlChars.Quote, "").Replace("´", "").Replace("`", "")
                         .Disponivel = wDisp
-                        .Objetivo = txtPontoDeRefer.Text.Replace("  ", " ").Replace("&", "e").Replace("'", "").Replace(Chr(34), "").Replace("´", "").Replace("`", "")
+                        .Objetivo = txtPontoDeRefer.Text.Replace("  ", " ").Replace("&", "e").Replace("'", "").Replace(ControlChars.Quote, "").Replace("´", "").Replace("`", "")
                         .Frete = lblFrete.Text.Replace(",", ".")
                     End With
                     n2.Alterar()
 
                     Dim nc As New clnClientes()
                     With nc
-                        .nome = txtNome.Text.Replace("  ", " ").Replace("&", "e").Replace("'", "").Replace(Chr(34), "").Replace("´", "").Replace("`", "")
-                        .endereco = txtEndereco.Text.Replace("  ", " ").Replace("&", "e").Replace("'", "").Replace(Chr(34), "").Replace("´", "").Replace("`", "")
+                        .nome = txtNome.Text.Replace("  ", " ").Replace("&", "e").Replace("'", "").Replace(ControlChars.Quote, "").Replace("´", "").Replace("`", "")
+                        .endereco = txtEndereco.Text.Replace("  ", " ").Replace("&", "e").Replace("'", "").Replace(ControlChars.Quote, "").Replace("´", "").Replace("`", "")
                         .bairro = txtBairro.Text
                         .cidade = txtCidade.Text
                         .telefone = mskTelefone.Text
                         .cpf_cnpj = mskCPF.Text
                         .cep = mskCEP.Text
                         .data = DtpData.Text
-                        .observacao = txtObs.Text.Replace("  ", " ").Replace("&", "e").Replace("'", "").Replace(Chr(34), "").Replace("´", "").Replace("`", "")
+                        .observacao = txtObs.Text.Replace("  ", " ").Replace("&", "e").Replace("'", "").Replace(ControlChars.Quote, "").Replace("´", "").Replace("`", "")
                     End With
                     Dim dtrc As SqlDataReader
                     dtrc = nc.PesqCliente(Trim(mskCPF.Text))
@@ -414,8 +414,8 @@ Partial Public Class Pedido
             txtEndereco.BackColor = Color.Pink
             System.Windows.Forms.SendKeys.Send("{TAB}")
         End If
-        If (e.KeyChar < Chr(48) Or e.KeyChar > Chr(57)) And Not e.KeyChar = Chr(8) And Not e.KeyChar = Chr(44) Then
-            e.KeyChar = Chr(0)
+        If (e.KeyChar < Chr(48) Or e.KeyChar > Chr(57)) And Not e.KeyChar = ControlChars.Back And Not e.KeyChar = Chr(44) Then
+            e.KeyChar = ControlChars.NullChar
         End If
     End Sub
 

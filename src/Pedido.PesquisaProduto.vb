@@ -365,7 +365,7 @@ Partial Public Class Pedido
             e.KeyChar = ""
         Else
             ' Only digits, backspace (Chr 8) and one comma get through.
-            If (e.KeyChar < "0" Or e.KeyChar > "9") And e.KeyChar <> Chr(8) And e.KeyChar <> "," Then
+            If (e.KeyChar < "0" Or e.KeyChar > "9") And e.KeyChar <> ControlChars.Back And e.KeyChar <> "," Then
                 e.KeyChar = ""
             End If
         End If
@@ -387,7 +387,7 @@ Partial Public Class Pedido
         If e.KeyChar = "," And InStr((txtFator2.Text), ",") Then
             e.KeyChar = ""
         Else
-            If (e.KeyChar < "0" Or e.KeyChar > "9") And e.KeyChar <> Chr(8) And e.KeyChar <> "," Then
+            If (e.KeyChar < "0" Or e.KeyChar > "9") And e.KeyChar <> ControlChars.Back And e.KeyChar <> "," Then
                 e.KeyChar = ""
             End If
         End If

@@ -28,7 +28,7 @@ Partial Public Class Produto
         ' A second comma is dropped. Only digits, backspace (Chr(8)) and one comma get through.
         If e.KeyChar = "," And InStr(txtMax.Text, ",") <> 0 Then
             e.KeyChar = ""
-        ElseIf (e.KeyChar < "0" Or e.KeyChar > "9") And e.KeyChar <> Chr(8) And e.KeyChar <> "," Then
+        ElseIf (e.KeyChar < "0" Or e.KeyChar > "9") And e.KeyChar <> ControlChars.Back And e.KeyChar <> "," Then
             e.KeyChar = ""
         End If
     End Sub
@@ -50,7 +50,7 @@ Partial Public Class Produto
         End If
         If e.KeyChar = "," And InStr(txtMin.Text, ",") <> 0 Then
             e.KeyChar = ""
-        ElseIf (e.KeyChar < "0" Or e.KeyChar > "9") And e.KeyChar <> Chr(8) And e.KeyChar <> "," Then
+        ElseIf (e.KeyChar < "0" Or e.KeyChar > "9") And e.KeyChar <> ControlChars.Back And e.KeyChar <> "," Then
             e.KeyChar = ""
         End If
     End Sub
@@ -198,7 +198,7 @@ Partial Public Class Produto
         End If
         If e.KeyChar = "," And InStr(txtLocacao.Text, ",") <> 0 Then
             e.KeyChar = ""
-        ElseIf (e.KeyChar < "0" Or e.KeyChar > "9") And e.KeyChar <> Chr(8) And e.KeyChar <> "," Then
+        ElseIf (e.KeyChar < "0" Or e.KeyChar > "9") And e.KeyChar <> ControlChars.Back And e.KeyChar <> "," Then
             e.KeyChar = ""
         End If
     End Sub
@@ -638,7 +638,7 @@ Private Sub dtpFinal_ValueChanged(ByVal sender As System.Object, ByVal e As Syst
         End If
         If e.KeyChar = "," And InStr(txtAtacado.Text, ",") <> 0 Then
             e.KeyChar = ""
-        ElseIf (e.KeyChar < "0" Or e.KeyChar > "9") And e.KeyChar <> Chr(8) And e.KeyChar <> "," Then
+        ElseIf (e.KeyChar < "0" Or e.KeyChar > "9") And e.KeyChar <> ControlChars.Back And e.KeyChar <> "," Then
             e.KeyChar = ""
         End If
 

@@ -22,14 +22,14 @@ Partial Public Class Produto
 
         ' A second comma is discarded. Setting KeyChar to Chr(0) suppresses the key.
         If e.KeyChar = "," And InStr(txtIPI.Text, ",") <> 0 Then
-            e.KeyChar = Chr(0)
+            e.KeyChar = ControlChars.NullChar
             Exit Sub
         End If
 
         If ((e.KeyChar < "0") Or (e.KeyChar > "9")) _
             And e.KeyChar <> ControlChars.Back _
             And e.KeyChar <> "," Then
-            e.KeyChar = ChrW(0)
+            e.KeyChar = ControlChars.NullChar
         End If
 
     End Sub
@@ -284,14 +284,14 @@ Partial Public Class Produto
         End If
 
         If e.KeyChar = "," And InStr(txtDensidade.Text, ",") <> 0 Then
-            e.KeyChar = Chr(0)
+            e.KeyChar = ControlChars.NullChar
             Exit Sub
         End If
 
         If ((e.KeyChar < "0") Or (e.KeyChar > "9")) _
             And e.KeyChar <> ControlChars.Back _
             And e.KeyChar <> "," Then
-            e.KeyChar = ChrW(0)
+            e.KeyChar = ControlChars.NullChar
         End If
 
     End Sub

@@ -28,13 +28,13 @@ Public Class Reajuste
         End If
 
         If e.KeyChar = "," And InStr(txtQtd.Text, ",") <> 0 Then
-            e.KeyChar = Chr(0)
+            e.KeyChar = ControlChars.NullChar
             Exit Sub
         End If
         If ((e.KeyChar < "0") Or (e.KeyChar > "9")) _
             And e.KeyChar <> ControlChars.Back _
             And e.KeyChar <> "," Then
-            e.KeyChar = ChrW(0)
+            e.KeyChar = ControlChars.NullChar
         End If
     End Sub
 

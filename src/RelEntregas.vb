@@ -100,18 +100,18 @@ Public Class RelEntregas
         Dim objStream As StreamWriter
         Dim SaveFileDialog1 As New SaveFileDialog
         Dim wret As Integer
-        texto += "------------------------------------------" & Chr(10) & Chr(13)
+        texto += "------------------------------------------" & ControlChars.Lf & ControlChars.Cr
         texto = texto & Login.wEmpreNome & vbCrLf
         texto = texto & Login.wEmpEnder & vbCrLf
         texto = texto & "   " & Login.wEmpTel & vbCrLf
-        texto += "------------------------------------------" & Chr(10) & Chr(13)
-        texto += "     Relacao de Pedidos Entregues" & Chr(10) & Chr(13)
-        texto += "     ----------------------------" & Chr(10) & Chr(13)
-        texto += "    Periodo: " & dtpInicio.Text & " / " & dtpFinal.Text & "" & Chr(10) & Chr(13)
+        texto += "------------------------------------------" & ControlChars.Lf & ControlChars.Cr
+        texto += "     Relacao de Pedidos Entregues" & ControlChars.Lf & ControlChars.Cr
+        texto += "     ----------------------------" & ControlChars.Lf & ControlChars.Cr
+        texto += "    Periodo: " & dtpInicio.Text & " / " & dtpFinal.Text & "" & ControlChars.Lf & ControlChars.Cr
         ' The total comes from Label6, so it matches the last count made by Buscar or by a
         ' double-click.
-        texto += "    Valor Total: " & FormatCurrency(CDbl(Me.Label6.Text), 2) & "" & Chr(10) & Chr(13)
-        texto += "------------------------------------------" & Chr(10) & Chr(13)
+        texto += "    Valor Total: " & FormatCurrency(CDbl(Me.Label6.Text), 2) & "" & ControlChars.Lf & ControlChars.Cr
+        texto += "------------------------------------------" & ControlChars.Lf & ControlChars.Cr
         While wdados <= dgv.RowCount - 1
             If CStr(dgv.Rows(wdados).Cells(6).Value) = "S" Then
                 wstatus = dgv.Rows(wdados).Cells(0).Value
@@ -122,31 +122,31 @@ Public Class RelEntregas
                 wtotal = dgv.Rows(wdados).Cells(5).Value
                 ' Product text is cut to 55 characters to fit one printed line.
                 If wformapag.Length > 55 Then wformapag = wformapag.Substring(0, 55)
-                texto += wstatus & " - " & wcliente & " - " & wformapag & " " & Chr(10) & Chr(13)
-                texto += " Qtd.: " & wnome & " Custo.: " & FormatCurrency(CDbl(wpreco), 2) & " Total.: " & FormatCurrency(CDbl(wtotal), 2) & Chr(10) & Chr(13)
-                texto += "------------------------------------------" & Chr(10) & Chr(13)
+                texto += wstatus & " - " & wcliente & " - " & wformapag & " " & ControlChars.Lf & ControlChars.Cr
+                texto += " Qtd.: " & wnome & " Custo.: " & FormatCurrency(CDbl(wpreco), 2) & " Total.: " & FormatCurrency(CDbl(wtotal), 2) & ControlChars.Lf & ControlChars.Cr
+                texto += "------------------------------------------" & ControlChars.Lf & ControlChars.Cr
             End If
             wdados += 1
         End While
-        texto += " " & Chr(10) & Chr(13)
-        texto += " " & Chr(10) & Chr(13)
-        texto += " " & Chr(10) & Chr(13)
-        texto += " " & Chr(10) & Chr(13)
+        texto += " " & ControlChars.Lf & ControlChars.Cr
+        texto += " " & ControlChars.Lf & ControlChars.Cr
+        texto += " " & ControlChars.Lf & ControlChars.Cr
+        texto += " " & ControlChars.Lf & ControlChars.Cr
 
-        texto += "Emitido por : " & Login.UsernameTextBox.Text & Chr(10) & Chr(13)
+        texto += "Emitido por : " & Login.UsernameTextBox.Text & ControlChars.Lf & ControlChars.Cr
         texto += " " & vbCrLf
         texto += " Terminal.." & System.Net.Dns.GetHostName() & vbCrLf
-        texto += " " & Chr(10) & Chr(13)
-        texto += " " & Chr(10) & Chr(13)
-        texto += " " & Chr(10) & Chr(13)
-        texto += " " & Chr(10) & Chr(13)
-        texto += " " & Chr(10) & Chr(13)
-        texto += " " & Chr(10) & Chr(13)
-        texto += " " & Chr(10) & Chr(13)
-        texto += " " & Chr(10) & Chr(13)
+        texto += " " & ControlChars.Lf & ControlChars.Cr
+        texto += " " & ControlChars.Lf & ControlChars.Cr
+        texto += " " & ControlChars.Lf & ControlChars.Cr
+        texto += " " & ControlChars.Lf & ControlChars.Cr
+        texto += " " & ControlChars.Lf & ControlChars.Cr
+        texto += " " & ControlChars.Lf & ControlChars.Cr
+        texto += " " & ControlChars.Lf & ControlChars.Cr
+        texto += " " & ControlChars.Lf & ControlChars.Cr
 
 
-        texto += "------------------------------------------" & Chr(10) & Chr(13)
+        texto += "------------------------------------------" & ControlChars.Lf & ControlChars.Cr
         ' Each print overwrites Texto.txt in the printer folder before either print route runs.
         objStream = New StreamWriter(Login.wLocalImp & "\Texto.txt")
         Try

@@ -36,7 +36,7 @@ Public Class ComprasTests
             Using f As New SYREVEL.Compra
                 f.Show()
                 f.txtPedido.Text = "0"
-                Evento(f, "txtPedido_KeyPress", New KeyPressEventArgs(ChrW(13)))
+                Evento(f, "txtPedido_KeyPress", New KeyPressEventArgs(ControlChars.Cr))
                 Dim num = CInt(f.txtPedido.Text)
                 f.txtNome.Text = marca
                 Apoio.Duplo(f.dgvFornecedor)
@@ -47,7 +47,7 @@ Public Class ComprasTests
                 f.txtQtd.Text = "10"
                 f.txtCusto.Text = "5,00"
                 f.txtFrete.Text = "0,50"
-                Evento(f, "txtObservacao_KeyPress", New KeyPressEventArgs(ChrW(13)))
+                Evento(f, "txtObservacao_KeyPress", New KeyPressEventArgs(ControlChars.Cr))
                 Assert.Equal(55D, CDec(ApoioTelas.Escalar("select valor from Compra where numpedido = @p0", num)))
 
                 ApoioTelas.Informa("10", Sub() f.btnDesconto.PerformClick())

@@ -134,7 +134,7 @@ Friend Module PedidoFiscal
         Dim campo = CType(f.Controls.Find("txtPedido", True)(0), TextBox)
         campo.Enabled = True
         campo.Text = num
-        GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(campo, {New KeyPressEventArgs(ChrW(13))})
+        GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(campo, {New KeyPressEventArgs(ControlChars.Cr)})
     End Sub
 
     Function Papel() As String

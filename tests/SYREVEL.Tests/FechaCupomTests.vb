@@ -23,7 +23,7 @@ Public Class FechaCupomTests
             PedidoFiscal.Carrega(f, num)
             Assert.Equal("65,00", f.lblDesconto.Text)
             f.cmbForma.SelectedIndex = f.cmbForma.Items.Cast(Of String).ToList().FindIndex(Function(x) x.EndsWith("  DINHEIRO CAIXA"))
-            GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f.cmbForma, {New KeyPressEventArgs(ChrW(13))})
+            GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f.cmbForma, {New KeyPressEventArgs(ControlChars.Cr)})
             f.txtValPago.Text = "70"
             Evento(f, "txtValPago_Validating", New ComponentModel.CancelEventArgs)
             Assert.Equal(70D, CDec(ApoioTelas.Escalar("select sum(valor) from Caixa where documento = @p0 and controle = 'P'", CInt(num))))

@@ -72,7 +72,7 @@ Public Class ReajusteTests
             Using f As New SYREVEL.Reajuste
                 f.Show()
                 f.txtQtd.Text = "10"
-                Evento(f, "txtQtd_KeyPress", New KeyPressEventArgs(ChrW(13)))
+                Evento(f, "txtQtd_KeyPress", New KeyPressEventArgs(ControlChars.Cr))
             End Using
             Assert.Equal(55D, CDec(ApoioTelas.Escalar("select margem from Produtos where codigo = @p0", cod)))
             Assert.Equal(15.5D, CDec(ApoioTelas.Escalar("select venda from Produtos where codigo = @p0", cod)))

@@ -53,7 +53,7 @@ Public Class PedidoTests
         Dim cpf = NovoCpf()
         Cliente("CLIENTE PED " & cpf, cpf)
         f.mskCPF.Text = cpf
-        Tecla(f, "mskCPF_KeyPress", ChrW(13))
+        Tecla(f, "mskCPF_KeyPress", ControlChars.Cr)
     End Sub
 
     ' Enter on txtPedido holding 0 creates the order (a quote until it is paid).
@@ -62,7 +62,7 @@ Public Class PedidoTests
         Dim f = SYREVEL.My.MyProject.Forms.Pedido
         f.Show()
         f.txtPedido.Text = "0"
-        Tecla(f, "txtPedido_KeyPress", ChrW(13))
+        Tecla(f, "txtPedido_KeyPress", ControlChars.Cr)
         Return f
     End Function
 
@@ -72,7 +72,7 @@ Public Class PedidoTests
         f.txtProduto.Text = texto
         f.txtQtd.Text = qtd
         Evento(f, "txtQtd_Validating", New ComponentModel.CancelEventArgs)
-        Tecla(f, "txtObservacao_KeyPress", ChrW(13))
+        Tecla(f, "txtObservacao_KeyPress", ControlChars.Cr)
     End Sub
 
     Private Shared Function Num(ByVal f As SYREVEL.Pedido) As Integer
@@ -82,11 +82,11 @@ Public Class PedidoTests
     ' As typed: pick the form, Enter, type the amount, Enter (which leaves the field).
     Private Shared Function Paga(ByVal f As SYREVEL.Pedido, ByVal forma As String, ByVal valor As String, ByVal ParamArray respostas() As Object) As List(Of String)
         f.cmbForma.SelectedItem = forma
-        Tecla(f, "cmbForma_KeyPress", ChrW(13))
+        Tecla(f, "cmbForma_KeyPress", ControlChars.Cr)
         f.txtValPago.Text = valor
         Return Dialogos(Sub()
                             Evento(f, "txtValPago_Validating", New ComponentModel.CancelEventArgs)
-                            Tecla(f, "txtValPago_KeyPress", ChrW(13))
+                            Tecla(f, "txtValPago_KeyPress", ControlChars.Cr)
                         End Sub, respostas)
     End Function
 
@@ -123,14 +123,14 @@ Public Class PedidoTests
         f = SYREVEL.My.MyProject.Forms.Pedido
         f.Show()
         f.txtPedido.Text = n
-        Tecla(f, "txtPedido_KeyPress", ChrW(13))
+        Tecla(f, "txtPedido_KeyPress", ControlChars.Cr)
         Assert.Equal("Pedido em Aberto", f.lblEstatus.Text)
         Assert.Equal(n.ToString, f.Label18.Text)
         ' Another terminal opening the same order while this one holds it is refused.
         Using outro As New SYREVEL.Pedido
             outro.Show()
             outro.txtPedido.Text = n
-            Dim msgs = Dialogos(Sub() Tecla(outro, "txtPedido_KeyPress", ChrW(13)))
+            Dim msgs = Dialogos(Sub() Tecla(outro, "txtPedido_KeyPress", ControlChars.Cr))
             Assert.Equal({"Pedido já esta Aberto"}, msgs)
             Assert.True(outro.IsDisposed)
         End Using
@@ -146,7 +146,7 @@ Public Class PedidoTests
         Dim f = NovoPedido()
         Try
             f.mskCPF.Text = cpf
-            Tecla(f, "mskCPF_KeyPress", ChrW(13))
+            Tecla(f, "mskCPF_KeyPress", ControlChars.Cr)
             Assert.Equal(nome, f.txtNome.Text)
             Assert.Equal("Rua das Flores 10", f.txtEndereco.Text)
 
@@ -190,7 +190,7 @@ Public Class PedidoTests
             Evento(f, "txtFator2_Validating", New ComponentModel.CancelEventArgs)
             Assert.Equal("4 Caixa de 2,5000 M2", f.txtObservacao.Text)
             Evento(f, "txtQtd_Validating", New ComponentModel.CancelEventArgs)
-            Tecla(f, "txtObservacao_KeyPress", ChrW(13))
+            Tecla(f, "txtObservacao_KeyPress", ControlChars.Cr)
             Assert.Equal(10D, Valor("select qtd from Det_Pedido where numpedido = @p0 and cod_pro = @p1", Num(f), piso))
             Assert.Equal("437,50", f.lblTotalNota.Text)
         Finally
@@ -250,7 +250,7 @@ Public Class PedidoTests
         Dim f = NovoPedido()
         Try
             f.mskCPF.Text = cpf
-            Tecla(f, "mskCPF_KeyPress", ChrW(13))
+            Tecla(f, "mskCPF_KeyPress", ControlChars.Cr)
             Item(f, "CAL PED " & t, "2")
             Dialogos(Sub() f.btnCred.PerformClick(), DialogResult.Yes)
             Assert.Equal(30D, Valor("select descontoval from Pedido where numpedido = @p0", Num(f)))
@@ -375,7 +375,7 @@ Public Class PedidoTests
             f.btnProgItem.PerformClick()
             f.dtpDatProg.Value = Today.AddDays(2)
             f.txtQtdItem.Text = "3"
-            Tecla(f, "txtQtdItem_KeyPress", ChrW(13))
+            Tecla(f, "txtQtdItem_KeyPress", ControlChars.Cr)
             Assert.Equal(Today.AddDays(2), Campo("select data from Entregas where seqped = @p0", porta))
 
             f.dtpDatEntrega.Value = Today.AddDays(3)
@@ -474,7 +474,7 @@ Public Class PedidoTests
         Dim f = NovoPedido()
         Try
             f.mskCPF.Text = cpf
-            Tecla(f, "mskCPF_KeyPress", ChrW(13))
+            Tecla(f, "mskCPF_KeyPress", ControlChars.Cr)
             Assert.True(f.PicSTCLi.Visible And f.PicSTCLi.Enabled)
             Dim visto = ""
             Dialogos(Sub() Evento(f, "PicSTCLi_Click"), New Action(Of Form)(Sub(o) visto = CType(o, SYREVEL.ApresentaOco).txtOcorrencia.Text))
@@ -524,14 +524,14 @@ Public Class PedidoTests
         Dim f = NovoPedido()
         Dim n = Num(f)
         f.mskCPF.Text = cpf
-        Tecla(f, "mskCPF_KeyPress", ChrW(13))
+        Tecla(f, "mskCPF_KeyPress", ControlChars.Cr)
         Dialogos(Sub() f.btnAtualiza.PerformClick())
         Sai(f)
         f = SYREVEL.My.MyProject.Forms.Pedido
         Try
             f.Show()
             f.txtPedido.Text = n
-            Tecla(f, "txtPedido_KeyPress", ChrW(13))
+            Tecla(f, "txtPedido_KeyPress", ControlChars.Cr)
             Item(f, "CAIXA PED " & t, "1")
             Assert.Equal(8D, Valor("select valor from Det_Pedido where numpedido = @p0", n))
         Finally
@@ -550,7 +550,7 @@ Public Class PedidoTests
             f.txtProduto.Text = "AREIA PED " & t
             f.txtQtd.Text = "1"
             Evento(f, "txtQtd_Validating", New ComponentModel.CancelEventArgs)
-            Assert.Contains("Produto com Estoque Zerado..", Dialogos(Sub() Tecla(f, "txtObservacao_KeyPress", ChrW(13))))
+            Assert.Contains("Produto com Estoque Zerado..", Dialogos(Sub() Tecla(f, "txtObservacao_KeyPress", ControlChars.Cr)))
         Finally
             Sai(f)
         End Try
@@ -567,9 +567,9 @@ Public Class PedidoTests
             Tecla(f, "txtProduto_KeyPress", "P"c)
             f.txtProduto.Text = "PREGO PED " & t
             f.txtQtd.Text = "3"
-            Dim msgs = Dialogos(Sub() Tecla(f, "txtQtd_KeyPress", ChrW(13)))
+            Dim msgs = Dialogos(Sub() Tecla(f, "txtQtd_KeyPress", ControlChars.Cr))
             Assert.Equal({"Documento do Cliente não é aceito"}, msgs)
-            Tecla(f, "txtObservacao_KeyPress", ChrW(13))
+            Tecla(f, "txtObservacao_KeyPress", ControlChars.Cr)
             Assert.Equal(0, Campo("select count(*) from Det_Pedido where numpedido = @p0", Num(f)))
         Finally
             Sai(f)

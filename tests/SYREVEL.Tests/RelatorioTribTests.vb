@@ -29,7 +29,7 @@ Public Class RelatorioTribTests
         Using f As New SYREVEL.PesqProd
             f.Show()
             f.txtBarras.Text = "7891234567895"
-            GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f.txtBarras, {New KeyPressEventArgs(ChrW(13))})
+            GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f.txtBarras, {New KeyPressEventArgs(ControlChars.Cr)})
             Assert.Equal("CIMENTO CP II 50KG", f.lblDescricao.Text.Trim())
             Assert.Equal(FormatCurrency(32.5, 2), f.lblValor.Text)
             Assert.Equal("", f.txtBarras.Text)

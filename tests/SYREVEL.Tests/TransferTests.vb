@@ -16,7 +16,7 @@ Public Class TransferTests
                 f.txtProduto.Text = nome
                 Assert.Equal(cod.ToString, f.txtCodigo.Text)
                 f.txtQtd.Text = "4"
-                Evento(f, "txtQtd_KeyPress", New KeyPressEventArgs(ChrW(13)))
+                Evento(f, "txtQtd_KeyPress", New KeyPressEventArgs(ControlChars.Cr))
                 Assert.Equal(4D, CDec(ApoioTelas.Escalar("select qtd from Det_Pedido where numpedido = @p0 and cod_pro = @p1", ped, cod)))
                 Assert.Equal(nome, Trim(f.dgvItens.Rows(0).Cells("Descricao").Value))
                 Assert.Equal({"Procedimento Realizado Com Sucesso"}, ApoioTelas.Responde(DialogResult.OK, Sub() f.btnGravar.PerformClick()))
@@ -49,7 +49,7 @@ Public Class TransferTests
                 ped = f.txtPedido.Text
                 f.txtProduto.Text = nome
                 f.txtQtd.Text = "4"
-                Evento(f, "txtQtd_KeyPress", New KeyPressEventArgs(ChrW(13)))
+                Evento(f, "txtQtd_KeyPress", New KeyPressEventArgs(ControlChars.Cr))
                 ApoioTelas.Responde(DialogResult.OK, Sub() f.btnGravar.PerformClick())
                 Dim antes As Decimal = ApoioTelas.Escalar("select qtd from Produtos where codigo = @p0", cod)
 
