@@ -42,7 +42,7 @@ Public Class ClConBanco
     ''' <summary>
     ''' Meodo para executar comandos Insert, Update e Delete
     ''' </summary>
-    Public Sub ExecutaComando(ByVal strQuery As String)
+    Public Sub ExecutaComando(ByVal strQuery As String, ByVal ParamArray parametros() As SqlParameter)
         Dim Conn As New SqlConnection
         Dim Cmd As SqlCommand
 
@@ -56,6 +56,7 @@ Public Class ClConBanco
                 .CommandText = strQuery
                 .CommandType = CommandType.Text
                 .Connection = Conn
+                .Parameters.AddRange(parametros)
                 .ExecuteNonQuery()
             End With
         Catch ex As Exception
@@ -65,7 +66,7 @@ Public Class ClConBanco
         End Try
     End Sub
 
-    Public Function RetornaDataSet(ByVal strQuery As String) As DataSet
+    Public Function RetornaDataSet(ByVal strQuery As String, ByVal ParamArray parametros() As SqlParameter) As DataSet
         Dim Conn As New SqlConnection
         Dim Cmd As SqlCommand
         Dim Da As SqlDataAdapter
@@ -80,6 +81,7 @@ Public Class ClConBanco
                 .CommandText = strQuery
                 .CommandType = CommandType.Text
                 .Connection = Conn
+                .Parameters.AddRange(parametros)
             End With
 
             Da = New SqlDataAdapter
@@ -104,7 +106,7 @@ Public Class ClConBanco
     ''' The connection is left open on return because the reader can only be read while it stays
     ''' open; closing the reader closes it.
     ''' </summary>
-    Public Function RetornaDataReader(ByVal strQuery As String) As SqlDataReader
+    Public Function RetornaDataReader(ByVal strQuery As String, ByVal ParamArray parametros() As SqlParameter) As SqlDataReader
         Dim Conn As New SqlConnection
         Dim Cmd As SqlCommand
 
@@ -116,6 +118,7 @@ Public Class ClConBanco
                 .CommandText = strQuery
                 .CommandType = CommandType.Text
                 .Connection = Conn
+                .Parameters.AddRange(parametros)
             End With
 
             Return Cmd.ExecuteReader(CommandBehavior.CloseConnection)

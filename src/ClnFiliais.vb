@@ -257,16 +257,30 @@ Public Class ClnFiliais
         End Set
     End Property
 
+    ' A value as a parameter; Nothing goes as an empty text, as it did inside the SQL text.
+    Private Function Par(ByVal nome As String, ByVal valor As String) As SqlParameter
+        Return New SqlParameter(nome, If(valor, ""))
+    End Function
+
+    ' The record's fields as parameters, for Gravar and Alterar.
+    Private Function Campos() As SqlParameter()
+        Return {Par("@data", _data), Par("@razao", _razao), Par("@nomefantasia", _nomefantasia), Par("@cnpj", _cnpj), Par("@endereco", _endereco),
+            Par("@bairro", _bairro), Par("@cidade", _cidade), Par("@estado", Left(_estado, 2)), Par("@cep", _cep), Par("@socio", _socio),
+            Par("@telefone", _telefone), Par("@inscest", _inscest), Par("@inscmun", _inscmun), Par("@rg", _rg), Par("@cpf", _cpf),
+            Par("@mescalc", _MesCalc), Par("@numip", _NumIp), Par("@senhaip", _SenhaIp), Par("@percente", _Percente), Par("@estatus", _Estatus),
+            Par("@avisocont", _DiasCont), Par("@datainicont", _IniCont), Par("@datatercont", _TerCont), Par("@codigo", _codigo)}
+    End Function
+
     Public Function Lista(ByRef strDescricao As String) As DataSet
 
         Dim sql As New System.Text.StringBuilder
         sql.Append(" SELECT  NomeFantasia as Nome, Cnpj, socio, cod_fil as codigo, percente as Per")
         sql.Append(" FROM filiais ")
 
-        sql.Append(" WHERE nomefantasia like '" & Trim(strDescricao) & "%' order by nomefantasia")
+        sql.Append(" WHERE nomefantasia like @nome order by nomefantasia")
 
         Dim obj As New ClConBanco
-        Return obj.RetornaDataSet(sql.ToString)
+        Return obj.RetornaDataSet(sql.ToString, Par("@nome", Trim(strDescricao) & "%"))
     End Function
     Public Function ListaAdm(ByRef strDescricao As String) As DataSet
 
@@ -274,10 +288,10 @@ Public Class ClnFiliais
         sql.Append(" SELECT  NomeFantasia as Nome, Cnpj, cod_fil as codigo, numip")
         sql.Append(" FROM filiais ")
 
-        sql.Append(" WHERE nomefantasia like '" & Trim(strDescricao) & "%' and estatus = 'A' order by nomefantasia")
+        sql.Append(" WHERE nomefantasia like @nome and estatus = 'A' order by nomefantasia")
 
         Dim obj As New ClConBanco
-        Return obj.RetornaDataSet(sql.ToString)
+        Return obj.RetornaDataSet(sql.ToString, Par("@nome", Trim(strDescricao) & "%"))
     End Function
     Public Function ListaFunc(ByRef strDescricao As String) As DataSet
 
@@ -285,10 +299,10 @@ Public Class ClnFiliais
         sql.Append(" SELECT  Nome, Cargo, registro, controle, cod_fun as codigo")
         sql.Append(" FROM funcionario ")
 
-        sql.Append(" WHERE empresa = '" & Trim(strDescricao) & "' and estatus = 'A' order by nome")
+        sql.Append(" WHERE empresa = @empresa and estatus = 'A' order by nome")
 
         Dim obj As New ClConBanco
-        Return obj.RetornaDataSet(sql.ToString)
+        Return obj.RetornaDataSet(sql.ToString, Par("@empresa", Trim(strDescricao)))
     End Function
     Public Function ListaVencCont(ByRef strDescricao As String) As DataSet
 
@@ -304,10 +318,10 @@ Public Class ClnFiliais
     Public Sub Excluir(ByVal Nome As String)
         Dim sql As New System.Text.StringBuilder
         sql.Append(" DELETE FROM Filiais ")
-        sql.Append(" WHERE cod_fil = '" & Trim(Nome) & "'")
+        sql.Append(" WHERE cod_fil = @codigo")
 
         Dim obj As New ClConBanco
-        obj.ExecutaComando(sql.ToString)
+        obj.ExecutaComando(sql.ToString, Par("@codigo", Trim(Nome)))
 
     End Sub
 
@@ -341,34 +355,34 @@ Public Class ClnFiliais
         sql.Append(", DataTerCont ")
         sql.Append(" ) ")
         sql.Append(" VALUES ( ")
-        sql.Append(" '" & _data & "' ")
-        sql.Append(", '" & _razao & "'")
-        sql.Append(", '" & _nomefantasia & "' ")
-        sql.Append(", '" & _cnpj & "' ")
-        sql.Append(", '" & _endereco & "' ")
-        sql.Append(", '" & _bairro & "' ")
-        sql.Append(", '" & _cidade & "' ")
-        sql.Append(", '" & Left(_estado, 2) & "' ")
-        sql.Append(", '" & _cep & "' ")
-        sql.Append(", '" & _socio & "' ")
-        sql.Append(", '" & _telefone & "' ")
-        sql.Append(", '" & _inscest & "' ")
-        sql.Append(", '" & _inscmun & "' ")
-        sql.Append(", '" & _rg & "' ")
-        sql.Append(", '" & _cpf & "' ")
-        sql.Append(", '" & _MesCalc & "' ")
-        sql.Append(", '" & _NumIp & "' ")
-        sql.Append(", '" & _SenhaIp & "' ")
-        sql.Append(", '" & _Percente & "' ")
-        sql.Append(", '" & _Estatus & "' ")
-        sql.Append(", '" & _DiasCont & "' ")
-        sql.Append(", '" & _IniCont & "' ")
-        sql.Append(", '" & _TerCont & "' ")
+        sql.Append(" @data ")
+        sql.Append(", @razao ")
+        sql.Append(", @nomefantasia ")
+        sql.Append(", @cnpj ")
+        sql.Append(", @endereco ")
+        sql.Append(", @bairro ")
+        sql.Append(", @cidade ")
+        sql.Append(", @estado ")
+        sql.Append(", @cep ")
+        sql.Append(", @socio ")
+        sql.Append(", @telefone ")
+        sql.Append(", @inscest ")
+        sql.Append(", @inscmun ")
+        sql.Append(", @rg ")
+        sql.Append(", @cpf ")
+        sql.Append(", @mescalc ")
+        sql.Append(", @numip ")
+        sql.Append(", @senhaip ")
+        sql.Append(", @percente ")
+        sql.Append(", @estatus ")
+        sql.Append(", @avisocont ")
+        sql.Append(", @datainicont ")
+        sql.Append(", @datatercont ")
         sql.Append(" ); ")
 
 
         Dim obj As New ClConBanco
-        obj.ExecutaComando(sql.ToString)
+        obj.ExecutaComando(sql.ToString, Campos())
 
     End Sub
 
@@ -377,33 +391,33 @@ Public Class ClnFiliais
 
         sql.Append(" UPDATE filiais ")
         sql.Append(" SET ")
-        sql.Append(" razao = '" & _razao & "' ")
-        sql.Append(", nomefantasia = '" & _nomefantasia & "' ")
-        sql.Append(", endereco = '" & _endereco & "' ")
-        sql.Append(", Bairro = '" & _bairro & "' ")
-        sql.Append(", cidade = '" & _cidade & "' ")
-        sql.Append(", cnpj = '" & _cnpj & "' ")
-        sql.Append(", inscest = '" & _inscest & "' ")
-        sql.Append(", inscmun = '" & _inscmun & "' ")
-        sql.Append(", cep = '" & _cep & "' ")
-        sql.Append(", estado = '" & Left(_estado, 2) & "' ")
-        sql.Append(", socio = '" & _socio & "' ")
-        sql.Append(", cpf = '" & _cpf & "' ")
-        sql.Append(", rg = '" & _rg & "' ")
-        sql.Append(", telefone = '" & _telefone & "' ")
-        sql.Append(", mescalc = '" & _MesCalc & "' ")
-        sql.Append(", numip = '" & _NumIp & "' ")
-        sql.Append(", senhaip = '" & _SenhaIp & "' ")
-        sql.Append(", percente = '" & _Percente & "' ")
-        sql.Append(", estatus = '" & _Estatus & "' ")
-        sql.Append(", AvisoCont = '" & _DiasCont & "' ")
-        sql.Append(", DataIniCont = '" & _IniCont & "' ")
-        sql.Append(", DataTerCont = '" & _TerCont & "' ")
+        sql.Append(" razao = @razao ")
+        sql.Append(", nomefantasia = @nomefantasia ")
+        sql.Append(", endereco = @endereco ")
+        sql.Append(", Bairro = @bairro ")
+        sql.Append(", cidade = @cidade ")
+        sql.Append(", cnpj = @cnpj ")
+        sql.Append(", inscest = @inscest ")
+        sql.Append(", inscmun = @inscmun ")
+        sql.Append(", cep = @cep ")
+        sql.Append(", estado = @estado ")
+        sql.Append(", socio = @socio ")
+        sql.Append(", cpf = @cpf ")
+        sql.Append(", rg = @rg ")
+        sql.Append(", telefone = @telefone ")
+        sql.Append(", mescalc = @mescalc ")
+        sql.Append(", numip = @numip ")
+        sql.Append(", senhaip = @senhaip ")
+        sql.Append(", percente = @percente ")
+        sql.Append(", estatus = @estatus ")
+        sql.Append(", AvisoCont = @avisocont ")
+        sql.Append(", DataIniCont = @datainicont ")
+        sql.Append(", DataTerCont = @datatercont ")
         sql.Append(" WHERE ")
-        sql.Append(" cod_fil = '" & _codigo & "' ")
+        sql.Append(" cod_fil = @codigo ")
 
         Dim obj As New ClConBanco
-        obj.ExecutaComando(sql.ToString)
+        obj.ExecutaComando(sql.ToString, Campos())
 
     End Sub
     Public Sub AtuCota()
@@ -412,13 +426,13 @@ Public Class ClnFiliais
         sql.Append(" UPDATE filiais ")
         sql.Append(" SET ")
 
-        sql.Append(" Vendas = " & _ValCota & " ")
+        sql.Append(" Vendas = @vendas ")
 
         sql.Append(" WHERE ")
-        sql.Append(" cod_fil = '" & _codigo & "' ")
+        sql.Append(" cod_fil = @codigo ")
 
         Dim obj As New ClConBanco
-        obj.ExecutaComando(sql.ToString)
+        obj.ExecutaComando(sql.ToString, Par("@vendas", _ValCota), Par("@codigo", _codigo))
 
     End Sub
 
@@ -431,10 +445,10 @@ Public Class ClnFiliais
     End Function
 
     Public Function ListarUsuario(ByVal nome As String) As SqlClient.SqlDataReader
-        Dim strLista As String = "select * from filiais where cod_fil = '" & Trim(nome) & "'"
+        Dim strLista As String = "select * from filiais where cod_fil = @codigo"
 
         Dim obj As New ClConBanco
-        Return obj.RetornaDataReader(strLista)
+        Return obj.RetornaDataReader(strLista, Par("@codigo", Trim(nome)))
 
     End Function
     Public Function UltimoRegistro(ByVal nome As String) As SqlClient.SqlDataReader
@@ -447,10 +461,10 @@ Public Class ClnFiliais
 
 
     Public Function PesqFiliais(ByVal nome As String) As SqlClient.SqlDataReader
-        Dim strLista As String = "select * from filiais where cnpj = '" & Trim(nome) & "'"
+        Dim strLista As String = "select * from filiais where cnpj = @cnpj"
 
         Dim obj As New ClConBanco
-        Return obj.RetornaDataReader(strLista)
+        Return obj.RetornaDataReader(strLista, Par("@cnpj", Trim(nome)))
 
     End Function
 End Class

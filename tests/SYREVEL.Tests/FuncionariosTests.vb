@@ -41,6 +41,33 @@ Public Class FuncionariosTests
     End Sub
 End Class
 
+' Filiais: the employer branches that employees' contracts read.
+Public Class FiliaisTests
+    ' A branch whose names hold an apostrophe is saved, listed, changed, given its quota and deleted.
+    <Fact>
+    Public Sub FilialComApostrofoGravaListaAlteraEExclui()
+        Ambiente.Prepara()
+        Dim nome = "D'AVILA " & (Now.Ticks Mod 100000000)
+        Dim fil As New SYREVEL.ClnFiliais With {.data = Format(Today, "dd/MM/yyyy"), .razao = nome, .nomefantasia = nome, .socio = "JOAO D'AVILA", .estado = "SP",
+            .Percente = "0", .Estatus = "A", .DiasCont = "30", .IniCont = Format(Today, "dd/MM/yyyy"), .TerCont = Format(Today.AddYears(1), "dd/MM/yyyy")}
+        Try
+            fil.Gravar()
+            Dim linhas = fil.Lista(nome).Tables(0)
+            Assert.Equal(1, linhas.Rows.Count)
+            fil.codigo = CStr(linhas.Rows(0)("codigo"))
+            fil.cidade = "SANTA BARBARA D'OESTE"
+            fil.Alterar()
+            fil.ValCota = "1500.50"
+            fil.AtuCota()
+            Assert.Equal(1500.5D, CDec(ApoioTelas.Escalar("select vendas from Filiais where cod_fil = @p0 and cidade like '%D''OESTE'", CInt(fil.codigo))))
+            fil.Excluir(fil.codigo)
+            Assert.Equal(0, ApoioTelas.Escalar("select count(*) from Filiais where razao = @p0", nome))
+        Finally
+            ApoioTelas.Executa("delete from Filiais where razao = @p0", nome)
+        End Try
+    End Sub
+End Class
+
 ' FolhaPgto: the month's entries of an employee give the payslip's net; the sheet of all employees sums
 ' their credits as TOTAL BRUTO and their nets as TOTAL LIQUIDO.
 Public Class FolhaPgtoTests
