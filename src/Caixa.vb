@@ -214,7 +214,16 @@ Public Class Caixa
                     End If
 
                 End If
-                cmbLanc.Text = dataR("lanc")
+                ' The stored launch code is shown by its name, the reverse of btnGravar_Click's mapping.
+                If Lanc = "F" Then
+                    cmbLanc.Text = "Funcionarios"
+                ElseIf Lanc = "R" Then
+                    cmbLanc.Text = "Fornecedores"
+                ElseIf Lanc = "P" Then
+                    cmbLanc.Text = "Pedido"
+                Else
+                    cmbLanc.Text = "Outros"
+                End If
 
 
                 Dim cln As New ClnFormaPgt

@@ -27,6 +27,7 @@ Public Class FinancasTests
     Public Sub CaixaCorrigeLancamentoDoDia()
         Dim forma As Integer, banco = NovoBancoEForma(forma), dia As New Date(2036, 9, 9)
         Venda(forma, dia, 0, 20)
+        ApoioTelas.Executa("update Caixa set lanc = 'R' where formapgt = @p0", forma)
         Try
             Using f As New SYREVEL.Caixa
                 f.Show()
@@ -34,6 +35,8 @@ Public Class FinancasTests
                 Dim linha = f.dgvCaixa.Rows.Cast(Of DataGridViewRow).Single()
                 Assert.Equal(marca, linha.Cells("descricao").Value)
                 Duplo(f.dgvCaixa)
+                ' A supplier payment shows its launch by name.
+                Assert.Equal("Fornecedores", f.cmbLanc.Text)
                 f.btnAlterar.PerformClick()
                 f.txtValor.Text = "25,50"
                 f.btnGravar.PerformClick()
