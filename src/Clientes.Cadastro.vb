@@ -321,6 +321,7 @@ Partial Public Class Clientes
             .celular = Trim(mskCelular.Text)
             .sexo = Trim(txtSexo.Text)
             .site = Trim(txtSite.Text)
+            .fax = Trim(mskFax.Text)
             .email = Trim(txtEmail.Text)
             .contato = Trim(txtContato.Text)
             .inscmun = Trim(txtInsc_Mun.Text)
@@ -510,10 +511,10 @@ Partial Public Class Clientes
         ' A failure anywhere below is reported, except no current row, which is swallowed. That
         ' includes a missing column or a null value assigned to a text field. The fields loaded so
         ' far stay filled, and the button reset at the end is skipped.
+        Dim dr As SqlDataReader = Nothing
         Try
 
             Dim cln As New clnClientes
-            Dim dr As SqlDataReader
             dr = cln.ListarUsuario(dgv.CurrentRow.Cells(4).Value)
             If dr.Read() Then
                 ' TextBox3 holds the customer code that btnGravar_Click sends to Alterar and
@@ -525,6 +526,8 @@ Partial Public Class Clientes
                 txtBairro.Text = dr("bairro")
                 txtCidade.Text = dr("cidade")
                 txtEmail.Text = dr("email")
+                txtSite.Text = dr("site")
+                mskFax.Text = dr("fax")
                 txtObservacao.Text = dr("observacao")
                 txtSexo.Text = dr("sexo")
                 txtContato.Text = dr("contato")
@@ -607,6 +610,7 @@ Partial Public Class Clientes
                 btnExcluir.Enabled = True
             End If
         Catch ex As Exception
+            If dr IsNot Nothing Then dr.Close()
             If dgv.CurrentRow IsNot Nothing Then MsgBox(ex.Message)
         End Try
 

@@ -124,5 +124,7 @@ Partial Public Class Clientes
     Private WithEvents m_PrintDocument5 As PrintDocument
     Private WithEvents m_PrintDocument6 As PrintDocument
     Private WithEvents m_PrintDocument7 As PrintDocument
+    ' The paid-bills history's running total, kept across its pages.
+    Private Total As Double
 
 End Class

@@ -220,6 +220,11 @@ Partial Public Class Clientes
         ' wdados is a class field, not a local, and this loop starts from whatever value it
         ' already holds; it must be 0 beforehand for the list to begin at the first open bill.
         While wdados <= dgvContasR.RowCount - 1
+            ' A full page asks for the next one, which goes on from this row.
+            If Ypos > Yfim Then
+                e.HasMorePages = True
+                Return
+            End If
 
             ' Cells 1, 3 and 4 of dgvContasR fill the Pedido, Data and Valor columns.
             e.Graphics.DrawString(dgvContasR.Rows(wdados).Cells(1).Value, fonte, Brushes.Black, col1 + 10, Ypos, New StringFormat)
@@ -276,6 +281,13 @@ Partial Public Class Clientes
             m_PrintDocument6.Print()
         End If
     End Sub
+    Private Sub m_PrintDocument6_BeginPrint(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintEventArgs) Handles m_PrintDocument6.BeginPrint
+        ' This reset is needed because wdados is a class field shared with the open-bills
+        ' printout; without it, a second print would start where the previous loop stopped and
+        ' skip rows.
+        wdados = 0
+        Total = 0
+    End Sub
     Private Sub m_PrintDocument6_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles m_PrintDocument6.PrintPage
         'Historico de Contas Pagas
         Dim cn1, cn2, cnL, cn4, fonte As Font
@@ -320,7 +332,6 @@ Partial Public Class Clientes
         Linha = " "
         Linha2 = " "
         Texto1 = ""
-        Dim Total As Double = Nothing
         fmCan = e.PageBounds.Width / 2 - e.Graphics.MeasureString(Login.wEmpreNome, cnL).Width / 2
         e.Graphics.DrawString(Login.wEmpreNome, cnL, Brushes.Black, fmCan, 60, New StringFormat)
         fmCan = e.PageBounds.Width / 2 - e.Graphics.MeasureString(Login.wEmpEnder, fonte).Width / 2
@@ -346,13 +357,13 @@ Partial Public Class Clientes
         Ypos = Ypos + 20
         e.Graphics.DrawLine(myPen, 0, Ypos, 400, Ypos)
         Ypos = Ypos + 20
-        ' This reset is needed because wdados is a class field shared with the open-bills
-        ' printout; without it, a second print would start where the previous loop stopped and
-        ' skip rows.
-        wdados = 0
-        ' Every paid row is drawn on this one page. Ypos is never compared with Yfim, and
-        ' HasMorePages stays False.
+        ' wdados and Total run on from the previous page; m_PrintDocument6_BeginPrint starts them at 0.
         While wdados <= dgvCtaPagas.RowCount - 1
+            ' A full page asks for the next one, which goes on from this row.
+            If Ypos > Yfim Then
+                e.HasMorePages = True
+                Return
+            End If
 
             e.Graphics.DrawString(dgvCtaPagas.Rows(wdados).Cells(0).Value, fonte, Brushes.Black, col1 + 10, Ypos, New StringFormat)
             e.Graphics.DrawString(dgvCtaPagas.Rows(wdados).Cells(4).Value, fonte, Brushes.Black, col1 + 70, Ypos, New StringFormat)

@@ -25,18 +25,25 @@ Public Class ClientesTests
             f.txtNome.Text = nome
             f.mskCPF_CNPJ.Text = "12345678909"
             f.txtCidade.Text = "CAMPINAS"
+            f.txtSite.Text = "www.loja.example"
+            f.mskFax.Text = "1133334444"
             f.btnGravar.PerformClick()
             Try
                 f.txtNomes.Text = nome
                 Assert.Equal(1, f.dgv.Rows.Count)
+                ' Another customer shown first leaves nothing of its own in site and fax.
+                f.txtSite.Text = "www.outro.example"
                 Apoio.Clique(f.dgv)
                 Assert.Equal(Codigo().ToString, f.TextBox3.Text)
                 Assert.Equal("CAMPINAS", Trim(f.txtCidade.Text))
+                Assert.Equal("www.loja.example", f.txtSite.Text)
 
                 f.btnAlterar.PerformClick()
                 f.txtCidade.Text = "SOROCABA"
                 f.btnGravar.PerformClick()
                 Assert.Equal("SOROCABA", Trim(ApoioTelas.Escalar("select cidade from Cliente where cod_cli = @p0", Codigo())))
+                Assert.Equal("www.loja.example", Trim(ApoioTelas.Escalar("select site from Cliente where cod_cli = @p0", Codigo())))
+                Assert.Contains("3333", ApoioTelas.Escalar("select fax from Cliente where cod_cli = @p0", Codigo()))
 
                 Apoio.Clique(f.dgv)
                 Assert.Equal({"Registro excluído com sucesso"}, ApoioTelas.Responde(DialogResult.Yes, Sub() f.btnExcluir.PerformClick()).Skip(1).ToArray())
@@ -47,7 +54,7 @@ Public Class ClientesTests
         End Using
     End Sub
     Private Function NovoCliente(ByVal credito As Decimal) As Integer
-        Return ApoioTelas.Escalar("insert into Cliente (Data, Nome, cpf_cnpj, credito, desconto, tipo_pessoa, apelido, endereco, bairro, cidade, email, observacao, sexo, contato, estado, celular, cep, telefone, ins_estadual, ins_municipal) values (getdate(), @p0, @p1, @p2, 0, 'F', '', '', '', '', '', '', 'M', '', 'SP', '', '', '', '', ''); select max(cod_cli) from Cliente where Nome = @p0", nome, CStr(Now.Ticks Mod 100000000000L), credito)
+        Return ApoioTelas.Escalar("insert into Cliente (Data, Nome, cpf_cnpj, credito, desconto, tipo_pessoa, apelido, endereco, bairro, cidade, email, observacao, sexo, contato, estado, celular, cep, telefone, ins_estadual, ins_municipal, site, fax) values (getdate(), @p0, @p1, @p2, 0, 'F', '', '', '', '', '', '', 'M', '', 'SP', '', '', '', '', '', '', ''); select max(cod_cli) from Cliente where Nome = @p0", nome, CStr(Now.Ticks Mod 100000000000L), credito)
     End Function
 
     Private Sub Limpa(ByVal cod As Integer)
@@ -82,6 +89,27 @@ Public Class ClientesTests
                 ApoioTelas.Responde(DialogResult.Yes, Sub() Apoio.Duplo(f.dgvCtaPagas))
                 Assert.Equal(0D, CDec(ApoioTelas.Escalar("select sum(valorpgto) from ContasR where codigo = @p0 and controle = 'A'", cod)))
                 Assert.Equal(2, f.dgvContasR.Rows.Count)
+            Finally
+                Limpa(cod)
+            End Try
+        End Using
+    End Sub
+
+    ' A history of more paid bills than a page holds goes on to further pages.
+    <Fact>
+    Public Sub HistoricoDePagamentosSegueNasPaginasSeguintes()
+        Using f = Abre()
+            Dim cod = NovoCliente(0)
+            Try
+                For i = 1 To 60
+                    ApoioTelas.Executa("insert into ContasR (data, codigo, valor, descricao, controle, valorpgto, documento, datapgto) values (getdate(), @p0, 10, 'PEDIDO', 'P', 10, @p1, getdate())", cod, CStr(i))
+                Next
+                f.txtNomes.Text = nome
+                Apoio.Clique(f.dgv)
+                Assert.Equal(60, f.dgvCtaPagas.Rows.Count)
+                f.TabControl2.SelectedTab = f.TabPage4
+                f.btnRelatorio.PerformClick()
+                Assert.True(ComprasTests.Paginas(f.PrintPreviewDialog1.Document) > 1)
             Finally
                 Limpa(cod)
             End Try
