@@ -85,6 +85,7 @@ Public Class Ferias
         Catch ex As Exception
             txtJan.Text = 0
         End Try
+        dtRead.Close()
 
         With ctFunc
             .DataIni = AuxDtaAtl2
@@ -99,6 +100,7 @@ Public Class Ferias
         Catch ex As Exception
             txtFev.Text = 0
         End Try
+        dtRead.Close()
 
         With ctFunc
             .DataIni = AuxDtaAtl3
@@ -113,6 +115,7 @@ Public Class Ferias
         Catch ex As Exception
             txtMar.Text = 0
         End Try
+        dtRead.Close()
 
         With ctFunc
             .DataIni = AuxDtaAtl4
@@ -127,6 +130,7 @@ Public Class Ferias
         Catch ex As Exception
             txtAbr.Text = 0
         End Try
+        dtRead.Close()
 
         With ctFunc
             .DataIni = AuxDtaAtl5
@@ -141,6 +145,7 @@ Public Class Ferias
         Catch ex As Exception
             txtMai.Text = 0
         End Try
+        dtRead.Close()
 
         With ctFunc
             .DataIni = AuxDtaAtl6
@@ -155,6 +160,7 @@ Public Class Ferias
         Catch ex As Exception
             txtJun.Text = 0
         End Try
+        dtRead.Close()
 
         With ctFunc
             .DataIni = AuxDtaAtl7
@@ -169,6 +175,7 @@ Public Class Ferias
         Catch ex As Exception
             txtJul.Text = 0
         End Try
+        dtRead.Close()
 
         With ctFunc
             .DataIni = AuxDtaAtl8
@@ -183,6 +190,7 @@ Public Class Ferias
         Catch ex As Exception
             txtAgo.Text = 0
         End Try
+        dtRead.Close()
 
         With ctFunc
             .DataIni = AuxDtaAtl9
@@ -197,6 +205,7 @@ Public Class Ferias
         Catch ex As Exception
             txtSet.Text = 0
         End Try
+        dtRead.Close()
 
         With ctFunc
             .DataIni = AuxDtaAtl10
@@ -211,6 +220,7 @@ Public Class Ferias
         Catch ex As Exception
             txtOut.Text = 0
         End Try
+        dtRead.Close()
 
         With ctFunc
             .DataIni = AuxDtaAtl11
@@ -225,6 +235,7 @@ Public Class Ferias
         Catch ex As Exception
             txtNov.Text = 0
         End Try
+        dtRead.Close()
 
         With ctFunc
             .DataIni = AuxDtaAtl12
@@ -239,6 +250,7 @@ Public Class Ferias
         Catch ex As Exception
             txtDez.Text = 0
         End Try
+        dtRead.Close()
 
         With ctFunc
             .DataIni = AuxDtaAtl12
@@ -253,6 +265,7 @@ Public Class Ferias
         Catch ex As Exception
             txtSalario.Text = 0
         End Try
+        dtRead.Close()
 
         lblNome.Text = Funcionarios.txtNome.Text
         lblSexo.Text = Funcionarios.txtSexo.Text
@@ -337,6 +350,7 @@ Public Class Ferias
         Catch ex As Exception
             txtJan.Text = 0
         End Try
+        dtRead.Close()
 
         With ctFunc
             .DataIni = AuxDtaAtl2
@@ -351,6 +365,7 @@ Public Class Ferias
         Catch ex As Exception
             txtFev.Text = 0
         End Try
+        dtRead.Close()
 
         With ctFunc
             .DataIni = AuxDtaAtl3
@@ -365,6 +380,7 @@ Public Class Ferias
         Catch ex As Exception
             txtMar.Text = 0
         End Try
+        dtRead.Close()
 
         With ctFunc
             .DataIni = AuxDtaAtl4
@@ -379,6 +395,7 @@ Public Class Ferias
         Catch ex As Exception
             txtAbr.Text = 0
         End Try
+        dtRead.Close()
 
         With ctFunc
             .DataIni = AuxDtaAtl5
@@ -393,6 +410,7 @@ Public Class Ferias
         Catch ex As Exception
             txtMai.Text = 0
         End Try
+        dtRead.Close()
 
         With ctFunc
             .DataIni = AuxDtaAtl6
@@ -407,6 +425,7 @@ Public Class Ferias
         Catch ex As Exception
             txtJun.Text = 0
         End Try
+        dtRead.Close()
 
         With ctFunc
             .DataIni = AuxDtaAtl7
@@ -421,6 +440,7 @@ Public Class Ferias
         Catch ex As Exception
             txtJul.Text = 0
         End Try
+        dtRead.Close()
 
         With ctFunc
             .DataIni = AuxDtaAtl8
@@ -435,6 +455,7 @@ Public Class Ferias
         Catch ex As Exception
             txtAgo.Text = 0
         End Try
+        dtRead.Close()
 
         With ctFunc
             .DataIni = AuxDtaAtl9
@@ -449,6 +470,7 @@ Public Class Ferias
         Catch ex As Exception
             txtSet.Text = 0
         End Try
+        dtRead.Close()
 
         With ctFunc
             .DataIni = AuxDtaAtl10
@@ -463,6 +485,7 @@ Public Class Ferias
         Catch ex As Exception
             txtOut.Text = 0
         End Try
+        dtRead.Close()
 
         With ctFunc
             .DataIni = AuxDtaAtl11
@@ -477,6 +500,7 @@ Public Class Ferias
         Catch ex As Exception
             txtNov.Text = 0
         End Try
+        dtRead.Close()
 
         With ctFunc
             .DataIni = AuxDtaAtl12
@@ -491,6 +515,7 @@ Public Class Ferias
         Catch ex As Exception
             txtDez.Text = 0
         End Try
+        dtRead.Close()
 
         With ctFunc
             .DataIni = AuxDtaAtl12
@@ -505,6 +530,7 @@ Public Class Ferias
         Catch ex As Exception
             txtSalario.Text = 0
         End Try
+        dtRead.Close()
 
         lblNome.Text = Funcionarios.txtNome.Text
         lblSexo.Text = Funcionarios.txtSexo.Text
