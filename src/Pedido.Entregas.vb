@@ -98,6 +98,7 @@ Partial Public Class Pedido
             Exit Sub
         End If
 
+        Dim wFalhas As String = ""
         wdados = 0
         While wdados <= dgvItens.RowCount - 1
             If dgvItens.Rows(wdados).Cells(8).Value <> "E" Then
@@ -127,6 +128,7 @@ Partial Public Class Pedido
                         WQTD = rg("qtdent")
                         WQTD = CStr(rg("qtd")) - CStr(rg("qtdent"))
                     End If
+                    rg.Close()
 
                     Try
                         rg = OCLNVENDAS.PesqSaldoItem(WCODPRO)
@@ -140,9 +142,10 @@ Partial Public Class Pedido
                             End If
 
                         End If
+                        rg.Close()
 
                     Catch ex As Exception
-
+                        wFalhas = wFalhas & dgvItens.Rows(wdados).Cells(1).Value & ": " & ex.Message & vbCrLf
                     End Try
 
 
@@ -170,7 +173,7 @@ Partial Public Class Pedido
                     End If
 
                 Catch ex As Exception
-
+                    wFalhas = wFalhas & dgvItens.Rows(wdados).Cells(1).Value & ": " & ex.Message & vbCrLf
                 End Try
             End If
             wdados = wdados + 1
@@ -179,7 +182,11 @@ Partial Public Class Pedido
         wdados = 0
         CarregaGrid()
         CarregaGrid2()
-        MessageBox.Show("Procedimento Realizado Com Sucesso", txtPedido.Text, MessageBoxButtons.OK, MessageBoxIcon.Information)
+        If wFalhas = "" Then
+            MessageBox.Show("Procedimento Realizado Com Sucesso", txtPedido.Text, MessageBoxButtons.OK, MessageBoxIcon.Information)
+        Else
+            MessageBox.Show("Itens não programados:" & vbCrLf & wFalhas, txtPedido.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End If
 
     End Sub
 
@@ -191,6 +198,7 @@ Partial Public Class Pedido
                 Exit Sub
             End If
 
+            Dim wFalhas As String = ""
             wdados = 0
             While wdados <= dgvItens.RowCount - 1
                 If dgvItens.Rows(wdados).Cells(8).Value <> "E" Then
@@ -215,6 +223,7 @@ Partial Public Class Pedido
                             WCODPRO = rg("cod_pro")
                             WQTD = CStr(rg("qtd")) - CStr(rg("qtdent"))
                         End If
+                        rg.Close()
 
                         Try
                             rg = OCLNVENDAS.PesqSaldoItem(WCODPRO)
@@ -226,6 +235,7 @@ Partial Public Class Pedido
                                     WQTDONLINE = WQTD - WENCOMEND
                                 End If
                             End If
+                            rg.Close()
                         Catch ex As Exception
 
                         End Try
@@ -258,7 +268,7 @@ Partial Public Class Pedido
                         End If
 
                     Catch ex As Exception
-
+                        wFalhas = wFalhas & dgvItens.Rows(wdados).Cells(1).Value & ": " & ex.Message & vbCrLf
                     End Try
                 End If
                 wdados = wdados + 1
@@ -267,7 +277,11 @@ Partial Public Class Pedido
             wdados = 0
             CarregaGrid()
             CarregaGrid2()
-            MessageBox.Show("Procedimento Realizado Com Sucesso", txtPedido.Text, MessageBoxButtons.OK, MessageBoxIcon.Information)
+            If wFalhas = "" Then
+                MessageBox.Show("Procedimento Realizado Com Sucesso", txtPedido.Text, MessageBoxButtons.OK, MessageBoxIcon.Information)
+            Else
+                MessageBox.Show("Itens não retirados:" & vbCrLf & wFalhas, txtPedido.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            End If
         End If
 
 
