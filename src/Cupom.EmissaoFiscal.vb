@@ -144,6 +144,8 @@ Partial Public Class Cupom
                                 Dim PesqNcm = New ClnProduto
                                 Dim drNCM As SqlDataReader = PesqNcm.PesqNCM(dgvItens.Rows(wdados).Cells(12).Value)
 
+                                ' An item with no NCM row has no approximate tax of its own.
+                                wVImposto = "0.00"
                                 If drNCM.Read Then
 
                                     Try

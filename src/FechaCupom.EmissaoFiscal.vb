@@ -124,6 +124,8 @@ Partial Public Class FechaCupom
                                 DPrecoUnico = New ClnProduto
                                 Dim TRegPreco As SqlClient.SqlDataReader
                                 TRegPreco = DPrecoUnico.PesqNCM(dgvItens.Rows(wdados).Cells(12).Value)
+                                ' An item with no NCM row has no approximate tax of its own.
+                                vIcmsISS = "0.00"
                                 If TRegPreco.Read = True Then
                                     Try
                                         ' Approximate tax per item is column 6 times impost1

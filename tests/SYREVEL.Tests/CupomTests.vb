@@ -39,6 +39,7 @@ Public Class CupomTests
     <Fact>
     Public Sub CupomSatVaiPorEmailComXmlEPdf()
         Dim num = PedidoFiscal.Novo(70, 5)
+        PedidoFiscal.ItemSemNcm(num)
         Dim cliente = "cliente" & num & "@localhost"
         Using f = PedidoFiscal.AbreCupom("2")
             PedidoFiscal.Carrega(f, num)
@@ -53,6 +54,8 @@ Public Class CupomTests
         Assert.Contains(cliente, m)
         Assert.Contains("name=" & chave & ".xml", m)
         Assert.Contains("name=" & chave & ".pdf", m)
+        ' The lime, with no NCM rate, carries none of the sand's approximate tax.
+        Assert.Equal({"0.27", "0.00", "8.74"}, PedidoFiscal.TributoDosItens(chave))
     End Sub
 
     ' The cash-withdrawal slip (two copies) goes to the PDF queue with its amount beside "Valor": the amount is
@@ -101,6 +104,21 @@ Friend Module PedidoFiscal
         ApoioTelas.Executa("insert into Det_Pedido (numpedido, cod_pro, qtd, qtdent, qtdfator1, qtdfator2, estatus, valor, icm, ipi, iss, descontop, descontov, entrega, observacao, DescPro) values (@p0, @p1, 2, 0, 0, 0, ' ', 32.5, 18, 0, 0, 0, 0, @p2, '', 'CIMENTO CP II 50KG')", CInt(num), prod, Date.Today)
         If pago > 0 Then ApoioTelas.Executa("insert into Caixa (dataoper, codigo, descricao, controle, valor, valorsaida, formapgt, documento, usuario, horaslanc, troco, tiplan, lanc) values (@p0, 0, 'Movimentacao de Vendas', 'P', @p1, 0, @p2, @p3, 'teste', '10:00', @p4, 'R', 'P')", Date.Today, pago, Forma(), CInt(num), troco)
         Return num
+    End Function
+
+    ' Two more items: 1 x 0,50 of lime, whose NCM has no rate row, then 1 x 2,00 of sand (13,45%). The grid lists
+    ' the newest first, so the lime follows an item that has a rate.
+    Sub ItemSemNcm(ByVal num As String)
+        For Each item In {New Object() {"CAL HIDRATADA", "25223000", 0.5D}, New Object() {"AREIA MEDIA", "25051000", 2D}}
+            ApoioTelas.Executa("insert into Produtos (descricao, referencia, codbarras, venda, custo, unidade, cod_ncm, cfop, icm, ipi, qtd, estatus, margem, atacado) values (@p2, 'NCM', '', @p4, 0, 'UN', @p3, '5102', 18, 0, 100, 'A', 0, 0); " &
+                               "insert into Det_Pedido (numpedido, cod_pro, qtd, qtdent, qtdfator1, qtdfator2, estatus, valor, icm, ipi, iss, descontop, descontov, entrega, observacao, DescPro) select @p0, max(codigo), 1, 0, 0, 0, ' ', @p4, 18, 0, 0, 0, 0, @p1, '', @p2 from Produtos where descricao = @p2", CInt(num), Date.Today, item(0), item(1), item(2))
+        Next
+    End Sub
+
+    ' The approximate tax of each item of the issued CF-e, in item order.
+    Function TributoDosItens(ByVal chave As String) As String()
+        Dim x = Xml.Linq.XDocument.Load(Path.Combine(Application.StartupPath, "CFes", chave & ".xml"))
+        Return x.Descendants().Where(Function(e) e.Name.LocalName = "vItem12741").Select(Function(e) e.Value).ToArray()
     End Function
 
     Function Forma() As Integer

@@ -39,6 +39,7 @@ Public Class FechaCupomTests
     <Fact>
     Public Sub CaixaEmiteOCupomSatECancela()
         Dim num = PedidoFiscal.Novo(70, 5)
+        PedidoFiscal.ItemSemNcm(num)
         Using f = Abre()
             Ambiente.Login.wLocalACBr = ""
             PedidoFiscal.Carrega(f, num)
@@ -48,6 +49,7 @@ Public Class FechaCupomTests
             Dim chave = CStr(ApoioTelas.Escalar("select CFe from Pedido where numpedido = @p0", CInt(num))).Trim()
             Assert.Matches("^CFe35\d{4}1122233300018159\d{22}$", chave)
             Assert.Contains("[CODE128 " & chave.Substring(3) & "]", PedidoFiscal.Papel().Substring(antes))
+            Assert.Equal({"0.27", "0.00", "8.74"}, PedidoFiscal.TributoDosItens(chave))
             ' Reprint on the Bematech printer (model 3) of the CF-e file picked; the SAT module hides its button.
             Ambiente.Login.wModeloImpressora = "3"
             Dim reimpressao = PedidoFiscal.Papel().Length
