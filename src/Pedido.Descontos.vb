@@ -298,9 +298,8 @@ Partial Public Class Pedido
             Message = "Informe o Desconto: "    ' Set prompt.
             wresp = InputBox(Message, wdesc, wdesconto, 200, 200)
             wdesconto = wresp
-            ' walt holds the stored quantity, not the typed answer; cancelling the box only
-            ' empties the discount.
-            If walt <> "" Then
+            ' Cancelling or emptying the box leaves the item's discount as it is.
+            If wdesconto <> "" Then
                 ' Propaga o numero sem ponto mil com . decimal
                 wvViagem = Replace(wvViagem, ".", "")
                 wvViagem = Replace(wvViagem, ",", ".")
@@ -515,7 +514,7 @@ Partial Public Class Pedido
             walt1 = InputBox(MessageBody, wdesc, wqtd, 200, 200)
 
             If walt1 <> "" Then
-                wtotImpRequerida = CDbl(walt1)
+                wtotImpRequerida = Val(walt1)
                 gcodpro = ""
                 gsaldoatu = 0
                 rAtulRetir = New ClnVendas

@@ -149,6 +149,12 @@ Partial Public Class Pedido
             wdados += 1
         Loop
 
+        ' Items that did not fit go on the next page, under the header again. The totals and the
+        ' payments go there too when they would not fit below the items of this page.
+        If wdados <= (dgvItens.RowCount - 1) Or (linha > 6 And linha + 12 + dgvPgto.RowCount > yPos) Then
+            e.HasMorePages = True
+            Return
+        End If
 
         ' finalizou o corpo da nota
         ' neste ponto deverá ser impresso a ultima parte da nota
@@ -238,8 +244,6 @@ Partial Public Class Pedido
 
         linha += CInt(fonte18n.GetHeight(e.Graphics))
         linha += 1
-        ' Only one page is ever produced, so item or payment rows that do not fit before yPos are
-        ' not printed anywhere.
         e.HasMorePages = False
         lpen1.Dispose()
         fonte13.Dispose()

@@ -211,6 +211,12 @@ Public Class PedidoTests
             Assert.Equal(8D, Valor(String.Format(sql, "qtd"), Num(f)))
             Dialogos(Sub() f.btnAlterar.PerformClick(), "1,5")
             Assert.Equal(1.5D, Valor(String.Format(sql, "descontov"), Num(f)))
+            ' Cancelling the box keeps the discount and records no change.
+            Dim ocorrencias = "select count(*) from RegOcorrencia where Ocorrencia like @p0"
+            Dim antes = Campo(ocorrencias, "Desconto no item%Pedido: " & Num(f) & " %")
+            Dialogos(Sub() f.btnAlterar.PerformClick())
+            Assert.Equal(1.5D, Valor(String.Format(sql, "descontov"), Num(f)))
+            Assert.Equal(antes, Campo(ocorrencias, "Desconto no item%Pedido: " & Num(f) & " %"))
             Dialogos(Sub() f.btnObs.PerformClick(), "Entregar no fundo")
             Assert.Equal("Entregar no fundo", Campo(String.Format(sql, "observacao"), Num(f)))
             Assert.Equal("68,00", f.lblTotalNota.Text)
@@ -440,6 +446,28 @@ Public Class PedidoTests
     End Sub
 
     <Fact>
+    Public Sub FolhaDoPedidoSegueNasPaginasSeguintes()
+        Ambiente.Prepara()
+        Dim t = Now.Ticks
+        Produto("PREGO PED " & t, 1D)
+        Dim f = NovoPedido()
+        Try
+            For i = 1 To 60
+                Item(f, "PREGO PED " & t, "1")
+            Next
+            DoCliente(f)
+            Fecha(f)
+            Paga(f, Forma("DINHEIRO PED"), "60")
+            ' Yes, then No to the reduced form: the full page form.
+            Dialogos(Sub() f.btnImpPEnt.PerformClick(), DialogResult.Yes, DialogResult.No)
+            GetType(SYREVEL.Pedido).GetField("wdados", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(f, 0)
+            Assert.True(ComprasTests.Paginas(f.PrintPreviewDialog1.Document) > 1)
+        Finally
+            Sai(f)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub ImpOrcamentoMostraAVistaECartaoEImprime()
         Ambiente.Prepara()
         Dim t = Now.Ticks
@@ -605,6 +633,8 @@ Public Class PedidoTests
             Paga(f, Forma("DINHEIRO PED"), "10")
             Dim msgs = Dialogos(Sub() f.btnRetira.PerformClick(), "3")
             Assert.Equal({"A Quantidade Requerida é Superior a Disponivel.."}, msgs)
+            ' A quantity that is not a number records nothing.
+            Dialogos(Sub() f.btnRetira.PerformClick(), "dois")
             f.dtpDatEntrega.Value = Today.AddDays(-1)
             msgs = Dialogos(Sub() f.btnAjuste.PerformClick())
             Assert.Equal({"Não é possível realizar a programação"}, msgs)
