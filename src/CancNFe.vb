@@ -6,7 +6,8 @@ Public Class CancNFe
     Private Sub btnCanNFe_Click(sender As System.Object, e As System.EventArgs) Handles btnCanNFe.Click
         Dim NumSerie, xPrinter As String
         Dim Retorno As Integer
-        If txtInicio.Text > 0 And txtFim.Text > 0 And cmbAno.Text.Length > 1 Then
+        ' An empty or non-numeric number does nothing, as 0 does.
+        If IsNumeric(txtInicio.Text) AndAlso IsNumeric(txtFim.Text) AndAlso txtInicio.Text > 0 AndAlso txtFim.Text > 0 AndAlso cmbAno.Text.Length > 1 Then
             NumSerie = ""
             Retorno = CStr(MessageBox.Show("Deseja realmente realizar Inutilizar esta Sequência de NF-e? " & txtInicio.Text & " a " & txtFim.Text, "Inutilização de Sequência", MessageBoxButtons.YesNo))
             ' DialogResult.Yes has the value 6, so only a Yes answer goes on.

@@ -394,6 +394,7 @@ Public Class CompactArq
 
     Private Sub cmbMes_SelectedIndexChanged(sender As Object, e As System.EventArgs) Handles cmbMes.SelectedIndexChanged
         CarregaGrid()
+        CarregaGrid2()
 
         ' The label text is used as the accumulator. Each row's value is added to it, then the
         ' result is formatted as currency, e.g. 10.5 and 4.5 give 15.00.

@@ -849,15 +849,15 @@ Partial Public Class Cupom
                                             sqlGerOBs = sqlGerOBs + "               <PISAliq>" + vbNewLine
                                             sqlGerOBs = sqlGerOBs + "                  <CST>" + Trim(Login.wEmpPISNFe) + "</CST> " + vbNewLine
                                             sqlGerOBs = sqlGerOBs + "                  <vBC>" + CStr(dgvItens.Rows(wdados).Cells(4).Value).Replace(",", ".") + "</vBC> " + vbNewLine
-                                            sqlGerOBs = sqlGerOBs + "                  <pPIS>" + Trim(Login.wEmpPISAliq).Replace(",", ".") + "</pPIS> " + vbNewLine
-                                            sqlGerOBs = sqlGerOBs + "                  <vPIS>" + Format(dgvItens.Rows(wdados).Cells(4).Value * Login.wEmpPISAliq, "####0.00").Replace(",", ".") + "</vPIS> " + vbNewLine
+                                            sqlGerOBs = sqlGerOBs + "                  <pPIS>" + Trim(Login.wEmpPISAliqNFe).Replace(",", ".") + "</pPIS> " + vbNewLine
+                                            sqlGerOBs = sqlGerOBs + "                  <vPIS>" + Format(dgvItens.Rows(wdados).Cells(4).Value * Login.wEmpPISAliqNFe / 100, "####0.00").Replace(",", ".") + "</vPIS> " + vbNewLine
                                             sqlGerOBs = sqlGerOBs + "               </PISAliq>" + vbNewLine
                                         ElseIf Trim(Login.wEmpPISNFe) = "49" Then 'Lucro Presumido - Sem Aliquota e sem Valor
                                             sqlGerOBs = sqlGerOBs + "               <PISOutr>" + vbNewLine
                                             sqlGerOBs = sqlGerOBs + "                  <CST>" + Trim(Login.wEmpPISNFe) + "</CST> " + vbNewLine
                                             sqlGerOBs = sqlGerOBs + "                  <vBC>" + CStr(dgvItens.Rows(wdados).Cells(4).Value).Replace(",", ".") + "</vBC> " + vbNewLine
-                                            sqlGerOBs = sqlGerOBs + "                  <pPIS>" + Trim(Login.wEmpPISAliq).Replace(",", ".") + "</pPIS> " + vbNewLine
-                                            sqlGerOBs = sqlGerOBs + "                  <vPIS>" + Format(dgvItens.Rows(wdados).Cells(4).Value * Login.wEmpPISAliq, "####0.00").Replace(",", ".") + "</vPIS> " + vbNewLine
+                                            sqlGerOBs = sqlGerOBs + "                  <pPIS>" + Trim(Login.wEmpPISAliqNFe).Replace(",", ".") + "</pPIS> " + vbNewLine
+                                            sqlGerOBs = sqlGerOBs + "                  <vPIS>" + Format(dgvItens.Rows(wdados).Cells(4).Value * Login.wEmpPISAliqNFe / 100, "####0.00").Replace(",", ".") + "</vPIS> " + vbNewLine
                                             sqlGerOBs = sqlGerOBs + "               </PISOutr>" + vbNewLine
                                         Else
                                             sqlGerOBs = sqlGerOBs + "               <PISNT>" + vbNewLine
@@ -871,15 +871,15 @@ Partial Public Class Cupom
                                             sqlGerOBs = sqlGerOBs + "               <COFINSAliq>" + vbNewLine
                                             sqlGerOBs = sqlGerOBs + "                  <CST>" + Trim(Login.wEmpCOFINSNFe) + "</CST> " + vbNewLine
                                             sqlGerOBs = sqlGerOBs + "                  <vBC>" + CStr(dgvItens.Rows(wdados).Cells(4).Value).Replace(",", ".") + "</vBC> " + vbNewLine
-                                            sqlGerOBs = sqlGerOBs + "                  <pCOFINS>" + Trim(Login.wEmpCOFINSAliq).Replace(",", ".") + "</pCOFINS> " + vbNewLine
-                                            sqlGerOBs = sqlGerOBs + "                  <vCOFINS>" + Format(dgvItens.Rows(wdados).Cells(4).Value * Login.wEmpCOFINSAliq, "####0.00").Replace(",", ".") + "</vCOFINS> " + vbNewLine
+                                            sqlGerOBs = sqlGerOBs + "                  <pCOFINS>" + Trim(Login.wEmpCOFINSAliqNFe).Replace(",", ".") + "</pCOFINS> " + vbNewLine
+                                            sqlGerOBs = sqlGerOBs + "                  <vCOFINS>" + Format(dgvItens.Rows(wdados).Cells(4).Value * Login.wEmpCOFINSAliqNFe / 100, "####0.00").Replace(",", ".") + "</vCOFINS> " + vbNewLine
                                             sqlGerOBs = sqlGerOBs + "               </COFINSAliq>" + vbNewLine
                                         ElseIf Trim(Login.wEmpCOFINSNFe) = "49" Then
                                             sqlGerOBs = sqlGerOBs + "               <COFINSOutr>" + vbNewLine
                                             sqlGerOBs = sqlGerOBs + "                  <CST>" + Trim(Login.wEmpCOFINSNFe) + "</CST> " + vbNewLine
                                             sqlGerOBs = sqlGerOBs + "                  <vBC>" + CStr(dgvItens.Rows(wdados).Cells(4).Value).Replace(",", ".") + "</vBC> " + vbNewLine
-                                            sqlGerOBs = sqlGerOBs + "                  <pCOFINS>" + Trim(Login.wEmpCOFINSAliq).Replace(",", ".") + "</pCOFINS> " + vbNewLine
-                                            sqlGerOBs = sqlGerOBs + "                  <vCOFINS>" + Format(dgvItens.Rows(wdados).Cells(4).Value * Login.wEmpCOFINSAliq, "####0.00").Replace(",", ".") + "</vCOFINS> " + vbNewLine
+                                            sqlGerOBs = sqlGerOBs + "                  <pCOFINS>" + Trim(Login.wEmpCOFINSAliqNFe).Replace(",", ".") + "</pCOFINS> " + vbNewLine
+                                            sqlGerOBs = sqlGerOBs + "                  <vCOFINS>" + Format(dgvItens.Rows(wdados).Cells(4).Value * Login.wEmpCOFINSAliqNFe / 100, "####0.00").Replace(",", ".") + "</vCOFINS> " + vbNewLine
                                             sqlGerOBs = sqlGerOBs + "               </COFINSOutr>" + vbNewLine
 
                                         Else

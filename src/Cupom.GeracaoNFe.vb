@@ -115,14 +115,14 @@ Partial Public Class Cupom
                     ' keep whatever column 16 already held.
                     If VDesc > 0 Then
                         VDesc = FormatNumber(VDesc - FormatNumber(dgvItens.Rows(wdados).Cells(6).Value * Perc, 2), 2)
-                        ' When rounding makes the remainder go below zero, it is raised in 0.01
-                        ' steps until it is no longer negative. That value, not the proportional
-                        ' share, is stored for this row.
+                        ' When rounding makes the remainder go below zero, this row gets what
+                        ' remained of the discount before it, and the remainder is raised in 0.01
+                        ' steps until it is no longer negative.
                         If VDesc < 0 Then
+                            dgvItens.Rows(wdados).Cells(16).Value = CDbl(FormatNumber(CDbl(FormatNumber(dgvItens.Rows(wdados).Cells(6).Value * Perc, 2)) + CDbl(VDesc), 2))
                             While VDesc < 0
                                 VDesc = VDesc + 0.01
                             End While
-                            dgvItens.Rows(wdados).Cells(16).Value = CDbl(FormatNumber(VDesc, 2))
                         Else
                             dgvItens.Rows(wdados).Cells(16).Value = FormatNumber(dgvItens.Rows(wdados).Cells(6).Value * Perc, 2)
                         End If

@@ -807,15 +807,15 @@ Partial Public Class FechaCupom
                                             notaRecebuUni &= "               <PISAliq>" & vbNewLine
                                             notaRecebuUni &= "                  <CST>" & Trim(Login.wEmpPISNFe) & "</CST> " & vbNewLine
                                             notaRecebuUni &= "                  <vBC>" & CStr(dgvItens.Rows(wdados).Cells(4).Value).Replace(",", ".") & "</vBC> " & vbNewLine
-                                            notaRecebuUni &= "                  <pPIS>" & Trim(Login.wEmpPISAliq).Replace(",", ".") & "</pPIS> " & vbNewLine
-                                            notaRecebuUni &= "                  <vPIS>" & Format(dgvItens.Rows(wdados).Cells(4).Value * Login.wEmpPISAliq, "####0.00").Replace(",", ".") & "</vPIS> " & vbNewLine
+                                            notaRecebuUni &= "                  <pPIS>" & Trim(Login.wEmpPISAliqNFe).Replace(",", ".") & "</pPIS> " & vbNewLine
+                                            notaRecebuUni &= "                  <vPIS>" & Format(dgvItens.Rows(wdados).Cells(4).Value * Login.wEmpPISAliqNFe / 100, "####0.00").Replace(",", ".") & "</vPIS> " & vbNewLine
                                             notaRecebuUni &= "               </PISAliq>" & vbNewLine
                                         ElseIf Trim(Login.wEmpPISNFe) = "49" Then
                                             notaRecebuUni &= "               <PISOutr>" & vbNewLine
                                             notaRecebuUni &= "                  <CST>" & Trim(Login.wEmpPISNFe) & "</CST> " & vbNewLine
                                             notaRecebuUni &= "                  <vBC>" & CStr(dgvItens.Rows(wdados).Cells(4).Value).Replace(",", ".") & "</vBC> " & vbNewLine
-                                            notaRecebuUni &= "                  <pPIS>" & Trim(Login.wEmpPISAliq).Replace(",", ".") & "</pPIS> " & vbNewLine
-                                            notaRecebuUni &= "                  <vPIS>" & Format(dgvItens.Rows(wdados).Cells(4).Value * Login.wEmpPISAliq, "####0.00").Replace(",", ".") & "</vPIS> " & vbNewLine
+                                            notaRecebuUni &= "                  <pPIS>" & Trim(Login.wEmpPISAliqNFe).Replace(",", ".") & "</pPIS> " & vbNewLine
+                                            notaRecebuUni &= "                  <vPIS>" & Format(dgvItens.Rows(wdados).Cells(4).Value * Login.wEmpPISAliqNFe / 100, "####0.00").Replace(",", ".") & "</vPIS> " & vbNewLine
                                             notaRecebuUni &= "               </PISOutr>" & vbNewLine
                                         Else
                                             notaRecebuUni &= "               <PISNT>" & vbNewLine
@@ -828,15 +828,15 @@ Partial Public Class FechaCupom
                                             notaRecebuUni &= "               <COFINSAliq>" & vbNewLine
                                             notaRecebuUni &= "                  <CST>" & Trim(Login.wEmpCOFINSNFe) & "</CST> " & vbNewLine
                                             notaRecebuUni &= "                  <vBC>" & CStr(dgvItens.Rows(wdados).Cells(4).Value).Replace(",", ".") & "</vBC> " & vbNewLine
-                                            notaRecebuUni &= "                  <pCOFINS>" & Trim(Login.wEmpCOFINSAliq).Replace(",", ".") & "</pCOFINS> " & vbNewLine
-                                            notaRecebuUni &= "                  <vCOFINS>" & Format(dgvItens.Rows(wdados).Cells(4).Value * Login.wEmpCOFINSAliq, "####0.00").Replace(",", ".") & "</vCOFINS> " & vbNewLine
+                                            notaRecebuUni &= "                  <pCOFINS>" & Trim(Login.wEmpCOFINSAliqNFe).Replace(",", ".") & "</pCOFINS> " & vbNewLine
+                                            notaRecebuUni &= "                  <vCOFINS>" & Format(dgvItens.Rows(wdados).Cells(4).Value * Login.wEmpCOFINSAliqNFe / 100, "####0.00").Replace(",", ".") & "</vCOFINS> " & vbNewLine
                                             notaRecebuUni &= "               </COFINSAliq>" & vbNewLine
                                         ElseIf Trim(Login.wEmpCOFINSNFe) = "49" Then
                                             notaRecebuUni &= "               <COFINSOutr>" & vbNewLine
                                             notaRecebuUni &= "                  <CST>" & Trim(Login.wEmpCOFINSNFe) & "</CST> " & vbNewLine
                                             notaRecebuUni &= "                  <vBC>" & CStr(dgvItens.Rows(wdados).Cells(4).Value).Replace(",", ".") & "</vBC> " & vbNewLine
-                                            notaRecebuUni &= "                  <pCOFINS>" & Trim(Login.wEmpCOFINSAliq).Replace(",", ".") & "</pCOFINS> " & vbNewLine
-                                            notaRecebuUni &= "                  <vCOFINS>" & Format(dgvItens.Rows(wdados).Cells(4).Value * Login.wEmpCOFINSAliq, "####0.00").Replace(",", ".") & "</vCOFINS> " & vbNewLine
+                                            notaRecebuUni &= "                  <pCOFINS>" & Trim(Login.wEmpCOFINSAliqNFe).Replace(",", ".") & "</pCOFINS> " & vbNewLine
+                                            notaRecebuUni &= "                  <vCOFINS>" & Format(dgvItens.Rows(wdados).Cells(4).Value * Login.wEmpCOFINSAliqNFe / 100, "####0.00").Replace(",", ".") & "</vCOFINS> " & vbNewLine
                                             notaRecebuUni &= "               </COFINSOutr>" & vbNewLine
                                         Else
                                             notaRecebuUni &= "               <COFINSNT>" & vbNewLine

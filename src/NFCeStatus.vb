@@ -241,6 +241,8 @@ Public Class NFCeStatus
     End Sub
 
     Private Sub dgvNFCe_DoubleClick(sender As Object, e As EventArgs) Handles dgvNFCe.DoubleClick
+        ' A day with no rows has no current row, and there is nothing to validate.
+        If dgvNFCe.CurrentRow Is Nothing Then Exit Sub
         ToolStripStatusLabel1.Text = "Validando NF-e"
         Dim wArquivo As New XmlDocument
         Dim wTexto As String = ""

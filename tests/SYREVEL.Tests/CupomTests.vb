@@ -7,15 +7,44 @@ Public Class CupomTests
         Dim num = PedidoFiscal.Novo(70, 5)
         Dim antes = CInt(ApoioTelas.Escalar("select NumNFCe from Empresa"))
         Using f = PedidoFiscal.AbreCupom("3")
+            ' Simples, with the NF-e's PIS CST 01 at 0,65%.
+            With Ambiente.Login
+                .wCRT = "1" : .wEmpPISNFe = "01" : .wEmpPISAliqNFe = "0,6500"
+            End With
             PedidoFiscal.Carrega(f, num)
             Dim msgs = ApoioTelas.Responde(DialogResult.OK, Sub() f.btnEmitir.PerformClick())
             Assert.Contains("NFCe enviada para Autorização. Tecle Ok p/Imprimir", msgs)
         End Using
         Dim chave = CStr(ApoioTelas.Escalar("select CFe from Pedido where numpedido = @p0", CInt(num))).Trim()
+        Dim pis = Xml.Linq.XDocument.Load(Path.Combine(Application.StartupPath, chave & "-nfe.xml")).Descendants().First(Function(e) e.Name.LocalName = "PISAliq")
+        Dim valor = Function(nome As String) Decimal.Parse(pis.Elements().First(Function(e) e.Name.LocalName = nome).Value, Globalization.CultureInfo.InvariantCulture)
+        Assert.Equal(0.65D, valor("pPIS"))
+        Assert.Equal(Math.Round(valor("vBC") * 0.0065D, 2), valor("vPIS"))
         Assert.Equal("I", CStr(ApoioTelas.Escalar("select impresso from Pedido where numpedido = @p0", CInt(num))).Trim())
         Assert.Equal("NFe" & SYREVEL.FechaCupom.digito("35" & Now.ToString("yyMM") & "11222333000181" & "65578" & CStr(antes + 1).PadLeft(9, "0"c) & "1" & num.PadLeft(8, "0"c)), chave)
         Assert.Equal(antes + 1, CInt(ApoioTelas.Escalar("select NumNFCe from Empresa")))
         Assert.True(PedidoFiscal.Espera(Function() PedidoFiscal.Papel().Contains("Chave de acesso: " & PedidoFiscal.Grupos(chave.Substring(3)))))
+    End Sub
+
+    ' An NF-e of 10,00 three times and then 0,10, with 0,50 off the order: the third row's rounded share (0,17)
+    ' is more than what is left (0,16), so it gets what is left and the shares still add up to 0,50. The key
+    ' already on screen stops the note after the shares.
+    <Fact>
+    Public Sub NFeReparteODescontoPelosItens()
+        Dim num = PedidoFiscal.Novo(0)
+        ApoioTelas.Executa("update Det_Pedido set valor = 0.1, qtd = 1 where numpedido = @p0; update Pedido set descontoval = 0.5 where numpedido = @p0", CInt(num))
+        For i = 1 To 3
+            ApoioTelas.Executa("insert into Det_Pedido (numpedido, cod_pro, qtd, qtdent, qtdfator1, qtdfator2, estatus, valor, icm, ipi, iss, descontop, descontov, entrega, observacao, DescPro) select numpedido, cod_pro, 1, 0, 0, 0, ' ', 10, 18, 0, 0, 0, 0, entrega, '', DescPro from Det_Pedido where numpedido = @p0 and valor = 0.1", CInt(num))
+        Next
+        Using f = PedidoFiscal.AbreCupom("2")
+            Ambiente.Login.wTermImpNFe = "S"
+            PedidoFiscal.Carrega(f, num)
+            f.cmbTipCont.SelectedIndex = 2 : f.txtNFeUF.Text = "SP" : f.txtNFeCEP.Text = "01001-000" : f.txtChavNFe.Text = "NFe1"
+            Dim msgs = ApoioTelas.Responde(DialogResult.OK, Sub() Evento(f, "btnGerNFe_Click"))
+            Assert.Equal({"Não será possível gerar esta NFe, pois consta sua existência"}, msgs)
+            Dim partes = f.dgvItens.Rows.Cast(Of DataGridViewRow).Select(Function(r) CDec(r.Cells(16).Value)).ToArray()
+            Assert.Equal({0.17D, 0.17D, 0.16D, 0D}, partes)
+        End Using
     End Sub
 
     <Fact>

@@ -113,6 +113,9 @@ Public Class FiscalTests
         Dim ini = CInt(pedido.Substring(3)), fim = ini + 2
         Using f As New SYREVEL.CancNFe
             ApoioTelas.Responde(DialogResult.OK, Sub() f.Show())
+            ' An emptied number does nothing.
+            f.txtInicio.Text = ""
+            Evento(f, "btnCanNFe_Click")
             For Each modelo In {"55001", "65578"}
                 f.cmbModelo.SelectedIndex = If(modelo = "55001", 0, 1)
                 ini += 3 : fim += 3
@@ -156,6 +159,9 @@ Public Class FiscalTests
                                  Evento(f, "btnVerificar_Click")
                                  Assert.Equal("Autorizada", linha().Cells(1).Value)
                                  Assert.Equal({"Arquivo Enviado com sucesso"}, ApoioTelas.Responde(DialogResult.OK, Sub() Evento(f, "btnEmail_Click")))
+                                 ' From a day with no NFC-e on: double-clicking the empty grid does nothing.
+                                 f.dtpData.Value = Today.AddYears(3)
+                                 Evento(f, "dgvNFCe_DoubleClick")
                              End Sub)
         Assert.Contains("Subject: =?utf-8?Q?Fechamento=20NFe:", Mensagem("X-Envelope-To: " & Ambiente.Login.wEmailFiscal))
     End Sub

@@ -569,7 +569,7 @@ Public Class MenusTests
     Public Sub CompactArqListaEEnviaOsArquivosDoMes()
         Ambiente.Prepara()
         Dim ped = NovoPedido("P")
-        ApoioTelas.Executa("update pedido set NFe = @p1, DtNFe = getdate(), TNFe = 'V', SeqNFe = '77', valor = 321 where numpedido = @p0", ped, "NFe35" & marca)
+        ApoioTelas.Executa("update pedido set NFe = @p1, DtNFe = getdate(), TNFe = 'V', SeqNFe = '77', valor = 321, CFe = @p2, DtCFe = getdate() where numpedido = @p0", ped, "NFe35" & marca, "CFe35" & Now.ToString("yyMM") & marca)
         Dim cfe = Path.Combine(Application.StartupPath, "CFes", "CFe35" & Now.ToString("yyMM") & marca & ".xml")
         File.WriteAllText(cfe, "<CFe/>")
         Dim chave = SYREVEL.FechaCupom.digito("35" & Now.ToString("yyMM") & "11222333000181" & "55001" & CStr(ped).PadLeft(9, "0"c) & "1" & CStr(ped).PadLeft(8, "0"c))
@@ -587,6 +587,7 @@ Public Class MenusTests
                 f.cmbMes.SelectedIndex = Now.Month - 1
                 copia = Application.StartupPath.Substring(0, 3) & f.cmbMes.Text & f.cmbAno.Text & "/" & Path.GetFileName(cfe) ' where the program copies it
                 Assert.Contains("NFe35" & marca, f.dgvNFes.Rows.Cast(Of DataGridViewRow).Select(Function(r) Trim(r.Cells("NFe").Value)))
+                Assert.Contains("CFe35" & Now.ToString("yyMM") & marca, f.dgvCFes.Rows.Cast(Of DataGridViewRow).Select(Function(r) Trim(r.Cells("CFe").Value)))
                 Dim msgs As List(Of String) = Nothing
                 Dim cmds = ComandosACBr(Sub() msgs = ApoioTelas.Responde(DialogResult.OK, Sub() f.Button1.PerformClick()))
                 Assert.Equal(3, msgs.Count)
