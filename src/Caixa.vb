@@ -350,11 +350,13 @@ Public Class Caixa
 
         ' V_TipoGravacao is 1 after Incluir and 2 after Alterar. Any other value, including the
         ' initial 0, takes the AlterarCaixa branch.
+        ' A failed write is shown, and the entry stays open on screen to be saved again.
         If V_TipoGravacao = 1 Then 'Cadastro Novo
             Try
                 clnV.GravarCaixa()
             Catch ex As Exception
-
+                MessageBox.Show(ex.Message)
+                Exit Sub
             End Try
 
         Else 'Alterar
@@ -362,7 +364,8 @@ Public Class Caixa
 
                 clnV.AlterarCaixa()
             Catch ex As Exception
-
+                MessageBox.Show(ex.Message)
+                Exit Sub
             End Try
         End If
 

@@ -97,7 +97,7 @@ Public Class Conf
                 End Try
             End If
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, "Atenção")
         Finally
             If Reg IsNot Nothing Then Reg.Close()
         End Try

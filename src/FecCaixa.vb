@@ -569,7 +569,7 @@ Public Class FecCaixa
                 Dim drc As SqlClient.SqlDataReader
                 drc = clnForma.PesqForma(CStr(dgv6.Rows(wdados).Cells(1).Value))
                 ' With no match for the payment code, wFPgto stays empty, Substring(0, 3) raises,
-                ' and the row posts nothing.
+                ' and the row posts nothing; the error is shown.
                 If drc.Read = True Then
                     ' The seven trailing spaces pad the field, and parsing below reads ten
                     ' 3-character slots at offsets 0, 4, 8 … 36, so the padded text is widened to
@@ -671,7 +671,7 @@ Public Class FecCaixa
                             .DataCred = Trim(Format(Me.dtpIni.Value.AddDays(wRef), "dd/MM/yyyy"))
                             .ValorCred = wCalculo
                             ' Column 0 is Seq, and CInt raises on a non-numeric value, which skips
-                            ' the row's remaining slots.
+                            ' the row's remaining slots and shows the error.
                             .NumPedido = CInt(CStr(dgv6.Rows(wdados).Cells(0).Value))
                             .formapgto = CStr(dgv6.Rows(wdados).Cells(1).Value)
                             .valor = wValor2
@@ -691,7 +691,7 @@ Public Class FecCaixa
                     Next
 
                 Catch ex As Exception
-
+                    MessageBox.Show(ex.Message, "Créditos do Caixa de :" + Me.dtpIni.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End Try
                 wdados = wdados + 1
             Loop

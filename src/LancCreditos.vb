@@ -284,7 +284,7 @@ Public Class LancCreditos
 
                             ' The credit is written before the balance changes. An exception
                             ' between the two leaves the credit without its balance change and
-                            ' drops the row's remaining installments.
+                            ' drops the row's remaining installments; the error is shown.
                             MCAdd.GravarCredito()
 
                             Dim mClass3 As New ClnBancos
@@ -297,6 +297,7 @@ Public Class LancCreditos
                     Next
 
                 Catch ex As Exception
+                    MessageBox.Show(ex.Message, "Créditos do Periodo :" & dtpInicio.Text & " a " & dtpFinal.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End Try
                 wdados = wdados + 1
                 wEspereUmpouco = wEspereUmpouco + 1
