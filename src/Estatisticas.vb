@@ -262,11 +262,12 @@ Public Class Estatisticas
         wdados = 0
 
         ' This must run after CarregaGrid. ReadOnly only blocks user edits, so this loop can still
-        ' write into the bound table. Example: cell 4 = 150, cell 5 = 100 gives 0.015. A row whose
-        ' calculation throws keeps the value the query returned.
+        ' write into the bound table. Example: cell 4 = 150, cell 5 = 100 gives 1.5, shown by the
+        ' column's P2 format as 150,00%. A row whose calculation throws keeps the value the query
+        ' returned.
         Do While wdados <= dgvProdutos.RowCount - 1
             Try
-                dgvProdutos.Rows(wdados).Cells(6).Value = (dgvProdutos.Rows(wdados).Cells(4).Value / dgvProdutos.Rows(wdados).Cells(5).Value) / 100
+                dgvProdutos.Rows(wdados).Cells(6).Value = dgvProdutos.Rows(wdados).Cells(4).Value / dgvProdutos.Rows(wdados).Cells(5).Value
 
             Catch ex As Exception
 
@@ -299,7 +300,7 @@ Public Class Estatisticas
 
         Do While wdados <= dgvProdutos.RowCount - 1
             Try
-                dgvProdutos.Rows(wdados).Cells(6).Value = (dgvProdutos.Rows(wdados).Cells(4).Value / dgvProdutos.Rows(wdados).Cells(5).Value) / 100
+                dgvProdutos.Rows(wdados).Cells(6).Value = dgvProdutos.Rows(wdados).Cells(4).Value / dgvProdutos.Rows(wdados).Cells(5).Value
 
             Catch ex As Exception
 
@@ -328,7 +329,7 @@ Public Class Estatisticas
 
         Do While wdados <= dgvProdutos.RowCount - 1
             Try
-                dgvProdutos.Rows(wdados).Cells(6).Value = (dgvProdutos.Rows(wdados).Cells(4).Value / dgvProdutos.Rows(wdados).Cells(5).Value) / 100
+                dgvProdutos.Rows(wdados).Cells(6).Value = dgvProdutos.Rows(wdados).Cells(4).Value / dgvProdutos.Rows(wdados).Cells(5).Value
 
             Catch ex As Exception
 

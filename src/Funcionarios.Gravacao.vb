@@ -80,6 +80,9 @@ Partial Public Class Funcionarios
             End With
             '
         Catch ex As Exception
+            ' With no current employee, or when the query fails, no account is listed and the
+            ' total below is 0, not the previous employee's.
+            dgvContasFunc.DataSource = Nothing
         End Try
         '
         '

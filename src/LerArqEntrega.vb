@@ -270,8 +270,8 @@ Public Class LerArqEntrega
 
             Catch ex As Exception
                 ' Let the user know what went wrong.
-                Console.Write("Erro ao ler o arquivo: ")
-                Console.WriteLine(ex.Message)
+                MessageBox.Show("Erro ao ler o arquivo: " & ex.Message)
+                Return
             End Try
 
         Else
@@ -403,13 +403,12 @@ Public Class LerArqEntrega
 
             Catch ex As Exception
                 ' Let the user know what went wrong.
-                Console.Write("Erro ao ler o arquivo: ")
-                Console.WriteLine(ex.Message)
+                MessageBox.Show("Erro ao ler o arquivo: " & ex.Message)
+                Return
             End Try
         End If
 
-        ' This message is shown even when processing stopped on an exception, because the Catch
-        ' only writes to the console.
+        ' Reached only when the file was processed to its end; an error is shown by the Catch.
         MessageBox.Show("Processo Concluido..")
 
         btnSair.Focus()

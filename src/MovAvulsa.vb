@@ -156,6 +156,7 @@ Public Class MovAvulsa
                 picFotPro.Image = My.Resources.Interr
             End Try
         End If
+        DRProd.Close()
     End Sub
 
     Private Sub btnConfirmar_Click(sender As Object, e As EventArgs) Handles btnConfirmar.Click
@@ -211,11 +212,12 @@ Public Class MovAvulsa
             .Usuario = Login.UsernameTextBox.Text
             .Custo = 0
         End With
-        ' A failed write is swallowed, and the stock update below runs whether or not the record
-        ' was written.
+        ' A failed write is shown, and the stock is left as it was.
         Try
             Produto.GravarEAvul()
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
+            Exit Sub
         End Try
         ' An entry adds to stock through DevolEst; any other type removes stock through BaixaEst.
         If cmbTipoRegistro.Text = "Entrada" Then
@@ -273,6 +275,7 @@ Public Class MovAvulsa
                 picFotPro.Image = My.Resources.Interr
             End Try
         End If
+        DRProd.Close()
     End Sub
 
     Private Sub cmbConverte_TextChanged(sender As Object, e As EventArgs) Handles cmbConverte.TextChanged

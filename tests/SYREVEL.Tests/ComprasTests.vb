@@ -174,10 +174,16 @@ Public Class ComprasTests
         Dim cod = Cadastra()
         Dim cli = ApoioTelas.Escalar("insert into Cliente (Nome, Telefone, Bairro) values (@p0, '1144445555', 'CENTRO'); select max(cod_cli) from Cliente where Nome = @p0", marca)
         ApoioTelas.Executa("insert into ContasR (data, codigo, valor, descricao, controle, documento) values (@p0, @p1, 30, 'VENDA', 'A', '1')", Date.Today, cli)
+        ' A paid sale of 2 x 9,00 of the product that costs 5,00.
+        Dim venda = ApoioTelas.Escalar("insert into Pedido (data, nome, estatus, controle, cond_ped, disponivel, tipopedido, valor) values (@p0, @p1, 'P', ' ', 'R', 'D', 'V', 18); select max(numpedido) from Pedido where nome = @p1", Date.Today, marca)
+        ApoioTelas.Executa("insert into Det_Pedido (numpedido, cod_pro, qtd, qtdent, valor, descontov, observacao, DescPro) values (@p0, @p1, 2, 0, 9, 0, '', @p2)", venda, cod, marca)
         Try
             Pedido(cod)
             Using f As New SYREVEL.Estatisticas
                 f.Show()
+                ' Sold over cost: 18,00 / 10,00, shown as 180,00%.
+                Dim margem = f.dgvProdutos.Rows.Cast(Of DataGridViewRow).First(Function(r) r.Cells("Descricao").Value = marca)
+                Assert.Equal(1.8D, CDec(margem.Cells("Margem").Value))
                 Dim entrada = f.dgvEntradas.Rows.Cast(Of DataGridViewRow).First(Function(r) r.Cells("Descricao").Value = marca)
                 Assert.Equal(10D, CDec(entrada.Cells("Soma").Value))
                 Assert.Equal("C2", f.dgvEntradas.Columns("total").DefaultCellStyle.Format)
@@ -202,7 +208,7 @@ Public Class ComprasTests
                 Assert.False(f.dgvCliAbe.Rows.Cast(Of DataGridViewRow).Any(Function(r) r.Cells("Nome").Value = marca))
             End Using
         Finally
-            ApoioTelas.Executa("delete from ContasR where codigo = @p0; delete from Cliente where cod_cli = @p0", cli)
+            ApoioTelas.Executa("delete from ContasR where codigo = @p0; delete from Cliente where cod_cli = @p0; delete from Det_Pedido where numpedido = @p1; delete from Pedido where numpedido = @p1", cli, venda)
             Limpa()
         End Try
     End Sub

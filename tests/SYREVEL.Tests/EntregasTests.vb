@@ -94,6 +94,13 @@ Public Class EntregasTests
             ' The driver marks the item delivered ("/") on his return.
             File.WriteAllText(arq, texto.Replace("RCS/" & " ", "RCS//"))
 
+            ' Listed from D:, then processed from a drive letter that holds no file: the error is shown.
+            Using l As New SYREVEL.LerArqEntrega
+                l.Show()
+                l.btnLer.PerformClick()
+                l.txtLocal.Text = "Q"
+                Assert.StartsWith("Erro ao ler o arquivo: ", ApoioTelas.Dialogos(Sub() l.btnProcessar.PerformClick()).Single)
+            End Using
             Using l As New SYREVEL.LerArqEntrega
                 l.Show()
                 l.btnLer.PerformClick()

@@ -24,6 +24,11 @@ Public Class FuncionariosTests
                 Assert.Contains(35D, f.dgvContasFunc.Rows.Cast(Of DataGridViewRow).Select(Function(r) CDec(r.Cells("Valor").Value)))
                 ' Open accounts: credits added, debits subtracted.
                 Assert.Equal("Contas em Aberto --> 65", f.GroupBox2.Text)
+                ' A name that matches no one lists no accounts.
+                f.txtNomes.Text = nome & " SEM"
+                Assert.Equal(0, f.dgvContasFunc.Rows.Count)
+                Assert.Equal("Contas em Aberto --> 0", f.GroupBox2.Text)
+                f.txtNomes.Text = nome
                 Apoio.Duplo(f.dgv)
                 Assert.Equal(cod.ToString, f.TextBox3.Text)
                 Assert.Equal("VENDEDOR", Trim(f.txtCargo.Text))
