@@ -119,7 +119,7 @@ Partial Public Class Cupom
                         ' remained of the discount before it, and the remainder is raised in 0.01
                         ' steps until it is no longer negative.
                         If VDesc < 0 Then
-                            dgvItens.Rows(wdados).Cells(16).Value = CDbl(FormatNumber(CDbl(FormatNumber(dgvItens.Rows(wdados).Cells(6).Value * Perc, 2)) + CDbl(VDesc), 2))
+                            dgvItens.Rows(wdados).Cells(16).Value = CDec(FormatNumber(dgvItens.Rows(wdados).Cells(6).Value * Perc, 2)) + CDec(VDesc)
                             While VDesc < 0
                                 VDesc = VDesc + 0.01
                             End While
