@@ -2,7 +2,8 @@
 Imports System.Data.SqlClient
 
 Public Class SqlServerTests
-    Const Conexao As String = "Server=127.0.0.1,1433;Initial Catalog=DB_Deposito;user id=sa;pwd=SENHA_SA"
+    ' The class's own catalog when Program.PorClasse gives one, so that rows a hand run typed into DB_Deposito stay out.
+    Private ReadOnly Conexao As String = "Server=127.0.0.1,1433;Initial Catalog=" & If(Environment.GetEnvironmentVariable("SYREVEL_CATALOGO"), "DB_Deposito") & ";user id=sa;pwd=SENHA_SA"
 
     Private Function Banco() As SYREVEL.ClConBanco
         Global.SYREVEL.My.MyProject.Forms.Login.wcxbanco = Conexao
