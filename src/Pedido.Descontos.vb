@@ -340,13 +340,13 @@ Partial Public Class Pedido
                         CarregaGrid3()
 
                     Catch ex As Exception
-
+                        ' A failed update is shown and not logged as a discount.
+                        MessageBox.Show(ex.Message)
+                        Exit Sub
                     End Try
 
                     ' Grava a Ocorrencia 
                     raltdescontoitem1 = New ClnLogin
-                    ' The log entry is written after the Try, so it is recorded even when the
-                    ' update or the grid reload throws.
                     With raltdescontoitem1
                         .Usuario = Login.UsernameTextBox.Text
                         .Ocorrencia = "Desconto no item seq.: " & wseq & " do Pedido: " & txtPedido.Text & " de: " & wdesconto
@@ -446,9 +446,9 @@ Partial Public Class Pedido
                 ' 187.5 prints as "187,5" and these replaces give "187.5".
                 wDesconv = Replace(wDesconv, ".", "")
                 wDesconv = Replace(wDesconv, ",", ".")
-                ' Above the limit nothing is saved, but the grids still reload and the log entry
-                ' below is still written with the typed percentage.
-                If Val(wDesconto) <= wDesc_maximo Then
+                ' A negative percentage or one above the limit is refused: nothing is saved or
+                ' logged.
+                If Val(wDesconto) >= 0 And Val(wDesconto) <= wDesc_maximo Then
 
                     With rAtulVenda
                         .NumPedido = Trim(txtPedido.Text)
@@ -457,6 +457,9 @@ Partial Public Class Pedido
 
                     End With
                     rAtulVenda.DescPedido()
+                Else
+                    MessageBox.Show("Desconto permitido: de 0 a " & wDesc_maximo & "%", "Opa.!!")
+                    Exit Sub
                 End If
 
                 CarregaGrid()

@@ -236,9 +236,12 @@ Public Class PedidoTests
         Dim f = NovoPedido()
         Try
             Item(f, "CIMENTO PED " & t, "2")
-            ' Level 3 may give up to 10%: 15 is not saved, 10 is.
-            Dialogos(Sub() f.btnDesconto.PerformClick(), "15")
+            ' Level 3 may give up to 10%: 15 and -10 (which would raise the total) are refused and not
+            ' logged, 10 is saved.
+            Assert.Equal({"Desconto permitido: de 0 a 10%"}, Dialogos(Sub() f.btnDesconto.PerformClick(), "15"))
+            Assert.Equal({"Desconto permitido: de 0 a 10%"}, Dialogos(Sub() f.btnDesconto.PerformClick(), "-10"))
             Assert.Equal(0D, Valor("select descontoval from Pedido where numpedido = @p0", Num(f)))
+            Assert.Equal(0, Campo("select count(*) from RegOcorrencia where Ocorrencia = @p0", "Desconto no Pedido.: " & Num(f) & " de: 15"))
             Dialogos(Sub() f.btnDesconto.PerformClick(), "10")
             Assert.Equal(10D, Valor("select descontoval from Pedido where numpedido = @p0", Num(f)))
             Assert.Equal("90,00", f.lblTotalNota.Text)
