@@ -240,9 +240,10 @@ Public Class Caixa
                     cmbForma.Items.Add(dre("codigo") & "  " & dre("forma"))
 
                 End If
-
+                dre.Close()
 
             End If
+            dataR.Close()
 
         Catch ex As Exception
 

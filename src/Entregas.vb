@@ -68,6 +68,7 @@ Public Class Entregas
                     ' the later labels keep the previous order's text.
                     lblObservacao.Text = Convert.ToString(rsVenda.Item("Observacao"))
                 End If
+                rsVenda.Close()
             Catch ex As Exception
 
             End Try
@@ -142,6 +143,7 @@ Public Class Entregas
                 cmbMudMot.Items.Add(Motoristas!apelido)
             End If
         End While
+        Motoristas.Close()
         txtPedido.Text = 0
 
         Try
@@ -167,6 +169,7 @@ Public Class Entregas
                 lblTelefone.Text = rsVenda.Item("Telefone")
                 lblObservacao.Text = rsVenda.Item("Observacao")
             End If
+            rsVenda.Close()
         Catch ex As Exception
 
         End Try
@@ -195,6 +198,7 @@ Public Class Entregas
                 lblTelefone.Text = Convert.ToString(rsVenda.Item("Telefone"))
                 lblObservacao.Text = Convert.ToString(rsVenda.Item("Observacao"))
             End If
+            rsVenda.Close()
         Catch ex As Exception
 
         End Try
@@ -246,6 +250,7 @@ Public Class Entregas
         If rsItemVenda.Read Then
             Dim totent As String = CStr(rsItemVenda.Item("qtd")) - CStr(rsItemVenda.Item("qtdent"))
         End If
+        rsItemVenda.Close()
         ' Each confirmation needs a new double-click on an item to enable the button again.
         btnConfirma.Enabled = False
         txtQtd.Enabled = False
@@ -352,6 +357,7 @@ Public Class Entregas
                             wCpfCnpj = ""
                             Tels = ""
                         End If
+                        rsVenda.Close()
 
                         ' cCPF is only ever ".", so a block starts when the name differs from the
                         ' last block's (and cpf_cnpj is not "."), or when the address differs.
@@ -387,6 +393,7 @@ Public Class Entregas
                         If rsItens.Read Then
                             wObsItem = rsItens.Item("observacao")
                         End If
+                        rsItens.Close()
 
                         Texto = Texto & wQtd & " " & wUnid & " " & wDescCurta & " " & vbCrLf
                         ' Item observations longer than 35 characters are cut to 35.
@@ -585,6 +592,7 @@ Public Class Entregas
                 wCpfCnpj = ""
                 wTelefone = ""
             End If
+            RsVendaI.Close()
             ' And binds before Or. A new block starts when both the name and cpf_cnpj differ from
             ' the last block, or when the delivery address differs.
             If nome <> cNome And wCpfCnpj <> cCnpj Or cEndereco <> Endereco Then
@@ -647,6 +655,7 @@ Public Class Entregas
             If rsItenPed.Read Then
                 wObsItem = rsItenPed.Item("observacao")
             End If
+            rsItenPed.Close()
             impr = impr + 1
             yPos = yPos + 20
             e.Graphics.DrawString(wQtd, Fonte8, Brushes.Black, leftMargin + 10, yPos, New StringFormat())
@@ -873,6 +882,7 @@ Public Class Entregas
                             Bairro = ""
                             cep = ""
                         End If
+                        rsVenda.Close()
                         ' Addresses are cut to 30 characters on the text listing.
                         If Endereco.Length > 30 Then
                             Endereco = Endereco.Substring(0, 30)
@@ -962,6 +972,7 @@ Public Class Entregas
             Vendas.NumPedido = txtPedido.Text
 
             rsItemVenda = Vendas.PesquisaItemPed(lblSeq.Text)
+            rsItemVenda.Close()
 
             Dim Entrega As New ClnEntregas
             With Entrega
@@ -1027,6 +1038,7 @@ Public Class Entregas
                         Dim rsItemVenda As SqlDataReader
                         Vendas.NumPedido = txtPedido.Text
                         rsItemVenda = Vendas.PesquisaItemPed(lblSeq.Text)
+                        rsItemVenda.Close()
                         Dim Entrega As New ClnEntregas
                         With Entrega
                             .NumPedido = Trim(dgvEntrega.Rows(wdados).Cells(0).Value)
@@ -1141,6 +1153,7 @@ Public Class Entregas
             If rsitenspedidos.Read Then
                 observacao = rsitenspedidos.Item("observacao")
             End If
+            rsitenspedidos.Close()
             Texto = Texto & " " & observacao & " " & dgvEntrega.CurrentRow.Cells(3).Value & vbCrLf
 
             Texto = Texto & " " & vbCrLf
@@ -1308,6 +1321,7 @@ Public Class Entregas
                 wCpfCnpj = ""
                 wTelefone = ""
             End If
+            RsVendaI.Close()
             ' cCnpj stays ".". A new block starts when the name differs from the last block's (and
             ' cpf_cnpj is not "."), or when the address differs.
             If nome <> cNome And wCpfCnpj <> cCnpj Or cEndereco <> Endereco Then
@@ -1368,6 +1382,7 @@ Public Class Entregas
             If rsItenPed.Read Then
                 wObsItem = rsItenPed.Item("observacao")
             End If
+            rsItenPed.Close()
             e.Graphics.DrawString(wQtd, FonteT10, Brushes.Black, leftMargin, x, New StringFormat())
             e.Graphics.DrawString(wUnid, FonteT10, Brushes.Black, leftMargin + 50, x, New StringFormat())
             e.Graphics.DrawString(wDescCurta, FonteT10, Brushes.Black, leftMargin + 70, x, New StringFormat())
@@ -1533,6 +1548,7 @@ Public Class Entregas
                 x = x + 20
                 e.Graphics.DrawString(CStr(RsVendaI.Item("bairroent")) & " - " & CStr(RsVendaI.Item("cepent")), FonteT10, Brushes.Black, leftMargin + 10, x, New StringFormat())
             End If
+            RsVendaI.Close()
             x = x + 20
             wdados = wdados + 1
         End While
