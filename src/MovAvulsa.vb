@@ -331,8 +331,7 @@ Public Class MovAvulsa
     End Sub
 
     ''' <summary>
-    ''' The report is a single page: HasMorePages is always False, so rows drawn past the bottom
-    ''' edge are not carried to another page.
+    ''' Rows that do not fit above the bottom margin go on to the next page, under the header again.
     ''' </summary>
     Private Sub m_PrintDocument_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles m_PrintDocument.PrintPage
         Dim yAxis As Single = 0
@@ -377,10 +376,9 @@ Public Class MovAvulsa
         itens = itens + 15
         e.Graphics.DrawLine(p1, xLeft, itens, xRight, itens)
         itens = itens + 15
-        ' The row cursor restarts for every page render. This matters because the preview and the
-        ' printer each raise PrintPage on their own.
-        wdados = 0
-        While wdados <= dgvMovimentacao.RowCount - 1
+        ' The row cursor goes on from the previous page; m_PrintDocument_BeginPrint starts it at 0
+        ' for each render, as the preview and the printer each print the document on their own.
+        While wdados <= dgvMovimentacao.RowCount - 1 And itens + 20 <= yBottom
 
             e.Graphics.DrawString(dgvMovimentacao.Rows(wdados).Cells(0).Value, Fonte1, System.Drawing.Brushes.Black, xLeft + 10, itens, New StringFormat)
             e.Graphics.DrawString(dgvMovimentacao.Rows(wdados).Cells(1).Value, Fonte1, System.Drawing.Brushes.Black, xLeft + 90, itens, New StringFormat)
@@ -409,6 +407,12 @@ Public Class MovAvulsa
             wdados = wdados + 1
         End While
 
+        ' The signature lines follow the last row, on the next page when they would not fit.
+        If wdados <= dgvMovimentacao.RowCount - 1 Or itens + 170 > yBottom Then
+            e.HasMorePages = True
+            Return
+        End If
+
         itens = itens + 25
         e.Graphics.DrawLine(p1, 0, itens, xRight, itens)
         itens = itens + 40
@@ -431,6 +435,10 @@ Public Class MovAvulsa
         e.Graphics.DrawString("*", Fonte1, System.Drawing.Brushes.Black, xLeft + 10, itens, New StringFormat)
         e.Graphics.DrawImage(My.Resources.Escala, 10, 10, 80, 50)
         e.HasMorePages = False
+    End Sub
+
+    Private Sub m_PrintDocument_BeginPrint(ByVal sender As Object, ByVal e As PrintEventArgs) Handles m_PrintDocument.BeginPrint
+        wdados = 0
     End Sub
 
     Private Sub btnEnvEmail_Click(sender As Object, e As EventArgs) Handles btnEnvEmail.Click

@@ -61,6 +61,14 @@ Public Class MovAvulsaTests
                     Threading.Thread.Sleep(200)
                 Next
                 Assert.Contains("-RTr.html", File.ReadAllText(Directory.GetFiles("/var/tmp/syrevel/mail").OrderBy(Function(x) File.GetLastWriteTime(x)).Last()))
+
+                ' Sixty-four movements in the period: the report goes on to a second page.
+                For i = 1 To 6
+                    ApoioTelas.Executa("insert into MovimentaAvulsa select * from MovimentaAvulsa where Codigo = @p0", cod)
+                Next
+                f.dtpInicio.Value = f.dtpInicio.Value.AddDays(-1)
+                ApoioTelas.Dialogos(Sub() f.btnRelatorio.PerformClick(), DialogResult.No)
+                Assert.True(ComprasTests.Paginas(f.PrintPreviewDialog1.Document) > 1)
             End Using
         Finally
             ApoioTelas.Executa("delete from MovimentaAvulsa where Codigo = @p0; delete from Produtos where codigo = @p0; delete from Fornecedor where razao = @p1", cod, "FORN " & nome)
