@@ -340,6 +340,7 @@ Partial Public Class Cupom
                             Catch ex As Exception
                                 MessageBox.Show("Verifique se a porta USB esta em ordem..", "Falha de comunicação com o SAT!")
                                 ArqRet.Close()
+                                Emitindo.Close()
                                 ' Exit Sub skips the screen reset and CarregaGrid3 at the end. The
                                 ' order stays loaded and btnEmitir stays disabled.
                                 Exit Sub
@@ -1082,11 +1083,11 @@ Partial Public Class Cupom
 
                             Try
                                 ' The counter is advanced only after both files have been written.
-                                ' An error here is ignored, leaving NumNFce unchanged, so the next
-                                ' issue computes the same seq.
+                                ' An error here leaves NumNFce unchanged, so the next issue would
+                                ' compute the same seq; it is shown.
                                 vendasPedComu.AtuNumeracaoNFCe("").Close()
                             Catch ex As Exception
-
+                                MessageBox.Show("Numeração da NFC-e não atualizada: " & ex.Message)
                             End Try
 
                             nota = "NFe" + digito("35" + Format(Date.Now, "yy") + Format(Date.Now, "MM") + Login.wEmpreCnpj.Replace(".", "").Replace("/", "").Replace("-", "").Replace(" ", "") + "65578" + "000000000".Substring(0, 9 - (seq.Length)) + seq + If(Login.wContinNFe = "N", "1", "9") + "00000000".Substring(0, 8 - (txtPedido.Text.Length)) + txtPedido.Text) + "-nfe.xml"
@@ -1172,7 +1173,7 @@ Partial Public Class Cupom
                     ' pattern and given focus.
                     MsgBox(cmbCPF_CNPJ.Text + " Inválido")
                     If cmbCPF_CNPJ.Text = "CNPJ" Then
-                        mskCPF.Mask = "  ,   ,   /    -"
+                        mskCPF.Text = "  ,   ,   /    -"
                     Else
                         mskCPF.Text = "   ,   ,   -"
                     End If

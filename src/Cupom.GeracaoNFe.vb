@@ -339,6 +339,13 @@ Partial Public Class Cupom
                     strLine += "      </dest>" & vbCrLf
                 End If
                 wdados = 0
+                ' The freight is shared over the rows that make a det, each taking what is left over
+                ' the rows still to come, so the shares add up to txtFrete.
+                Dim VFrete As Decimal = CDec(txtFrete.Text)
+                Dim wItensFrete As Integer = 0
+                For Each linhaFrete As DataGridViewRow In dgvItens.Rows
+                    If linhaFrete.Cells(3).Value > 0 Then wItensFrete += 1
+                Next
 
                 While wdados <= dgvItens.RowCount - 1
                     Dim wprod As New ClnProduto
@@ -442,11 +449,11 @@ Partial Public Class Cupom
                         strLine += "            <qTrib>" & dgvItens.Rows(wdados).Cells(3).Value.ToString.Replace(",", ".") & "00</qTrib>" & vbCrLf
                         strLine += "            <vUnTrib>" & Format(dgvItens.Rows(wdados).Cells(4).Value, "####0.00").Replace(",", ".") & "</vUnTrib>" & vbCrLf
 
-                        ' Freight is divided evenly by the grid row count, including rows that
-                        ' produce no det. For example, 10.00 over 3 rows gives 3.33 per item,
-                        ' while the total still shows the full 10.00.
-                        If txtFrete.Text / dgvItens.RowCount > 0 Then
-                            strLine += "            <vFrete>" & Format(txtFrete.Text / dgvItens.RowCount, "####0.00").Replace(",", ".") & "</vFrete>" & vbCrLf
+                        ' For example, 10.00 over 3 items gives 3.33, 3.34 and 3.33.
+                        If VFrete > 0 Then
+                            Dim wFreteItem As Decimal = Math.Round(VFrete / wItensFrete, 2)
+                            VFrete -= wFreteItem : wItensFrete -= 1
+                            strLine += "            <vFrete>" & Format(wFreteItem, "####0.00").Replace(",", ".") & "</vFrete>" & vbCrLf
                         End If
 
                         ' vDesc is written only when the item discount is positive and does not
@@ -712,11 +719,11 @@ Partial Public Class Cupom
                 txtPedido.Focus()
             Else
 
-                ' On an invalid document, the mask or text is reset to an empty pattern and focus
+                ' On an invalid document, the text is reset to an empty pattern and focus
                 ' returns to the field. No files are written.
                 MsgBox(cmbCPF_CNPJ.Text & " Inválido")
                 If cmbCPF_CNPJ.Text = "CNPJ" Then
-                    mskCPF.Mask = "  ,   ,   /    -"
+                    mskCPF.Text = "  ,   ,   /    -"
                 Else
                     mskCPF.Text = "   ,   ,   -"
                 End If

@@ -219,7 +219,7 @@ Partial Public Class Cupom
     End Function
 
     ''' <summary>
-    ''' Prints the order list on one page, since HasMorePages is always False. Header lines sit at
+    ''' Prints the order list, going on to further pages while rows remain. Header lines sit at
     ''' fixed y 60 to 160. The first rule is at 200, the column heads at 210 and the second rule at
     ''' 230. Row k, counting from 0, starts at 250 + 60k. Each row holds the order number and
     ''' client, then cells 1 and 2 twenty units lower, then a gap of 40.
@@ -287,9 +287,9 @@ Partial Public Class Cupom
 
 
         m_Contador = m_Contador + 20
-        ' wdados is a class field, so it is reset here for each print to start at row 0.
-        wdados = 0
-        Do While wdados <= dgvPedidos.RowCount - 1
+        ' wdados is a class field: btnImpSat_Click starts it at row 0, and each page goes on from
+        ' the row where the previous one stopped.
+        Do While wdados <= dgvPedidos.RowCount - 1 And m_Contador + 60 <= wChao
             Dim cliente As String = CStr(dgvPedidos.Rows(wdados).Cells(4).Value)
             ' Client names longer than 55 characters are cut to 55.
             If cliente.Length > 55 Then
@@ -306,6 +306,12 @@ Partial Public Class Cupom
             m_Contador = m_Contador + 20
             wdados = wdados + 1
         Loop
+        ' The closing lines follow the last row, on the next page when they would not fit.
+        If wdados <= dgvPedidos.RowCount - 1 Or m_Contador + 140 > wChao Then
+            m_Pen.Dispose() : m_Font.Dispose() : m_FontTitulo.Dispose() : m_FontSubTitulo.Dispose() : m_FontDados.Dispose() : m_FontNota.Dispose()
+            e.HasMorePages = True
+            Return
+        End If
         m_Contador = m_Contador + 40
         e.Graphics.DrawLine(m_Pen, 0, m_Contador, 400, m_Contador)
 

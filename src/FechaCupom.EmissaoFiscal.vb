@@ -287,6 +287,7 @@ Partial Public Class FechaCupom
                             Catch ex As Exception
                                 MessageBox.Show("Verifique se a porta USB esta em ordem..", "Falha de comunicação com o SAT!")
                                 streamWriter2.Close()
+                                Emitindo.Close()
                                 Exit Sub
                             End Try
 
@@ -1002,12 +1003,12 @@ Partial Public Class FechaCupom
                             Dim pedido3VDAO As ClnVendas
                             pedido3VDAO = New ClnVendas
                             Try
-                                ' Failure to advance the stored number is ignored; the files are
-                                ' already written.
+                                ' The files are already written; a failure to advance the stored
+                                ' number is shown, as the next issue would take the same number.
                                 pedido3VDAO.AtuNumeracaoNFCe("").Close()
 
                             Catch ex As Exception
-
+                                MessageBox.Show("Numeração da NFC-e não atualizada: " & ex.Message)
                             End Try
 
                             ' arqNFe and txtCupom use the same emission digit as the key

@@ -47,6 +47,30 @@ Public Class CupomTests
         End Using
     End Sub
 
+    ' An NF-e of three items of 10,00 with 10,00 of freight: the items' vFrete add up to 10,00. The order's
+    ' wrong CNPJ stops the note first and leaves the field ready for the right one.
+    <Fact>
+    Public Sub NFeRepartefreteDepoisDeUmCnpjInvalido()
+        Dim num = PedidoFiscal.Novo(0)
+        ApoioTelas.Executa("update Det_Pedido set valor = 10, qtd = 1 where numpedido = @p0; update Pedido set cpf_cnpj = '11222333000100' where numpedido = @p0", CInt(num))
+        For i = 1 To 2
+            ApoioTelas.Executa("insert into Det_Pedido (numpedido, cod_pro, qtd, qtdent, qtdfator1, qtdfator2, estatus, valor, icm, ipi, iss, descontop, descontov, entrega, observacao, DescPro) select numpedido, cod_pro, 1, 0, 0, 0, ' ', 10, 18, 0, 0, 0, 0, entrega, '', DescPro from Det_Pedido where numpedido = @p0 and sequencia = (select min(sequencia) from Det_Pedido where numpedido = @p0)", CInt(num))
+        Next
+        Using f = PedidoFiscal.AbreCupom("2")
+            Ambiente.Login.wTermImpNFe = "S"
+            PedidoFiscal.Carrega(f, num)
+            f.cmbTipCont.SelectedIndex = 2 : f.txtNFeUF.Text = "SP" : f.txtNFeCEP.Text = "01001-000" : f.txtNFeEnd.Text = "RUA DIREITA, 10" : f.txtNFeBai.Text = "CENTRO" : f.txtFrete.Text = "10,00"
+            Assert.Equal({"CNPJ Inválido"}, ApoioTelas.Responde(DialogResult.OK, Sub() Evento(f, "btnGerNFe_Click")))
+            f.mskCPF.Text = "11222333000181"
+            Assert.True(f.mskCPF.MaskCompleted)
+            ApoioTelas.Responde(DialogResult.OK, Sub() Evento(f, "btnGerNFe_Click"))
+            Dim nota = Xml.Linq.XDocument.Load(Path.Combine(Application.StartupPath, f.txtChavNFe.Text & ".xml"))
+            Dim fretes = nota.Descendants().Where(Function(e) e.Name.LocalName = "det").Select(Function(d) Decimal.Parse(d.Descendants().First(Function(e) e.Name.LocalName = "vFrete").Value, Globalization.CultureInfo.InvariantCulture)).ToArray()
+            Assert.Equal(3, fretes.Length)
+            Assert.Equal(10D, fretes.Sum())
+        End Using
+    End Sub
+
     <Fact>
     Public Sub CartaDeCorrecaoVaiParaOUniNFeEFicaNoPedido()
         Dim num = PedidoFiscal.Novo(0)
@@ -85,6 +109,30 @@ Public Class CupomTests
         Assert.Contains("name=" & chave & ".pdf", m)
         ' The lime, with no NCM rate, carries none of the sand's approximate tax.
         Assert.Equal({"0.27", "0.00", "8.74"}, PedidoFiscal.TributoDosItens(chave))
+    End Sub
+
+    ' The order list on pages (wTipoPedido "P"): 25 orders of a day go on past the first page.
+    <Fact>
+    Public Sub RelacaoDePedidosEmFolhaSegueNasPaginas()
+        Dim dia As New Date(2037, 3, 3)
+        PedidoFiscal.Configura()
+        For i = 1 To 25
+            ApoioTelas.Executa("insert into Pedido (data, dataentrega, cod_cli, cod_usu, valor, estatus, controle, nome, cpf_cnpj, cond_ped, tipopedido, descontoval, descontoper, disponivel, impresso, RegistroPed, PedidoAbre, frete, observacao) values (@p0, @p0, 1, 1, 10, 'P', ' ', 'CLIENTE FOLHA', '', 'R', 'V', 0, 0, 'D', 'I', @p0, '', 0, '')", dia)
+        Next
+        Dim tipo = Ambiente.Login.wTipoPedido
+        Try
+            Using f = PedidoFiscal.AbreCupom("2")
+                Ambiente.Login.wTipoPedido = "P"
+                f.dtpDataImpF.Value = dia : f.dtpDataImpI.Value = dia
+                Assert.Equal(25, f.dgvPedidos.RowCount)
+                ApoioTelas.Responde(DialogResult.Yes, Sub() f.btnImpSat.PerformClick())
+                GetType(SYREVEL.Cupom).GetField("wdados", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(f, 0)
+                Assert.True(ComprasTests.Paginas(f.PrintPreviewDialog1.Document) > 1)
+            End Using
+        Finally
+            Ambiente.Login.wTipoPedido = tipo
+            ApoioTelas.Executa("delete from Pedido where data = @p0 and nome = 'CLIENTE FOLHA'", dia)
+        End Try
     End Sub
 
     ' The cash-withdrawal slip (two copies) goes to the PDF queue with its amount beside "Valor": the amount is
