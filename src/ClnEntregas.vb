@@ -436,15 +436,15 @@ Public Class ClnEntregas
 
     End Sub
 
-    Public Sub PesItem(ByVal Nome As String)
+    Public Function PesItem(ByVal Nome As String) As SqlClient.SqlDataReader
         Dim sql As New System.Text.StringBuilder
-        sql.Append(" Select FROM det_pedido ")
+        sql.Append(" Select * FROM det_pedido ")
         sql.Append(" WHERE sequencia = '" & Esc(Trim(Nome)) & "'")
 
         Dim obj As New ClConBanco
-        obj.ExecutaComando(sql.ToString)
+        Return obj.RetornaDataReader(sql.ToString)
 
-    End Sub
+    End Function
 
     Public Function ListEntregas(ByVal nome As String) As SqlClient.SqlDataReader
         Dim strLista As String = "select * from entregas where numpedido = '" & Esc(Trim(nome)) & "'"
