@@ -352,6 +352,12 @@ Partial Public Class Cupom
                     End If
                     'Produtos e Servicos
                     wdados = 0
+                    ' The freight is shared over the rows that make a det, as in btnGerNFe_Click.
+                    Dim VFrete As Decimal = CDec(txtFrete.Text)
+                    Dim wItensFrete As Integer = 0
+                    For Each linhaFrete As DataGridViewRow In dgvItens.Rows
+                        If linhaFrete.Cells(3).Value > 0 Then wItensFrete += 1
+                    Next
                     Dim clsP As ClnProduto
                     Dim DRProd As SqlDataReader
                     Do While wdados <= dgvItens.RowCount - 1
@@ -430,12 +436,14 @@ Partial Public Class Cupom
                             If CDbl(txtDespAdic.Text) > 0 Then
                                 wxml += "            <vOutro>" + Format((dgvItens.Rows(wdados).Cells(4).Value * dgvItens.Rows(wdados).Cells(3).Value) * (CDbl(txtDespAdic.Text) / CDbl(txtTotBruto.Text)), "####0.00").Replace(",", ".") + "</vOutro>" + vbCrLf
                             End If
-                            ' Per-item freight is written only for freight mode "2". It is the
-                            ' total freight divided by every grid row, including skipped ones; for
-                            ' example, 30 over 3 rows gives 10.00 each.
+                            ' Per-item freight is written only for freight mode "2". Each row
+                            ' takes what is left over the rows still to come; for example, 10.00
+                            ' over 3 rows gives 3.33, 3.34 and 3.33.
                             If cmbFrete.Text.Substring(0, 1) = "2" Then
-                                If CDbl(txtFrete.Text) / dgvItens.RowCount > 0 Then
-                                    wxml += "            <vFrete>" + Format(CDbl(txtFrete.Text) / dgvItens.RowCount, "####0.00").Replace(",", ".") + "</vFrete>" + vbCrLf
+                                If VFrete > 0 Then
+                                    Dim wFreteItem As Decimal = Math.Round(VFrete / wItensFrete, 2)
+                                    VFrete -= wFreteItem : wItensFrete -= 1
+                                    wxml += "            <vFrete>" + Format(wFreteItem, "####0.00").Replace(",", ".") + "</vFrete>" + vbCrLf
                                 End If
                             End If
                             wxml += "            <indTot>1</indTot>" + vbCrLf

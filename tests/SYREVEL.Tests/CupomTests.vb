@@ -47,8 +47,9 @@ Public Class CupomTests
         End Using
     End Sub
 
-    ' An NF-e of three items of 10,00 with 10,00 of freight: the items' vFrete add up to 10,00. The order's
-    ' wrong CNPJ stops the note first and leaves the field ready for the right one.
+    ' An NF-e of three items of 10,00 with 10,00 of freight: the items' vFrete add up to 10,00, in the note and
+    ' in its validation copy. The order's wrong CNPJ stops the note first and leaves the field ready for the
+    ' right one.
     <Fact>
     Public Sub NFeRepartefreteDepoisDeUmCnpjInvalido()
         Dim num = PedidoFiscal.Novo(0)
@@ -63,11 +64,17 @@ Public Class CupomTests
             Assert.Equal({"CNPJ Inválido"}, ApoioTelas.Responde(DialogResult.OK, Sub() Evento(f, "btnGerNFe_Click")))
             f.mskCPF.Text = "11222333000181"
             Assert.True(f.mskCPF.MaskCompleted)
+            Dim fretes = Function(arquivo As String) Xml.Linq.XDocument.Load(arquivo).Descendants().Where(Function(e) e.Name.LocalName = "det").Select(Function(d) Decimal.Parse(d.Descendants().First(Function(e) e.Name.LocalName = "vFrete").Value, Globalization.CultureInfo.InvariantCulture)).ToArray()
+            ' The validation copy (freight by third parties) shares it the same way.
+            Dim inicio = Now.AddSeconds(-1)
+            f.txtNFeCMu.Text = "3550308" : f.cmbFrete.SelectedIndex = 2
+            ApoioTelas.Responde(DialogResult.OK, Sub() Evento(f, "btnValidar_Click"))
+            Dim validacao = Directory.GetFiles(Application.StartupPath, "*" & num.PadLeft(8, "0"c) & "?-nfe.xml", SearchOption.AllDirectories).Single(Function(a) File.GetLastWriteTime(a) >= inicio)
+            Assert.Equal(10D, fretes(validacao).Sum())
             ApoioTelas.Responde(DialogResult.OK, Sub() Evento(f, "btnGerNFe_Click"))
-            Dim nota = Xml.Linq.XDocument.Load(Path.Combine(Application.StartupPath, f.txtChavNFe.Text & ".xml"))
-            Dim fretes = nota.Descendants().Where(Function(e) e.Name.LocalName = "det").Select(Function(d) Decimal.Parse(d.Descendants().First(Function(e) e.Name.LocalName = "vFrete").Value, Globalization.CultureInfo.InvariantCulture)).ToArray()
-            Assert.Equal(3, fretes.Length)
-            Assert.Equal(10D, fretes.Sum())
+            Dim nota = fretes(Path.Combine(Application.StartupPath, f.txtChavNFe.Text & ".xml"))
+            Assert.Equal(3, nota.Length)
+            Assert.Equal(10D, nota.Sum())
         End Using
     End Sub
 
