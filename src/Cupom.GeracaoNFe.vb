@@ -339,13 +339,7 @@ Partial Public Class Cupom
                     strLine += "      </dest>" & vbCrLf
                 End If
                 wdados = 0
-                ' The freight is shared over the rows that make a det, each taking what is left over
-                ' the rows still to come, so the shares add up to txtFrete.
-                Dim VFrete As Decimal = CDec(txtFrete.Text)
-                Dim wItensFrete As Integer = 0
-                For Each linhaFrete As DataGridViewRow In dgvItens.Rows
-                    If linhaFrete.Cells(3).Value > 0 Then wItensFrete += 1
-                Next
+                Dim VFrete() As Decimal = FreteDosItens()
 
                 While wdados <= dgvItens.RowCount - 1
                     Dim wprod As New ClnProduto
@@ -449,11 +443,8 @@ Partial Public Class Cupom
                         strLine += "            <qTrib>" & dgvItens.Rows(wdados).Cells(3).Value.ToString.Replace(",", ".") & "00</qTrib>" & vbCrLf
                         strLine += "            <vUnTrib>" & Format(dgvItens.Rows(wdados).Cells(4).Value, "####0.00").Replace(",", ".") & "</vUnTrib>" & vbCrLf
 
-                        ' For example, 10.00 over 3 items gives 3.33, 3.34 and 3.33.
-                        If VFrete > 0 Then
-                            Dim wFreteItem As Decimal = Math.Round(VFrete / wItensFrete, 2)
-                            VFrete -= wFreteItem : wItensFrete -= 1
-                            strLine += "            <vFrete>" & Format(wFreteItem, "####0.00").Replace(",", ".") & "</vFrete>" & vbCrLf
+                        If CDec(txtFrete.Text) > 0 Then
+                            strLine += "            <vFrete>" & Format(VFrete(wdados), "####0.00").Replace(",", ".") & "</vFrete>" & vbCrLf
                         End If
 
                         ' vDesc is written only when the item discount is positive and does not
@@ -740,5 +731,22 @@ Partial Public Class Cupom
         End If
     End Sub
 
+    ''' <summary>
+    ''' The freight of each grid row. It is shared over the rows that make a det (quantity above
+    ''' 0), each taking what is left over the rows still to come, so the shares add up to txtFrete:
+    ''' 10.00 over 3 items gives 3.33, 3.34 and 3.33. Rows without quantity get 0.
+    ''' </summary>
+    Private Function FreteDosItens() As Decimal()
+        Dim fretes(dgvItens.RowCount - 1) As Decimal
+        Dim resto As Decimal = CDec(txtFrete.Text)
+        Dim itens As Integer = dgvItens.Rows.Cast(Of DataGridViewRow).Count(Function(r) r.Cells(3).Value > 0)
+        For i = 0 To dgvItens.RowCount - 1
+            If dgvItens.Rows(i).Cells(3).Value > 0 Then
+                fretes(i) = Math.Round(resto / itens, 2)
+                resto -= fretes(i) : itens -= 1
+            End If
+        Next
+        Return fretes
+    End Function
 
 End Class

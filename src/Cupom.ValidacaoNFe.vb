@@ -352,12 +352,7 @@ Partial Public Class Cupom
                     End If
                     'Produtos e Servicos
                     wdados = 0
-                    ' The freight is shared over the rows that make a det, as in btnGerNFe_Click.
-                    Dim VFrete As Decimal = CDec(txtFrete.Text)
-                    Dim wItensFrete As Integer = 0
-                    For Each linhaFrete As DataGridViewRow In dgvItens.Rows
-                        If linhaFrete.Cells(3).Value > 0 Then wItensFrete += 1
-                    Next
+                    Dim VFrete() As Decimal = FreteDosItens()
                     Dim clsP As ClnProduto
                     Dim DRProd As SqlDataReader
                     Do While wdados <= dgvItens.RowCount - 1
@@ -436,14 +431,11 @@ Partial Public Class Cupom
                             If CDbl(txtDespAdic.Text) > 0 Then
                                 wxml += "            <vOutro>" + Format((dgvItens.Rows(wdados).Cells(4).Value * dgvItens.Rows(wdados).Cells(3).Value) * (CDbl(txtDespAdic.Text) / CDbl(txtTotBruto.Text)), "####0.00").Replace(",", ".") + "</vOutro>" + vbCrLf
                             End If
-                            ' Per-item freight is written only for freight mode "2". Each row
-                            ' takes what is left over the rows still to come; for example, 10.00
-                            ' over 3 rows gives 3.33, 3.34 and 3.33.
+                            ' Per-item freight is written only for freight mode "2", each row
+                            ' with its share from FreteDosItens.
                             If cmbFrete.Text.Substring(0, 1) = "2" Then
-                                If VFrete > 0 Then
-                                    Dim wFreteItem As Decimal = Math.Round(VFrete / wItensFrete, 2)
-                                    VFrete -= wFreteItem : wItensFrete -= 1
-                                    wxml += "            <vFrete>" + Format(wFreteItem, "####0.00").Replace(",", ".") + "</vFrete>" + vbCrLf
+                                If CDbl(txtFrete.Text) > 0 Then
+                                    wxml += "            <vFrete>" + Format(VFrete(wdados), "####0.00").Replace(",", ".") + "</vFrete>" + vbCrLf
                                 End If
                             End If
                             wxml += "            <indTot>1</indTot>" + vbCrLf

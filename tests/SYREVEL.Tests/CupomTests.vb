@@ -31,15 +31,9 @@ Public Class CupomTests
     ' already on screen stops the note after the shares.
     <Fact>
     Public Sub NFeReparteODescontoPelosItens()
-        Dim num = PedidoFiscal.Novo(0)
-        ApoioTelas.Executa("update Det_Pedido set valor = 0.1, qtd = 1 where numpedido = @p0; update Pedido set descontoval = 0.5 where numpedido = @p0", CInt(num))
-        For i = 1 To 3
-            ApoioTelas.Executa("insert into Det_Pedido (numpedido, cod_pro, qtd, qtdent, qtdfator1, qtdfator2, estatus, valor, icm, ipi, iss, descontop, descontov, entrega, observacao, DescPro) select numpedido, cod_pro, 1, 0, 0, 0, ' ', 10, 18, 0, 0, 0, 0, entrega, '', DescPro from Det_Pedido where numpedido = @p0 and valor = 0.1", CInt(num))
-        Next
-        Using f = PedidoFiscal.AbreCupom("2")
-            Ambiente.Login.wTermImpNFe = "S"
-            PedidoFiscal.Carrega(f, num)
-            f.cmbTipCont.SelectedIndex = 2 : f.txtNFeUF.Text = "SP" : f.txtNFeCEP.Text = "01001-000" : f.txtChavNFe.Text = "NFe1"
+        Dim num = PedidoNFe(0.1D, 3, "descontoval = 0.5")
+        Using f = AbreNFe(num)
+            f.txtChavNFe.Text = "NFe1"
             Dim msgs = ApoioTelas.Responde(DialogResult.OK, Sub() Evento(f, "btnGerNFe_Click"))
             Assert.Equal({"Não será possível gerar esta NFe, pois consta sua existência"}, msgs)
             Dim partes = f.dgvItens.Rows.Cast(Of DataGridViewRow).Select(Function(r) CDec(r.Cells(16).Value)).ToArray()
@@ -52,15 +46,9 @@ Public Class CupomTests
     ' right one.
     <Fact>
     Public Sub NFeRepartefreteDepoisDeUmCnpjInvalido()
-        Dim num = PedidoFiscal.Novo(0)
-        ApoioTelas.Executa("update Det_Pedido set valor = 10, qtd = 1 where numpedido = @p0; update Pedido set cpf_cnpj = '11222333000100' where numpedido = @p0", CInt(num))
-        For i = 1 To 2
-            ApoioTelas.Executa("insert into Det_Pedido (numpedido, cod_pro, qtd, qtdent, qtdfator1, qtdfator2, estatus, valor, icm, ipi, iss, descontop, descontov, entrega, observacao, DescPro) select numpedido, cod_pro, 1, 0, 0, 0, ' ', 10, 18, 0, 0, 0, 0, entrega, '', DescPro from Det_Pedido where numpedido = @p0 and sequencia = (select min(sequencia) from Det_Pedido where numpedido = @p0)", CInt(num))
-        Next
-        Using f = PedidoFiscal.AbreCupom("2")
-            Ambiente.Login.wTermImpNFe = "S"
-            PedidoFiscal.Carrega(f, num)
-            f.cmbTipCont.SelectedIndex = 2 : f.txtNFeUF.Text = "SP" : f.txtNFeCEP.Text = "01001-000" : f.txtNFeEnd.Text = "RUA DIREITA, 10" : f.txtNFeBai.Text = "CENTRO" : f.txtFrete.Text = "10,00"
+        Dim num = PedidoNFe(10D, 2, "cpf_cnpj = '11222333000100'")
+        Using f = AbreNFe(num)
+            f.txtNFeEnd.Text = "RUA DIREITA, 10" : f.txtNFeBai.Text = "CENTRO" : f.txtFrete.Text = "10,00"
             Assert.Equal({"CNPJ Inválido"}, ApoioTelas.Responde(DialogResult.OK, Sub() Evento(f, "btnGerNFe_Click")))
             f.mskCPF.Text = "11222333000181"
             Assert.True(f.mskCPF.MaskCompleted)
@@ -77,6 +65,26 @@ Public Class CupomTests
             Assert.Equal(10D, nota.Sum())
         End Using
     End Sub
+
+    ' A new order whose item is 1 x primeiro, followed by `mais` items of 10,00, with the order's column set as
+    ' pedido says.
+    Private Shared Function PedidoNFe(ByVal primeiro As Decimal, ByVal mais As Integer, ByVal pedido As String) As String
+        Dim num = PedidoFiscal.Novo(0)
+        ApoioTelas.Executa("update Det_Pedido set valor = @p1, qtd = 1 where numpedido = @p0; update Pedido set " & pedido & " where numpedido = @p0", CInt(num), primeiro)
+        For i = 1 To mais
+            ApoioTelas.Executa("insert into Det_Pedido (numpedido, cod_pro, qtd, qtdent, qtdfator1, qtdfator2, estatus, valor, icm, ipi, iss, descontop, descontov, entrega, observacao, DescPro) select numpedido, cod_pro, 1, 0, 0, 0, ' ', 10, 18, 0, 0, 0, 0, entrega, '', DescPro from Det_Pedido where numpedido = @p0 and sequencia = (select min(sequencia) from Det_Pedido where numpedido = @p0)", CInt(num))
+        Next
+        Return num
+    End Function
+
+    ' Cupom with the order loaded for an NF-e to a non-contributor in SP.
+    Private Shared Function AbreNFe(ByVal num As String) As SYREVEL.Cupom
+        Dim f = PedidoFiscal.AbreCupom("2")
+        Ambiente.Login.wTermImpNFe = "S"
+        PedidoFiscal.Carrega(f, num)
+        f.cmbTipCont.SelectedIndex = 2 : f.txtNFeUF.Text = "SP" : f.txtNFeCEP.Text = "01001-000"
+        Return f
+    End Function
 
     <Fact>
     Public Sub CartaDeCorrecaoVaiParaOUniNFeEFicaNoPedido()
