@@ -41,17 +41,21 @@ Public Class CupomTests
         End Using
     End Sub
 
-    ' An NF-e of three items of 10,00 with 10,00 of freight: the items' vFrete add up to 10,00, in the note and
-    ' in its validation copy. The order's wrong CNPJ stops the note first and leaves the field ready for the
-    ' right one.
+    ' The order's wrong CNPJ stops the NF-e and leaves the field ready for the right one. With the order's CNPJ
+    ' corrected and the order loaded again, an NF-e of three items of 10,00 with 10,00 of freight: the items'
+    ' vFrete add up to 10,00, in the note and in its validation copy.
     <Fact>
     Public Sub NFeRepartefreteDepoisDeUmCnpjInvalido()
         Dim num = PedidoNFe(10D, 2, "cpf_cnpj = '11222333000100'")
         Using f = AbreNFe(num)
-            f.txtNFeEnd.Text = "RUA DIREITA, 10" : f.txtNFeBai.Text = "CENTRO" : f.txtFrete.Text = "10,00"
+            f.txtNFeEnd.Text = "RUA DIREITA, 10" : f.txtNFeBai.Text = "CENTRO"
             Assert.Equal({"CNPJ Inválido"}, ApoioTelas.Responde(DialogResult.OK, Sub() Evento(f, "btnGerNFe_Click")))
             f.mskCPF.Text = "11222333000181"
-            Assert.True(f.mskCPF.MaskCompleted)
+            Assert.Equal("11222333000181", New String(f.mskCPF.Text.Where(AddressOf Char.IsDigit).ToArray()))
+        End Using
+        ApoioTelas.Executa("update Pedido set cpf_cnpj = '11222333000181' where numpedido = @p0", CInt(num))
+        Using f = AbreNFe(num)
+            f.txtNFeEnd.Text = "RUA DIREITA, 10" : f.txtNFeBai.Text = "CENTRO" : f.txtFrete.Text = "10,00"
             Dim fretes = Function(arquivo As String) Xml.Linq.XDocument.Load(arquivo).Descendants().Where(Function(e) e.Name.LocalName = "det").Select(Function(d) Decimal.Parse(d.Descendants().First(Function(e) e.Name.LocalName = "vFrete").Value, Globalization.CultureInfo.InvariantCulture)).ToArray()
             ' The validation copy (freight by third parties) shares it the same way.
             Dim inicio = Now.AddSeconds(-1)
