@@ -149,16 +149,12 @@ Public Class ComprasTests
                 Dialogos(Sub() f.btnImprimir.PerformClick(), DialogResult.No, Nothing)
                 Assert.True(Paginas(f.PrintPreviewDialog1.Document) >= 1)
 
-                Dim antes = Directory.GetFiles("/var/tmp/syrevel/mail").Length
+                Dim antes = Directory.GetFiles("/var/tmp/syrevel/mail", "*.eml")
                 Dim msgs = Dialogos(Sub() f.btnEmail.PerformClick(), "contabil@localhost", DialogResult.OK)
                 Assert.Equal({"Mensagem Enviada"}, msgs)
                 Dim html = Path.Combine(Application.StartupPath, Date.Today.Month & "_" & Date.Today.Month & "_" & Date.Today.Year & "-RMp.html")
                 Assert.Contains(marca, File.ReadAllText(html))
-                For i = 1 To 50
-                    If Directory.GetFiles("/var/tmp/syrevel/mail").Length > antes Then Exit For
-                    Threading.Thread.Sleep(200)
-                Next
-                Dim correio = File.ReadAllText(Directory.GetFiles("/var/tmp/syrevel/mail").OrderBy(Function(x) File.GetLastWriteTime(x)).Last())
+                Dim correio = PedidoFiscal.Nova(antes)
                 Assert.Contains("contabil@localhost", correio)
                 Assert.Contains("-RMp.html", correio)
             End Using

@@ -267,6 +267,17 @@ Friend Module PedidoFiscal
         Return False
     End Function
 
+    ' The first message the mail server kept that is not among antes (its .eml files before the send).
+    Function Nova(ByVal antes As String()) As String
+        Dim achada As String = Nothing
+        Espera(Function()
+                   achada = Directory.GetFiles("/var/tmp/syrevel/mail", "*.eml").Except(antes).FirstOrDefault()
+                   Return achada IsNot Nothing
+               End Function)
+        Assert.NotNull(achada)
+        Return File.ReadAllText(achada)
+    End Function
+
     ' The message the mail server kept since these tests began whose text holds marca.
     Function Mensagem(ByVal marca As String) As String
         Dim achada As String = Nothing

@@ -53,14 +53,10 @@ Public Class MovAvulsaTests
                 Assert.Equal(4D, CDec(linha.Cells("Saida").Value))
 
                 ' The period's report goes by mail, listing the movements of the grid.
-                Dim antes = Directory.GetFiles("/var/tmp/syrevel/mail").Length
+                Dim antes = Directory.GetFiles("/var/tmp/syrevel/mail", "*.eml")
                 Assert.Equal({"Mensagem Enviada"}, ApoioTelas.Dialogos(Sub() f.btnEnvEmail.PerformClick(), "contabil@localhost", DialogResult.OK))
                 Assert.Contains(nome, File.ReadAllText(Path.Combine(Application.StartupPath, f.dtpInicio.Value.Month & "_" & f.dtpFinal.Value.Month & "_" & f.dtpFinal.Value.Year & "-RTr.html")))
-                For i = 1 To 50
-                    If Directory.GetFiles("/var/tmp/syrevel/mail").Length > antes Then Exit For
-                    Threading.Thread.Sleep(200)
-                Next
-                Assert.Contains("-RTr.html", File.ReadAllText(Directory.GetFiles("/var/tmp/syrevel/mail").OrderBy(Function(x) File.GetLastWriteTime(x)).Last()))
+                Assert.Contains("-RTr.html", PedidoFiscal.Nova(antes))
 
                 ' Sixty-four movements in the period: the report goes on to a second page.
                 For i = 1 To 6
